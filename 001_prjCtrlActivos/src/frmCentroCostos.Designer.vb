@@ -1,0 +1,398 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmCentroCostos
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCentroCostos))
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.txtlinea = New System.Windows.Forms.TextBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.cmdBusquedaNext = New System.Windows.Forms.Button()
+        Me.txtbus = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.lblTot = New System.Windows.Forms.Label()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.lblUN = New System.Windows.Forms.Label()
+        Me.txtcodigosap = New System.Windows.Forms.TextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.txtSociedad = New System.Windows.Forms.ComboBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lblCatalogo = New System.Windows.Forms.Label()
+        Me.txtNombre = New System.Windows.Forms.TextBox()
+        Me.lblTable = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.lblField = New System.Windows.Forms.Label()
+        Me.Grid = New System.Windows.Forms.DataGridView()
+        Me.tlbToolbar = New System.Windows.Forms.ToolStrip()
+        Me.tsbNuevo = New System.Windows.Forms.ToolStripButton()
+        Me.tsbModificar = New System.Windows.Forms.ToolStripButton()
+        Me.tsbEliminar = New System.Windows.Forms.ToolStripButton()
+        Me.tsbGuardar = New System.Windows.Forms.ToolStripButton()
+        Me.tsbCancelar = New System.Windows.Forms.ToolStripButton()
+        Me.tsbSep1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.tsbSalir = New System.Windows.Forms.ToolStripButton()
+        Me.tsbSep3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.tsbExportarListado = New System.Windows.Forms.ToolStripButton()
+        Me.GroupBox1.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        CType(Me.Grid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tlbToolbar.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.txtlinea)
+        Me.GroupBox1.Controls.Add(Me.Label5)
+        Me.GroupBox1.Controls.Add(Me.cmdBusquedaNext)
+        Me.GroupBox1.Controls.Add(Me.txtbus)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.lblTot)
+        Me.GroupBox1.Controls.Add(Me.GroupBox2)
+        Me.GroupBox1.Controls.Add(Me.txtcodigosap)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.txtSociedad)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.lblCatalogo)
+        Me.GroupBox1.Controls.Add(Me.txtNombre)
+        Me.GroupBox1.Controls.Add(Me.lblTable)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.lblField)
+        Me.GroupBox1.Controls.Add(Me.Grid)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 54)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(477, 386)
+        Me.GroupBox1.TabIndex = 62
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Datos"
+        '
+        'txtlinea
+        '
+        Me.txtlinea.Location = New System.Drawing.Point(118, 70)
+        Me.txtlinea.Name = "txtlinea"
+        Me.txtlinea.Size = New System.Drawing.Size(198, 20)
+        Me.txtlinea.TabIndex = 115
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.BackColor = System.Drawing.Color.Transparent
+        Me.Label5.Location = New System.Drawing.Point(13, 74)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(96, 13)
+        Me.Label5.TabIndex = 114
+        Me.Label5.Text = "Lineas de Negocio"
+        '
+        'cmdBusquedaNext
+        '
+        Me.cmdBusquedaNext.Image = CType(resources.GetObject("cmdBusquedaNext.Image"), System.Drawing.Image)
+        Me.cmdBusquedaNext.Location = New System.Drawing.Point(248, 119)
+        Me.cmdBusquedaNext.Name = "cmdBusquedaNext"
+        Me.cmdBusquedaNext.Size = New System.Drawing.Size(68, 26)
+        Me.cmdBusquedaNext.TabIndex = 113
+        Me.cmdBusquedaNext.Text = "Buscar"
+        Me.cmdBusquedaNext.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmdBusquedaNext.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.cmdBusquedaNext.UseVisualStyleBackColor = True
+        '
+        'txtbus
+        '
+        Me.txtbus.Location = New System.Drawing.Point(86, 123)
+        Me.txtbus.Name = "txtbus"
+        Me.txtbus.Size = New System.Drawing.Size(156, 20)
+        Me.txtbus.TabIndex = 112
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.BackColor = System.Drawing.Color.Transparent
+        Me.Label4.Location = New System.Drawing.Point(13, 126)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(46, 13)
+        Me.Label4.TabIndex = 111
+        Me.Label4.Text = "Buscar: "
+        '
+        'lblTot
+        '
+        Me.lblTot.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblTot.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTot.Location = New System.Drawing.Point(371, 135)
+        Me.lblTot.Name = "lblTot"
+        Me.lblTot.Size = New System.Drawing.Size(100, 14)
+        Me.lblTot.TabIndex = 110
+        Me.lblTot.Text = ".."
+        Me.lblTot.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.lblUN)
+        Me.GroupBox2.Location = New System.Drawing.Point(323, 19)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(142, 73)
+        Me.GroupBox2.TabIndex = 109
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "Unidad Negocio"
+        '
+        'lblUN
+        '
+        Me.lblUN.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblUN.Location = New System.Drawing.Point(7, 16)
+        Me.lblUN.Name = "lblUN"
+        Me.lblUN.Size = New System.Drawing.Size(129, 52)
+        Me.lblUN.TabIndex = 0
+        Me.lblUN.Text = "UnNeg"
+        Me.lblUN.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'txtcodigosap
+        '
+        Me.txtcodigosap.Location = New System.Drawing.Point(79, 45)
+        Me.txtcodigosap.Name = "txtcodigosap"
+        Me.txtcodigosap.Size = New System.Drawing.Size(237, 20)
+        Me.txtcodigosap.TabIndex = 108
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.BackColor = System.Drawing.Color.Transparent
+        Me.Label3.Location = New System.Drawing.Point(13, 49)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(64, 13)
+        Me.Label3.TabIndex = 107
+        Me.Label3.Text = "Código SAP"
+        '
+        'txtSociedad
+        '
+        Me.txtSociedad.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.txtSociedad.Enabled = False
+        Me.txtSociedad.FormattingEnabled = True
+        Me.txtSociedad.Location = New System.Drawing.Point(118, 96)
+        Me.txtSociedad.Name = "txtSociedad"
+        Me.txtSociedad.Size = New System.Drawing.Size(198, 21)
+        Me.txtSociedad.TabIndex = 106
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Location = New System.Drawing.Point(13, 99)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(99, 13)
+        Me.Label1.TabIndex = 104
+        Me.Label1.Text = "Unidad de Negocio"
+        '
+        'lblCatalogo
+        '
+        Me.lblCatalogo.AutoSize = True
+        Me.lblCatalogo.Location = New System.Drawing.Point(221, 162)
+        Me.lblCatalogo.Name = "lblCatalogo"
+        Me.lblCatalogo.Size = New System.Drawing.Size(39, 13)
+        Me.lblCatalogo.TabIndex = 52
+        Me.lblCatalogo.Text = "Label1"
+        Me.lblCatalogo.Visible = False
+        '
+        'txtNombre
+        '
+        Me.txtNombre.Location = New System.Drawing.Point(79, 19)
+        Me.txtNombre.Name = "txtNombre"
+        Me.txtNombre.Size = New System.Drawing.Size(237, 20)
+        Me.txtNombre.TabIndex = 103
+        '
+        'lblTable
+        '
+        Me.lblTable.AutoSize = True
+        Me.lblTable.Location = New System.Drawing.Point(221, 149)
+        Me.lblTable.Name = "lblTable"
+        Me.lblTable.Size = New System.Drawing.Size(39, 13)
+        Me.lblTable.TabIndex = 51
+        Me.lblTable.Text = "Label2"
+        Me.lblTable.Visible = False
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.Location = New System.Drawing.Point(13, 23)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(44, 13)
+        Me.Label2.TabIndex = 102
+        Me.Label2.Text = "Nombre"
+        '
+        'lblField
+        '
+        Me.lblField.AutoSize = True
+        Me.lblField.Location = New System.Drawing.Point(221, 175)
+        Me.lblField.Name = "lblField"
+        Me.lblField.Size = New System.Drawing.Size(39, 13)
+        Me.lblField.TabIndex = 50
+        Me.lblField.Text = "Label1"
+        Me.lblField.Visible = False
+        '
+        'Grid
+        '
+        Me.Grid.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Grid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.Grid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.Grid.Location = New System.Drawing.Point(6, 152)
+        Me.Grid.Name = "Grid"
+        Me.Grid.Size = New System.Drawing.Size(461, 228)
+        Me.Grid.TabIndex = 51
+        '
+        'tlbToolbar
+        '
+        Me.tlbToolbar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbNuevo, Me.tsbModificar, Me.tsbEliminar, Me.tsbGuardar, Me.tsbCancelar, Me.tsbExportarListado, Me.tsbSep1, Me.tsbSalir, Me.tsbSep3})
+        Me.tlbToolbar.Location = New System.Drawing.Point(0, 0)
+        Me.tlbToolbar.Name = "tlbToolbar"
+        Me.tlbToolbar.Size = New System.Drawing.Size(501, 38)
+        Me.tlbToolbar.TabIndex = 63
+        '
+        'tsbNuevo
+        '
+        Me.tsbNuevo.Image = CType(resources.GetObject("tsbNuevo.Image"), System.Drawing.Image)
+        Me.tsbNuevo.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbNuevo.Name = "tsbNuevo"
+        Me.tsbNuevo.Size = New System.Drawing.Size(46, 35)
+        Me.tsbNuevo.Tag = "153"
+        Me.tsbNuevo.Text = "Nuevo"
+        Me.tsbNuevo.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbModificar
+        '
+        Me.tsbModificar.Image = CType(resources.GetObject("tsbModificar.Image"), System.Drawing.Image)
+        Me.tsbModificar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbModificar.Name = "tsbModificar"
+        Me.tsbModificar.Size = New System.Drawing.Size(62, 35)
+        Me.tsbModificar.Tag = "154"
+        Me.tsbModificar.Text = "Modificar"
+        Me.tsbModificar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbEliminar
+        '
+        Me.tsbEliminar.Image = CType(resources.GetObject("tsbEliminar.Image"), System.Drawing.Image)
+        Me.tsbEliminar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbEliminar.Name = "tsbEliminar"
+        Me.tsbEliminar.Size = New System.Drawing.Size(54, 35)
+        Me.tsbEliminar.Tag = "155"
+        Me.tsbEliminar.Text = "Eliminar"
+        Me.tsbEliminar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbGuardar
+        '
+        Me.tsbGuardar.Image = CType(resources.GetObject("tsbGuardar.Image"), System.Drawing.Image)
+        Me.tsbGuardar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbGuardar.Name = "tsbGuardar"
+        Me.tsbGuardar.Size = New System.Drawing.Size(53, 35)
+        Me.tsbGuardar.Text = "Guardar"
+        Me.tsbGuardar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.tsbGuardar.Visible = False
+        '
+        'tsbCancelar
+        '
+        Me.tsbCancelar.Image = CType(resources.GetObject("tsbCancelar.Image"), System.Drawing.Image)
+        Me.tsbCancelar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbCancelar.Name = "tsbCancelar"
+        Me.tsbCancelar.Size = New System.Drawing.Size(57, 35)
+        Me.tsbCancelar.Text = "Cancelar"
+        Me.tsbCancelar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.tsbCancelar.Visible = False
+        '
+        'tsbSep1
+        '
+        Me.tsbSep1.Name = "tsbSep1"
+        Me.tsbSep1.Size = New System.Drawing.Size(6, 38)
+        '
+        'tsbSalir
+        '
+        Me.tsbSalir.Image = CType(resources.GetObject("tsbSalir.Image"), System.Drawing.Image)
+        Me.tsbSalir.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbSalir.Name = "tsbSalir"
+        Me.tsbSalir.Size = New System.Drawing.Size(33, 35)
+        Me.tsbSalir.Text = "Salir"
+        Me.tsbSalir.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbSep3
+        '
+        Me.tsbSep3.Name = "tsbSep3"
+        Me.tsbSep3.Size = New System.Drawing.Size(6, 38)
+        Me.tsbSep3.Visible = False
+        '
+        'tsbExportarListado
+        '
+        Me.tsbExportarListado.Image = CType(resources.GetObject("tsbExportarListado.Image"), System.Drawing.Image)
+        Me.tsbExportarListado.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbExportarListado.Name = "tsbExportarListado"
+        Me.tsbExportarListado.Size = New System.Drawing.Size(54, 35)
+        Me.tsbExportarListado.Text = "Exportar"
+        Me.tsbExportarListado.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'frmCentroCostos
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(501, 443)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.tlbToolbar)
+        Me.Name = "frmCentroCostos"
+        Me.Text = "Centros de Costos"
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        Me.GroupBox2.ResumeLayout(False)
+        CType(Me.Grid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tlbToolbar.ResumeLayout(False)
+        Me.tlbToolbar.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtcodigosap As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtSociedad As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblCatalogo As System.Windows.Forms.Label
+    Friend WithEvents txtNombre As System.Windows.Forms.TextBox
+    Friend WithEvents lblTable As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblField As System.Windows.Forms.Label
+    Friend WithEvents Grid As System.Windows.Forms.DataGridView
+    Public WithEvents tlbToolbar As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbNuevo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbModificar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbEliminar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbGuardar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbCancelar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSalir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblUN As System.Windows.Forms.Label
+    Friend WithEvents lblTot As System.Windows.Forms.Label
+    Friend WithEvents cmdBusquedaNext As System.Windows.Forms.Button
+    Friend WithEvents txtbus As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtlinea As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents tsbExportarListado As System.Windows.Forms.ToolStripButton
+End Class

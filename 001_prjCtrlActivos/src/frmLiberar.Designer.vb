@@ -1,0 +1,232 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmLiberar
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmLiberar))
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.cmdBusquedaNext = New System.Windows.Forms.Button()
+        Me.txtbus = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.lblTot = New System.Windows.Forms.Label()
+        Me.lblCatalogo = New System.Windows.Forms.Label()
+        Me.lblTable = New System.Windows.Forms.Label()
+        Me.lblField = New System.Windows.Forms.Label()
+        Me.Grid = New System.Windows.Forms.DataGridView()
+        Me.tlbToolbar = New System.Windows.Forms.ToolStrip()
+        Me.tsbNuevo = New System.Windows.Forms.ToolStripButton()
+        Me.tsbSep1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.tsbSalir = New System.Windows.Forms.ToolStripButton()
+        Me.tsbSep3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripButton1 = New System.Windows.Forms.ToolStripButton()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.Grid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tlbToolbar.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.BackColor = System.Drawing.SystemColors.Control
+        Me.GroupBox1.Controls.Add(Me.cmdBusquedaNext)
+        Me.GroupBox1.Controls.Add(Me.txtbus)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.lblTot)
+        Me.GroupBox1.Controls.Add(Me.lblCatalogo)
+        Me.GroupBox1.Controls.Add(Me.lblTable)
+        Me.GroupBox1.Controls.Add(Me.lblField)
+        Me.GroupBox1.Controls.Add(Me.Grid)
+        Me.GroupBox1.Location = New System.Drawing.Point(10, 53)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(489, 331)
+        Me.GroupBox1.TabIndex = 78
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Datos"
+        '
+        'cmdBusquedaNext
+        '
+        Me.cmdBusquedaNext.Image = CType(resources.GetObject("cmdBusquedaNext.Image"), System.Drawing.Image)
+        Me.cmdBusquedaNext.Location = New System.Drawing.Point(178, 31)
+        Me.cmdBusquedaNext.Name = "cmdBusquedaNext"
+        Me.cmdBusquedaNext.Size = New System.Drawing.Size(101, 26)
+        Me.cmdBusquedaNext.TabIndex = 111
+        Me.cmdBusquedaNext.Text = "Buscar"
+        Me.cmdBusquedaNext.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.cmdBusquedaNext.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageBeforeText
+        Me.cmdBusquedaNext.UseVisualStyleBackColor = True
+        '
+        'txtbus
+        '
+        Me.txtbus.Location = New System.Drawing.Point(12, 37)
+        Me.txtbus.Name = "txtbus"
+        Me.txtbus.Size = New System.Drawing.Size(139, 20)
+        Me.txtbus.TabIndex = 110
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.BackColor = System.Drawing.Color.Transparent
+        Me.Label1.Location = New System.Drawing.Point(9, 21)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(163, 13)
+        Me.Label1.TabIndex = 109
+        Me.Label1.Text = "Buscar refacción (no inventario): "
+        '
+        'lblTot
+        '
+        Me.lblTot.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.lblTot.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblTot.Location = New System.Drawing.Point(383, 43)
+        Me.lblTot.Name = "lblTot"
+        Me.lblTot.Size = New System.Drawing.Size(100, 14)
+        Me.lblTot.TabIndex = 104
+        Me.lblTot.Text = ".."
+        Me.lblTot.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'lblCatalogo
+        '
+        Me.lblCatalogo.AutoSize = True
+        Me.lblCatalogo.Location = New System.Drawing.Point(225, 123)
+        Me.lblCatalogo.Name = "lblCatalogo"
+        Me.lblCatalogo.Size = New System.Drawing.Size(39, 13)
+        Me.lblCatalogo.TabIndex = 52
+        Me.lblCatalogo.Text = "Label1"
+        Me.lblCatalogo.Visible = False
+        '
+        'lblTable
+        '
+        Me.lblTable.AutoSize = True
+        Me.lblTable.Location = New System.Drawing.Point(225, 110)
+        Me.lblTable.Name = "lblTable"
+        Me.lblTable.Size = New System.Drawing.Size(39, 13)
+        Me.lblTable.TabIndex = 51
+        Me.lblTable.Text = "Label2"
+        Me.lblTable.Visible = False
+        '
+        'lblField
+        '
+        Me.lblField.AutoSize = True
+        Me.lblField.Location = New System.Drawing.Point(225, 97)
+        Me.lblField.Name = "lblField"
+        Me.lblField.Size = New System.Drawing.Size(39, 13)
+        Me.lblField.TabIndex = 50
+        Me.lblField.Text = "Label1"
+        Me.lblField.Visible = False
+        '
+        'Grid
+        '
+        Me.Grid.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Grid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
+        Me.Grid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.Grid.Location = New System.Drawing.Point(6, 63)
+        Me.Grid.Name = "Grid"
+        Me.Grid.Size = New System.Drawing.Size(477, 262)
+        Me.Grid.TabIndex = 51
+        '
+        'tlbToolbar
+        '
+        Me.tlbToolbar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbNuevo, Me.tsbSep1, Me.tsbSalir, Me.tsbSep3, Me.ToolStripButton1})
+        Me.tlbToolbar.Location = New System.Drawing.Point(0, 0)
+        Me.tlbToolbar.Name = "tlbToolbar"
+        Me.tlbToolbar.Size = New System.Drawing.Size(511, 38)
+        Me.tlbToolbar.TabIndex = 79
+        '
+        'tsbNuevo
+        '
+        Me.tsbNuevo.Image = CType(resources.GetObject("tsbNuevo.Image"), System.Drawing.Image)
+        Me.tsbNuevo.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbNuevo.Name = "tsbNuevo"
+        Me.tsbNuevo.Size = New System.Drawing.Size(47, 35)
+        Me.tsbNuevo.Tag = "7"
+        Me.tsbNuevo.Text = "Liberar"
+        Me.tsbNuevo.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbSep1
+        '
+        Me.tsbSep1.Name = "tsbSep1"
+        Me.tsbSep1.Size = New System.Drawing.Size(6, 38)
+        '
+        'tsbSalir
+        '
+        Me.tsbSalir.Image = CType(resources.GetObject("tsbSalir.Image"), System.Drawing.Image)
+        Me.tsbSalir.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbSalir.Name = "tsbSalir"
+        Me.tsbSalir.Size = New System.Drawing.Size(33, 35)
+        Me.tsbSalir.Text = "Salir"
+        Me.tsbSalir.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbSep3
+        '
+        Me.tsbSep3.Name = "tsbSep3"
+        Me.tsbSep3.Size = New System.Drawing.Size(6, 38)
+        Me.tsbSep3.Visible = False
+        '
+        'ToolStripButton1
+        '
+        Me.ToolStripButton1.Image = CType(resources.GetObject("ToolStripButton1.Image"), System.Drawing.Image)
+        Me.ToolStripButton1.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripButton1.Name = "ToolStripButton1"
+        Me.ToolStripButton1.Size = New System.Drawing.Size(113, 35)
+        Me.ToolStripButton1.Tag = "33"
+        Me.ToolStripButton1.Text = "Datos de relaciones"
+        Me.ToolStripButton1.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'frmLiberar
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.SystemColors.ButtonHighlight
+        Me.ClientSize = New System.Drawing.Size(511, 416)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.tlbToolbar)
+        Me.Name = "frmLiberar"
+        Me.Text = "Visibilidad de refacciones"
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.Grid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tlbToolbar.ResumeLayout(False)
+        Me.tlbToolbar.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmdBusquedaNext As System.Windows.Forms.Button
+    Friend WithEvents txtbus As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblTot As System.Windows.Forms.Label
+    Friend WithEvents lblCatalogo As System.Windows.Forms.Label
+    Friend WithEvents lblTable As System.Windows.Forms.Label
+    Friend WithEvents lblField As System.Windows.Forms.Label
+    Friend WithEvents Grid As System.Windows.Forms.DataGridView
+    Public WithEvents tlbToolbar As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbNuevo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSalir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+
+End Class

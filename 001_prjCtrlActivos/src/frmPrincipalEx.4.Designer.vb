@@ -1,0 +1,49 @@
+Partial Class frmPrincipalEx
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn313 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents UnidadesDeNegocioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TiposDeActivosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EmpleadosResguardosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn185 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn190 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn191 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn305 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn192 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn198 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn199 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SolicitudesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn314 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn307 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn308 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EntradasToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn315 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn310 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalidasToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn196 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn311 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn312 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btn304 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSplitButton5 As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem11 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EventosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem13 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem15 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GirosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem17 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem19 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem20 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TiposDeMercancíasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem22 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem23 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem24 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem25 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem26 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+End Class

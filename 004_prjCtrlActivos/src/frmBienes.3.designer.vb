@@ -1,0 +1,4 @@
+Partial Class frmBienes
+    Inherits System.Windows.Forms.Form
+
+End Class

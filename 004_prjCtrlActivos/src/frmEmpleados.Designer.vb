@@ -1,0 +1,258 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmEmpleados
+    Inherits System.Windows.Forms.Form
+
+    'Form reemplaza a Dispose para limpiar la lista de componentes.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requerido por el Diseñador de Windows Forms
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: el Diseñador de Windows Forms necesita el siguiente procedimiento
+    'Se puede modificar usando el Diseñador de Windows Forms.  
+    'No lo modifique con el editor de código.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmEmpleados))
+        Me.tlbToolbar = New System.Windows.Forms.ToolStrip
+        Me.tsbNuevo = New System.Windows.Forms.ToolStripButton
+        Me.tsbModificar = New System.Windows.Forms.ToolStripButton
+        Me.tsbEliminar = New System.Windows.Forms.ToolStripButton
+        Me.tsbGuardar = New System.Windows.Forms.ToolStripButton
+        Me.tsbCancelar = New System.Windows.Forms.ToolStripButton
+        Me.tsbSep1 = New System.Windows.Forms.ToolStripSeparator
+        Me.tsbSalir = New System.Windows.Forms.ToolStripButton
+        Me.tsbSep3 = New System.Windows.Forms.ToolStripSeparator
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.lblId = New System.Windows.Forms.Label
+        Me.cboPuesto = New System.Windows.Forms.ComboBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.txtClave = New System.Windows.Forms.TextBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.txtNombre = New System.Windows.Forms.TextBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.dgrdLista = New System.Windows.Forms.DataGridView
+        Me.tlbToolbar.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.dgrdLista, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'tlbToolbar
+        '
+        Me.tlbToolbar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbNuevo, Me.tsbModificar, Me.tsbEliminar, Me.tsbGuardar, Me.tsbCancelar, Me.tsbSep1, Me.tsbSalir, Me.tsbSep3})
+        Me.tlbToolbar.Location = New System.Drawing.Point(0, 0)
+        Me.tlbToolbar.Name = "tlbToolbar"
+        Me.tlbToolbar.Size = New System.Drawing.Size(697, 36)
+        Me.tlbToolbar.TabIndex = 0
+        '
+        'tsbNuevo
+        '
+        Me.tsbNuevo.Image = CType(resources.GetObject("tsbNuevo.Image"), System.Drawing.Image)
+        Me.tsbNuevo.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbNuevo.Name = "tsbNuevo"
+        Me.tsbNuevo.Size = New System.Drawing.Size(42, 33)
+        Me.tsbNuevo.Text = "Nuevo"
+        Me.tsbNuevo.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbModificar
+        '
+        Me.tsbModificar.Image = CType(resources.GetObject("tsbModificar.Image"), System.Drawing.Image)
+        Me.tsbModificar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbModificar.Name = "tsbModificar"
+        Me.tsbModificar.Size = New System.Drawing.Size(54, 33)
+        Me.tsbModificar.Text = "Modificar"
+        Me.tsbModificar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbEliminar
+        '
+        Me.tsbEliminar.Image = CType(resources.GetObject("tsbEliminar.Image"), System.Drawing.Image)
+        Me.tsbEliminar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbEliminar.Name = "tsbEliminar"
+        Me.tsbEliminar.Size = New System.Drawing.Size(47, 33)
+        Me.tsbEliminar.Text = "Eliminar"
+        Me.tsbEliminar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbGuardar
+        '
+        Me.tsbGuardar.Image = CType(resources.GetObject("tsbGuardar.Image"), System.Drawing.Image)
+        Me.tsbGuardar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbGuardar.Name = "tsbGuardar"
+        Me.tsbGuardar.Size = New System.Drawing.Size(50, 33)
+        Me.tsbGuardar.Text = "Guardar"
+        Me.tsbGuardar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.tsbGuardar.Visible = False
+        '
+        'tsbCancelar
+        '
+        Me.tsbCancelar.Image = CType(resources.GetObject("tsbCancelar.Image"), System.Drawing.Image)
+        Me.tsbCancelar.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbCancelar.Name = "tsbCancelar"
+        Me.tsbCancelar.Size = New System.Drawing.Size(53, 33)
+        Me.tsbCancelar.Text = "Cancelar"
+        Me.tsbCancelar.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.tsbCancelar.Visible = False
+        '
+        'tsbSep1
+        '
+        Me.tsbSep1.Name = "tsbSep1"
+        Me.tsbSep1.Size = New System.Drawing.Size(6, 36)
+        '
+        'tsbSalir
+        '
+        Me.tsbSalir.Image = CType(resources.GetObject("tsbSalir.Image"), System.Drawing.Image)
+        Me.tsbSalir.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbSalir.Name = "tsbSalir"
+        Me.tsbSalir.Size = New System.Drawing.Size(31, 33)
+        Me.tsbSalir.Text = "Salir"
+        Me.tsbSalir.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'tsbSep3
+        '
+        Me.tsbSep3.Name = "tsbSep3"
+        Me.tsbSep3.Size = New System.Drawing.Size(6, 36)
+        Me.tsbSep3.Visible = False
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GroupBox1.Controls.Add(Me.lblId)
+        Me.GroupBox1.Controls.Add(Me.cboPuesto)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.txtClave)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.txtNombre)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Controls.Add(Me.dgrdLista)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 39)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(673, 435)
+        Me.GroupBox1.TabIndex = 1
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "Datos"
+        '
+        'lblId
+        '
+        Me.lblId.AutoSize = True
+        Me.lblId.Location = New System.Drawing.Point(60, 3)
+        Me.lblId.Name = "lblId"
+        Me.lblId.Size = New System.Drawing.Size(39, 13)
+        Me.lblId.TabIndex = 0
+        Me.lblId.Text = "Label1"
+        Me.lblId.Visible = False
+        '
+        'cboPuesto
+        '
+        Me.cboPuesto.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cboPuesto.FormattingEnabled = True
+        Me.cboPuesto.Location = New System.Drawing.Point(63, 45)
+        Me.cboPuesto.Name = "cboPuesto"
+        Me.cboPuesto.Size = New System.Drawing.Size(604, 21)
+        Me.cboPuesto.TabIndex = 6
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.BackColor = System.Drawing.Color.Transparent
+        Me.Label4.Location = New System.Drawing.Point(13, 48)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(40, 13)
+        Me.Label4.TabIndex = 5
+        Me.Label4.Text = "Puesto"
+        '
+        'txtClave
+        '
+        Me.txtClave.Location = New System.Drawing.Point(63, 19)
+        Me.txtClave.Name = "txtClave"
+        Me.txtClave.Size = New System.Drawing.Size(73, 20)
+        Me.txtClave.TabIndex = 2
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.BackColor = System.Drawing.Color.Transparent
+        Me.Label3.Location = New System.Drawing.Point(13, 22)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(34, 13)
+        Me.Label3.TabIndex = 1
+        Me.Label3.Text = "Clave"
+        '
+        'txtNombre
+        '
+        Me.txtNombre.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtNombre.Location = New System.Drawing.Point(192, 19)
+        Me.txtNombre.Name = "txtNombre"
+        Me.txtNombre.Size = New System.Drawing.Size(475, 20)
+        Me.txtNombre.TabIndex = 4
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.BackColor = System.Drawing.Color.Transparent
+        Me.Label2.Location = New System.Drawing.Point(142, 22)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(44, 13)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = "Nombre"
+        '
+        'dgrdLista
+        '
+        Me.dgrdLista.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+                    Or System.Windows.Forms.AnchorStyles.Left) _
+                    Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.dgrdLista.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgrdLista.Location = New System.Drawing.Point(6, 71)
+        Me.dgrdLista.Name = "dgrdLista"
+        Me.dgrdLista.Size = New System.Drawing.Size(661, 358)
+        Me.dgrdLista.TabIndex = 7
+        '
+        'frmEmpleados
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(697, 486)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.tlbToolbar)
+        Me.KeyPreview = True
+        Me.Name = "frmEmpleados"
+        Me.Text = "Catálogo de Empleados"
+        Me.tlbToolbar.ResumeLayout(False)
+        Me.tlbToolbar.PerformLayout()
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.dgrdLista, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Public WithEvents tlbToolbar As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsbNuevo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbModificar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbGuardar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbCancelar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbEliminar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsbSalir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbSep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtNombre As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents dgrdLista As System.Windows.Forms.DataGridView
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents txtClave As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cboPuesto As System.Windows.Forms.ComboBox
+    Friend WithEvents lblId As System.Windows.Forms.Label
+End Class
