@@ -1,0 +1,34 @@
+#!/usr/bin/env bash
+# Starts the stand-ins the program needs, seeds the connection settings once, then runs the program under Mono.
+# With --services-only it starts the stand-ins and seeds the settings, prints their pids and returns (tests use it).
+set -euo pipefail
+root=$(cd "$(dirname "$0")" && pwd)
+data=${ACTIVOS_DATA:-$root/data}
+mkdir -p "$data"
+
+# Settings as a configured machine has them (Mono keeps VB's SaveSetting under ~/.mono/registry). ServerP holds the
+# address def() looks for, so def() leaves the keys alone; Server/DB/Usuario/Pass point at the stand-in on this machine.
+settings="$HOME/.mono/registry/CurrentUser/software/vb and vba program settings/controldeactivos/general"
+if [ ! -f "$settings/values.xml" ]; then
+  mkdir -p "$settings"
+  {
+    echo "<values>"
+    for kv in "ServerP=10.15.254.153" "Server=127.0.0.1" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Security=False"; do
+      echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
+    done
+    echo "</values>"
+  } > "$settings/values.xml"
+fi
+
+pids=""
+# SQL Server stand-in (stubs/SqlServer) on 127.0.0.1:1433, one SQLite file per database under $data
+if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
+  dotnet "$root/stubs/SqlServer/bin/Release/net10.0/SqlServer.dll" --data "$data" > "$data/sqlserver.log" 2>&1 &
+  pids="$pids $!"
+  for _ in $(seq 1 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
+fi
+
+if [ "${1:-}" = "--services-only" ]; then echo "$pids"; exit 0; fi
+trap '[ -n "$pids" ] && kill $pids 2>/dev/null' EXIT
+cd "$root/001_prjCtrlActivos/src/bin/Release/net48"
+MONO_IOMAP=all mono prjCtrlActivos.exe
