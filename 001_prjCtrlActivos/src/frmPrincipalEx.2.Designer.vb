@@ -50,4 +50,12 @@ Partial Class frmPrincipalEx
     Friend WithEvents ToolStripSplitButton3 As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents FoliosDeMovimientosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbCatTipoBaja As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbCatTipoBaja", .Text = "Tipo de Baja"}
+    Friend WithEvents AltasMasivasToolStripMenuItem As New System.Windows.Forms.ToolStripMenuItem With {.Name = "AltasMasivasToolStripMenuItem", .Text = "Altas Masivas"}
+    Friend WithEvents tsbFoliosFact As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbFoliosFact", .Text = "Folios Facturados"}
+    Friend WithEvents tsbSalidasProv As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbSalidasProv", .Text = "Salidas a Proveedor"}
+    Friend WithEvents tsbDemostracion As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbDemostracion", .Text = "Demostración"}
+    Friend WithEvents tsbEjemplos As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbEjemplos", .Text = "Entradas y Salidas RFID"}
+    Friend WithEvents tsbRealizarResguardo As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbRealizarResguardo", .Text = "Realizar Resguardo"}
+    Friend WithEvents tsbREgistro As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbREgistro", .Text = "Registro RFID"}
 End Class

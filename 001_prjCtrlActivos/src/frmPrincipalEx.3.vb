@@ -395,7 +395,7 @@ Partial Public Class frmPrincipalEx
         asd.Show()
 
     End Sub
-    Private Sub AltasMasivasToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub AltasMasivasToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles AltasMasivasToolStripMenuItem.Click
         Me.Cursor = Cursors.WaitCursor
         Dim af As frmBienesAltasMasivas = frmBienesAltasMasivas
         af.MdiParent = Me
@@ -442,7 +442,7 @@ Partial Public Class frmPrincipalEx
         af.Show()
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub tsbDemostracion_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub tsbDemostracion_Click(sender As System.Object, e As System.EventArgs) Handles tsbDemostracion.Click
         Me.Cursor = Cursors.WaitCursor
         Dim af As frmEjemplo = frmEjemplo
         af.MdiParent = Me
@@ -450,7 +450,7 @@ Partial Public Class frmPrincipalEx
         af.StartPosition = FormStartPosition.Manual
         af.Show()
     End Sub
-    Private Sub tsbEjemplos_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub tsbEjemplos_Click(sender As System.Object, e As System.EventArgs) Handles tsbEjemplos.Click
 
         Try
             Dim af As frmEntradasSalidas = frmEntradasSalidas
@@ -465,7 +465,7 @@ Partial Public Class frmPrincipalEx
 
     End Sub
 
-    Private Sub tsbRealizarResguardo_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub tsbRealizarResguardo_Click(sender As System.Object, e As System.EventArgs) Handles tsbRealizarResguardo.Click
 
         Dim af As frmNuevoResguardo = frmNuevoResguardo
         af.MdiParent = Me
@@ -562,7 +562,7 @@ Partial Public Class frmPrincipalEx
         af.Show()
     End Sub
 
-    Private Sub tsbREgistro_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub tsbREgistro_Click(sender As System.Object, e As System.EventArgs) Handles tsbREgistro.Click
         Dim af As frmRegistrooEx = frmRegistrooEx
         ' This touches the default frmRegistro instance, creating it if it does not exist yet.
         frmRegistro.cboNoActivos.Enabled = False

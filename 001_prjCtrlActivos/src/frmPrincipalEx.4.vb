@@ -108,7 +108,7 @@ Partial Public Class frmPrincipalEx
         cierra()
     End Sub
 
-    Private Sub tsbCatTipoBaja_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbCatTipoBaja_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCatTipoBaja.Click
         Me.Cursor = Cursors.WaitCursor
         With frmTipoBaja
             .MdiParent = Me
@@ -203,7 +203,7 @@ Partial Public Class frmPrincipalEx
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub tsbFoliosFact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbFoliosFact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbFoliosFact.Click
         Me.Cursor = Cursors.WaitCursor
         With frmFoliosFacturados
             .MdiParent = Me
@@ -214,7 +214,7 @@ Partial Public Class frmPrincipalEx
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub tsbSalidasProv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbSalidasProv_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSalidasProv.Click
         Me.Cursor = Cursors.WaitCursor
         With frmFoliosProv
             .MdiParent = Me

@@ -267,7 +267,7 @@ Partial Class frmPrincipalEx
         'ToolStripSplitButton6
         '
         Me.ToolStripSplitButton6.DropDownButtonWidth = 30
-        Me.ToolStripSplitButton6.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cates, Me.btncambios, Me.btnreg, Me.btnsalida})
+        Me.ToolStripSplitButton6.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cates, Me.btncambios, Me.btnreg, Me.btnsalida, Me.tsbFoliosFact, Me.tsbSalidasProv})
         Me.ToolStripSplitButton6.Image = CType(resources.GetObject("ToolStripSplitButton6.Image"), System.Drawing.Image)
         Me.ToolStripSplitButton6.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.ToolStripSplitButton6.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -490,7 +490,7 @@ Partial Class frmPrincipalEx
         'ToolStripSplitButton1
         '
         Me.ToolStripSplitButton1.DropDownButtonWidth = 30
-        Me.ToolStripSplitButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.catsincronizar, Me.catinventarios, Me.catresguardos, Me.catincidencias, Me.DuplicadosToolStripMenuItem, Me.EmpleadosResguardosToolStripMenuItem})
+        Me.ToolStripSplitButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.catsincronizar, Me.catinventarios, Me.catresguardos, Me.catincidencias, Me.DuplicadosToolStripMenuItem, Me.EmpleadosResguardosToolStripMenuItem, Me.tsbDemostracion, Me.tsbEjemplos, Me.tsbRealizarResguardo, Me.tsbREgistro})
         Me.ToolStripSplitButton1.Image = CType(resources.GetObject("ToolStripSplitButton1.Image"), System.Drawing.Image)
         Me.ToolStripSplitButton1.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.ToolStripSplitButton1.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -551,7 +551,7 @@ Partial Class frmPrincipalEx
         'tsbCatalogos
         '
         Me.tsbCatalogos.DropDownButtonWidth = 30
-        Me.tsbCatalogos.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.catempresa, Me.catun, Me.catcc, Me.catca, Me.catregiones, Me.catubicacion, Me.catedificio, Me.catpiso, Me.catdescripcion, Me.catmarca, Me.catmodelo, Me.catarea, Me.catec, Me.catestacion, Me.catts, Me.catpuestos, Me.catta, Me.cattp})
+        Me.tsbCatalogos.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.catempresa, Me.catun, Me.catcc, Me.catca, Me.catregiones, Me.catubicacion, Me.catedificio, Me.catpiso, Me.catdescripcion, Me.catmarca, Me.catmodelo, Me.catarea, Me.catec, Me.catestacion, Me.catts, Me.catpuestos, Me.catta, Me.cattp, Me.tsbCatTipoBaja})
         Me.tsbCatalogos.Image = CType(resources.GetObject("tsbCatalogos.Image"), System.Drawing.Image)
         Me.tsbCatalogos.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.tsbCatalogos.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -829,7 +829,7 @@ Partial Class frmPrincipalEx
         '
         'ToolStripMenuItem1
         '
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CatálogosToolStripMenuItem, Me.SerieToolStripMenuItem})
+        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CatálogosToolStripMenuItem, Me.SerieToolStripMenuItem, Me.AltasMasivasToolStripMenuItem})
         Me.ToolStripMenuItem1.Image = CType(resources.GetObject("ToolStripMenuItem1.Image"), System.Drawing.Image)
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
         Me.ToolStripMenuItem1.Size = New System.Drawing.Size(256, 22)
