@@ -424,10 +424,6 @@ Partial Public Class frmEntradasRef
 
     End Sub
 
-    Private Function sqlTexto(valor As Object) As String
-        Return Convert.ToString(valor).Replace("'", "''")
-    End Function
-
     Private Function sqlNumero(valor As Object) As String
         Dim texto As String = Convert.ToString(valor).Trim
         Dim numero As Decimal

@@ -295,7 +295,7 @@ Public Class frmagregaRefaccion
         End If
 
         Try
-            frmEntradasRef.guardauno()
+            frmEntradasRef.guarda()
         Catch ex As Exception
 
         End Try
