@@ -119,6 +119,8 @@ namespace BribeNor
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[return: MarshalAs(UnmanagedType.BStr)]
 		public virtual extern string psObtenerFirmware();
+
+		public virtual extern event __cRFID_peRegresaRegistroEventHandler peRegresaRegistro;
 	}
 	#endregion
 }

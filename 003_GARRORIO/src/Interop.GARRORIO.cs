@@ -324,10 +324,10 @@ namespace GARRORIO
     public delegate void __cGarroRio_peRespuestaEventHandler([System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out] ref GARRORIO.eTipoRespuesta pintRespuesta, [System.Runtime.InteropServices.In, System.Runtime.InteropServices.Out][System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] ref string pstrDato);
 
     /// <summary>
-    /// ComEventInterface links this event interface to the source interface and the sink helper
+    /// ComEventInterface links this event interface to the source interface and the event provider
     /// that implements it for attached handlers.
     /// </summary>
-    [System.Runtime.InteropServices.ComEventInterface(typeof(GARRORIO.__cGarroRio), typeof(GARRORIO.__cGarroRio_SinkHelper))]
+    [System.Runtime.InteropServices.ComEventInterface(typeof(GARRORIO.__cGarroRio), typeof(GARRORIO.__cGarroRio_EventProvider))]
     public interface __cGarroRio_Event
     {
         event GARRORIO.__cGarroRio_peRespuestaEventHandler peRespuesta;
