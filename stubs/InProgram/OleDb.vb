@@ -40,8 +40,12 @@ Namespace Global.System.Data.OleDb
             Me.ConnectionString = connectionString
         End Sub
 
+        ' Each query reads the workbook afresh, so Open only checks that it can be read and Close has nothing to release.
         Public Sub Open()
             OpenWorkbook().Dispose()
+        End Sub
+
+        Public Sub Close()
         End Sub
 
         Private Function OpenWorkbook() As Stream
