@@ -290,17 +290,17 @@ class Session : IDisposable
         return cmd;
     }
 
-    T Sqlite<T>(Func<T> f)
+    T Sqlite<T>(string sql, Func<T> f)
     {
         try { return f(); }
-        catch (SqliteException e) { throw Errors.From(e); }
+        catch (SqliteException e) { Console.WriteLine("failed: " + sql); throw Errors.From(e); }
         catch (InvalidOperationException e) when (e.Message.StartsWith("Must add values"))
         {
             throw new SqlError(137, $"Must declare the scalar variable \"{Regex.Match(e.Message, @"@\w+").Value}\".");
         }
     }
 
-    object Scalar(string sql, params (string, object)[] extra) => Sqlite(() =>
+    object Scalar(string sql, params (string, object)[] extra) => Sqlite(sql, () =>
     {
         using var cmd = Command(sql, extra);
         var v = cmd.ExecuteScalar();
@@ -309,7 +309,7 @@ class Session : IDisposable
 
     void NonQuery(string sql, int curCmd, params (string, object)[] extra)
     {
-        int n = Sqlite(() => { using var cmd = Command(sql, extra); return cmd.ExecuteNonQuery(); });
+        int n = Sqlite(sql, () => { using var cmd = Command(sql, extra); return cmd.ExecuteNonQuery(); });
         if (curCmd != 0) Results.Add(new Result { CurCmd = curCmd, Count = nocount ? -1 : n });
         if (curCmd == 0) tableTypes.Clear();
     }
@@ -317,7 +317,7 @@ class Session : IDisposable
     List<object[]> Rows(string sql, out List<Column> cols, Dictionary<string, string> hints = null)
     {
         List<Column> described = null;
-        var rows = Sqlite(() =>
+        var rows = Sqlite(sql, () =>
         {
             using var cmd = Command(sql, Array.Empty<(string, object)>());
             using var reader = cmd.ExecuteReader();
@@ -454,14 +454,14 @@ static class Errors
     {
         string m = e.Message;
         Match x;
-        if ((x = Regex.Match(m, "no such table: (\\S+)")).Success) return new SqlError(208, $"Invalid object name '{x.Groups[1].Value}'.");
-        if ((x = Regex.Match(m, "no such column: (\\S+)")).Success) return new SqlError(207, $"Invalid column name '{x.Groups[1].Value.Split('.').Last()}'.");
+        if ((x = Regex.Match(m, "no such table: ([\\w.]+)")).Success) return new SqlError(208, $"Invalid object name '{x.Groups[1].Value}'.");
+        if ((x = Regex.Match(m, "no such column: ([\\w.]+)")).Success) return new SqlError(207, $"Invalid column name '{x.Groups[1].Value.Split('.').Last()}'.");
         if ((x = Regex.Match(m, "table \"?(\\w+)\"? already exists")).Success) return new SqlError(2714, $"There is already an object named '{x.Groups[1].Value}' in the database.");
-        if ((x = Regex.Match(m, "duplicate column name: (\\S+)")).Success) return new SqlError(2705, $"Column names in each table must be unique. Column name '{x.Groups[1].Value}' is specified more than once.");
+        if ((x = Regex.Match(m, "duplicate column name: (\\w+)")).Success) return new SqlError(2705, $"Column names in each table must be unique. Column name '{x.Groups[1].Value}' is specified more than once.");
         if ((x = Regex.Match(m, "UNIQUE constraint failed: (\\w+)")).Success) return new SqlError(2627, $"Violation of PRIMARY KEY constraint. Cannot insert duplicate key in object 'dbo.{x.Groups[1].Value}'.");
         if ((x = Regex.Match(m, "NOT NULL constraint failed: (\\w+)\\.(\\w+)")).Success)
             return new SqlError(515, $"Cannot insert the value NULL into column '{x.Groups[2].Value}', table 'dbo.{x.Groups[1].Value}'; column does not allow nulls. INSERT fails.");
         if ((x = Regex.Match(m, "near \"([^\"]*)\": syntax error")).Success) return new SqlError(102, $"Incorrect syntax near '{x.Groups[1].Value}'.");
-        return new SqlError(50000, Regex.Replace(m, "^SQLite Error \\d+: ", "").Trim('\'', ' '));
+        return new SqlError(50000, Regex.Replace(m, "^SQLite Error \\d+: '(.*)'\\.$", "$1"));
     }
 }

@@ -99,7 +99,7 @@ class Translator : TSqlFragmentVisitor
     {
         var name = t.Name.BaseIdentifier.Value.ToLowerInvariant();
         if (t is SqlDataTypeReference s && s.Parameters.Count > 0)
-            name += "(" + string.Join(",", s.Parameters.Select(p => p.Value.ToLowerInvariant())) + ")";
+            name += s.Parameters[0] is MaxLiteral ? " max" : "(" + string.Join(",", s.Parameters.Select(p => p.Value)) + ")";
         return name;
     }
 
@@ -129,8 +129,11 @@ class Translator : TSqlFragmentVisitor
     public override void Visit(FunctionCall node)
     {
         string name = node.FunctionName.Value.ToLowerInvariant();
-        if (name is "datediff" or "datename" or "datepart" or "dateadd" && node.Parameters.Count > 0 && node.Parameters[0] is ColumnReferenceExpression part)
+        if (name is "datediff" or "datename" or "datepart" or "dateadd" && node.Parameters.Count > 0 && node.Parameters[0] is ColumnReferenceExpression or IdentifierLiteral)
+        {
+            var part = node.Parameters[0];
             Replace(part.FirstTokenIndex, part.LastTokenIndex, "'" + Original(part.FirstTokenIndex, part.LastTokenIndex).ToLowerInvariant() + "'");
+        }
     }
 
     public override void Visit(ConvertCall node) =>
@@ -185,6 +188,8 @@ class Translator : TSqlFragmentVisitor
     // INSERT ... OUTPUT inserted.c VALUES (...) becomes INSERT ... VALUES (...) RETURNING c.
     public override void Visit(InsertSpecification node)
     {
+        if (!Enumerable.Range(node.FirstTokenIndex, node.Target.FirstTokenIndex - node.FirstTokenIndex).Any(i => tokens[i].TokenType == TSqlTokenType.Into))
+            Append(node.FirstTokenIndex, " INTO");
         if (node.OutputClause == null) return;
         var cols = node.OutputClause.SelectColumns.Select(c => c is SelectScalarExpression s && s.Expression is ColumnReferenceExpression r
             ? Quote(r.MultiPartIdentifier.Identifiers.Last().Value) + (s.ColumnName != null ? " AS " + Quote(s.ColumnName.Value) : "")
