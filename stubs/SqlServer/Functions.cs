@@ -64,6 +64,7 @@ static class Types
         if (kind == null)
             kind = values.Count == 0 ? Kind.Int : values.All(v => v is long) ? Kind.Int : values.All(v => v is long or double) ? Kind.Float
                 : values.All(v => v is byte[]) ? Kind.Binary : Kind.Text;
+        if (kind == Kind.Text && decl == null && values.All(v => v is string t && t.Length == 23 && IsStoredDate(t))) kind = Kind.Date;
         if (kind == Kind.Date && values.Any(v => ParseDate(v) == null)) kind = Kind.Text;
         if (kind == Kind.Int && values.Any(v => v is not long && !long.TryParse(Convert.ToString(v, Inv), out _))) kind = Kind.Text;
         c.Kind = kind.Value;
@@ -184,7 +185,7 @@ static class Functions
             int i = server.AllDatabases().FindIndex(n => n.Equals(name, StringComparison.OrdinalIgnoreCase));
             return i < 0 ? (object)null : (long)(i + 1);
         });
-        c.CreateFunction("tnorm", (string type, object v) => v == null ? null : Types.KindOf(type) == Kind.Date && Types.IsStoredDate(v) ? v : Types.Convert_(type, v, 0));
+        c.CreateFunction("tnorm", (string type, object v) => Types.Convert_(type, v, 0));
     }
 
     static object Add(object a, object b)

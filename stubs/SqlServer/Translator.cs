@@ -155,7 +155,12 @@ class Translator : TSqlFragmentVisitor
     }
 
     // Comparisons ignore case and trailing blanks, as under SQL Server's default collation.
-    public override void Visit(BooleanComparisonExpression node) => Wrap(node.SecondExpression, "(", ") COLLATE NOCASE");
+    // A column already compares by its NOCASE collation; other operands (functions, variables) are given it.
+    public override void Visit(BooleanComparisonExpression node)
+    {
+        if (node.FirstExpression is not ColumnReferenceExpression && node.SecondExpression is not ColumnReferenceExpression)
+            Wrap(node.SecondExpression, "(", ") COLLATE NOCASE");
+    }
 
     public override void Visit(QuerySpecification node)
     {
