@@ -151,7 +151,7 @@ class Session : IDisposable
                 if (returned) return;
                 if (!Schema) { Exec(statement); continue; }
                 try { Exec(statement); }
-                catch (SqlError e) { Console.WriteLine($"schema: {e.Message} in: {Text(statement)}"); }
+                catch (Exception e) { Console.WriteLine($"schema: {e.Message} in: {Text(statement)}"); }
             }
     }
 

@@ -129,11 +129,19 @@ class Translator : TSqlFragmentVisitor
     public override void Visit(FunctionCall node)
     {
         string name = node.FunctionName.Value.ToLowerInvariant();
+        if (name == "scope_identity") Replace(node.FirstTokenIndex, node.LastTokenIndex, "last_insert_rowid()");
         if (name is "datediff" or "datename" or "datepart" or "dateadd" && node.Parameters.Count > 0 && node.Parameters[0] is ColumnReferenceExpression or IdentifierLiteral)
         {
             var part = node.Parameters[0];
             Replace(part.FirstTokenIndex, part.LastTokenIndex, "'" + Original(part.FirstTokenIndex, part.LastTokenIndex).ToLowerInvariant() + "'");
         }
+    }
+
+    public override void Visit(GlobalVariableExpression node)
+    {
+        string name = node.Name.ToLowerInvariant();
+        if (name is "@@identity" or "@@rowcount" or "@@version")
+            Replace(node.FirstTokenIndex, node.LastTokenIndex, name == "@@identity" ? "last_insert_rowid()" : name == "@@rowcount" ? "changes()" : "'Microsoft SQL Server 2022 (SQLite stand-in)'");
     }
 
     public override void Visit(ConvertCall node) =>
