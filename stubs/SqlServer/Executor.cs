@@ -143,6 +143,14 @@ class Session : IDisposable
 
     void RunText(string sql)
     {
+        if (Schema && Regex.IsMatch(sql, @"^\s*GO\s*$", RegexOptions.Multiline | RegexOptions.IgnoreCase))
+        {
+            // The schema script batch by batch, so that one faulty batch is reported and the rest still runs.
+            foreach (var batch in Regex.Split(sql, @"^\s*GO\s*$", RegexOptions.Multiline | RegexOptions.IgnoreCase))
+                try { RunText(batch); }
+                catch (SqlError e) { Console.WriteLine($"schema: {e.Message} in: {batch.Trim()}"); }
+            return;
+        }
         var script = (TSqlScript)new TSql160Parser(true).Parse(new StringReader(sql), out var errors);
         if (errors.Count > 0) throw new SqlError(102, errors[0].Message);
         foreach (var batch in script.Batches)
