@@ -63,6 +63,11 @@ class Server
     {
         var conn = new SqliteConnection($"Data Source={FilePath(name)};Pooling=False;Default Timeout=30");
         conn.Open();
+        using (var cmd = conn.CreateCommand())
+        {
+            cmd.CommandText = "PRAGMA synchronous=NORMAL";
+            cmd.ExecuteNonQuery();
+        }
         Functions.Register(conn, this);
         return conn;
     }
