@@ -30,6 +30,7 @@ static class Types
         if (DateTime.TryParseExact(s, Formats, Inv, DateTimeStyles.None, out var r)) return r;
         string[] dmy = { "dd/MM/yyyy", "d/M/yyyy", "dd/MM/yyyy HH:mm:ss", "d/M/yyyy H:mm:ss" }, mdy = { "MM/dd/yyyy", "M/d/yyyy", "MM/dd/yyyy HH:mm:ss", "M/d/yyyy H:mm:ss" };
         if (DateTime.TryParseExact(s, style == 103 ? dmy : mdy, Inv, DateTimeStyles.None, out r)) return r;
+        if (DateTime.TryParseExact(s, style == 103 ? mdy : dmy, Inv, DateTimeStyles.None, out r)) return r;
         if (DateTime.TryParse(s, Inv, DateTimeStyles.None, out r)) return r;
         return null;
     }
@@ -170,6 +171,8 @@ static class Functions
     public static void Register(SqliteConnection c, Server server)
     {
         c.CreateCollation("NOCASE", (a, b) => string.Compare(a.TrimEnd(' '), b.TrimEnd(' '), StringComparison.OrdinalIgnoreCase));
+        c.CreateFunction("like", (string pattern, object v) => Like(pattern, v, null));
+        c.CreateFunction("like", (string pattern, object v, string escape) => Like(pattern, v, escape));
         c.CreateFunction("getdate", () => Types.FormatDate(DateTime.Now), false);
         c.CreateFunction("tadd", (object a, object b) => Add(a, b));
         c.CreateFunction("convert", (object[] a) => Types.Convert_(Convert.ToString(a[0], Inv), a[1], a.Length > 2 && a[2] != null ? Convert.ToInt32(a[2], Inv) : 0));
@@ -186,6 +189,36 @@ static class Functions
             return i < 0 ? (object)null : (long)(i + 1);
         });
         c.CreateFunction("tnorm", (string type, object v) => Types.Convert_(type, v, 0));
+    }
+
+    static readonly Dictionary<string, Regex> Patterns = new();
+
+    // LIKE as under SQL Server's default collation: any case, % _ and [...] classes.
+    static object Like(string pattern, object v, string escape)
+    {
+        if (pattern == null || v == null) return null;
+        Regex re;
+        lock (Patterns)
+            if (!Patterns.TryGetValue(pattern + "\0" + escape, out re))
+            {
+                var sb = new System.Text.StringBuilder("^");
+                for (int i = 0; i < pattern.Length; i++)
+                {
+                    char ch = pattern[i];
+                    if (escape != null && ch == escape[0] && i + 1 < pattern.Length) sb.Append(Regex.Escape(pattern[++i].ToString()));
+                    else if (ch == '%') sb.Append(".*");
+                    else if (ch == '_') sb.Append('.');
+                    else if (ch == '[' && pattern.IndexOf(']', i + 1) is int end and > 0)
+                    {
+                        string set = pattern.Substring(i + 1, end - i - 1);
+                        sb.Append('[').Append(set.StartsWith('^') ? "^" + Regex.Escape(set[1..]).Replace("\\-", "-") : Regex.Escape(set).Replace("\\-", "-")).Append(']');
+                        i = end;
+                    }
+                    else sb.Append(Regex.Escape(ch.ToString()));
+                }
+                Patterns[pattern + "\0" + escape] = re = new Regex(sb.Append('$').ToString(), RegexOptions.IgnoreCase | RegexOptions.Singleline | RegexOptions.CultureInvariant);
+            }
+        return re.IsMatch(Convert.ToString(v, Inv)) ? 1L : 0L;
     }
 
     static object Add(object a, object b)
