@@ -113,6 +113,9 @@ class Session : IDisposable
     public Session(Server server) { this.server = server; }
     public void Dispose() => conn?.Dispose();
 
+    // SET options last for the connection until SqlClient resets it when it takes the connection from its pool.
+    public void Reset() => nocount = false;
+
     public void Use(string name)
     {
         string found = server.Find(name);
@@ -130,7 +133,7 @@ class Session : IDisposable
     public void Run(string sql, Dictionary<string, object> parameters)
     {
         vars = new Dictionary<string, object>(parameters ?? new(), StringComparer.OrdinalIgnoreCase);
-        nocount = returned = false;
+        returned = false;
         tableTypes.Clear();
         RunText(sql);
     }
