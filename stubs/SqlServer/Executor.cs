@@ -302,7 +302,7 @@ class Session : IDisposable
         foreach (var (name, value) in extra) cmd.Parameters.AddWithValue(name, value ?? DBNull.Value);
         foreach (Match m in Regex.Matches(sql, @"@\w+"))
             if (!cmd.Parameters.Contains(m.Value) && vars.TryGetValue(m.Value, out var v))
-                cmd.Parameters.AddWithValue(m.Value, v ?? DBNull.Value);
+                cmd.Parameters.AddWithValue(m.Value, v switch { null => DBNull.Value, DateTime d => Types.FormatDate(d), decimal x => (double)x, _ => v });
         return cmd;
     }
 

@@ -14,7 +14,6 @@ class Translator : TSqlFragmentVisitor
     readonly List<string>[] before, after;
     // Column name -> T-SQL type of the select-list expressions whose type SQLite can't tell (CONVERT, CAST, GETDATE...).
     public readonly Dictionary<string, string> Hints = new(StringComparer.OrdinalIgnoreCase);
-    public readonly HashSet<TSqlFragment> Skip = new();
 
     Translator(TSqlFragment f, Server server)
     {
@@ -108,7 +107,6 @@ class Translator : TSqlFragmentVisitor
     // Table names: db.dbo.t, dbo.t and [t] become "t"; the system views the code reads become subqueries.
     public override void Visit(SchemaObjectName node)
     {
-        if (Skip.Contains(node)) return;
         string name = node.BaseIdentifier.Value.ToLowerInvariant(), schema = node.SchemaIdentifier?.Value.ToLowerInvariant();
         string replacement = Quote(node.BaseIdentifier.Value);
         if (name == "databases" && schema == "sys" || name == "sysdatabases")
