@@ -244,6 +244,8 @@ class Session : IDisposable
                 string table = alter.SchemaObjectName.BaseIdentifier.Value;
                 foreach (var col in alter.Definition.ColumnDefinitions)
                     NonQuery($"ALTER TABLE {Translator.Quote(table)} ADD COLUMN {ColumnSql(col, false, true)}", 0);
+                foreach (var d in alter.Definition.TableConstraints.OfType<DefaultConstraintDefinition>())
+                    SetDefault(table, d.Column.Value, Sql(d.Expression));
                 NormTriggers(table);
                 break;
             case ProcedureStatementBody proc:
@@ -406,6 +408,17 @@ class Session : IDisposable
         }
         NonQuery($"CREATE TABLE {Translator.Quote(table)} ({string.Join(", ", defs)})", 0);
         NormTriggers(table);
+    }
+
+    // ALTER TABLE t ADD CONSTRAINT df DEFAULT (x) FOR c: SQLite can't alter a column, so its stored CREATE TABLE is edited.
+    void SetDefault(string table, string column, string expr)
+    {
+        if (Scalar("SELECT sql FROM sqlite_master WHERE type = 'table' AND name = @t COLLATE NOCASE", ("@t", table)) is not string create)
+            throw new SqlError(4902, $"Cannot find the object \"{table}\" because it does not exist or you do not have permissions.");
+        string changed = Regex.Replace(create, Regex.Escape(Translator.Quote(column)) + @" \w+( max|\([\d,]+\))?", m => m.Value + $" DEFAULT ({expr})", RegexOptions.IgnoreCase);
+        NonQuery("PRAGMA writable_schema=ON", 0);
+        NonQuery("UPDATE sqlite_master SET sql = @sql WHERE type = 'table' AND name = @t COLLATE NOCASE", 0, ("@sql", changed), ("@t", table));
+        NonQuery("PRAGMA writable_schema=RESET", 0);
     }
 
     // Values written to bit and date columns ('False', '20240305 14:07:09', '') are stored as SQL Server would convert them.
