@@ -187,8 +187,9 @@ class Session : IDisposable
                 Query(Translator.Translate(sel, server, out var hints), hints, 0xC1);
                 break;
             case InsertStatement ins:
-                if (ins.InsertSpecification.OutputClause != null) Query(Sql(ins), new(), 0xC3);
-                else NonQuery(Sql(ins), 0xC3);
+                string insert = Translator.Translate(ins, server, out _, t => ImplicitColumns(t, ins.InsertSpecification));
+                if (ins.InsertSpecification.OutputClause != null) Query(insert, new(), 0xC3);
+                else NonQuery(insert, 0xC3);
                 break;
             case UpdateStatement up: NonQuery(Sql(up), 0xC5); break;
             case DeleteStatement del: NonQuery(Sql(del), 0xC4); break;
@@ -282,6 +283,16 @@ class Session : IDisposable
 
     string Name(IdentifierOrValueExpression n) => n.Identifier?.Value ?? Name(n.ValueExpression);
     string Name(ValueExpression v) => v is VariableReference r ? Convert.ToString(vars.GetValueOrDefault(r.Name)) : ((Literal)v).Value;
+
+    // INSERT INTO t VALUES (...) without a column list leaves out the IDENTITY column, as SQL Server does.
+    void ImplicitColumns(Translator t, InsertSpecification spec)
+    {
+        if (spec.Columns.Count > 0 || spec.InsertSource is not ValuesInsertSource v || spec.Target is not NamedTableReference n) return;
+        var cols = TableTypes(n.SchemaObject.BaseIdentifier.Value);
+        var kept = cols.Where(c => c.Value != "INTEGER").Select(c => c.Key).ToList();
+        if (kept.Count < cols.Count && kept.Count == v.RowValues[0].ColumnValues.Count)
+            t.Append(spec.Target.LastTokenIndex, " (" + string.Join(", ", kept.Select(Translator.Quote)) + ")");
+    }
 
     // SELECT @a = x, @b = y FROM ...: the variables take the last row's values.
     void AssignSelect(SelectStatement sel, QuerySpecification q)
