@@ -23,7 +23,7 @@ fi
 pids=""
 # SQL Server stand-in (stubs/SqlServer) on 127.0.0.1:1433, one SQLite file per database under $data
 if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
-  dotnet "$root/stubs/SqlServer/bin/Release/net10.0/SqlServer.dll" --data "$data" > "$data/sqlserver.log" 2>&1 &
+  dotnet "$root/stubs/SqlServer/bin/Release/net10.0/SqlServer.dll" --data "$data" --schema "$root/001_prjCtrlActivos/src/BaseDatos/JalvofenBD.sql" > "$data/sqlserver.log" 2>&1 &
   pids="$pids $!"
   for _ in $(seq 1 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
 fi
