@@ -16,7 +16,7 @@ namespace Microsoft.Office.Interop.Excel
     public class Application
     {
         internal readonly List<Workbook> Books = new List<Workbook>();
-        internal int Made;
+        internal static int Made; // numbers new workbooks in this process: Libro1, salidas2...
         internal Clip Clipboard;
         bool visible;
 
@@ -49,7 +49,7 @@ namespace Microsoft.Office.Interop.Excel
             IWorkbook wb;
             if (Given(Template)) wb = Workbook.Load((string)Template);
             else { wb = new XSSFWorkbook(); wb.CreateSheet("Hoja1"); }
-            var name = (Given(Template) ? Path.GetFileNameWithoutExtension((string)Template) : "Libro") + ++app.Made;
+            var name = (Given(Template) ? Path.GetFileNameWithoutExtension((string)Template) : "Libro") + ++Application.Made;
             return Keep(new Workbook(app, wb, name, null));
         }
 
