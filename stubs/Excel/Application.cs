@@ -25,11 +25,15 @@ namespace Microsoft.Office.Interop.Excel
         public Worksheet ActiveSheet => Books.Last().ActiveSheet;
         public object Selection { get; internal set; }
 
-        // Showing Excel writes each open workbook where the user can open it, and opens it.
+        // Showing Excel writes each open workbook where the user can open it (again at each show) and opens it once.
         public bool Visible
         {
             get => visible;
-            set { visible = value; if (value) foreach (var b in Books) b.Show(); }
+            set
+            {
+                if (value) foreach (var b in Books) b.Show(!visible);
+                visible = value;
+            }
         }
 
         public void Quit() => Books.Clear();
@@ -49,11 +53,11 @@ namespace Microsoft.Office.Interop.Excel
             IWorkbook wb;
             if (Given(Template)) wb = Workbook.Load((string)Template);
             else { wb = new XSSFWorkbook(); wb.CreateSheet("Hoja1"); }
-            var name = (Given(Template) ? Path.GetFileNameWithoutExtension((string)Template) : "Libro") + ++Application.Made;
+            var name = (Given(Template) ? BaseName((string)Template) : "Libro") + ++Application.Made;
             return Keep(new Workbook(app, wb, name, null));
         }
 
-        public Workbook Open(string Filename) => Keep(new Workbook(app, Workbook.Load(Filename), Path.GetFileNameWithoutExtension(Filename), Filename));
+        public Workbook Open(string Filename) => Keep(new Workbook(app, Workbook.Load(Filename), BaseName(Filename), Filename));
 
         public void Close() => app.Books.Clear();
 
@@ -81,7 +85,7 @@ namespace Microsoft.Office.Interop.Excel
             if (Path.GetExtension(f) == "") f += ".xlsx";
             Write(f);
             FullName = f;
-            Name = Path.GetFileNameWithoutExtension(f);
+            Name = BaseName(f);
             Saved = true;
         }
 
@@ -99,7 +103,7 @@ namespace Microsoft.Office.Interop.Excel
         public void ExportAsFixedFormat(XlFixedFormatType Type, object Filename = null, object Quality = null, object IncludeDocProperties = null,
             object IgnorePrintAreas = null, object From = null, object To = null, object OpenAfterPublish = null, object FixedFormatExtClassPtr = null)
         {
-            var f = Given(Filename) ? (string)Filename : Path.Combine(Path.GetDirectoryName(FullName ?? Shown(Name)), Name);
+            var f = (string)Filename;
             if (Path.GetExtension(f) == "") f += ".pdf";
             var tmp = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + Ext);
             Write(tmp);
@@ -110,11 +114,11 @@ namespace Microsoft.Office.Interop.Excel
 
         string Ext => Wb is XSSFWorkbook ? ".xlsx" : ".xls";
 
-        internal void Show()
+        internal void Show(bool open)
         {
             var f = Shown(Name + Ext);
             Write(f);
-            Open(f);
+            if (open) Open(f);
         }
 
         // Writes the workbook in the format its file name asks for, converting through LibreOffice when the model differs.

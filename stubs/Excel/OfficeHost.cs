@@ -11,6 +11,9 @@ namespace OfficeStandIn
 
         internal static bool Given(object o) => o != null && !(o is System.Reflection.Missing) && !(o is DBNull);
 
+        // The file name without folder or extension, whether the program wrote the path with \\ or /.
+        internal static string BaseName(string path) => Path.GetFileNameWithoutExtension(path.Replace('\\', '/'));
+
         // Folder where a shown workbook or document is written for the user (~/Documents, else home).
         internal static string Shown(string fileName)
         {

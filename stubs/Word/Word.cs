@@ -18,20 +18,20 @@ namespace Microsoft.Office.Interop.Word
 
         public Documents Documents => new Documents(this);
 
-        // Showing Word writes each open document where the user can open it, and opens it.
+        // Showing Word writes each open document where the user can open it (again at each show) and opens it once.
         public bool Visible
         {
             get => visible;
             set
             {
-                visible = value;
                 if (value)
                     foreach (var d in Docs)
                     {
                         var f = Shown(d.Name + ".docx");
                         using (var s = File.Create(f)) d.Doc.Write(s);
-                        Open(f);
+                        if (!visible) Open(f);
                     }
+                visible = value;
             }
         }
     }
