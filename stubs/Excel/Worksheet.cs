@@ -240,7 +240,7 @@ namespace Microsoft.Office.Interop.Excel
         // Rows are inserted at the range (whole rows shift down); copied cells, if any, fill them.
         public void Insert(object Shift = null, object CopyOrigin = null)
         {
-            if (R1 - 1 <= Ws.Sheet.LastRowNum) Ws.Sheet.ShiftRows(R1 - 1, Ws.Sheet.LastRowNum, H, true, false);
+            ShiftDown(R1 - 1, H);
             if (App.Clipboard != null) Paste(App.Clipboard);
         }
 
@@ -251,7 +251,19 @@ namespace Microsoft.Office.Interop.Excel
             for (int r = R1; r <= R2; r++) if (s.GetRow(r - 1) is IRow row) s.RemoveRow(row);
             for (int i = s.NumMergedRegions - 1; i >= 0; i--)
                 if (s.GetMergedRegion(i).FirstRow >= R1 - 1 && s.GetMergedRegion(i).LastRow <= R2 - 1) s.RemoveMergedRegion(i);
-            if (R2 <= s.LastRowNum) s.ShiftRows(R2, s.LastRowNum, -H, true, false);
+            ShiftDown(R2, -H);
+        }
+
+        // Moves the rows from a 0-based row to the last by n rows, with their merged areas (NPOI's ShiftRows drops those).
+        void ShiftDown(int from, int n)
+        {
+            var s = Ws.Sheet;
+            if (from > s.LastRowNum) return;
+            var moved = new List<CellRangeAddress>();
+            for (int i = s.NumMergedRegions - 1; i >= 0; i--)
+                if (s.GetMergedRegion(i).FirstRow >= from) { moved.Add(s.GetMergedRegion(i)); s.RemoveMergedRegion(i); }
+            s.ShiftRows(from, s.LastRowNum, n, true, false);
+            foreach (var m in moved) s.AddMergedRegion(new CellRangeAddress(m.FirstRow + n, m.LastRow + n, m.FirstColumn, m.LastColumn));
         }
 
         ICell Cell(int r, int c, bool create)
