@@ -46,8 +46,6 @@ namespace Microsoft.Office.Interop.Excel
         readonly Application app;
         internal Workbooks(Application app) { this.app = app; }
 
-        public int Count => app.Books.Count;
-
         public Workbook Add(object Template = null)
         {
             IWorkbook wb;

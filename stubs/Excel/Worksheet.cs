@@ -366,8 +366,7 @@ namespace Microsoft.Office.Interop.Excel
             {
                 int rgb = Convert.ToInt32(value);
                 var bytes = new[] { (byte)rgb, (byte)(rgb >> 8), (byte)(rgb >> 16) };
-                if (st is XSSFCellStyle x) x.SetFillForegroundColor(new XSSFColor(bytes));
-                else st.FillForegroundColor = ((NPOI.HSSF.UserModel.HSSFWorkbook)range.Ws.Book.Wb).GetCustomPalette().FindSimilarColor(bytes[0], bytes[1], bytes[2]).Indexed;
+                ((XSSFCellStyle)st).SetFillForegroundColor(new XSSFColor(bytes)); // the program colours only workbooks it makes (.xlsx)
                 st.FillPattern = FillPattern.SolidForeground;
             });
         }
@@ -394,6 +393,6 @@ namespace Microsoft.Office.Interop.Excel
         public Shape TextFrame2 => this;
         public Shape TextRange => this;
         public Shape Characters => this;
-        public string Text { get => shape.Text; set => shape.SetText(value); }
+        public string Text { set => shape.SetText(value); }
     }
 }
