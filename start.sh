@@ -4,7 +4,7 @@
 set -euo pipefail
 root=$(cd "$(dirname "$0")" && pwd)
 data=${ACTIVOS_DATA:-$root/data}
-mkdir -p "$data"
+mkdir -p "$data/C:"
 
 # Settings as a configured machine has them (Mono keeps VB's SaveSetting under ~/.mono/registry). ServerP holds the
 # address def() looks for, so def() leaves the keys alone; Server/DB/Usuario/Pass point at the stand-in on this machine.
@@ -30,5 +30,6 @@ fi
 
 if [ "${1:-}" = "--services-only" ]; then echo "$pids"; exit 0; fi
 trap '[ -n "$pids" ] && kill $pids 2>/dev/null' EXIT
-cd "$root/001_prjCtrlActivos/src/bin/Release/net48"
-MONO_IOMAP=all mono prjCtrlActivos.exe
+# MONO_IOMAP maps the code's C:\... paths to ./C:/... under the working folder: the data folder holds drive C.
+cd "$data"
+MONO_IOMAP=all mono "$root/001_prjCtrlActivos/src/bin/Release/net48/prjCtrlActivos.exe"
