@@ -1,0 +1,27 @@
+Partial Public Class frmPuestosModificar
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>The Id comes from txtDescripcion.Tag, filled by frmPuestos before showing this dialog.</summary>
+    Public Sub plModificar()
+        Dim oCBD As New prjNegocios.cPuestos
+        If txtDescripcion.Text = "" Then
+            MsgBox("No indico la descripcion del puesto.", MsgBoxStyle.Exclamation, "Falta Informacion")
+            txtDescripcion.Focus()
+            Exit Sub
+        End If
+        oCBD.Id = CInt(Val(txtDescripcion.Tag))
+        oCBD.Puesto = txtDescripcion.Text
+        oCBD.pcfModificar()
+        MsgBox("Se ha modificado el registro.", MsgBoxStyle.Information, "Puestos")
+        frmPuestos.plCargarGrid()
+        Me.Close()
+    End Sub
+
+    Private Sub cmdAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAceptar.Click
+        Call plModificar()
+    End Sub
+
+    Private Sub cmdCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancelar.Click
+        Me.Close()
+    End Sub
+End Class
