@@ -14,6 +14,9 @@ Namespace prjNegocios
                 Return rs
             Catch ex As Exception
                 Return Nothing
+            Finally
+                ' The rows are read into the recordset, so the connection is not needed after Open.
+                cn.Close()
             End Try
         End Function
 

@@ -34,7 +34,9 @@ Partial Friend Class frmresguardosPorImprimir
         oDlg.Document = mDocumento
         If oDlg.ShowDialog() <> DialogResult.OK Then Exit Sub
         mDocumento.DocumentName = grdResguardos.CurrentRow.Cells(2).Value
-        mrsDetalle = New cResguardosDetalle With {.IdResguardo = oRes.Id}.pcfBuscarRS()
+        Dim oDet As New cResguardosDetalle
+        oDet.IdResguardo = oRes.Id
+        mrsDetalle = oDet.pcfBuscarRS()
         mDocumento.Print()
         oRes.pcfBuscar()
         oRes.Impreso = True
@@ -53,6 +55,10 @@ Partial Friend Class frmresguardosPorImprimir
                                   pfCampo(mrsDetalle, "bieClave") & "   " & pfCampo(mrsDetalle, "estDescEstado_Ent"), oFuente, Brushes.Black, e.MarginBounds.Left, y)
             y += oFuente.GetHeight(e.Graphics) + 4
             mrsDetalle.MoveNext()
+            If y > e.MarginBounds.Bottom Then
+                e.HasMorePages = True
+                Exit Sub
+            End If
         Loop
     End Sub
 
