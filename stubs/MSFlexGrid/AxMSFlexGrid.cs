@@ -72,7 +72,6 @@ namespace AxMSFlexGridLib
 
         public AxMSFlexGrid()
         {
-            g.RowTemplate.Height = 18;
             Controls.Add(g);
             Cols = 2;
             Rows = 2;
@@ -98,6 +97,7 @@ namespace AxMSFlexGridLib
                 }
             };
             g.CellMouseDown += (s, e) => mouseCol = e.ColumnIndex;
+            g.CellPainting += PaintOwnFont;
             g.CurrentCellChanged += (s, e) =>
             {
                 var c = g.CurrentCell;
@@ -181,11 +181,12 @@ namespace AxMSFlexGridLib
             }
         }
 
+        // Fixed columns stay in view; fixed rows scroll with the rest (Mono's grid leaves frozen rows' text unpainted).
         private static void StyleFixed(DataGridViewCellStyle s, DataGridViewBand band)
         {
             s.BackColor = s.SelectionBackColor = SystemColors.Control;
             s.SelectionForeColor = SystemColors.ControlText;
-            band.Frozen = true;
+            band.Frozen = band is DataGridViewColumn;
         }
 
         private static void Unstyle(DataGridViewCellStyle s, DataGridViewBand band)
@@ -193,6 +194,26 @@ namespace AxMSFlexGridLib
             s.BackColor = s.SelectionBackColor = Color.Empty;
             s.SelectionForeColor = Color.Empty;
             band.Frozen = false;
+        }
+
+        // Cells given their own font are drawn here, clipped to the cell as the control does, since Mono's grid
+        // drops text taller than the row. Wingdings' box marks (168 empty, 254 checked) become the boxes of the
+        // font used instead where Wingdings is not installed.
+        private void PaintOwnFont(object sender, DataGridViewCellPaintingEventArgs e)
+        {
+            if (e.RowIndex < 0 || e.ColumnIndex < 0) return;
+            var cell = g[e.ColumnIndex, e.RowIndex];
+            if (cell.Style.Font == null) return;
+            var text = Convert.ToString(e.Value);
+            if (string.Equals(cell.Tag as string, "Wingdings", StringComparison.OrdinalIgnoreCase) && cell.Style.Font.Name != "Wingdings")
+                text = text.Replace('¨', '☐').Replace('þ', '☑');
+            bool selected = (e.State & DataGridViewElementStates.Selected) != 0;
+            e.PaintBackground(e.ClipBounds, selected);
+            int a = Math.Max(1, Array.IndexOf(Alignments, e.CellStyle.Alignment));
+            using (var f = new StringFormat { Alignment = (StringAlignment)(a / 3), LineAlignment = (StringAlignment)(a % 3), FormatFlags = StringFormatFlags.NoWrap })
+            using (var b = new SolidBrush(selected ? e.CellStyle.SelectionForeColor : e.CellStyle.ForeColor))
+                e.Graphics.DrawString(text, e.CellStyle.Font, b, e.CellBounds, f);
+            e.Handled = true;
         }
 
         public int Row
@@ -285,7 +306,11 @@ namespace AxMSFlexGridLib
         public string CellFontName
         {
             get { return CellFont.Name; }
-            set { Cell.Style.Font = new Font(value, CellFont.Size); }
+            set
+            {
+                Cell.Tag = value;
+                Cell.Style.Font = new Font(value, CellFont.Size);
+            }
         }
 
         public float CellFontSize
@@ -309,7 +334,10 @@ namespace AxMSFlexGridLib
 
         public int TopRow { get { return Math.Max(fixedRows, g.FirstDisplayedScrollingRowIndex); } }
 
-        public bool RowIsVisible(int index) { return g.Rows[index].Displayed; }
+        public bool RowIsVisible(int index)
+        {
+            return index < fixedRows || (index >= TopRow && index < g.FirstDisplayedScrollingRowIndex + g.DisplayedRowCount(false));
+        }
 
         // A new last row (or one at index) whose cells take the item's tab-separated parts.
         public void AddItem(string item, object index = null)
