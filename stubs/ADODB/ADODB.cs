@@ -13,7 +13,6 @@ namespace ADODB
     public class Connection
     {
         internal SqlConnection Sql;
-        public string ConnectionString { get; set; } = "";
 
         public int State { get { return Sql != null && Sql.State == System.Data.ConnectionState.Open ? 1 : 0; } }
 
@@ -29,16 +28,8 @@ namespace ADODB
 
         public void Open(string ConnectionString = "", string UserID = "", string Password = "", int Options = -1)
         {
-            if (!string.IsNullOrEmpty(ConnectionString)) this.ConnectionString = ConnectionString;
-            Sql = new SqlConnection(ToSqlClient(this.ConnectionString, UserID, Password));
+            Sql = new SqlConnection(ToSqlClient(ConnectionString, UserID, Password));
             Sql.Open();
-        }
-
-        public Recordset Execute(string CommandText)
-        {
-            var rs = new Recordset();
-            rs.Open(CommandText, this);
-            return rs;
         }
 
         public void Close()
@@ -47,8 +38,6 @@ namespace ADODB
             Sql = null;
         }
     }
-
-    public class ConnectionClass : Connection { }
 
     public class Field
     {
