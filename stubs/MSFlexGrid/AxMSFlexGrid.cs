@@ -62,7 +62,7 @@ namespace AxMSFlexGridLib
             ColumnHeadersVisible = false, MultiSelect = true, SelectionMode = DataGridViewSelectionMode.CellSelect,
             BackgroundColor = SystemColors.AppWorkspace, EditMode = DataGridViewEditMode.EditProgrammatically
         };
-        private int row, col, rowSel, colSel, fixedRows = 1, fixedCols = 1, mouseCol;
+        private int row, col, rowSel, fixedRows = 1, fixedCols = 1, mouseCol;
         private bool syncing;
         private MSFlexGridLib.SelectionModeSettings selectionMode;
 
@@ -76,7 +76,7 @@ namespace AxMSFlexGridLib
             Cols = 2;
             Rows = 2;
             row = rowSel = 1;
-            col = colSel = 1;
+            col = 1;
             g.KeyPress += (s, e) =>
             {
                 var a = new DMSFlexGridEvents_KeyPressEvent((short)e.KeyChar);
@@ -91,10 +91,7 @@ namespace AxMSFlexGridLib
             {
                 mouseCol = e.ColumnIndex;
                 if (e.Button == MouseButtons.Left && e.RowIndex >= fixedRows && e.ColumnIndex >= fixedCols)
-                {
                     rowSel = e.RowIndex;
-                    colSel = e.ColumnIndex;
-                }
             };
             g.CellMouseDown += (s, e) => mouseCol = e.ColumnIndex;
             g.CellPainting += PaintOwnFont;
@@ -103,7 +100,6 @@ namespace AxMSFlexGridLib
                 var c = g.CurrentCell;
                 if (syncing || c == null || c.RowIndex < fixedRows || c.ColumnIndex < fixedCols) return;
                 rowSel = c.RowIndex;
-                colSel = c.ColumnIndex;
                 if ((ModifierKeys & Keys.Shift) != 0) return;
                 if (row == c.RowIndex && col == c.ColumnIndex) return;
                 row = c.RowIndex;
@@ -155,7 +151,7 @@ namespace AxMSFlexGridLib
                     g.Columns[i].Width = 64;
                     if (i < fixedCols) StyleFixed(g.Columns[i].DefaultCellStyle, g.Columns[i]);
                 }
-                if (col >= value) col = colSel = Math.Max(0, value - 1);
+                if (col >= value) col = Math.Max(0, value - 1);
             }
         }
 
@@ -236,7 +232,7 @@ namespace AxMSFlexGridLib
             if (r < 0 || r >= Rows || c < 0 || c >= Cols) throw new ArgumentOutOfRangeException(null, "Invalid Row or Col value");
             bool changed = r != row || c != col;
             row = rowSel = r;
-            col = colSel = c;
+            col = c;
             syncing = true;
             g.ClearSelection();
             if (selectionMode == MSFlexGridLib.SelectionModeSettings.flexSelectionByRow) g.Rows[r].Selected = true;
