@@ -1,0 +1,24 @@
+''' <summary>
+''' Signs in through the program's own start: frmPrincipalEx's Load runs its login loop on
+''' frmacceso, which the Ui answers with the given user in the seeded business unit.
+''' </summary>
+Public Module Sesion
+    Public Sub Login(ui As Ui, usuario As String, pass As String)
+        ui.OnForm(Of frmacceso)(Sub(f)
+                                    f.comboun.SelectedIndex = 0
+                                    f.txtUsuario.Text = usuario
+                                    f.txtPassword.Text = pass
+                                    f.btnAceptar.PerformClick()
+                                End Sub)
+    End Sub
+
+    ''' <summary>Shows the main window signed in as the seeded administrator and returns it.</summary>
+    Public Function Entrar(Optional usuario As String = "admin", Optional pass As String = "admin") As frmPrincipalEx
+        Using ui As New Ui
+            Login(ui, usuario, pass)
+            frmPrincipalEx.Show()
+            ui.Drain()
+        End Using
+        Return frmPrincipalEx
+    End Function
+End Module
