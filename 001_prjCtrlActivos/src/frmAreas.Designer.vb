@@ -309,4 +309,7 @@ Partial Class frmAreas
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents tsbExportarListado As System.Windows.Forms.ToolStripButton
+    ' The director picker 004's area screen had; 004's screens that open this one as a picker set them.
+    Friend WithEvents cboDirector As New System.Windows.Forms.ComboBox
+    Friend WithEvents cmdDirector As New System.Windows.Forms.Button
 End Class
