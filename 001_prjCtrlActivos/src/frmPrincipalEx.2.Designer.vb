@@ -58,4 +58,5 @@ Partial Class frmPrincipalEx
     Friend WithEvents tsbEjemplos As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbEjemplos", .Text = "Entradas y Salidas RFID"}
     Friend WithEvents tsbRealizarResguardo As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbRealizarResguardo", .Text = "Realizar Resguardo"}
     Friend WithEvents tsbREgistro As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbREgistro", .Text = "Registro RFID"}
+    Friend WithEvents tsbSistemaAnterior As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbSistemaAnterior", .Text = "Sistema anterior"}
 End Class

@@ -637,4 +637,8 @@ Partial Public Class frmPrincipalEx
 
         Me.Cursor = Cursors.Default
     End Sub
+    ''' <summary>Opens 004's main window, from which its own screens are reached.</summary>
+    Private Sub tsbSistemaAnterior_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSistemaAnterior.Click
+        frmPrincipal.Show()
+    End Sub
 End Class
