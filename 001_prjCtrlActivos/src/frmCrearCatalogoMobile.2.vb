@@ -345,7 +345,7 @@ Partial Public Class frmCrearCatalogoMobile
 
         End Try
     End Function
-    Private Sub frmCrearCatalogoMobile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmCrearCatalogoMobile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If GetSetting("ControldeActivos", "General", "av2", "NO").Contains("SI") Then
             CheckBox1.Checked = True
@@ -397,12 +397,12 @@ Partial Public Class frmCrearCatalogoMobile
 
     End Sub
 
-    Private Sub cmdCrearCatalogo_Click_1(sender As Object, e As EventArgs)
+    Private Sub cmdCrearCatalogo_Click_1(sender As Object, e As EventArgs) Handles cmdCrearCatalogo.Click
         Timer1.Enabled = True
 
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
 
 
         'buscamos si el dispositivo PPC esta conectada

@@ -525,7 +525,7 @@ Partial Public Class frmCrearCatalogoMobile
     End Sub
 #Region " Timers "
 
-    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Timer2_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         tiempo += Timer2.Interval
         If Estado = 0 Then
             If Me.Height >= 310 Then
@@ -550,11 +550,11 @@ Partial Public Class frmCrearCatalogoMobile
     End Sub
 
 #End Region
-    Private Sub GroupBox1_Enter(sender As Object, e As EventArgs)
+    Private Sub GroupBox1_Enter(sender As Object, e As EventArgs) Handles GroupBox1.Enter
 
     End Sub
 
-    Private Sub Button8_Click(sender As Object, e As EventArgs)
+    Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
 
         Try
             Dim folderDlg As New FolderBrowserDialog
@@ -572,11 +572,11 @@ Partial Public Class frmCrearCatalogoMobile
 
     End Sub
 
-    Private Sub TxtRutaDatos_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TxtRutaDatos_TextChanged(sender As Object, e As EventArgs) Handles TxtRutaDatos.TextChanged
         SaveSetting("ControldeActivos", "General", "Ruta1", TxtRutaDatos.Text)
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
         Try
             pgbProgreso.Minimum = 0
@@ -596,7 +596,7 @@ Partial Public Class frmCrearCatalogoMobile
         End Try
     End Sub
 
-    Private Sub lblStatus_Click(sender As Object, e As EventArgs)
+    Private Sub lblStatus_Click(sender As Object, e As EventArgs) Handles lblStatus.Click
         MessageBox.Show(lblStatus.Tag)
     End Sub
 

@@ -106,7 +106,7 @@ Partial Public Class frmCrearCatalogoMobile
     ''' Builds the catalogue files in a fixed order while stepping pgbProgreso through 18 steps. Any
     ''' value genTXT returns is discarded here.
     ''' </summary>
-    Private Sub Button3_Click_1(sender As Object, e As EventArgs)
+    Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button3.Click
         Me.Cursor = Cursors.WaitCursor
         If CheckBox1.Checked = True Then
             ' Stores CheckBox1's state as SI or NO under ControldeActivos/General/av2 in the VB

@@ -84,7 +84,7 @@ Partial Public Class frmCrearCatalogoMobile
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
 
 
         ' The CheckBox1 choice is saved as "av2" before any check, so it persists even when the
@@ -255,11 +255,11 @@ Partial Public Class frmCrearCatalogoMobile
         pgbProgreso.Value = 0
     End Sub
 
-    Private Sub GroupBox4_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox4_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox4.Enter
 
     End Sub
 
-    Private Sub cboFuncionario_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub cboFuncionario_SelectedValueChanged(sender As Object, e As EventArgs) Handles cboFuncionario.SelectedValueChanged
 
         Try
             ' With nothing selected, SelectedValue is Nothing. The exception is swallowed and the
@@ -308,7 +308,7 @@ Partial Public Class frmCrearCatalogoMobile
 
     End Sub
 
-    Private Sub Button6_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
         pgbProgreso.Value = 0
 
         DataGridView1.Rows.Clear()
@@ -342,7 +342,7 @@ Partial Public Class frmCrearCatalogoMobile
 
     End Sub
 
-    Private Sub Button9_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button9_Click(sender As System.Object, e As System.EventArgs) Handles Button9.Click
 
 
         RutaHH = GetSetting("ControldeActivos", "General", "Ruta1", "")
@@ -352,38 +352,38 @@ Partial Public Class frmCrearCatalogoMobile
     End Sub
 
 
-    Private Sub GroupBox6_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GroupBox6_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox6.Enter
 
         conta += 1
         Dim x As Integer = conta
 
     End Sub
 
-    Private Sub DataGridView3_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView3_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView3.CellContentClick
         conta += 1
         Dim x As Integer = conta
 
     End Sub
 
-    Private Sub Button7_Click_1(sender As System.Object, e As System.EventArgs)
+    Private Sub Button7_Click_1(sender As System.Object, e As System.EventArgs) Handles Button7.Click
         Me.Close()
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox1.CheckedChanged
         ' CheckBox1 and CheckBox2 exclude each other, but both may be unchecked.
         If CheckBox1.Checked Then
             CheckBox2.Checked = False
         End If
     End Sub
 
-    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox2.CheckedChanged
         If CheckBox2.Checked Then
             CheckBox1.Checked = False
         End If
     End Sub
 
-    Private Sub Button10_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button10_Click(sender As System.Object, e As System.EventArgs) Handles Button10.Click
 
         Dim ins As String
 
@@ -460,7 +460,7 @@ INNER JOIN tblArea on tblBien.bieF_Area = tblArea.idArea  where tblUnidadNegocio
         End If
     End Sub
 
-    Private Sub CheckBox3_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBox3_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox3.CheckedChanged
         ' CheckBox3 and CheckBox4 always hold opposite states. The nested event stops because the
         ' second handler finds the pair already consistent.
         If CheckBox3.Checked Then
@@ -470,7 +470,7 @@ INNER JOIN tblArea on tblBien.bieF_Area = tblArea.idArea  where tblUnidadNegocio
         End If
     End Sub
 
-    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
         If CheckBox4.Checked Then
             CheckBox3.Checked = False
         Else
@@ -478,7 +478,7 @@ INNER JOIN tblArea on tblBien.bieF_Area = tblArea.idArea  where tblUnidadNegocio
         End If
     End Sub
 
-    Private Sub Button11_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button11_Click(sender As System.Object, e As System.EventArgs) Handles Button11.Click
 
         ' With CheckBox4, BIENES.txt is copied from the folder in TxtRutaDatos. Otherwise it is
         ' pulled from the first connected device.

@@ -177,7 +177,7 @@ Partial Public Class frmCrearCatalogoMobile
         End Try
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs)
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         ' The timer is disabled first so the selection dialog and the export run only once.
         Timer1.Enabled = False
         vbFEmpresa = " " : vbFRegion = " " : vbFTodo = True
