@@ -4,6 +4,7 @@
 set -euo pipefail
 root=$(cd "$(dirname "$0")" && pwd)
 data=${ACTIVOS_DATA:-$root/data}
+port=${ACTIVOS_SQL_PORT:-1433}
 mkdir -p "$data/C:"
 
 # Settings as a configured machine has them (Mono keeps VB's SaveSetting under ~/.mono/registry). ServerP holds the
@@ -13,7 +14,7 @@ if [ ! -f "$settings/values.xml" ]; then
   mkdir -p "$settings"
   {
     echo "<values>"
-    for kv in "ServerP=10.15.254.153" "Server=127.0.0.1" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Security=False"; do
+    for kv in "ServerP=10.15.254.153" "Server=127.0.0.1,$port" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Security=False"; do
       echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
     done
     echo "</values>"
@@ -21,11 +22,11 @@ if [ ! -f "$settings/values.xml" ]; then
 fi
 
 pids=""
-# SQL Server stand-in (stubs/SqlServer) on 127.0.0.1:1433, one SQLite file per database under $data
-if ! (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null; then
-  dotnet "$root/stubs/SqlServer/bin/Release/net10.0/SqlServer.dll" --data "$data" --schema "$root/001_prjCtrlActivos/src/BaseDatos/JalvofenBD.sql" > "$data/sqlserver.log" 2>&1 &
+# SQL Server stand-in (stubs/SqlServer) on 127.0.0.1:$port, one SQLite file per database under $data
+if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
+  dotnet "$root/stubs/SqlServer/bin/Release/net10.0/SqlServer.dll" --port "$port" --data "$data" --schema "$root/001_prjCtrlActivos/src/BaseDatos/JalvofenBD.sql" > "$data/sqlserver.log" 2>&1 &
   pids="$pids $!"
-  for _ in $(seq 1 100); do (exec 3<>/dev/tcp/127.0.0.1/1433) 2>/dev/null && break; sleep 0.2; done
+  for _ in $(seq 1 100); do (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null && break; sleep 0.2; done
 fi
 
 if [ "${1:-}" = "--services-only" ]; then echo "$pids"; exit 0; fi
