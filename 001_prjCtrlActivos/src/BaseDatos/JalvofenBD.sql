@@ -8,8 +8,7 @@
 -- (MAX(id)+1, restores from a backup sheet, INSERT INTO tblBien SELECT * FROM tblBienBaja) supply it,
 -- so those ids are IDENTITY columns that must also take an explicit value.
 -- Tables without an id in the code have no key. Text is nvarchar, pictures/files varbinary(max).
--- The tables of 004's business layer (prjNegocios, not in the sources) are not named by the code
--- and are not here.
+-- The tables of 004's business layer (prjNegocios) follow the 001 tables.
 
 
 -- Column order as the backup export names it (ID, EMPRESA, SOCIEDAD SAP); empEmpresa is the one-column catalog name.
@@ -1254,6 +1253,30 @@ CREATE TABLE dbo.[tbl_repositorio] (
     [extension] nvarchar(50),
     [tipo] int
 );
+
+-- Tables of 004's business layer (prjNegocios).
+CREATE TABLE dbo.CategoBienes (catIdCat int IDENTITY(1,1) PRIMARY KEY, catCatDesc varchar(100));
+CREATE TABLE dbo.EstadoBien (estIdEstado int IDENTITY(1,1) PRIMARY KEY, estDescEstado varchar(100), estInactivaBien bit);
+CREATE TABLE dbo.Observaciones (obsIdObser int IDENTITY(1,1) PRIMARY KEY, obsDetalleObs varchar(max));
+CREATE TABLE dbo.Colores (colId int IDENTITY(1,1) PRIMARY KEY, colColor varchar(100));
+CREATE TABLE dbo.Materiales (matId int IDENTITY(1,1) PRIMARY KEY, matMaterial varchar(100));
+CREATE TABLE dbo.Equipos (equId int IDENTITY(1,1) PRIMARY KEY, equEquipo varchar(100));
+CREATE TABLE dbo.Puestos (pstId int IDENTITY(1,1) PRIMARY KEY, pstPuesto varchar(100));
+CREATE TABLE dbo.MotivosCambioEstado (motIdMotCambio int IDENTITY(1,1) PRIMARY KEY, motDescMotCambio varchar(100), motActivo bit);
+CREATE TABLE dbo.Bienes (bieIdBien int IDENTITY(1,1) PRIMARY KEY, bieIdCat int, bieIdMarca int, bieIdEstado int, bieIdObser int, bieBienDesc varchar(200), bieModelo varchar(100), bieNumSerie varchar(100), bieColor varchar(100), bieMaterial varchar(100), bieClave varchar(50), bieCBGobierno varchar(50), bieCBDependencia varchar(50), bieFechaIngreso datetime, bieDisponible bit, bieActivo bit, bieImpreso bit, bieUbicacion int, bieCosto float, bieNoCompania int, bieIdUbicacion int, biePiso varchar(50), bieCodigoEntidad varchar(50), bieCentroCostos varchar(50), bieNoActivo varchar(50), bieInventarioAnt varchar(50), bieStatusActivo int, bieActivoPadre varchar(50), bieNoFactura varchar(50), bieNoProveedor varchar(50), bieConvenioAdquisicion varchar(100), bieFechaAdquisicion datetime, bieFechaInicioDepreciacion datetime, bieTipoDepreciacion int, biePorcDepreciacion float, bieMesesVidaUtilTotal int, bieMesesAcumulados int, bieVidaMesesPorAmortizar int, bieCodigoDistribucionContable varchar(50), bieDepreciacionAcumulada float, bieDepreciacionAnioAnterior float, bieDepreciacionPeriodo float, bieValorLibros float);
+CREATE TABLE dbo.Funcionarios (funIdFuncionario int IDENTITY(1,1) PRIMARY KEY, funNombre varchar(100), funApePat varchar(100), funApeMat varchar(100), funPuesto varchar(100), funClaveNomina varchar(50), funIdDepto int, funIdUbicacion int, funActivo bit);
+CREATE TABLE dbo.Departamentos (depIdDepto int IDENTITY(1,1) PRIMARY KEY, depDescDepto varchar(100), depIdArea int, depIdFuncionario int, depRFID varchar(50), depActivo bit);
+CREATE TABLE dbo.Organizacion (orgIdOrg int IDENTITY(1,1) PRIMARY KEY, orgDescOrg varchar(200), orgDireccion varchar(200), orgTel1 varchar(50), orgTel2 varchar(50), orgIdFuncionario int, orgNombreLogo varchar(260), orgNombreLogo2 varchar(260), orgTitulo1 varchar(200), orgTitulo2 varchar(200), orgTitulo3 varchar(200), orgTitulo4 varchar(200));
+CREATE TABLE dbo.Usuarios (usrCveUsuario int IDENTITY(1,1) PRIMARY KEY, usrNombre varchar(50), usrContra varchar(50), usrIdFuncionario int, usrActivo bit);
+CREATE TABLE dbo.Resguardos (resIdResguardo int IDENTITY(1,1) PRIMARY KEY, resIdFuncionario int, resDescripcion varchar(100), resEstado int, resFechaEnt datetime, resFechaRec datetime, resIdUsuarioRec int, resImpreso bit);
+CREATE TABLE dbo.ResguardosDetalle (dtrIdDetResguardo int IDENTITY(1,1) PRIMARY KEY, dtrIdResguardo int, dtrIdBien int, dtrIdEstadoEnt int, dtrIdEstadoRec int, dtrAlterado bit, dtrPorAsignar bit);
+CREATE TABLE dbo.Auditorias (audIdAuditoria int IDENTITY(1,1) PRIMARY KEY, audIdResguardo int, audIdObser int, audFechaAud datetime, audFechaProg datetime, audIdFun int, audIdFunRecibe int, audIdFunSolventa int, audTipo int, audEstado int, audDeSistema int, audRecurrente bit, audRealizadaMovil bit);
+CREATE TABLE dbo.AuditoriasDetalle (dtanIdDetalle int IDENTITY(1,1) PRIMARY KEY, dtanIdAuditoria int, dtanIdBien int, dtanIdDetResguardo int, dtanAsignado int, dtanObservacion varchar(10), dtanSolucion varchar(10), dtanIdCategoria int, dtanCategoria varchar(100), dtanDescripcion varchar(200), dtanIdMarca int, dtanMarca varchar(100), dtanModelo varchar(100), dtanClaveRFID varchar(50), dtanIdEstadoEntrega int, dtanEstadoEntrega varchar(100), dtanIdEstadoActual int, dtanEstadoActual varchar(100), dtanIdEstado int, dtanEstado varchar(100), dtanSeleccion varchar(5), dtanSolucionado varchar(5), dtanIdDetalleResguardo int, dtanColor int);
+CREATE TABLE dbo.Actas (actidActa int IDENTITY(1,1) PRIMARY KEY, actIdAuditoria int, actIdResguardo int, actIdFunc int, actIdFuncRecibe int, actIdFuncTestigo1 int, actIdFuncTestigo2 int, actCargo1 varchar(100), actCargo2 varchar(100), actCargo3 varchar(100), actCargo4 varchar(100), actDeclaracion1 varchar(max), actDeclaracion2 varchar(max), actDeclaracion3 varchar(max), actFecha datetime, actHora1 datetime, actHora2 datetime, actFolio varchar(50), actTipo int);
+CREATE TABLE dbo.Lectores (lecId int IDENTITY(1,1) PRIMARY KEY, lecDescripcion varchar(100), lecIP varchar(50), lecPuerto int, lecNivel int, lecActivo bit);
+CREATE TABLE dbo.Habitaciones (habId int IDENTITY(1,1) PRIMARY KEY, habHabitacion varchar(50), habIdLector int, habOcupada bit);
+CREATE TABLE dbo.ServiciosH (srhId int IDENTITY(1,1) PRIMARY KEY, srhIdHabitacion int, srhIdDepartamento int, srhIdFuncionario int, srhFechaAlta datetime, srhFechaTermino datetime, srhStatus int, srhClaveRFID varchar(50));
+
 GO
 
 -- CargarBienes: the asset listing frmInventarios exports to the listing template. The caller drops
