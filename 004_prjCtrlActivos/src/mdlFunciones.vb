@@ -50,6 +50,7 @@ Module mdlFunciones
     Public Const cstPCPlantillaInventario As String = "PlantillaInventario"
     Public Const cstPCFormatoEntregaRecepcion As String = "FormatoEntregaRecepcion"
     Public Const cstPCCarpetaInventarios As String = "CarpetaInventarios"
+    Private Const Empty As String = ""
 
     Public Enum eCatalogo
         eiCategoriaBien = 0
@@ -82,6 +83,50 @@ Module mdlFunciones
         eixTipoDep = 10
         eixTipoUsuario = 11
         eixUbicacion = 12
+        eixTipoEqpmto = 16
+        eixCategEq = 17
+        eixCatEdificios = 18
+        eixCatPisos = 19
+    End Enum
+
+    ''' <summary>
+    ''' The screen whose permissions lfVerificarPermisos applies; ecpPrincipal is the main window.
+    ''' </summary>
+    Public Enum pEnumCatPermisos
+        ecpAreas
+        ecpCategEq
+        ecpClaseActivo
+        ecpClaveRegion
+        ecpEdificios
+        ecpEmpleados
+        ecpEmpresa
+        ecpEstadodeConservacion
+        ecpMarca
+        ecpPisos
+        ecpPrincipal
+        ecpPuestos
+        ecpStatusActivo
+        ecpStatusBaja
+        ecpTipoConciliacion
+        ecpTipoDepreciacion
+        ecpTipoEqpmto
+        ecpTipoUsuario
+        ecpUbicacion
+        epcCentroCostos
+        epcClaseActivo
+        epcDescripcion
+        epcEdificio
+        epcEmpresas
+        epcEstacion
+        epcMarcas
+        epcModelos
+        epcPiso
+        epcRegion
+        epcTipoActivo
+        epcTipoPropiedad
+        epcTipoSalida
+        epcUbicacion
+        epcUnidadNegocio
     End Enum
 
     Public Const cstGridChkTrue As Integer = 254
@@ -96,7 +141,7 @@ Module mdlFunciones
     Dim RS As New Recordset
 
     Public Sub Main()
-
+        Application.Run(frmPrincipalEx)
     End Sub
 
     ''' <summary>
@@ -624,5 +669,503 @@ Module mdlFunciones
         oFm.Show()
         oFm = Nothing
     End Sub
+
+#Region "Consultas"
+    ''' <summary>
+    ''' Runs a statement on the program's connection (AccesoBD) and returns what it selects. The
+    ''' values go in as @p0, @p1, ... in the order given. Errors reach the caller.
+    ''' </summary>
+    Private Function lfTabla(ByVal pstrSQL As String, ByVal ParamArray pValores() As Object) As DataTable
+        Dim oTabla As New DataTable
+        Using oCn As SqlConnection = New AccesoBD().CadenaSQL, oAdp As New SqlDataAdapter(pstrSQL, oCn)
+            For i As Integer = 0 To pValores.Length - 1
+                oAdp.SelectCommand.Parameters.AddWithValue("@p" & i, pValores(i))
+            Next
+            oAdp.Fill(oTabla)
+        End Using
+        Return oTabla
+    End Function
+
+    ''' <summary>
+    ''' The first pintColumnas columns of each row, trimmed, joined by pstrSepColumna; rows joined
+    ''' by pstrSepFila. Only the first row unless pbolTodas. No rows give "".
+    ''' </summary>
+    Private Function lfUnir(ByVal pstrSQL As String, ByVal pintColumnas As Integer, ByVal pstrSepColumna As String, ByVal pstrSepFila As String, ByVal pbolTodas As Boolean) As String
+        Dim oTabla As DataTable = lfTabla(pstrSQL)
+        Dim colFilas As New List(Of String)
+        For Each oFila As DataRow In oTabla.Rows
+            Dim colValores As New List(Of String)
+            For i As Integer = 0 To Math.Min(pintColumnas, oTabla.Columns.Count) - 1
+                colValores.Add(oFila(i).ToString.Trim)
+            Next
+            colFilas.Add(String.Join(pstrSepColumna, colValores))
+            If Not pbolTodas Then Exit For
+        Next
+        Return String.Join(pstrSepFila, colFilas)
+    End Function
+
+    ''' <summary>
+    ''' The named field of the first row, "" when it is null. "-1" when no row comes back or the
+    ''' query fails, which callers test for.
+    ''' </summary>
+    Public Function getdato(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
+        Try
+            Dim oTabla As DataTable = lfTabla(pstrSQL)
+            If oTabla.Rows.Count = 0 Then Return "-1"
+            Return oTabla.Rows(0)(pstrCampo).ToString
+        Catch ex As Exception
+            Return "-1"
+        End Try
+    End Function
+
+    Public Function getdato2(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
+        Return getdato(pstrSQL, pstrCampo)
+    End Function
+
+    ''' <summary>
+    ''' The named field of the first row; "" when there is no row or the value is null. Errors reach
+    ''' the caller.
+    ''' </summary>
+    Public Function lfGetDato(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
+        Dim oTabla As DataTable = lfTabla(pstrSQL)
+        If oTabla.Rows.Count = 0 Then Return ""
+        Return oTabla.Rows(0)(pstrCampo).ToString
+    End Function
+
+    ''' <summary>
+    ''' The first pintColumnas fields of the first row joined by "@"; "" when there is no row or the
+    ''' query fails.
+    ''' </summary>
+    Public Function getdatos(ByVal pstrSQL As String, ByVal pintColumnas As Integer) As String
+        Try
+            Return lfUnir(pstrSQL, pintColumnas, "@", "", False)
+        Catch ex As Exception
+            Return ""
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' As getdatos, with the fields joined by "|".
+    ''' </summary>
+    Public Function getdatos2(ByVal pstrSQL As String, ByVal pintColumnas As Integer) As String
+        Try
+            Return lfUnir(pstrSQL, pintColumnas, "|", "", False)
+        Catch ex As Exception
+            Return ""
+        End Try
+    End Function
+
+    Public Function getdatosmail(ByVal pstrSQL As String, ByVal pintColumnas As Integer) As String
+        Return getdatos2(pstrSQL, pintColumnas)
+    End Function
+
+    ''' <summary>
+    ''' The first column of every row joined by "\", e.g. "AB1\CD2".
+    ''' </summary>
+    Public Function lfGetColumn(ByVal pstrSQL As String) As String
+        Return lfUnir(pstrSQL, 1, "", "\", True)
+    End Function
+
+    ''' <summary>
+    ''' Every row as its first pintColumnas fields joined by "@"; rows joined by "\".
+    ''' </summary>
+    Public Function lfGetColumns(ByVal pstrSQL As String, ByVal pintColumnas As Integer) As String
+        Return lfUnir(pstrSQL, pintColumnas, "@", "\", True)
+    End Function
+
+    ''' <summary>
+    ''' Every row as its first pintColumnas fields joined by "|"; rows joined by "\".
+    ''' </summary>
+    Public Function lfGetColumnsMail(ByVal pstrSQL As String, ByVal pintColumnas As Integer) As String
+        Return lfUnir(pstrSQL, pintColumnas, "|", "\", True)
+    End Function
+
+    Public Function getDataset(ByVal pstrSQL As String) As DataSet
+        Dim oDS As New DataSet
+        oDS.Tables.Add(lfTabla(pstrSQL))
+        Return oDS
+    End Function
+
+    ''' <summary>
+    ''' The day alone, as a SQL date literal, for comparing with CONVERT(DATE, ...) columns.
+    ''' </summary>
+    Public Function FechaSQL(ByVal pdteFecha As Date) As String
+        Return " CONVERT(DATE,'" & Format(pdteFecha, "yyyyMMdd") & "') "
+    End Function
+
+    ''' <summary>
+    ''' The first second of the day, for ranges over datetime columns.
+    ''' </summary>
+    Public Function FechaSQLinicio(ByVal pdteFecha As Date) As String
+        Return pfFechaSQL(pdteFecha.Date)
+    End Function
+
+    ''' <summary>
+    ''' The last second of the day, for ranges over datetime columns.
+    ''' </summary>
+    Public Function FechaSQLfin(ByVal pdteFecha As Date) As String
+        Return pfFechaSQL(pdteFecha.Date.AddDays(1).AddSeconds(-1))
+    End Function
+
+    ''' <summary>
+    ''' The next movement folio: the highest in tblES plus one.
+    ''' </summary>
+    Public Function getfolio() As Long
+        Return CLng(Val(lfGetDato("SELECT MAX(Folio) AS dato FROM tblES", "dato"))) + 1
+    End Function
+#End Region
+
+#Region "Catalogos en listas"
+    ''' <summary>
+    ''' Binds the combo to the query, showing pstrNombre and keeping pstrId as SelectedValue. A
+    ''' sorted combo can't be bound, so its order is kept by sorting the rows instead.
+    ''' </summary>
+    Private Sub lfLlenarCombo(ByVal pcboCombo As ComboBox, ByVal pstrId As String, ByVal pstrNombre As String, ByVal pstrSQL As String)
+        Dim oTabla As DataTable = lfTabla(pstrSQL)
+        If pcboCombo.Sorted Then
+            pcboCombo.Sorted = False
+            oTabla.DefaultView.Sort = pstrNombre
+        End If
+        pcboCombo.DisplayMember = pstrNombre
+        pcboCombo.ValueMember = pstrId
+        pcboCombo.DataSource = oTabla.DefaultView
+    End Sub
+
+    Public Sub lfCargarCatalogoID(ByVal pcboCombo As ComboBox, ByVal pstrSourceFldId As String, ByVal pstrSourceFldName As String, ByVal pstrSourceTblName As String)
+        lfLlenarCombo(pcboCombo, pstrSourceFldId, pstrSourceFldName, "SELECT " & pstrSourceFldId & ", LTrim(RTrim(" & pstrSourceFldName & ")) AS " & pstrSourceFldName & " FROM " & pstrSourceTblName & " ORDER BY " & pstrSourceFldName)
+    End Sub
+
+    Public Sub lfCargarCatalogoID2(ByVal pcboCombo As ComboBox, ByVal pstrSourceFldId As String, ByVal pstrSourceFldName As String, ByVal pstrConsulta As String)
+        lfLlenarCombo(pcboCombo, pstrSourceFldId, pstrSourceFldName, pstrConsulta)
+    End Sub
+
+    Public Sub lfCargarCatalogoID3(ByVal pcboCombo As ComboBox, ByVal pstrSourceFldId As String, ByVal pstrSourceFldName As String, ByVal pstrConsulta As String)
+        lfLlenarCombo(pcboCombo, pstrSourceFldId, pstrSourceFldName, pstrConsulta)
+    End Sub
+
+    Public Sub lfCargarCatalogoIDConsulta(ByVal pcboCombo As ComboBox, ByVal pstrSourceFldId As String, ByVal pstrSourceFldName As String, ByVal pstrConsulta As String)
+        lfLlenarCombo(pcboCombo, pstrSourceFldId, pstrSourceFldName, pstrConsulta)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the list with the named field of every row the query returns.
+    ''' </summary>
+    Public Sub lfCargarCatalogoCon(ByVal pcboCombo As ComboBox, ByVal pstrConsulta As String, ByVal pstrSourceFldName As String)
+        Dim oTabla As DataTable = lfTabla(pstrConsulta)
+        pcboCombo.BeginUpdate()
+        pcboCombo.Items.Clear()
+        For Each oFila As DataRow In oTabla.Rows
+            pcboCombo.Items.Add(oFila(pstrSourceFldName).ToString)
+        Next
+        pcboCombo.EndUpdate()
+    End Sub
+
+    Public Sub lfCargarCatalogoFast(ByVal pcboCombo As ComboBox, ByVal pstrSourceFldName As String, ByVal pstrSourceTblName As String)
+        lfCargarCatalogoCon(pcboCombo, "SELECT LTrim(RTrim(" & pstrSourceFldName & ")) AS " & pstrSourceFldName & " FROM " & pstrSourceTblName & " ORDER BY " & pstrSourceFldName, pstrSourceFldName)
+    End Sub
+
+    Public Sub lfCargarCatalogoConIdgrid(ByVal pdgcColumna As DataGridViewComboBoxColumn, ByVal pstrSourceFldName As String, ByVal pstrSourceFldId As String, ByVal pstrSourceTblName As String)
+        pdgcColumna.DisplayMember = pstrSourceFldName
+        pdgcColumna.ValueMember = pstrSourceFldId
+        pdgcColumna.DataSource = lfTabla("SELECT " & pstrSourceFldName & ", " & pstrSourceFldId & " FROM " & pstrSourceTblName & " ORDER BY " & pstrSourceFldName)
+    End Sub
+#End Region
+
+#Region "Usuarios y permisos"
+    ''' <summary>
+    ''' True when the permission number is one of the "/"-separated numbers of the profile, e.g.
+    ''' "1/106/108" holds 106.
+    ''' </summary>
+    Public Function lfTienePermisos(ByVal pstrPermisos As String, ByVal pintPermiso As Integer) As Boolean
+        For Each strPermiso As String In Split(pstrPermisos, "/")
+            If Val(strPermiso) = pintPermiso Then Return True
+        Next
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Applies the signed-in user's profile (frmPrincipalEx.lblPermisos) to the items whose Tag
+    ''' holds a permission number. The main window's items are switched on or off; on the other
+    ''' open windows an item without the permission is switched off, the rest left as the window
+    ''' set them.
+    ''' </summary>
+    Public Sub lfVerificarPermisos(ByVal pCatalogo As pEnumCatPermisos)
+        If pCatalogo = pEnumCatPermisos.ecpPrincipal Then
+            lfPermisosControles(frmPrincipalEx.Controls, True)
+        Else
+            For Each oForma As Form In Application.OpenForms
+                If oForma IsNot frmPrincipalEx Then lfPermisosControles(oForma.Controls, False)
+            Next
+        End If
+    End Sub
+
+    Private Sub lfPermisosControles(ByVal pControles As Control.ControlCollection, ByVal pbolHabilitar As Boolean)
+        For Each oControl As Control In pControles
+            If TypeOf oControl Is ToolStrip Then lfPermisosItems(CType(oControl, ToolStrip).Items, pbolHabilitar)
+            lfPermisosControles(oControl.Controls, pbolHabilitar)
+        Next
+    End Sub
+
+    Private Sub lfPermisosItems(ByVal pItems As ToolStripItemCollection, ByVal pbolHabilitar As Boolean)
+        For Each oItem As ToolStripItem In pItems
+            If Val(oItem.Tag) > 0 Then
+                Dim bolPermiso As Boolean = lfTienePermisos(frmPrincipalEx.lblPermisos.Text, CInt(Val(oItem.Tag)))
+                If pbolHabilitar OrElse Not bolPermiso Then oItem.Enabled = bolPermiso
+            End If
+            If TypeOf oItem Is ToolStripDropDownItem Then lfPermisosItems(CType(oItem, ToolStripDropDownItem).DropDownItems, pbolHabilitar)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The employee id (usuIdFunc) of the user name in the business unit selected at login; "" when
+    ''' there is none.
+    ''' </summary>
+    Public Function lfidUser(ByVal pstrUsuario As String) As String
+        Dim oTabla As DataTable = lfTabla("SELECT usuIdFunc FROM tblUsuarios WHERE usuNombre = @p0 AND idUnidadNegocio = @p1", pstrUsuario, GetSetting(cstAplicacion, cstGeneral, "idUnidadNegocio", ""))
+        Return If(oTabla.Rows.Count = 0, "", oTabla.Rows(0)(0).ToString)
+    End Function
+
+    ''' <summary>
+    ''' The employee id (usuIdFunc) of the user name in any business unit; "" when there is none.
+    ''' </summary>
+    Public Function lfidUserNO(ByVal pstrUsuario As String) As String
+        Dim oTabla As DataTable = lfTabla("SELECT usuIdFunc FROM tblUsuarios WHERE usuNombre = @p0", pstrUsuario)
+        Return If(oTabla.Rows.Count = 0, "", oTabla.Rows(0)(0).ToString)
+    End Function
+#End Region
+
+#Region "Registro"
+    ''' <summary>
+    ''' Mode 1 encrypts the text with AES under a key derived from pstrClave and returns hex (IV,
+    ''' cipher text and an HMAC tag). Mode 2 reverses it, giving "" for text that was not produced
+    ''' with the same key.
+    ''' </summary>
+    Public Function EncrypString(ByVal pstrTexto As String, ByVal pstrClave As String, ByVal pintModo As Integer) As String
+        Dim arrClave() As Byte = Security.Cryptography.SHA256.Create().ComputeHash(Text.Encoding.UTF8.GetBytes(pstrClave))
+        Using oAes As Security.Cryptography.Aes = Security.Cryptography.Aes.Create(), oMac As New Security.Cryptography.HMACSHA256(arrClave)
+            oAes.Key = arrClave
+            If pintModo = 1 Then
+                Dim arrTexto() As Byte = Text.Encoding.UTF8.GetBytes(pstrTexto)
+                Dim arrDatos() As Byte = oAes.IV.Concat(oAes.CreateEncryptor().TransformFinalBlock(arrTexto, 0, arrTexto.Length)).ToArray
+                Return BitConverter.ToString(arrDatos.Concat(oMac.ComputeHash(arrDatos).Take(8)).ToArray).Replace("-", "")
+            ElseIf pintModo = 2 Then
+                Try
+                    Dim arrDatos() As Byte = Enumerable.Range(0, Len(pstrTexto) \ 2).Select(Function(i) Convert.ToByte(pstrTexto.Substring(i * 2, 2), 16)).ToArray
+                    If arrDatos.Length < 40 OrElse Not oMac.ComputeHash(arrDatos, 0, arrDatos.Length - 8).Take(8).SequenceEqual(arrDatos.Skip(arrDatos.Length - 8)) Then Return ""
+                    oAes.IV = arrDatos.Take(16).ToArray
+                    Return Text.Encoding.UTF8.GetString(oAes.CreateDecryptor().TransformFinalBlock(arrDatos, 16, arrDatos.Length - 24))
+                Catch ex As Exception
+                    Return ""
+                End Try
+            End If
+        End Using
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' True only when registration went through frmRegistro: a licence type in NoActivos, the
+    ''' Registro setting on and Win_Sys.dll in the program folder.
+    ''' </summary>
+    Public Function verRegistro() As Boolean
+        Select Case Mid(GetSetting(cstAplicacion, cstGeneral, "NoActivos", ""), 1, 5)
+            Case "AF350", "AF600", "AFI1K", "AFI5K", "AF10K", "AF20K", "AF40K", "ACFIN"
+                Return CBool(GetSetting(cstAplicacion, cstGeneral, "Registro", "False")) AndAlso IO.File.Exists(Application.StartupPath & "\Win_Sys.dll")
+        End Select
+        Return False
+    End Function
+#End Region
+
+#Region "Rutas"
+    ''' <summary>
+    ''' The program's working folder: tmp under the data folder (setting RutaDatos), ending in "\".
+    ''' </summary>
+    Public Function lfRutaInventarios() As String
+        Return GetSetting(cstAplicacion, cstGeneral, "RutaDatos", "@") & "\tmp\"
+    End Function
+
+    ''' <summary>
+    ''' The folder where receipts are saved: Resguardos under the data folder, ending in "\".
+    ''' </summary>
+    Public Function lfRutaResguardos() As String
+        Return GetSetting(cstAplicacion, cstGeneral, "RutaDatos", "@") & "\Resguardos\"
+    End Function
+
+    ''' <summary>
+    ''' The folder of the readers' .wav sounds: Sonidos under the data folder, ending in "\".
+    ''' </summary>
+    Public Function lfRutaSonidos() As String
+        Return GetSetting(cstAplicacion, cstGeneral, "RutaDatos", "@") & "\Sonidos\"
+    End Function
+
+    ''' <summary>
+    ''' The handheld's database path, as set in the configuration (setting CarpetaHandHeld).
+    ''' </summary>
+    Public ReadOnly Property strRutahh() As String
+        Get
+            Return GetSetting(cstAplicacion, cstGeneral, "CarpetaHandHeld", "")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The handheld folder that holds strRutahh; frmPrincipalEx sets it before synchronising.
+    ''' </summary>
+    Public strRutahh2 As String = ""
+
+    ''' <summary>
+    ''' Hands TORTEBEX.TXT from the program folder to the handheld folder (setting Ruta1).
+    ''' </summary>
+    Public Sub ClientCode()
+        IO.File.Copy(Application.StartupPath & "\TORTEBEX.TXT", GetSetting(cstAplicacion, cstGeneral, "Ruta1", "") & "\TORTEBEX.TXT", True)
+    End Sub
+
+    ''' <summary>
+    ''' Opens the document with the program the system associates with it; with no document, the
+    ''' folder where the exit documents are written.
+    ''' </summary>
+    Public Sub exportardocumento(ByVal pstrDocumento As String)
+        Process.Start(If(pstrDocumento = "", "C:\ControlActivos\Folios\", pstrDocumento))
+    End Sub
+#End Region
+
+#Region "Correo"
+    ''' <summary>
+    ''' Sends an HTML mail through System.Net.Mail. Server, port and default sender come from the
+    ''' program's .config (system.net/mailSettings). Addresses in pstrPara are separated by "," or
+    ''' ";".
+    ''' </summary>
+    Private Sub lfEnviarCorreo(ByVal pstrAsunto As String, ByVal pstrPara As String, ByVal pstrCuerpo As String, ByVal pstrDe As String, ByVal pstrNombre As String)
+        Using oCorreo As New Net.Mail.MailMessage, oSmtp As New Net.Mail.SmtpClient
+            If pstrDe <> "" Then oCorreo.From = New Net.Mail.MailAddress(pstrDe, pstrNombre)
+            For Each strPara As String In pstrPara.Split(New Char() {","c, ";"c}, StringSplitOptions.RemoveEmptyEntries)
+                If strPara.Trim <> "" Then oCorreo.To.Add(strPara.Trim)
+            Next
+            oCorreo.Subject = pstrAsunto
+            oCorreo.Body = pstrCuerpo
+            oCorreo.IsBodyHtml = True
+            oSmtp.Send(oCorreo)
+        End Using
+    End Sub
+
+    Private Function lfCuerpoCorreo(ByVal pstrSaludo As String, ByVal pstrMensaje As String, ByVal pstrTabla As String, ByVal pstrComentarios As String, ByVal pstrNombre As String, ByVal pstrPuesto As String) As String
+        Return "<p>" & pstrSaludo & "</p><p>" & pstrMensaje & "</p>" & pstrTabla & "<p>" & pstrComentarios & "</p><p>" & pstrNombre & "<br>" & pstrPuesto & "</p>"
+    End Function
+
+    ''' <summary>
+    ''' Keeps a copy of the mail in tblcorreos, from where frmReenviomail sends it again.
+    ''' </summary>
+    Private Sub lfGuardarCorreo(ByVal ParamArray pValores() As Object)
+        lfTabla("INSERT INTO tblcorreos (asunto, paras, saludo, mensaje, de, nombre, puesto, tabla, comentarios, fecha) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, GETDATE())", pValores)
+    End Sub
+
+    ''' <summary>
+    ''' Sends the mail and keeps it in tblcorreos. False when it could not be sent; the reason goes
+    ''' to the error log.
+    ''' </summary>
+    Public Function enviacorreocodere(ByVal asunto As String, ByVal para As String, ByVal saludo As String, ByVal mensaje As String, ByVal de As String, ByVal nombre As String, ByVal puesto As String, ByVal tabla As String, ByVal comentarios As String) As Boolean
+        Try
+            enviacorreocodere2(asunto, para, saludo, mensaje, de, nombre, puesto, tabla, comentarios)
+            lfGuardarCorreo(asunto, para, saludo, mensaje, de, nombre, puesto, tabla, comentarios)
+            Return True
+        Catch ex As Exception
+            Call New AccesoBD().ErrorLog(ex.Message, "enviacorreocodere")
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Sends the mail as given, without keeping a copy (frmReenviomail resends kept mails with it).
+    ''' Errors reach the caller.
+    ''' </summary>
+    Public Sub enviacorreocodere2(ByVal asunto As String, ByVal para As String, ByVal saludo As String, ByVal mensaje As String, ByVal de As String, ByVal nombre As String, ByVal puesto As String, ByVal tabla As String, ByVal comentarios As String)
+        lfEnviarCorreo(asunto, para, lfCuerpoCorreo(saludo, mensaje, tabla, comentarios, nombre, puesto), de, nombre)
+    End Sub
+
+    Public Function enviacorreocodereact(ByVal asunto As String, ByVal para As String, ByVal saludo As String, ByVal mensaje As String, ByVal de As String, ByVal nombre As String, ByVal puesto As String, ByVal tabla As String, ByVal comentarios As String) As Boolean
+        Return enviacorreocodere(asunto, para, saludo, mensaje, de, nombre, puesto, tabla, comentarios)
+    End Function
+
+    ''' <summary>
+    ''' As enviacorreocodere with a header above the greeting and a footer below the table. Errors
+    ''' reach the caller.
+    ''' </summary>
+    Public Sub enviacorreocoderesala(ByVal asunto As String, ByVal para As String, ByVal saludo As String, ByVal mensaje As String, ByVal de As String, ByVal nombre As String, ByVal puesto As String, ByVal tabla As String, ByVal encabezado As String, ByVal pie As String)
+        enviacorreocodere2(asunto, para, encabezado & saludo, mensaje, de, nombre, puesto, tabla, pie)
+        lfGuardarCorreo(asunto, para, encabezado & saludo, mensaje, de, nombre, puesto, tabla, pie)
+    End Sub
+
+    ''' <summary>
+    ''' Reader alert: mails the message about the tag to the address in setting To. A failure goes
+    ''' to the error log so the reading goes on.
+    ''' </summary>
+    Public Sub ConfigMailMessage(ByVal pstrMensaje As String, ByVal pstrTag As String)
+        Try
+            lfEnviarCorreo("Alerta de salida: " & pstrTag, GetSetting(cstAplicacion, cstGeneral, "To", ""), pstrMensaje, "", "")
+        Catch ex As Exception
+            Call New AccesoBD().ErrorLog(ex.Message, "ConfigMailMessage")
+        End Try
+    End Sub
+#End Region
+
+#Region "Lectores RFID"
+    ''' <summary>
+    ''' CRC of the reader frames over a hex string, two digits per byte (a last odd digit is a byte
+    ''' of its own): register FFFF, polynomial 1021, most significant bit first, result inverted, as
+    ''' four hex digits. A frame with its own CRC bytes passes when this gives "FFFF".
+    ''' </summary>
+    Public Function CRC_16(ByVal CRC_String As String) As String
+        Dim lngCrc As Long = &HFFFF
+        For i As Integer = 1 To Len(CRC_String) Step 2
+            lngCrc = lngCrc Xor (CLng(Val("&H" & Mid(CRC_String, i, 2))) << 8)
+            For j As Integer = 1 To 8
+                lngCrc = If((lngCrc And &H8000) <> 0, (lngCrc << 1) Xor &H1021, lngCrc << 1) And &HFFFF
+            Next
+        Next
+        Return Hex(lngCrc Xor &HFFFF).PadLeft(4, "0"c)
+    End Function
+
+    ''' <summary>
+    ''' Rebuilds the data of a frame whose first character is its length and whose data, from offset
+    ''' 3, sits one bit off: each byte shifted left once takes the top bit of the next. The last two
+    ''' rebuilt bytes are left out.
+    ''' </summary>
+    Public Function ShiftData(ByVal pstrByte As String) As String
+        ShiftData = ""
+        If pstrByte = "" Then Exit Function
+        For i As Integer = 3 To Asc(pstrByte(0)) - 4
+            ShiftData &= Chr(((Asc(pstrByte(i)) * 2) And &HFF) + If(Asc(pstrByte(i + 1)) >= &H80, 1, 0))
+        Next
+    End Function
+
+    ''' <summary>
+    ''' Each pair of hex digits becomes one character, e.g. "4142" gives "AB".
+    ''' </summary>
+    Public Function gfHex2ASCII(ByVal pstrHex As String) As String
+        gfHex2ASCII = ""
+        For i As Integer = 1 To Len(pstrHex) Step 2
+            gfHex2ASCII &= Chr(CInt("&H" & Mid(pstrHex, i, 2)))
+        Next
+    End Function
+
+    ''' <summary>
+    ''' Each character becomes two hex digits followed by pCharSep, e.g. "+" gives "2B".
+    ''' </summary>
+    Public Function gfASCII2Hex(ByVal pstrASCII As String, Optional ByVal pCharSep As String = "") As String
+        gfASCII2Hex = ""
+        For i As Integer = 1 To Len(pstrASCII)
+            gfASCII2Hex &= Right("0" & Hex(Asc(Mid(pstrASCII, i, 1))), 2) & pCharSep
+        Next
+    End Function
+
+    ''' <summary>
+    ''' Two hex digits per byte, e.g. "0A1F" gives {&amp;H0A, &amp;H1F}.
+    ''' </summary>
+    Public Function gfHex2ByteArray(ByVal pstrHexString As String) As Byte()
+        Dim arrBytes((Len(pstrHexString) + 1) \ 2 - 1) As Byte
+        For i As Integer = 0 To arrBytes.Length - 1
+            arrBytes(i) = CByte(CInt("&H" & Mid(pstrHexString, i * 2 + 1, 2)))
+        Next
+        Return arrBytes
+    End Function
+#End Region
 
 End Module
