@@ -1042,6 +1042,8 @@ Module mdlFunciones
             oCorreo.Subject = pstrAsunto
             oCorreo.Body = pstrCuerpo
             oCorreo.IsBodyHtml = True
+            oCorreo.SubjectEncoding = Text.Encoding.UTF8
+            oCorreo.BodyEncoding = Text.Encoding.UTF8
             oSmtp.Send(oCorreo)
         End Using
     End Sub
