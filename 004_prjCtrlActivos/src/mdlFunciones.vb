@@ -675,7 +675,7 @@ Module mdlFunciones
     ''' Runs a statement on the program's connection (AccesoBD) and returns what it selects. The
     ''' values go in as @p0, @p1, ... in the order given. Errors reach the caller.
     ''' </summary>
-    Private Function lfTabla(ByVal pstrSQL As String, ByVal ParamArray pValores() As Object) As DataTable
+    Public Function lfTabla(ByVal pstrSQL As String, ByVal ParamArray pValores() As Object) As DataTable
         Dim oTabla As New DataTable
         Using oCn As SqlConnection = New AccesoBD().CadenaSQL, oAdp As New SqlDataAdapter(pstrSQL, oCn)
             For i As Integer = 0 To pValores.Length - 1
