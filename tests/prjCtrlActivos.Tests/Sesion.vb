@@ -2,7 +2,14 @@
 ''' Signs in through the program's own start: frmPrincipalEx's Load runs its login loop on
 ''' frmacceso, which the Ui answers with the given user in the seeded business unit.
 ''' </summary>
-Public Module Sesion
+Friend Module Sesion
+    ''' <summary>The program's default form instances (My.Forms), shared with the test thread.</summary>
+    Friend ReadOnly Property Forms As prjCtrlActivos.My.MyProject.MyForms
+        Get
+            Return prjCtrlActivos.My.MyProject.Forms
+        End Get
+    End Property
+
     Public Sub Login(ui As Ui, usuario As String, pass As String)
         ui.OnForm(Of frmacceso)(Sub(f)
                                     f.comboun.SelectedIndex = 0
@@ -16,9 +23,9 @@ Public Module Sesion
     Public Function Entrar(Optional usuario As String = "admin", Optional pass As String = "admin") As frmPrincipalEx
         Using ui As New Ui
             Login(ui, usuario, pass)
-            frmPrincipalEx.Show()
+            Forms.frmPrincipalEx.Show()
             ui.Drain()
         End Using
-        Return frmPrincipalEx
+        Return Forms.frmPrincipalEx
     End Function
 End Module
