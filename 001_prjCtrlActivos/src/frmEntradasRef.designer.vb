@@ -125,9 +125,9 @@ Partial Class frmEntradasRef
         Me.Grid.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Grid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.Grid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.Grid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Clave, Me.Linea, Me.modelo_terminal, Me.Inventario, Me.Cantidad, Me.Descripcion, Me.Marca, Me.Modelo, Me.Serie, Me.Condicion, Me.Observaciones, Me.idLinea, Me.idDescripcion, Me.idMarca, Me.idModelo, Me.idCondicion, Me.Pasillo, Me.Posicion, Me.idPasillo, Me.idPosicion, Me.Motivo, Me.EsNueva, Me.LlevaSerie, Me.idRelacion, Me.Actualiza, Me.Cerrado, Me.Aviso, Me.idnueva})
+        Me.Grid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.Grid.Location = New System.Drawing.Point(7, 115)
         Me.Grid.Name = "Grid"
         Me.Grid.Size = New System.Drawing.Size(989, 387)
