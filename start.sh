@@ -29,6 +29,12 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
   for _ in $(seq 1 100); do (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null && break; sleep 0.2; done
 fi
 
+# Mail: the App.config points the program's mail senders at an SMTP server on 127.0.0.1:2525; it logs each mail
+if ! (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
+  python3 -m aiosmtpd -n -l 127.0.0.1:2525 > "$data/mail.log" 2>&1 &
+  pids="$pids $!"
+fi
+
 if [ "${1:-}" = "--services-only" ]; then echo "$pids"; exit 0; fi
 trap '[ -n "$pids" ] && kill $pids 2>/dev/null' EXIT
 # MONO_IOMAP maps the code's C:\... paths to ./C:/... under the working folder: the data folder holds drive C.
