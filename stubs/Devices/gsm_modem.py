@@ -1,4 +1,3 @@
-#!/usr/bin/env python3
 # Stands in for the GSM modem on a serial port that frmEjemplo and frmEntradasSalidas send SMS through (AT commands).
 """Usage: gsm_modem.py --pty LINK --record FILE [--lifetime S]
 

@@ -1,4 +1,3 @@
-#!/usr/bin/env python3
 # Stands in for the RFID reader that clienteZ.vb (frmEntradasSalidas) reaches over TCP at RFIDIP:7086 with 55 07 frames.
 """Usage: rfid_clientez.py [--listen HOST:PORT] [--interval S] [--rounds N] [--antenna N] [--lifetime S] TAG...
 

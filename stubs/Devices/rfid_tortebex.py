@@ -1,4 +1,3 @@
-#!/usr/bin/env python3
 # Stands in for the framed RFID reader that Tortebex3000.vb, frmEjemplo and frmNuevoResguardo talk to (TCP or serial pty).
 """Usage: rfid_tortebex.py [--tcp HOST:PORT] [--pty LINK] [--interval S] [--rounds N] [--antenna N]
                         [--firmware TEXT] [--lifetime S] TAG...

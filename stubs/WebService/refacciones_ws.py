@@ -1,4 +1,3 @@
-#!/usr/bin/env python3
 # Stands in for the spare-parts web service (bajas.php, salas.php, manto.php, descargar.php) that 001's screens call over HTTP.
 """Usage: refacciones_ws.py [--listen HOST:PORT] --dir DIR --record FILE [--lifetime S]
 
