@@ -29,9 +29,10 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
   for _ in $(seq 1 100); do (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null && break; sleep 0.2; done
 fi
 
-# Mail: the App.config points the program's mail senders at an SMTP server on 127.0.0.1:2525; it logs each mail
+# Mail: the App.config points the program's mail senders at an SMTP server on 127.0.0.1:2525 (Debian's aiosmtpd);
+# each mail lands as a file in the Maildir $data/mail
 if ! (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
-  python3 -m aiosmtpd -n -l 127.0.0.1:2525 > "$data/mail.log" 2>&1 &
+  /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 -c aiosmtpd.handlers.Mailbox "$data/mail" > "$data/mail.log" 2>&1 &
   pids="$pids $!"
 fi
 
