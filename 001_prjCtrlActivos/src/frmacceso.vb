@@ -16,6 +16,7 @@ Public Class frmacceso
         comboun.Text = GetSetting("ControldeActivos", "General", "UnidadNegocio", "")
         txtUsuario.Text = GetSetting("ControldeActivos", "General", "Usu", "")
         txtPassword.Text = ""
+        ActiveControl = If(txtUsuario.Text = "", CType(txtUsuario, Control), txtPassword)
         Return MyBase.ShowDialog()
     End Function
 
