@@ -14,7 +14,7 @@ if [ ! -f "$settings/values.xml" ]; then
   mkdir -p "$settings"
   {
     echo "<values>"
-    for kv in "ServerP=10.15.254.153" "Server=127.0.0.1,$port" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Security=False"; do
+    for kv in "ServerP=10.15.254.153" "Server=127.0.0.1,$port" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Password=Activos2024" "Security=False"; do
       echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
     done
     echo "</values>"
