@@ -12,15 +12,17 @@ mkdir -p "$data/C:/ControlActivos/Plantillas"
 cp "$root"/001_prjCtrlActivos/src/Plantillas/* "$data/C:/ControlActivos/Plantillas/"
 
 # Settings as a configured machine has them (Mono keeps VB's SaveSetting under ~/.mono/registry). ServerP holds the
-# address def() looks for, so def() leaves the keys alone; Server/DB/Usuario/Pass point at the stand-in on this machine;
-# the template keys with no default in the code name the installed templates.
+# address def() looks for, so def() leaves the keys alone; Server/DB/Usuario/Pass point at the stand-in on this machine.
 settings="$HOME/.mono/registry/CurrentUser/software/vb and vba program settings/controldeactivos/general"
 if [ ! -f "$settings/values.xml" ]; then
   mkdir -p "$settings"
   {
     echo "<values>"
-    for kv in "ServerP=10.15.254.153" "Server=127.0.0.1" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Security=False" \
-      "PlantillaListado=C:\ControlActivos\Plantillas\Plantilla Listado.xls" "PlantillaSalidas=C:\ControlActivos\Plantillas\Formato Resguardo.xls" \
+    for kv in "ServerP=10.15.254.153" "Server=127.0.0.1" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Security=False"; do
+      echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
+    done
+    # the template settings that have no default in the code name the templates installed above
+    for kv in "PlantillaListado=C:\ControlActivos\Plantillas\Plantilla Listado.xls" "PlantillaSalidas=C:\ControlActivos\Plantillas\Formato Resguardo.xls" \
       "PMANTOS=C:\ControlActivos\Plantillas\LABOM.xlsx" "PBAJAS=C:\ControlActivos\Plantillas\LABORM.xlsx" "PSALAS=C:\ControlActivos\Plantillas\SALAS.xlsx"; do
       echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
     done
