@@ -6,6 +6,11 @@ root=$(cd "$(dirname "$0")" && pwd)
 data=${ACTIVOS_DATA:-$root/data}
 port=${ACTIVOS_SQL_PORT:-1433}
 mkdir -p "$data/C:"
+# The code also writes c:\... and the drive letter's case matters here: c: is the same folder as C:.
+[ -e "$data/c:" ] || ln -s C: "$data/c:"
+# The templates the code opens under C:\ControlActivos\Plantillas (the settings below name some of them).
+mkdir -p "$data/C:/ControlActivos/Plantillas"
+cp "$root"/001_prjCtrlActivos/src/Plantillas/* "$data/C:/ControlActivos/Plantillas/"
 
 # Settings as a configured machine has them (Mono keeps VB's SaveSetting under ~/.mono/registry). ServerP holds the
 # address def() looks for, so def() leaves the keys alone; Server/DB/Usuario/Pass point at the stand-in on this machine.
@@ -15,6 +20,11 @@ if [ ! -f "$settings/values.xml" ]; then
   {
     echo "<values>"
     for kv in "ServerP=10.15.254.153" "Server=127.0.0.1,$port" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Password=Activos2024" "Security=False"; do
+      echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
+    done
+    # the template settings that have no default in the code name the templates installed above
+    for kv in "PlantillaListado=C:\ControlActivos\Plantillas\Plantilla Listado.xls" "PlantillaSalidas=C:\ControlActivos\Plantillas\Formato Resguardo.xls" \
+      "PMANTOS=C:\ControlActivos\Plantillas\LABOM.xlsx" "PBAJAS=C:\ControlActivos\Plantillas\LABORM.xlsx" "PSALAS=C:\ControlActivos\Plantillas\SALAS.xlsx"; do
       echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
     done
     echo "</values>"
