@@ -337,6 +337,8 @@ Partial Public Class frmImportarDB
         lblStatus.Text = ""
 
         DataGridView1.ColumnCount = 4
+        ' Set once the columns are there: Mono sizes the new row's missing cells otherwise.
+        DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         DataGridView1.Columns(0).Name = "HOJA"
         DataGridView1.Columns(1).Name = "DATO"
         DataGridView1.Columns(2).Name = "EVENTO"

@@ -760,10 +760,15 @@ Module mdlFunciones
     End Function
 
     ''' <summary>
-    ''' The first column of every row joined by "\", e.g. "AB1\CD2".
+    ''' The first column of every row joined by "\", e.g. "AB1\CD2"; "" when the query fails (the imports' row
+    ''' counts call it with no query).
     ''' </summary>
     Public Function lfGetColumn(ByVal pstrSQL As String) As String
-        Return lfUnir(pstrSQL, 1, "", "\", True)
+        Try
+            Return lfUnir(pstrSQL, 1, "", "\", True)
+        Catch ex As Exception
+            Return ""
+        End Try
     End Function
 
     ''' <summary>
