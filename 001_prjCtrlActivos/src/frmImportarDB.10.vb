@@ -442,7 +442,7 @@ Partial Public Class frmImportarDB
             pgbProgreso.Value = 10
 
             catsimplerel("tblrelacion", "nombre_condicion", "CONDICION", fname, "RELACION")
-            pgb.Value = 11
+            pgbProgreso.Value = 11
 
             catsimpleref("tblLineas", "nombre_linea", "LINEA", fname, "RELACION")
             pgbProgreso.Value = 12

@@ -102,4 +102,83 @@ Public Class ImportarTests
         Assert.Equal("S2", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
         Assert.Equal(antes + 1, CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout'")))
     End Sub
+    <Fact>
+    Public Sub ImportarBienesSeDetieneAnteUnaColumnaQueFaltaOUnCatalogoNuevo()
+        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
+        Dim cat = Catalogos(k, ids)
+        Dim fila = Function(tag As String) New Object() {tag}.Concat(cat).Concat(New Object() {"", "S1", 1, "", "", "", 1, New Date(2020, 1, 1)}).ToArray()
+        Dim sinModelo = Libro("ALTA", {Alta, fila(k & "A"), fila(k & "B")}.Select(Function(r) r.Where(Function(c, i) i <> 2).ToArray()).ToArray())
+        Dim nueva = fila(k & "A")
+        nueva(1) = "MARCA NUEVA " & k
+        Dim marcaNueva = Libro("ALTA", {Alta, nueva})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
+            Archivo(ui, sinModelo)
+            f.cmdImportar.PerformClick()
+            Assert.Contains("No coincide conteo de Modelo", ui.Messages)
+            ui.Messages.Clear()
+            Archivo(ui, marcaNueva)
+            f.cmdImportar.PerformClick()
+            Assert.Equal({"Atienda nuevos catálogos"}, ui.Messages)
+            Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(1).Value) = "MARCA NUEVA " & k AndAlso CStr(r.Cells(2).Value) = "NUEVO DATO Marca")
+            Cerrar()
+        End Using
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0", k & "A")))
+        Assert.True(CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout (conteo )'")) > 0)
+        Assert.True(CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout (validacion MARCAS NUEVAS)'")) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ImportarCatalogosCargaEmpresaClaseCentrosDeCostosYFuncionarios()
+        Dim k = Nuevo()
+        Fila("tblEmpresa", "NombreEmpresa, SociedadSAP", "EM" & k, "VIEJA")
+        Dim ruta = Libro("Empresa", {New Object() {"EMPRESA", "SOCIEDAD"}, New Object() {"em" & k, "S1"}, New Object() {"EN" & k, "S2"}},
+                         "Claseactivo", {New Object() {"CLASE", "SAP"}, New Object() {"CA" & k, 77}},
+                         "CentroCostos", {New Object() {"CC", "SAP", "UN", "LINEA"}, New Object() {"CC" & k, "C1", "UNIDAD PRINCIPAL", "L1"}, New Object() {"CX" & k, "C2", "NO EXISTE " & k, "L2"}},
+                         "Funcionarios", {New Object() {"NUM", "NOMBRE", "PUESTO", "MAIL"}, New Object() {"F" & k, "Ana", "Jefa", "ana@x"}})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
+            f.cem.Checked = True : f.cca.Checked = True : f.ccc.Checked = True : f.cfu.Checked = True
+            Archivo(ui, ruta)
+            f.lfImportarCatalogos.PerformClick()
+            Dim grid = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value}|{r.Cells(1).Value}|{r.Cells(2).Value}|{r.Cells(3).Value}").ToList()
+            Assert.Contains("CENTRO DE COSTOS|CX" & k & "|SIN RELACION|2", grid)
+            Assert.Contains("CENTRO DE COSTOS||ERRORES|1", grid)
+            Cerrar()
+        End Using
+        Assert.Equal("S1", Sql("SELECT SociedadSAP FROM tblEmpresa WHERE NombreEmpresa = @p0", "EM" & k))
+        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM tblEmpresa WHERE NombreEmpresa = @p0", "EN" & k)))
+        Assert.Equal(77, CInt(Sql("SELECT CodigoSAP FROM tblClaseActivo WHERE NombreCA = @p0", "CA" & k)))
+        Assert.Equal(1, CInt(Sql("SELECT idUnidadNegocio FROM tblCentroCostos WHERE NombreCC = @p0", "CC" & k)))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblCentroCostos WHERE NombreCC = @p0", "CX" & k)))
+        Assert.Equal("ANA@X", Sql("SELECT fun_mail FROM tblFuncionarios WHERE funNo_Empleado = @p0 AND funNombre_Usuario = 'ANA'", "F" & k))
+    End Sub
+
+    <Fact>
+    Public Sub ImportarCatalogosDeRefaccionesCargaCadaHoja()
+        Dim k = Nuevo()
+        Dim ruta = Libro("ALTA", {New Object() {"LINEA", "MARCA", "MODELO", "PASILLO", "POSICION", "ORIGEN", "DESCRIPCION", "CONDICION"},
+                                  New Object() {"LI" & k, "MR" & k, "MD" & k, "PA" & k, "PO" & k, "OR" & k, "DE" & k, "CO" & k}},
+                         "EMPRESA", {New Object() {"EMPRESA"}, New Object() {"EE" & k}},
+                         "CONDICION", {New Object() {"CONDICION", "NUEVO"}, New Object() {"CO" & k, "si"}},
+                         "UBICACION", {New Object() {"PASILLO", "POSICION"}, New Object() {"PB" & k, "PP" & k}},
+                         "ORIGENES", {New Object() {"ORIGENES", "MANTENIMIENTO", "CORREO", "RESPONSABLE"}, New Object() {"OG" & k, 1, "o@x", "Luis"}},
+                         "RELACION", {New Object() {"CLAVE", "LINEA", "DESCRIPCION", "MARCA", "MODELO", "LLEVA_SERIE"}, New Object() {"K" & k, "LR" & k, "DR" & k, "MR" & k, "MS" & k, 1}},
+                         "BMC", {New Object() {"CLAVECOM", "COMPONENTE", "CLAVESUB", "SUBCOMPONENTE", "CLAVE1", "CLAVE2"}, New Object() {"B" & k, "COMP", "S1", "SUB", "C1", "C2"}})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
+            Archivo(ui, ruta)
+            f.Button5.PerformClick()
+            Assert.Equal({"Exportación finalizada con éxito"}, ui.Messages)
+            Cerrar()
+        End Using
+        For Each t In {"tblLineas WHERE nombre_linea IN ('LI{0}', 'LR{0}')", "tblEmpresas_entrega WHERE nombre_empresa_entrega = 'EE{0}'",
+                       "tblCondiciones WHERE nombre_condicion = 'CO{0}' AND nuevo = 'SI'", "tblDescripcion_Ref WHERE NombreDescripcion = 'DE{0}'",
+                       "tblOrigenes WHERE nombre_origen = 'OR{0}'", "tblOrigenes WHERE nombre_origen = 'OG{0}' AND MANTENIMIENTO = 1 AND CORREO = 'O@X' AND RESPONSABLE = 'LUIS'",
+                       "tblModelos_ref m JOIN tblMarcas_ref r ON m.idmarca_ref = r.idmarcas_ref WHERE nombre_modelo_ref = 'MD{0}' AND nombre_marca_ref = 'MR{0}'",
+                       "tblPosiciones p JOIN tblPasillos a ON p.idpasillo = a.idpasillos WHERE nombre IN ('PO{0}', 'PP{0}') AND nombre_pasillo IN ('PA{0}', 'PB{0}')",
+                       "tblrelacion WHERE clave = 'K{0}' AND modelo = 'MS{0}' AND llevaserie = '1'", "tblbmc WHERE clavecom = 'B{0}' AND subcomponente = 'SUB'"}
+            Assert.True(CInt(Sql("SELECT COUNT(*) FROM " & String.Format(t, k))) > 0, t)
+        Next
+    End Sub
 End Class
