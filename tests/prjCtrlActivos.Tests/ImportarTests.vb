@@ -181,4 +181,46 @@ Public Class ImportarTests
             Assert.True(CInt(Sql("SELECT COUNT(*) FROM " & String.Format(t, k))) > 0, t)
         Next
     End Sub
+    <Fact>
+    Public Sub ActualizacionMasivaCambiaLosBienesDeLosTagsDelLibro()
+        Dim k = Nuevo()
+        For Each t In {"A", "B", "C"}
+            Sql("INSERT INTO tblBien (bieF_Tag, bieF_Marca, bieF_Observ) VALUES (@p0, '1', '')", k & t)
+        Next
+        Dim marca = Fila("tblMarca", "NombreMarca", "MA" & k)
+        Dim ruta = Libro("TAGS", {New Object() {"TAG"}, New Object() {k & "A"}, New Object() {k & "B"}})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmActualiza)(Function(p) p.CatálogosToolStripMenuItem)
+            f.chma.Checked = True
+            f.txtMarca.SelectedValue = marca
+            f.chob.Checked = True
+            f.txtObserva.Text = "revisado"
+            Archivo(ui, ruta)
+            f.lfImportarCatalogos.PerformClick()
+            Assert.Equal({"Actualizados con éxito Total de Registros: 2"}, ui.Messages)
+            Cerrar()
+        End Using
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag LIKE @p0 AND bieF_Marca = @p1 AND bieF_Observ = 'REVISADO'", k & "%", marca.ToString)))
+        Assert.Equal("1", Sql("SELECT bieF_Marca FROM tblBien WHERE bieF_Tag = @p0", k & "C"))
+        Assert.True(CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Actualizar Masivo'")) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ActualizarSerieCambiaLasSeriesDelLibroYRechazaOtroFormato()
+        Dim k = Nuevo()
+        Sql("INSERT INTO tblBien (bieF_Tag, bieC_Serie) VALUES (@p0, 'VIEJA'), (@p1, 'OTRA')", k & "A", k & "B")
+        Dim ruta = Libro("TAGS", {New Object() {"TAG", "SERIE"}, New Object() {k & "A", "NUEVA1"}})
+        Dim sinHoja = Libro("SERIES", {New Object() {"TAG", "SERIE"}, New Object() {k & "B", "NUEVA2"}})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmActualizaserie)(Function(p) p.SerieToolStripMenuItem)
+            Archivo(ui, ruta)
+            f.lfImportarCatalogos.PerformClick()
+            Archivo(ui, sinHoja)
+            f.lfImportarCatalogos.PerformClick()
+            Assert.Equal({"Series actualizadas: 1", "El archivo no está disponible", "act masiva 1"}, ui.Messages)
+            Cerrar()
+        End Using
+        Assert.Equal("NUEVA1", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "A"))
+        Assert.Equal("OTRA", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
+    End Sub
 End Class
