@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Catalogue of the assets (tblBien) of the business unit chosen at login: find by tag, quick add
-''' (frmBienesNew), an asset's history (frmHistorial) and the Excel import (frmImportarDB).
+''' (frmBienesNew), an asset's history (frmHistorial) and the Excel import (frmImportarDB2).
 ''' </summary>
 Public Class frmBienesEx
     Dim AccesoSQL As New AccesoBD
@@ -113,7 +113,7 @@ Public Class frmBienesEx
     End Sub
 
     Private Sub tsbImportar_Click(sender As Object, e As EventArgs) Handles tsbImportar.Click
-        With frmImportarDB
+        With frmImportarDB2
             .isbienes = True
             .MdiParent = Me.MdiParent
             .Show()

@@ -69,7 +69,7 @@ Public Class ImportarTests
     End Sub
 
     Private Shared ReadOnly Alta As Object() = {"TAG", "Marca", "Modelo", "Descripcion", "Edificio", "Piso", "Area", "ClaseActivo", "TipoPropiedad",
-        "Ubicacion", "Region", "CentroCostos", "UnidadNegocio", "TagAnterior", "Serie", "OrdenCompra", "Observacion", "SAP", "SOCSAP", "MOI", "ADQUISICION"}
+        "Ubicacion", "Region", "CentroCostos", "UnidadNegocio", "TagAnterior", "Serie", "OrdenCompra", "Observacion", "SAP", "SOCSAP", "MOI", "ADQUISICION", "TipoActivo"}
 
     ''' <summary>The catalogue rows an ALTA row names, made under the key; returns the row's cells after the tag and its ids.</summary>
     Private Shared Function Catalogos(k As String, ByRef ids As Dictionary(Of String, Integer)) As Object()
@@ -84,12 +84,16 @@ Public Class ImportarTests
         Return {"MA" & k, "MO" & k, "DE" & k, "ED" & k, "PI" & k, "AR" & k, "CA" & k, "TP" & k, "UB" & k, "RG" & k, "CC" & k, "UNIDAD PRINCIPAL"}
     End Function
 
+    ''' <summary>An ALTA row: the tag, the catalogue names, then serial, purchase order, notes, SAP, MOI and purchase date.</summary>
+    Private Shared Function FilaAlta(tag As String, cat As Object(), serie As String) As Object()
+        Return New Object() {tag}.Concat(cat).Concat(New Object() {"", serie, 12, "obs", "sap1", "soc1", 1500.5, New Date(2020, 3, 15)}).ToArray()
+    End Function
+
     <Fact>
     Public Sub ImportarBienesDeLaHojaAltaLosDaDeAltaYLoRegistra()
         Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
         Dim cat = Catalogos(k, ids)
-        Dim fila = Function(tag As String, serie As String) New Object() {tag}.Concat(cat).Concat(New Object() {"", serie, 12, "obs", "sap1", "soc1", 1500.5, New Date(2020, 3, 15)}).ToArray()
-        Dim ruta = Libro("ALTA", {Alta, fila(k & "A", "S1"), fila(k & "B", "S2")})
+        Dim ruta = Libro("ALTA", {Alta, FilaAlta(k & "A", cat, "S1"), FilaAlta(k & "B", cat, "S2")})
         Dim antes = CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout'"))
         Using ui As New Ui
             Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
@@ -106,9 +110,8 @@ Public Class ImportarTests
     Public Sub ImportarBienesSeDetieneAnteUnaColumnaQueFaltaOUnCatalogoNuevo()
         Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
         Dim cat = Catalogos(k, ids)
-        Dim fila = Function(tag As String) New Object() {tag}.Concat(cat).Concat(New Object() {"", "S1", 1, "", "", "", 1, New Date(2020, 1, 1)}).ToArray()
-        Dim sinModelo = Libro("ALTA", {Alta, fila(k & "A"), fila(k & "B")}.Select(Function(r) r.Where(Function(c, i) i <> 2).ToArray()).ToArray())
-        Dim nueva = fila(k & "A")
+        Dim sinModelo = Libro("ALTA", {Alta, FilaAlta(k & "A", cat, ""), FilaAlta(k & "B", cat, "")}.Select(Function(r) r.Where(Function(c, i) i <> 2).ToArray()).ToArray())
+        Dim nueva = FilaAlta(k & "A", cat, "")
         nueva(1) = "MARCA NUEVA " & k
         Dim marcaNueva = Libro("ALTA", {Alta, nueva})
         Using ui As New Ui
@@ -222,5 +225,23 @@ Public Class ImportarTests
         End Using
         Assert.Equal("NUEVA1", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "A"))
         Assert.Equal("OTRA", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
+    End Sub
+    <Fact>
+    Public Sub ImportarDesdeElCatalogoDeBienesAbreLaSegundaVarianteYRecargaLaLista()
+        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
+        Dim ruta = Libro("ALTA", {Alta, FilaAlta(k & "A", Catalogos(k, ids), "S1")})
+        Using ui As New Ui
+            Dim b = Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes)
+            b.tsbImportar.PerformClick()
+            Dim f = Ui.Find(Of frmImportarDB2)()
+            Assert.False(f.lfImportarCatalogos.Enabled)
+            Archivo(ui, ruta)
+            f.cmdImportar.PerformClick()
+            Ui.WaitUntil(Function() Ui.Find(Of frmImportarDB2)() Is Nothing, 5)
+            Assert.Null(Ui.Find(Of frmImportarDB2)())
+            Assert.Contains(b.dgrdBienes.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("TAG").Value) = k & "A")
+            Cerrar()
+        End Using
+        Assert.Equal(ids("piso"), CInt(Sql("SELECT bieF_Piso FROM tblBien WHERE bieF_Tag = @p0", k & "A")))
     End Sub
 End Class
