@@ -244,4 +244,24 @@ Public Class ImportarTests
         End Using
         Assert.Equal(ids("piso"), CInt(Sql("SELECT bieF_Piso FROM tblBien WHERE bieF_Tag = @p0", k & "A")))
     End Sub
+    <Fact>
+    Public Sub AltasMasivasLeeElLibroConExcelYGuardaSusBienes()
+        Dim k = Nuevo()
+        Dim fila = Function(cons As String, serie As String, tag As String)
+                       Dim c(39) As Object
+                       c(1) = cons : c(7) = serie : c(39) = tag ' B, H, AN
+                       Return c
+                   End Function
+        Dim ruta = Libro("Hoja1", {New Object() {Nothing, "CONSECUTIVO"}, fila("1", "S1" & k, k & "A"), fila("2", "S2" & k, k & "B")})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBienesAltasMasivas)(Function(p) p.AltasMasivasToolStripMenuItem)
+            f.txtRuta.Text = ruta
+            f.cmdImportar.PerformClick()
+            Assert.Equal({k & "A", k & "B"}, f.dgrdBienes.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("bieF_Tag").Value).TrimEnd("'"c)))
+            f.cmdAceptar.PerformClick()
+            Assert.Equal({"Se han detectado 2 registros en el documento. ¿Desea continuar con la importación?", "El proceso ha terminado exitosamente.", "El proceso ha terminado exitosamente."}, ui.Messages)
+            Cerrar()
+        End Using
+        Assert.Equal("S2" & k, Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
+    End Sub
 End Class
