@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Reflection
+Imports System.Drawing
 Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>Importar BD and Actualización masiva: workbooks made here, read through OleDb and Excel.</summary>
@@ -263,5 +264,35 @@ Public Class ImportarTests
             Cerrar()
         End Using
         Assert.Equal("S2" & k, Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
+    End Sub
+    <Fact>
+    Public Sub FoliosDeProveedorDibujaSusFigurasYUnClicFiltraPorSuColor()
+        Dim folio = CInt(Sql("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES"))
+        Dim ts = Fila("tblTipoSalida", "TipoSalida, Proveedor", "PROV" & Nuevo(), 1)
+        ' red (open, permit past), blue (open, permit ahead), green (closed before the permit date), yellow (closed after it)
+        For Each e In {(0, -2, 0), (0, 2, 0), (1, 1, -1), (1, -1, 1)}
+            Sql("INSERT INTO tblES (Folio, idBien, iscompleto, idTipoSalida, feReg, fePermisoProv, feCompleto) VALUES (@p0, 1, @p1, @p2, GETDATE(), @p3, @p4)",
+                folio, e.Item1 = 1, ts, Date.Now.AddDays(e.Item2), Date.Now.AddDays(e.Item2 + e.Item3))
+        Next
+        Using ui As New Ui
+            Dim f = Abrir(Of frmFoliosProv)(Function(p) p.tsbSalidasProv)
+            Dim caja = f.ShapeContainer1
+            Using bmp As New Bitmap(caja.Width, caja.Height)
+                caja.DrawToBitmap(bmp, New Rectangle(Point.Empty, caja.Size))
+                For Each r In {f.RectangleShape1, f.RectangleShape2, f.RectangleShape3, f.RectangleShape4}
+                    Assert.Equal(r.FillColor.ToArgb(), bmp.GetPixel(r.Location.X + 8, r.Location.Y + 8).ToArgb())
+                Next
+            End Using
+            f.TextBox1.Text = folio.ToString
+            f.Button1.PerformClick()
+            Dim visibles = Function() f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Visible AndAlso Not r.IsNewRow).Select(Function(r) r.DefaultCellStyle.BackColor).ToList()
+            Assert.Equal({Color.Red, Color.Blue, Color.Green, Color.Yellow}, visibles())
+            Dim clic = GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+            clic.Invoke(caja, {New MouseEventArgs(MouseButtons.Left, 1, f.RectangleShape4.Location.X + 5, f.RectangleShape4.Location.Y + 5, 0)})
+            Assert.Equal({Color.Yellow}, visibles().Where(Function(c) c <> Color.Red))
+            clic.Invoke(caja, {New MouseEventArgs(MouseButtons.Left, 1, f.RectangleShape1.Location.X + 5, f.RectangleShape1.Location.Y + 5, 0)})
+            Assert.Equal({Color.Red}, visibles())
+            Cerrar()
+        End Using
     End Sub
 End Class
