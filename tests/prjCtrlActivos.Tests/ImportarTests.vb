@@ -107,6 +107,7 @@ Public Class ImportarTests
         Assert.Equal("S2", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
         Assert.Equal(antes + 1, CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout'")))
     End Sub
+
     <Fact>
     Public Sub ImportarBienesSeDetieneAnteUnaColumnaQueFaltaOUnCatalogoNuevo()
         Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
@@ -185,6 +186,7 @@ Public Class ImportarTests
             Assert.True(CInt(Sql("SELECT COUNT(*) FROM " & String.Format(t, k))) > 0, t)
         Next
     End Sub
+
     <Fact>
     Public Sub ActualizacionMasivaCambiaLosBienesDeLosTagsDelLibro()
         Dim k = Nuevo()
@@ -227,6 +229,7 @@ Public Class ImportarTests
         Assert.Equal("NUEVA1", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "A"))
         Assert.Equal("OTRA", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
     End Sub
+
     <Fact>
     Public Sub ImportarDesdeElCatalogoDeBienesAbreLaSegundaVarianteYRecargaLaLista()
         Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
@@ -245,6 +248,7 @@ Public Class ImportarTests
         End Using
         Assert.Equal(ids("piso"), CInt(Sql("SELECT bieF_Piso FROM tblBien WHERE bieF_Tag = @p0", k & "A")))
     End Sub
+
     <Fact>
     Public Sub AltasMasivasLeeElLibroConExcelYGuardaSusBienes()
         Dim k = Nuevo()
@@ -265,13 +269,14 @@ Public Class ImportarTests
         End Using
         Assert.Equal("S2" & k, Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
     End Sub
+
     <Fact>
     Public Sub FoliosDeProveedorDibujaSusFigurasYUnClicFiltraPorSuColor()
         Dim folio = CInt(Sql("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES"))
         Dim ts = Fila("tblTipoSalida", "TipoSalida, Proveedor", "PROV" & Nuevo(), 1)
         ' red (open, permit past), blue (open, permit ahead), green (closed before the permit date), yellow (closed after it)
         For Each e In {(0, -2, 0), (0, 2, 0), (1, 1, -1), (1, -1, 1)}
-            Sql("INSERT INTO tblES (Folio, idBien, iscompleto, idTipoSalida, feReg, fePermisoProv, feCompleto) VALUES (@p0, 1, @p1, @p2, GETDATE(), @p3, @p4)",
+            Sql("INSERT INTO tblES (Folio, idBien, iscompleto, idTipoSalida, feReg, fePermisoProv, feCompleto) VALUES (@p0, 0, @p1, @p2, GETDATE(), @p3, @p4)",
                 folio, e.Item1 = 1, ts, Date.Now.AddDays(e.Item2), Date.Now.AddDays(e.Item2 + e.Item3))
         Next
         Using ui As New Ui
