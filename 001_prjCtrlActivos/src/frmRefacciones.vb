@@ -1162,6 +1162,16 @@ count(*) as cantidad,
         Cursor = Cursors.Default
     End Sub
 
+    Private Sub Grid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellDoubleClick
+        If Val(idselec) <= 0 Then Exit Sub
+        With frmModificarRefaccion
+            .idref = idselec
+            .MdiParent = frmPrincipalEx
+            .StartPosition = FormStartPosition.CenterScreen
+            .Show()
+        End With
+    End Sub
+
     Private Sub txtBusquedagrid_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles txtBusquedagrid.KeyPress
         If e.KeyChar = Chr(13) Then
             siguiente()

@@ -5,6 +5,7 @@ Imports System.Data.SqlClient
 ''' each opened from the main window's Refacciones menu.
 ''' </summary>
 Public Class RefaccionesTests
+    Implements IDisposable
     Private ReadOnly u As String = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
 
     Private Shared Function Db(sql As String, ParamArray prm() As Object) As Object
@@ -25,6 +26,13 @@ Public Class RefaccionesTests
         Return CInt(Db("INSERT INTO tblRefacciones (no_inventario, serie, cantidad, idalmacen, idcondicion, idrel, estado_ref, fecha_entrada, estado) OUTPUT inserted.idrefacciones VALUES (@p0, @p1, 1, @p2, @p3, @p4, 0, GETDATE(), '')", "T" & u & n, "S" & u & n, idpos, idcon, idrel))
     End Function
 
+    ''' <summary>Closes the windows a test left open, all but the main one.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not TypeOf x Is frmPrincipalEx).ToList()
+            f.Close()
+        Next
+    End Sub
+
     Private Shared Function Columna(g As DataGridView, col As String) As List(Of String)
         Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(col).Value.ToString())).ToList()
     End Function
@@ -40,5 +48,66 @@ Public Class RefaccionesTests
         Dim r = Forms.frmRefacciones
         Assert.Contains("T" & u & "A", Columna(r.Grid, "No_inventario"))
         r.Close()
+    End Sub
+
+    <Fact>
+    Public Sub BusquedaPorClaveFiltraElListadoCompleto()
+        Parte("B")
+        Parte("C")
+        Using ui As New Ui
+            Entrar().BúsquedaPorLineasToolStripMenuItem.PerformClick()
+            Forms.frmFiltro.Button1.PerformClick()
+            Dim r = Forms.frmRefacciones
+            r.cboFiltroColumna.Text = "clave"
+            r.txtBusqueda.Text = "K" & u & "C"
+            r.cmdBusquedaNext.PerformClick()
+            Assert.Equal({"T" & u & "C"}, Columna(r.Grid, "No_inventario"))
+            r.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModificarDejaElCambioPendienteEnElLog()
+        Dim id = Parte("M")
+        Using ui As New Ui
+            Entrar().BúsquedaPorLineasToolStripMenuItem.PerformClick()
+            Forms.frmFiltro.txtSociedad.SelectedItem = "L" & u
+            Forms.frmFiltro.cmdBusquedaNext.PerformClick()
+            Dim r = Forms.frmRefacciones
+            r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
+            r.tsbModificar.PerformClick()
+            r.txtobservaciones.Text = "GOLPEADA"
+            Console.WriteLine("pos [{0}] {1} cond [{2}] {3} orig [{4}] clave [{5}] serie [{6}] tag [{7}]", r.txtposicion.Text, r.txtposicion.SelectedValue, r.txtcondicion.Text, r.txtcondicion.SelectedValue, r.txtorigen.Text, r.txtclave.Text, r.txtserie.Text, r.txtTag.Text)
+            r.tsbGuardar.PerformClick()
+            Console.WriteLine(String.Join("|", ui.Messages))
+            Assert.Equal("GOLPEADA", Db("SELECT dato_nuevo FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Observaciones' AND aplicada = 0", id))
+            Assert.Empty(ui.Messages)
+            r.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DobleClicAbreModificarRefaccionQueAplicaYRegistra()
+        Dim id = Parte("N")
+        Dim pos = Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id)
+        Using ui As New Ui
+            Entrar().BúsquedaPorLineasToolStripMenuItem.PerformClick()
+            Forms.frmFiltro.txtSociedad.SelectedItem = "L" & u
+            Forms.frmFiltro.cmdBusquedaNext.PerformClick()
+            Dim r = Forms.frmRefacciones
+            r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
+            r.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim m = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            m.Invoke(r.Grid, {New DataGridViewCellEventArgs(2, 0)})
+            Dim f = Forms.frmModificarRefaccion
+            Assert.Equal("T" & u & "N", f.txtTag1.Text)
+            f.txtSerie1.Text = "NUEVA" & u
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("NUEVA" & u, Db("SELECT serie FROM tblRefacciones WHERE idrefacciones = @p0", id))
+            Assert.Equal(pos, Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id))
+            Assert.Equal("S" & u & "N", Db("SELECT dato_anterior FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Serie'", id))
+            Assert.Empty(ui.Messages)
+            r.Close()
+        End Using
     End Sub
 End Class
