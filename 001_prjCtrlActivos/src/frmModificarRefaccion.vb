@@ -14,11 +14,11 @@ Public Class frmModificarRefaccion
     Private condicion As Object
 
     ''' <summary>
-    ''' The current values are read before the catalogs are loaded.
+    ''' The catalogs are loaded first, so the part's own position and condition can be selected.
     ''' </summary>
     Private Sub frmModificarRefaccion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        llenaForm()
         llenaListas()
+        llenaForm()
     End Sub
 
     Private Sub llenaForm()
@@ -43,8 +43,8 @@ Public Class frmModificarRefaccion
             txtTag1.Text = fila.Item("no_inventario").ToString
             txtClave1.Text = fila.Item("clave").ToString
             txtSerie1.Text = fila.Item("serie").ToString
-            cboPosicion1.SelectedValue = fila.Item("nombre").ToString
-            cboCondicion1.SelectedText = fila.Item("nombre_condicion").ToString
+            cboPosicion1.SelectedValue = fila.Item("idalmacen")
+            cboCondicion1.SelectedValue = fila.Item("idcondicion")
             txtObservaciones1.Text = fila.Item("Observaciones").ToString
 
             ' These originals are what guardar compares against to decide which fields changed.

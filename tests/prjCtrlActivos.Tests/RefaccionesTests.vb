@@ -33,6 +33,11 @@ Public Class RefaccionesTests
         Next
     End Sub
 
+    ''' <summary>The main window, signed in once for all the tests.</summary>
+    Private Shared Function Principal() As frmPrincipalEx
+        Return If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Entrar())
+    End Function
+
     Private Shared Function Columna(g As DataGridView, col As String) As List(Of String)
         Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(col).Value.ToString())).ToList()
     End Function
@@ -40,7 +45,7 @@ Public Class RefaccionesTests
     <Fact>
     Public Sub BusquedaPorLineaListaLasPartesDeLaLinea()
         Parte("A")
-        Dim p = Entrar()
+        Dim p = Principal()
         p.BúsquedaPorLineasToolStripMenuItem.PerformClick()
         Dim f = Forms.frmFiltro
         f.txtSociedad.SelectedItem = "L" & u
@@ -55,7 +60,7 @@ Public Class RefaccionesTests
         Parte("B")
         Parte("C")
         Using ui As New Ui
-            Entrar().BúsquedaPorLineasToolStripMenuItem.PerformClick()
+            Principal().BúsquedaPorLineasToolStripMenuItem.PerformClick()
             Forms.frmFiltro.Button1.PerformClick()
             Dim r = Forms.frmRefacciones
             r.cboFiltroColumna.Text = "clave"
@@ -70,16 +75,14 @@ Public Class RefaccionesTests
     Public Sub ModificarDejaElCambioPendienteEnElLog()
         Dim id = Parte("M")
         Using ui As New Ui
-            Entrar().BúsquedaPorLineasToolStripMenuItem.PerformClick()
+            Principal().BúsquedaPorLineasToolStripMenuItem.PerformClick()
             Forms.frmFiltro.txtSociedad.SelectedItem = "L" & u
             Forms.frmFiltro.cmdBusquedaNext.PerformClick()
             Dim r = Forms.frmRefacciones
             r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
             r.tsbModificar.PerformClick()
             r.txtobservaciones.Text = "GOLPEADA"
-            Console.WriteLine("pos [{0}] {1} cond [{2}] {3} orig [{4}] clave [{5}] serie [{6}] tag [{7}]", r.txtposicion.Text, r.txtposicion.SelectedValue, r.txtcondicion.Text, r.txtcondicion.SelectedValue, r.txtorigen.Text, r.txtclave.Text, r.txtserie.Text, r.txtTag.Text)
             r.tsbGuardar.PerformClick()
-            Console.WriteLine(String.Join("|", ui.Messages))
             Assert.Equal("GOLPEADA", Db("SELECT dato_nuevo FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Observaciones' AND aplicada = 0", id))
             Assert.Empty(ui.Messages)
             r.Close()
@@ -91,12 +94,11 @@ Public Class RefaccionesTests
         Dim id = Parte("N")
         Dim pos = Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id)
         Using ui As New Ui
-            Entrar().BúsquedaPorLineasToolStripMenuItem.PerformClick()
+            Principal().BúsquedaPorLineasToolStripMenuItem.PerformClick()
             Forms.frmFiltro.txtSociedad.SelectedItem = "L" & u
             Forms.frmFiltro.cmdBusquedaNext.PerformClick()
             Dim r = Forms.frmRefacciones
             r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
-            r.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Dim m = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             m.Invoke(r.Grid, {New DataGridViewCellEventArgs(2, 0)})
             Dim f = Forms.frmModificarRefaccion
