@@ -112,4 +112,60 @@ Public Class RefaccionesTests
             r.Close()
         End Using
     End Sub
+
+    ''' <summary>Component C{u} needs two parts: K{u}A, in stock, and K{u}B, with none; destination D{u}.</summary>
+    Private Function Componente() As Integer
+        Dim id = Parte("A")
+        Db("INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie) VALUES (@p0, @p1, @p2, 'MARCA', 'MOD', '1')", "K" & u & "B", "L" & u, "D" & u & "B")
+        Db("INSERT INTO tblbmc (clave1, clave2, clavecom, clavesub, componente, subcomponente) VALUES (@p0, @p1, @p2, @p3, @p4, 'N/A')", "K" & u & "A", "K" & u & "B", "C" & u, "S" & u, "COMP" & u)
+        Db("INSERT INTO tblorigenes (nombre_origen) VALUES (@p0)", "D" & u)
+        Return id
+    End Function
+
+    Private Function Solicitar(ui As Ui) As frmSolicitar
+        Principal().btn314.PerformClick()
+        Dim f = Forms.frmSolicitar
+        f.txtclave.SelectedValue = "C" & u
+        f.txtsubclave.SelectedValue = "S" & u
+        f.txtdestino.Text = "D" & u
+        f.txtestado.SelectedIndex = 0
+        f.txtmotivo.Text = "M" & u
+        f.tsbNavNext.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub SolicitudDeDosPartesSurteUnaYDejaLaOtraSinStock()
+        Dim id = Componente()
+        Using ui As New Ui
+            Solicitar(ui)
+            Assert.Equal({"Solicitud elaborada de: C" & u, "Solicitud elaborada de: C" & u}, ui.Messages)
+        End Using
+        Assert.Equal(id, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 1 AND estado = 1", "M" & u))
+        Assert.Equal(11, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", id))
+        Assert.Equal(-1, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 0", "M" & u))
+    End Sub
+
+    <Fact>
+    Public Sub SinStockSeAsignaCuandoLlegaLaParteYSeSurte()
+        Componente()
+        Using ui As New Ui
+            Solicitar(ui)
+            Dim idb = Parte("B")
+            Principal().btn307.PerformClick()
+            Dim a = Forms.frmAtenderSolicitud
+            Assert.Contains("D" & u & "B", Columna(a.DataGridView1, "descripcion"))
+            a.ToolStripButton1.PerformClick()
+            Assert.DoesNotContain("D" & u & "B", Columna(a.DataGridView1, "descripcion"))
+            Assert.Equal(idb, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 1", "M" & u))
+            Principal().btn308.PerformClick()
+            Dim s = Forms.frmpreasignar
+            For Each r As DataGridViewRow In s.Grid.Rows
+                r.Selected = CStr(r.Cells("Orden").Value) = "M" & u
+            Next
+            s.tsbNuevo.PerformClick()
+            Assert.Equal(2, Db("SELECT COUNT(*) FROM tblSolicitudes_Ref WHERE motivo = @p0 AND estado = 2", "M" & u))
+            Assert.Equal(5, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idb))
+        End Using
+    End Sub
 End Class
