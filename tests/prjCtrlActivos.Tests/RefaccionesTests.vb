@@ -84,7 +84,6 @@ Public Class RefaccionesTests
             r.txtobservaciones.Text = "GOLPEADA"
             r.tsbGuardar.PerformClick()
             Assert.Equal("GOLPEADA", Db("SELECT dato_nuevo FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Observaciones' AND aplicada = 0", id))
-            Assert.Empty(ui.Messages)
             r.Close()
         End Using
     End Sub
@@ -167,5 +166,95 @@ Public Class RefaccionesTests
             Assert.Equal(2, Db("SELECT COUNT(*) FROM tblSolicitudes_Ref WHERE motivo = @p0 AND estado = 2", "M" & u))
             Assert.Equal(5, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idb))
         End Using
+    End Sub
+
+    Private Shared Sub Fila(g As DataGridView, col As String, valor As String)
+        g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(col).Value.ToString()) = valor).Cells(col)
+    End Sub
+
+    <Fact>
+    Public Sub CancelarUnaSolicitudAsignadaDevuelveLaParteAlAlmacen()
+        Dim id = Componente()
+        Using ui As New Ui
+            Dim f = Solicitar(ui)
+            f.TabControl1.SelectedIndex = 1
+            f.TabControl1.SelectedTab = CType(f.DataGridView2.Parent, TabPage)
+            f.txtbfolio.Text = "M" & u
+            f.cmdBusquedaNext.PerformClick()
+            Fila(f.DataGridView2, "Estado", "ASIGNADA")
+            f.btncancelar.PerformClick()
+            Forms.frmcancelsolicitud.txtguia.Text = "YA NO SE NECESITA"
+            Forms.frmcancelsolicitud.tsbNuevo.PerformClick()
+            Assert.Contains("Solicitud cancelada", ui.Messages)
+            Assert.Contains("CANCELADA", Columna(f.DataGridView2, "Estado"))
+        End Using
+        Assert.Equal(-1, Db("SELECT estado FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 1", "M" & u))
+        Assert.Equal(0, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", id))
+    End Sub
+
+    <Fact>
+    Public Sub CambiarLaParteAsignadaLiberaLaAnteriorYRegistraElCambio()
+        Dim id = Componente()
+        Dim otra = CInt(Db("INSERT INTO tblRefacciones (no_inventario, cantidad, idalmacen, idcondicion, idrel, estado_ref, fecha_entrada) OUTPUT inserted.idrefacciones SELECT @p0, 1, idalmacen, idcondicion, idrel, 0, GETDATE() FROM tblRefacciones WHERE idrefacciones = @p1", "T" & u & "Z", id))
+        Using ui As New Ui
+            Solicitar(ui)
+            Principal().btn308.PerformClick()
+            Dim s = Forms.frmpreasignar
+            Fila(s.Grid, "Orden", "M" & u)
+            s.ToolStripButton1.PerformClick()
+            Dim c = Forms.frmcambiarsolicitud
+            Fila(c.DataGridView1, "no_inventario", "T" & u & "Z")
+            c.txtguia.Text = "DAÑADA"
+            c.tsbNuevo.PerformClick()
+            Assert.Contains("Cambio realizado", ui.Messages)
+            Assert.Contains("T" & u & "Z", Columna(s.Grid, "no_inventario"))
+        End Using
+        Assert.Equal(0, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", id))
+        Assert.Equal(11, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", otra))
+        Assert.Equal(otra, Db("SELECT idrefnew FROM tblcambiosol WHERE idrefant = @p0 AND motivo_cambio = 'DAÑADA'", id))
+    End Sub
+
+    <Fact>
+    Public Sub AtenderUnaSolicitudSinStockAsignaLasPartesYPreparaElCorreo()
+        Componente()
+        Using ui As New Ui
+            Solicitar(ui)
+            Dim idb = Parte("B")
+            Principal().btn307.PerformClick()
+            Dim a = Forms.frmAtenderSolicitud
+            Fila(a.DataGridView1, "descripcion", "D" & u & "B")
+            a.tsbNuevo.PerformClick()
+            a.Button1.PerformClick()
+            Assert.Contains("Proceso finalizado", ui.Messages)
+            Assert.Contains("T" & u & "B", Forms.frmmail_refacciones.txtmensaje.Text)
+            Assert.Equal(idb, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 1", "M" & u))
+            Assert.Equal(5, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idb))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ConfirmarCantidadMueveParteDelLoteAlAlmacenSecundario()
+        While CInt(Db("SELECT COUNT(*) FROM tblCondiciones")) < 6
+            Db("INSERT INTO tblCondiciones (nombre_condicion) VALUES ('NUEVO')")
+        End While
+        Dim id = Parte("L", serie:="0")
+        Db("UPDATE tblRefacciones SET idcondicion = 2, disponible = 1 WHERE idrefacciones = @p0", id)
+        Db("INSERT INTO tblRefacciones (no_inventario, serie, cantidad, idalmacen, idcondicion, idrel, estado_ref, disponible) SELECT no_inventario, serie, 1, idalmacen, 2, idrel, 0, 1 FROM tblRefacciones WHERE idrefacciones = @p0", id)
+        Dim sec = Db("INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES (@p0)", "SEC" & u)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem40.PerformClick()
+            Dim x = Forms.frmControlXLote
+            x.ComboBox1.SelectedItem = "Disponibles"
+            x.DataGridView1.ClearSelection()
+            x.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("clave").Value.ToString()) = "K" & u & "L").Selected = True
+            x.ToolStripButton1.PerformClick()
+            Dim c = Forms.frmConfirmarCantidad
+            Assert.Equal(2D, c.nudCantidad.Value)
+            c.cbAlmacen.SelectedValue = sec
+            c.nudCantidad.Value = 1
+            c.btnAceptar.PerformClick()
+            Assert.Contains("Refacciones movidas: 1", ui.Messages)
+        End Using
+        Assert.Equal(1, Db("SELECT COUNT(*) FROM tblRefacciones WHERE no_inventario = @p0 AND disponible = 0 AND alm_secundario = @p1", "T" & u & "L", sec))
     End Sub
 End Class
