@@ -162,7 +162,6 @@ Partial Class frminciref
         '
         'Grid
         '
-        Me.Grid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.Grid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.Grid.Location = New System.Drawing.Point(13, 122)
         Me.Grid.Name = "Grid"

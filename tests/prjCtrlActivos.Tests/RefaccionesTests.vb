@@ -257,4 +257,48 @@ Public Class RefaccionesTests
         End Using
         Assert.Equal(1, Db("SELECT COUNT(*) FROM tblRefacciones WHERE no_inventario = @p0 AND disponible = 0 AND alm_secundario = @p1", "T" & u & "L", sec))
     End Sub
+
+    <Fact>
+    Public Sub NuevoInventarioRegistraElMotivoYSuTotal()
+        Using ui As New Ui
+            Principal().ToolStripMenuItem33.PerformClick()
+            Dim f = Forms.frmNuevoInv
+            f.tsbNuevo.PerformClick()
+            f.txtNombre.Text = "conteo " & u
+            f.tsbGuardar.PerformClick()
+            Assert.Contains("Datos insertados correctamente!", ui.Messages)
+            Assert.Contains("CONTEO " & u, Columna(f.Grid, "motivo"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InventarioSeCreaUnaVezYSeAjustaUnaDeSusPartes()
+        Dim id = Parte("I")
+        Db("IF NOT EXISTS (SELECT 1 FROM tblCondiciones WHERE nombre_condicion = 'BAJA') INSERT INTO tblCondiciones (nombre_condicion) VALUES ('BAJA')")
+        IO.Directory.CreateDirectory("C:/ControlActivos")
+        Array.ForEach(IO.Directory.GetFiles("C:/ControlActivos", "Inventario_NORTE_*"), AddressOf IO.File.Delete)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem31.PerformClick()
+            Dim f = Forms.frmInventories
+            For Each descripcion In {"NORTE", "SUR"}
+                f.tsbNuevo.PerformClick()
+                Dim c = Ui.Find(Of frmCrearInventario)()
+                c.txtDescripcion.Text = descripcion
+                c.chkTodos.Checked = True
+                c.tsbGuardar.PerformClick()
+                c.Close()
+            Next
+            Assert.Equal({"Ya cuenta con un inventario activo"}, ui.Messages)
+            Dim folio = Db("SELECT idDatosInv FROM tblDatosInv WHERE descripcion = 'NORTE'").ToString()
+            Fila(f.dgvInventarios, "Folio", folio)
+            Fila(f.Grid, "idref", id.ToString())
+            f.tsbAjuste.PerformClick()
+            Dim a = Ui.Find(Of frmAjusteInv)()
+            a.cboTipoAjuste.SelectedItem = "BAJA"
+            a.cboTipoAjuste.SelectAll()
+            a.txtObservaciones.Text = "NO SE ENCONTRÓ"
+            a.tsbNuevo.PerformClick()
+        End Using
+        Assert.Equal("NO SE ENCONTRÓ", Db("SELECT detalles_baja FROM tblRefacciones INNER JOIN tblCondiciones ON idcondiciones = idcondicion WHERE idrefacciones = @p0 AND nombre_condicion = 'BAJA'", id))
+    End Sub
 End Class
