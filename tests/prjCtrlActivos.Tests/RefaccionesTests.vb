@@ -301,4 +301,61 @@ Public Class RefaccionesTests
         End Using
         Assert.Equal("NO SE ENCONTRÓ", Db("SELECT detalles_baja FROM tblRefacciones INNER JOIN tblCondiciones ON idcondiciones = idcondicion WHERE idrefacciones = @p0 AND nombre_condicion = 'BAJA'", id))
     End Sub
+
+    ''' <summary>Today's entry of the part by guide G{u}; returns the detail's id.</summary>
+    Private Function Entrada(id As Integer) As Object
+        Dim emp = Db("INSERT INTO tblEmpresas_entrega (nombre_empresa_entrega) OUTPUT inserted.idEmpresas_entrega VALUES (@p0)", "E" & u)
+        Dim ori = Db("INSERT INTO tblorigenes (nombre_origen) OUTPUT inserted.idorigenes VALUES (@p0)", "O" & u)
+        Dim ent = Db("INSERT INTO tblnuevaentrada (guia, idempresa, idorigen, fecha, fecha_apertura, estado) OUTPUT inserted.idnuevaentrada VALUES (@p0, @p1, @p2, GETDATE(), GETDATE(), 1)", "G" & u, emp, ori)
+        Return Db("INSERT INTO tbldetalles_guia (idref, identrada, guia, cantidad, fecha, motivo_entrada, Condicion_Entrada) OUTPUT inserted.iddetalles_guia VALUES (@p0, @p1, @p2, 1, GETDATE(), 'ORDEN', 'BUENO')", id, ent, "G" & u)
+    End Function
+
+    <Fact>
+    Public Sub ReportesListanLosMovimientosDelDiaYSeExportan()
+        Dim id = Componente()
+        Dim det = Entrada(id)
+        IO.Directory.CreateDirectory("C:/ControlActivos")
+        Using ui As New Ui
+            Solicitar(ui)
+            ui.Messages.Clear()
+            Principal().btn313.PerformClick()
+            Dim f = Forms.frmreportesrefa
+            For Each reporte As String In f.ComboBox1.Items
+                f.ComboBox1.Text = reporte
+                f.cmdBusquedaNext.PerformClick()
+            Next
+            Assert.Empty(ui.Messages)
+            f.ComboBox1.Text = "SOLICITUDES"
+            f.cmdBusquedaNext.PerformClick()
+            Assert.Contains("M" & u, Columna(f.Grid, "Orden"))
+            f.tsbExportarListado.PerformClick()
+            Assert.Contains("M" & u, IO.File.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
+            f.ComboBox1.Text = "ENTRADAS"
+            f.cmdBusquedaNext.PerformClick()
+            Fila(f.Grid, "iddetalles_guia", det.ToString())
+            f.btnmotivo.PerformClick()
+            Forms.frmmotivo.txtpersona.Text = "GARANTIA " & u
+            Forms.frmmotivo.tsbNuevo.PerformClick()
+            Assert.Contains("GARANTIA " & u, Columna(f.Grid, "motivo_entrada"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReportesHistoricosListanSinError()
+        Dim id = Componente()
+        Using ui As New Ui
+            Solicitar(ui)
+            ui.Messages.Clear()
+            Principal().ReportesHistórico2023ToolStripMenuItem.PerformClick()
+            Dim f = Forms.frmreportesRefaHist
+            For Each reporte As String In f.ComboBox1.Items
+                f.ComboBox1.Text = reporte
+                f.cmdBusquedaNext.PerformClick()
+            Next
+            Assert.Empty(ui.Messages)
+            f.ComboBox1.Text = "SOLICITUDES"
+            f.cmdBusquedaNext.PerformClick()
+            Assert.Contains("M" & u, Columna(f.Grid, "Orden"))
+        End Using
+    End Sub
 End Class

@@ -976,7 +976,8 @@ CREATE TABLE dbo.[tblsalidas_manto_ref] (
     [idcondicion_regreso] int,
     [comentarios_recepcion] nvarchar(max),
     [fecha_cancelacion] datetime,
-    [motivo_cancelacion] nvarchar(255)
+    [motivo_cancelacion] nvarchar(255),
+    [guia] nvarchar(100)
 );
 
 CREATE TABLE dbo.[tblLogRefacciones] (
