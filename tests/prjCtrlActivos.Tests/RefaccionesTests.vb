@@ -38,6 +38,14 @@ Public Class RefaccionesTests
         Return If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Entrar())
     End Function
 
+    ''' <summary>Opens the stock list of line L{u} through Búsqueda por líneas.</summary>
+    Private Function Lista() As frmRefacciones
+        Principal().BúsquedaPorLineasToolStripMenuItem.PerformClick()
+        Forms.frmFiltro.txtSociedad.SelectedItem = "L" & u
+        Forms.frmFiltro.cmdBusquedaNext.PerformClick()
+        Return Forms.frmRefacciones
+    End Function
+
     Private Shared Function Columna(g As DataGridView, col As String) As List(Of String)
         Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(col).Value.ToString())).ToList()
     End Function
@@ -45,14 +53,7 @@ Public Class RefaccionesTests
     <Fact>
     Public Sub BusquedaPorLineaListaLasPartesDeLaLinea()
         Parte("A")
-        Dim p = Principal()
-        p.BúsquedaPorLineasToolStripMenuItem.PerformClick()
-        Dim f = Forms.frmFiltro
-        f.txtSociedad.SelectedItem = "L" & u
-        f.cmdBusquedaNext.PerformClick()
-        Dim r = Forms.frmRefacciones
-        Assert.Contains("T" & u & "A", Columna(r.Grid, "No_inventario"))
-        r.Close()
+        Assert.Contains("T" & u & "A", Columna(Lista().Grid, "No_inventario"))
     End Sub
 
     <Fact>
@@ -67,7 +68,6 @@ Public Class RefaccionesTests
             r.txtBusqueda.Text = "K" & u & "C"
             r.cmdBusquedaNext.PerformClick()
             Assert.Equal({"T" & u & "C"}, Columna(r.Grid, "No_inventario"))
-            r.Close()
         End Using
     End Sub
 
@@ -75,10 +75,7 @@ Public Class RefaccionesTests
     Public Sub ModificarDejaElCambioPendienteEnElLog()
         Dim id = Parte("M")
         Using ui As New Ui
-            Principal().BúsquedaPorLineasToolStripMenuItem.PerformClick()
-            Forms.frmFiltro.txtSociedad.SelectedItem = "L" & u
-            Forms.frmFiltro.cmdBusquedaNext.PerformClick()
-            Dim r = Forms.frmRefacciones
+            Dim r = Lista()
             r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
             r.tsbModificar.PerformClick()
             r.txtobservaciones.Text = "GOLPEADA"
@@ -93,13 +90,9 @@ Public Class RefaccionesTests
         Dim id = Parte("N")
         Dim pos = Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id)
         Using ui As New Ui
-            Principal().BúsquedaPorLineasToolStripMenuItem.PerformClick()
-            Forms.frmFiltro.txtSociedad.SelectedItem = "L" & u
-            Forms.frmFiltro.cmdBusquedaNext.PerformClick()
-            Dim r = Forms.frmRefacciones
+            Dim r = Lista()
             r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
-            Dim m = GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            m.Invoke(r.Grid, {New DataGridViewCellEventArgs(2, 0)})
+            Protegido(r.Grid, "OnCellDoubleClick", New DataGridViewCellEventArgs(2, 0))
             Dim f = Forms.frmModificarRefaccion
             Assert.Equal("T" & u & "N", f.txtTag1.Text)
             f.txtSerie1.Text = "NUEVA" & u
@@ -108,7 +101,6 @@ Public Class RefaccionesTests
             Assert.Equal(pos, Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id))
             Assert.Equal("S" & u & "N", Db("SELECT dato_anterior FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Serie'", id))
             Assert.Empty(ui.Messages)
-            r.Close()
         End Using
     End Sub
 
@@ -166,6 +158,10 @@ Public Class RefaccionesTests
             Assert.Equal(2, Db("SELECT COUNT(*) FROM tblSolicitudes_Ref WHERE motivo = @p0 AND estado = 2", "M" & u))
             Assert.Equal(5, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idb))
         End Using
+    End Sub
+
+    Private Shared Sub Protegido(c As Control, metodo As String, e As EventArgs)
+        c.GetType().GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
     Private Shared Sub Fila(g As DataGridView, col As String, valor As String)
@@ -357,5 +353,74 @@ Public Class RefaccionesTests
             f.cmdBusquedaNext.PerformClick()
             Assert.Contains("M" & u, Columna(f.Grid, "Orden"))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub AtajosAbrenRefaccionesSolicitudesYSinStock()
+        Dim p = Principal()
+        For Each tecla In {Keys.R, Keys.A, Keys.P}
+            Protegido(p.comboun, "OnKeyDown", New KeyEventArgs(Keys.Control Or tecla))
+        Next
+        Assert.True(Forms.frmRefacciones.Visible AndAlso Forms.frmAtenderSolicitud.Visible AndAlso Forms.frmSolicitar.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub BusquedaEspecificaAgrupaPorPalabrasYDetallaElGrupo()
+        Parte("E")
+        Using ui As New Ui
+            Principal().BúsquedaEspecíficaToolStripMenuItem.PerformClick()
+            Dim f = Forms.frmReporteRefa
+            f.TextBox1.Text = "L" & u & " D" & u & "E"
+            f.cmdBusquedaNext.PerformClick()
+            Assert.Equal(1, f.Grid.Rows(0).Cells("total").Value)
+            f.Button3.PerformClick()
+            Assert.Equal({"K" & u & "E"}, Columna(f.Grid, "clave"))
+            Assert.Empty(ui.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HistorialYExportacionDelListado()
+        Dim id = Parte("H")
+        Entrada(id)
+        IO.Directory.CreateDirectory("C:/ControlActivos")
+        Using ui As New Ui
+            Dim r = Lista()
+            r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
+            r.ToolStripButton1.PerformClick()
+            Assert.Contains("ENTRADA GENERAL", Columna(Forms.frmhistrefa.DataGridView1, "TIPO"))
+            r.tsbExportarListado.PerformClick()
+            Assert.Contains("T" & u & "H", IO.File.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
+            Assert.Empty(ui.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RefaccionesEnSalasListaLasSalidasASala()
+        Dim id = Parte("R")
+        Db("UPDATE tblRefacciones SET estado_ref = 6 WHERE idrefacciones = @p0", id)
+        Dim sala = Db("INSERT INTO tblorigenes (nombre_origen) OUTPUT inserted.idorigenes VALUES (@p0)", "SALA" & u)
+        Db("INSERT INTO tblSolicitudes_Ref (idRef_asignada, idDestino, estado, fecha_Asignacion) VALUES (@p0, @p1, 2, GETDATE())", id, sala)
+        Principal().ToolStripMenuItem34.PerformClick()
+        Dim r = Forms.frmRefacciones
+        Fila(r.Grid, "No_inventario", "T" & u & "R")
+        Assert.Equal("SALA" & u, r.Grid.CurrentRow.Cells("Sala_Salida").Value)
+    End Sub
+
+    <Fact>
+    Public Sub BajaForzadaPideLosDetallesYDejaElCambioPendiente()
+        Dim id = Parte("F")
+        Db("IF NOT EXISTS (SELECT 1 FROM tblCondiciones WHERE nombre_condicion = 'BAJA') INSERT INTO tblCondiciones (nombre_condicion) VALUES ('BAJA')")
+        Using ui As New Ui
+            Dim r = Lista()
+            r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
+            r.tsbModificar.PerformClick()
+            r.txtcondicion.Text = "BAJA"
+            r.tsbGuardar.PerformClick()
+            Assert.Contains("Ingrese antes los detalles de la baja", ui.Messages)
+            Forms.frmbajaforzar.txtpersona.Text = "rota"
+            Forms.frmbajaforzar.tsbNuevo.PerformClick()
+        End Using
+        Assert.Equal("BAJA", Db("SELECT dato_nuevo FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Condición' AND aplicada = 0", id))
     End Sub
 End Class
