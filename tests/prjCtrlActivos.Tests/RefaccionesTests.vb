@@ -164,6 +164,36 @@ Public Class RefaccionesTests
         c.GetType().GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
+    ''' <summary>A workbook with one sheet per name and its rows (header first), saved by the Excel stand-in.</summary>
+    Private Function Libro(ParamArray hojas() As Object) As String
+        Dim wb = New Microsoft.Office.Interop.Excel.Application().Workbooks.Add()
+        For h = 0 To hojas.Length - 1 Step 2
+            Dim ws = If(h = 0, wb.Worksheets(1), wb.Worksheets.Add(After:=wb.Worksheets(wb.Worksheets.Count)))
+            ws.Name = hojas(h)
+            For r = 0 To hojas(h + 1).Length - 1
+                For c = 0 To hojas(h + 1)(r).Length - 1
+                    ws.Cells(r + 1, c + 1) = hojas(h + 1)(r)(c)
+                Next
+            Next
+        Next
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), u & ".xlsx")
+        wb.SaveAs(ruta)
+        Return ruta
+    End Function
+
+    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
+    Private Shared Sub Archivo(ui As Ui, ruta As String)
+        Const bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        ui.Then_(Function()
+                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                     If f Is Nothing Then Return False
+                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
+                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
+                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
+                     Return True
+                 End Function)
+    End Sub
+
     Private Shared Sub Fila(g As DataGridView, col As String, valor As String)
         g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(col).Value.ToString()) = valor).Cells(col)
     End Sub
@@ -422,5 +452,25 @@ Public Class RefaccionesTests
             Forms.frmbajaforzar.tsbNuevo.PerformClick()
         End Using
         Assert.Equal("BAJA", Db("SELECT dato_nuevo FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Condición' AND aplicada = 0", id))
+    End Sub
+
+    <Fact>
+    Public Sub ImportarUbicacionesYBajasDesdeExcel()
+        Dim id = Parte("X")
+        Db("UPDATE tblRefacciones SET no_inventario = @p0 WHERE idrefacciones = @p1", "SIS" & u, id)
+        Dim ub = Db("INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES (@p0)", "UB" & u)
+        Db("IF NOT EXISTS (SELECT 1 FROM tblCondiciones WHERE nombre_condicion = 'BAJA') INSERT INTO tblCondiciones (nombre_condicion) VALUES ('BAJA')")
+        Dim ruta = Libro("UBICACION", {({"TAG", "UBICACION"}), ({"SIS" & u, "UB" & u})}, "BAJAS", {({"TAG", "MOTIVO"}), ({"SIS" & u, "ACTA" & u})})
+        Using ui As New Ui
+            Dim r = Lista()
+            Archivo(ui, ruta)
+            r.tsbNavNext.PerformClick()
+            Assert.Equal(ub, Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id))
+            Archivo(ui, ruta)
+            r.tsbNavLast.PerformClick()
+            Assert.Equal({"Terminado con éxito, equipos procesados: 1", "Terminado con éxito, equipos actualizados: 1"}, ui.Messages)
+        End Using
+        Assert.Equal(10, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0 AND acta_baja = @p1", id, "ACTA" & u))
+        Assert.Equal(1, Db("SELECT COUNT(*) FROM tblSalidas_salas WHERE idrefa = @p0 AND isbaja = 1 AND motivo = @p1", id, "ACTA" & u))
     End Sub
 End Class
