@@ -473,4 +473,23 @@ Public Class RefaccionesTests
         Assert.Equal(10, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0 AND acta_baja = @p1", id, "ACTA" & u))
         Assert.Equal(1, Db("SELECT COUNT(*) FROM tblSalidas_salas WHERE idrefa = @p0 AND isbaja = 1 AND motivo = @p1", id, "ACTA" & u))
     End Sub
+
+    <Fact>
+    Public Sub IncidenciasDelInventarioSeListanYSoloLasNoAtendidasSeAplican()
+        Dim id = Parte("Q")
+        Db("INSERT INTO tblrefinci (idref, Campo, DatoAnterior, Datonuevo, Observaciones, idusr, fecha_registro) VALUES (@p0, 'serie', 'S1', @p1, 'LEIDA EN CONTEO', 1, GETDATE())", id, "N" & u)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem31.PerformClick()
+            Forms.frmInventories.tsbIncidencias.PerformClick()
+            Dim f = Ui.Find(Of frminciref)()
+            f.dtf.Value = Today.AddDays(1)
+            f.rbnatendida.Checked = True
+            f.btnConsultar.PerformClick()
+            Assert.Contains("N" & u, Columna(f.Grid, "Datonuevo"))
+            f.rbatendida.Checked = True
+            f.btnConsultar.PerformClick()
+            f.btnAplicar.PerformClick()
+            Assert.Equal({"Solo puede Aplicar incidencias no atendidas"}, ui.Messages)
+        End Using
+    End Sub
 End Class
