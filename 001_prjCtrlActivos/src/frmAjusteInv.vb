@@ -76,7 +76,7 @@ Public Class frmAjusteInv
 
         If CheckBox2.Checked = False Then
             lsConsultaSQL = "  insert into tblSalidas_salas(idrefa,guia,idempresa,fecha,comentarios,motivo,idsolicitud,idcondicion_salida,iddestino,folio,iscancel)"
-            lsConsultaSQL = lsConsultaSQL & " values(" & idref & ",'" & txtGuia.Text.Replace("'", "''") & "'," & cboEmpresa.SelectedValue.ToString & "," & pfFechaSQL(Now) & ",'" & txtComentarios.Text.Replace("'", "''") & "','',," & cboCondicion.SelectedValue & "," & cboDestino.SelectedValue & "," & Val(txtFolio.Text) & ",0)"
+            lsConsultaSQL = lsConsultaSQL & " values(" & idref & ",'" & txtGuia.Text.Replace("'", "''") & "'," & cboEmpresa.SelectedValue.ToString & "," & pfFechaSQL(Now) & ",'" & txtComentarios.Text.Replace("'", "''") & "','',0," & cboCondicion.SelectedValue & "," & cboDestino.SelectedValue & "," & Val(txtFolio.Text) & ",0)"
             lsConsultaSQL = pfExecQuery(lsConsultaSQL, Nothing)
         End If
         Me.Close()

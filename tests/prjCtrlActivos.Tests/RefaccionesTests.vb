@@ -300,6 +300,8 @@ Public Class RefaccionesTests
     <Fact>
     Public Sub InventarioSeCreaUnaVezYSeAjustaUnaDeSusPartes()
         Dim id = Parte("I")
+        Dim otra = Parte("J")
+        Entrada(otra)
         Db("IF NOT EXISTS (SELECT 1 FROM tblCondiciones WHERE nombre_condicion = 'BAJA') INSERT INTO tblCondiciones (nombre_condicion) VALUES ('BAJA')")
         IO.Directory.CreateDirectory("C:/ControlActivos")
         Array.ForEach(IO.Directory.GetFiles("C:/ControlActivos", "Inventario_NORTE_*"), AddressOf IO.File.Delete)
@@ -317,15 +319,20 @@ Public Class RefaccionesTests
             Assert.Equal({"Ya cuenta con un inventario activo"}, ui.Messages)
             Dim folio = Db("SELECT idDatosInv FROM tblDatosInv WHERE descripcion = 'NORTE'").ToString()
             Fila(f.dgvInventarios, "Folio", folio)
-            Fila(f.Grid, "idref", id.ToString())
-            f.tsbAjuste.PerformClick()
-            Dim a = Ui.Find(Of frmAjusteInv)()
-            a.cboTipoAjuste.SelectedItem = "BAJA"
-            a.cboTipoAjuste.SelectAll()
-            a.txtObservaciones.Text = "NO SE ENCONTRÓ"
-            a.tsbNuevo.PerformClick()
+            For Each ajuste In {"BAJA", "SALIDA"}
+                Fila(f.Grid, "idref", If(ajuste = "BAJA", id, otra).ToString())
+                f.tsbAjuste.PerformClick()
+                Dim a = Ui.Find(Of frmAjusteInv)()
+                a.cboTipoAjuste.SelectedItem = ajuste
+                a.cboTipoAjuste.SelectAll()
+                a.txtObservaciones.Text = "NO SE ENCONTRÓ"
+                a.txtGuia.Text = "G" & u
+                a.tsbNuevo.PerformClick()
+            Next
         End Using
         Assert.Equal("NO SE ENCONTRÓ", Db("SELECT detalles_baja FROM tblRefacciones INNER JOIN tblCondiciones ON idcondiciones = idcondicion WHERE idrefacciones = @p0 AND nombre_condicion = 'BAJA'", id))
+        Assert.Equal(6, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", otra))
+        Assert.Equal("G" & u, Db("SELECT guia FROM tblSalidas_salas WHERE idrefa = @p0", otra))
     End Sub
 
     ''' <summary>Today's entry of the part by guide G{u}; returns the detail's id.</summary>
