@@ -26,17 +26,12 @@ Public Class RefaccionesTests
         Return CInt(Db("INSERT INTO tblRefacciones (no_inventario, serie, cantidad, idalmacen, idcondicion, idrel, estado_ref, fecha_entrada, estado) OUTPUT inserted.idrefacciones VALUES (@p0, @p1, 1, @p2, @p3, @p4, 0, GETDATE(), '')", "T" & u & n, "S" & u & n, idpos, idcon, idrel))
     End Function
 
-    ''' <summary>Closes the windows a test left open, all but the main one.</summary>
+    ''' <summary>Closes the windows a test left open, the main one too.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not TypeOf x Is frmPrincipalEx).ToList()
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Close()
         Next
     End Sub
-
-    ''' <summary>The main window, signed in once for all the tests.</summary>
-    Private Shared Function Principal() As frmPrincipalEx
-        Return If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Entrar())
-    End Function
 
     ''' <summary>Opens the stock list of line L{u} through Búsqueda por líneas.</summary>
     Private Function Lista() As frmRefacciones
@@ -44,6 +39,11 @@ Public Class RefaccionesTests
         Forms.frmFiltro.txtSociedad.SelectedItem = "L" & u
         Forms.frmFiltro.cmdBusquedaNext.PerformClick()
         Return Forms.frmRefacciones
+    End Function
+
+    ''' <summary>The main window, signed in on first use in a test.</summary>
+    Private Shared Function Principal() As frmPrincipalEx
+        Return If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Entrar())
     End Function
 
     Private Shared Function Columna(g As DataGridView, col As String) As List(Of String)
