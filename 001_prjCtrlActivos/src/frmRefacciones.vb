@@ -1163,7 +1163,7 @@ count(*) as cantidad,
     End Sub
 
     Private Sub Grid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.CellDoubleClick
-        If Val(idselec) <= 0 Then Exit Sub
+        If Val(idselec) <= 0 OrElse Not tsbModificar.Available Then Exit Sub
         With frmModificarRefaccion
             .idref = idselec
             .MdiParent = frmPrincipalEx
