@@ -19,9 +19,9 @@ Public Class RefaccionesTests
     End Function
 
     ''' <summary>A part of key K{u}{n} in line L{u}, tag T{u}{n}, in stock; returns its id.</summary>
-    Private Function Parte(n As String, Optional condicion As String = "BUENO", Optional serie As String = "1") As Integer
+    Private Function Parte(n As String, Optional serie As String = "1") As Integer
         Dim idpos = Db("INSERT INTO tblPasillos (nombre_pasillo) VALUES (@p0); INSERT INTO tblPosiciones (nombre, idpasillo) OUTPUT inserted.idposiciones VALUES (@p0, SCOPE_IDENTITY())", "P" & u)
-        Dim idcon = Db("INSERT INTO tblCondiciones (nombre_condicion) OUTPUT inserted.idcondiciones VALUES (@p0)", condicion)
+        Dim idcon = Db("INSERT INTO tblCondiciones (nombre_condicion) OUTPUT inserted.idcondiciones VALUES ('BUENO')")
         Dim idrel = Db("INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie, modelo_terminal) OUTPUT inserted.idrelacion VALUES (@p0, @p1, @p2, 'MARCA', 'MOD', @p3, 'TERM')", "K" & u & n, "L" & u, "D" & u & n, serie)
         Return CInt(Db("INSERT INTO tblRefacciones (no_inventario, serie, cantidad, idalmacen, idcondicion, idrel, estado_ref, fecha_entrada, estado) OUTPUT inserted.idrefacciones VALUES (@p0, @p1, 1, @p2, @p3, @p4, 0, GETDATE(), '')", "T" & u & n, "S" & u & n, idpos, idcon, idrel))
     End Function
@@ -50,60 +50,6 @@ Public Class RefaccionesTests
         Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(col).Value.ToString())).ToList()
     End Function
 
-    <Fact>
-    Public Sub BusquedaPorLineaListaLasPartesDeLaLinea()
-        Parte("A")
-        Assert.Contains("T" & u & "A", Columna(Lista().Grid, "No_inventario"))
-    End Sub
-
-    <Fact>
-    Public Sub BusquedaPorClaveFiltraElListadoCompleto()
-        Parte("B")
-        Parte("C")
-        Using ui As New Ui
-            Principal().BúsquedaPorLineasToolStripMenuItem.PerformClick()
-            Forms.frmFiltro.Button1.PerformClick()
-            Dim r = Forms.frmRefacciones
-            r.cboFiltroColumna.Text = "clave"
-            r.txtBusqueda.Text = "K" & u & "C"
-            r.cmdBusquedaNext.PerformClick()
-            Assert.Equal({"T" & u & "C"}, Columna(r.Grid, "No_inventario"))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub ModificarDejaElCambioPendienteEnElLog()
-        Dim id = Parte("M")
-        Using ui As New Ui
-            Dim r = Lista()
-            r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
-            r.tsbModificar.PerformClick()
-            r.txtobservaciones.Text = "GOLPEADA"
-            r.tsbGuardar.PerformClick()
-            Assert.Equal("GOLPEADA", Db("SELECT dato_nuevo FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Observaciones' AND aplicada = 0", id))
-            r.Close()
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub DobleClicAbreModificarRefaccionQueAplicaYRegistra()
-        Dim id = Parte("N")
-        Dim pos = Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id)
-        Using ui As New Ui
-            Dim r = Lista()
-            r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
-            Protegido(r.Grid, "OnCellDoubleClick", New DataGridViewCellEventArgs(2, 0))
-            Dim f = Forms.frmModificarRefaccion
-            Assert.Equal("T" & u & "N", f.txtTag1.Text)
-            f.txtSerie1.Text = "NUEVA" & u
-            f.tsbGuardar.PerformClick()
-            Assert.Equal("NUEVA" & u, Db("SELECT serie FROM tblRefacciones WHERE idrefacciones = @p0", id))
-            Assert.Equal(pos, Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id))
-            Assert.Equal("S" & u & "N", Db("SELECT dato_anterior FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Serie'", id))
-            Assert.Empty(ui.Messages)
-        End Using
-    End Sub
-
     ''' <summary>Component C{u} needs two parts: K{u}A, in stock, and K{u}B, with none; destination D{u}.</summary>
     Private Function Componente() As Integer
         Dim id = Parte("A")
@@ -113,7 +59,7 @@ Public Class RefaccionesTests
         Return id
     End Function
 
-    Private Function Solicitar(ui As Ui) As frmSolicitar
+    Private Function Solicitar() As frmSolicitar
         Principal().btn314.PerformClick()
         Dim f = Forms.frmSolicitar
         f.txtclave.SelectedValue = "C" & u
@@ -124,41 +70,6 @@ Public Class RefaccionesTests
         f.tsbNavNext.PerformClick()
         Return f
     End Function
-
-    <Fact>
-    Public Sub SolicitudDeDosPartesSurteUnaYDejaLaOtraSinStock()
-        Dim id = Componente()
-        Using ui As New Ui
-            Solicitar(ui)
-            Assert.Equal({"Solicitud elaborada de: C" & u, "Solicitud elaborada de: C" & u}, ui.Messages)
-        End Using
-        Assert.Equal(id, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 1 AND estado = 1", "M" & u))
-        Assert.Equal(11, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", id))
-        Assert.Equal(-1, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 0", "M" & u))
-    End Sub
-
-    <Fact>
-    Public Sub SinStockSeAsignaCuandoLlegaLaParteYSeSurte()
-        Componente()
-        Using ui As New Ui
-            Solicitar(ui)
-            Dim idb = Parte("B")
-            Principal().btn307.PerformClick()
-            Dim a = Forms.frmAtenderSolicitud
-            Assert.Contains("D" & u & "B", Columna(a.DataGridView1, "descripcion"))
-            a.ToolStripButton1.PerformClick()
-            Assert.DoesNotContain("D" & u & "B", Columna(a.DataGridView1, "descripcion"))
-            Assert.Equal(idb, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 1", "M" & u))
-            Principal().btn308.PerformClick()
-            Dim s = Forms.frmpreasignar
-            For Each r As DataGridViewRow In s.Grid.Rows
-                r.Selected = CStr(r.Cells("Orden").Value) = "M" & u
-            Next
-            s.tsbNuevo.PerformClick()
-            Assert.Equal(2, Db("SELECT COUNT(*) FROM tblSolicitudes_Ref WHERE motivo = @p0 AND estado = 2", "M" & u))
-            Assert.Equal(5, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idb))
-        End Using
-    End Sub
 
     Private Shared Sub Protegido(c As Control, metodo As String, e As EventArgs)
         c.GetType().GetMethod(metodo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
@@ -198,11 +109,111 @@ Public Class RefaccionesTests
         g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(col).Value.ToString()) = valor).Cells(col)
     End Sub
 
+    ''' <summary>Today's entry of the part by guide G{u}; returns the detail's id.</summary>
+    Private Function Entrada(id As Integer) As Object
+        Dim emp = Db("INSERT INTO tblEmpresas_entrega (nombre_empresa_entrega) OUTPUT inserted.idEmpresas_entrega VALUES (@p0)", "E" & u)
+        Dim ori = Db("INSERT INTO tblorigenes (nombre_origen) OUTPUT inserted.idorigenes VALUES (@p0)", "O" & u)
+        Dim ent = Db("INSERT INTO tblnuevaentrada (guia, idempresa, idorigen, fecha, fecha_apertura, estado) OUTPUT inserted.idnuevaentrada VALUES (@p0, @p1, @p2, GETDATE(), GETDATE(), 1)", "G" & u, emp, ori)
+        Return Db("INSERT INTO tbldetalles_guia (idref, identrada, guia, cantidad, fecha, motivo_entrada, Condicion_Entrada) OUTPUT inserted.iddetalles_guia VALUES (@p0, @p1, @p2, 1, GETDATE(), 'ORDEN', 'BUENO')", id, ent, "G" & u)
+    End Function
+
+    Private Shared Sub CondicionBaja()
+        Db("IF NOT EXISTS (SELECT 1 FROM tblCondiciones WHERE nombre_condicion = 'BAJA') INSERT INTO tblCondiciones (nombre_condicion) VALUES ('BAJA')")
+    End Sub
+
+    <Fact>
+    Public Sub BusquedaPorLineaListaLasPartesDeLaLinea()
+        Parte("A")
+        Assert.Contains("T" & u & "A", Columna(Lista().Grid, "No_inventario"))
+    End Sub
+
+    <Fact>
+    Public Sub BusquedaPorClaveFiltraElListadoCompleto()
+        Parte("B")
+        Parte("C")
+        Using ui As New Ui
+            Principal().BúsquedaPorLineasToolStripMenuItem.PerformClick()
+            Forms.frmFiltro.Button1.PerformClick()
+            Dim r = Forms.frmRefacciones
+            r.cboFiltroColumna.Text = "clave"
+            r.txtBusqueda.Text = "K" & u & "C"
+            r.cmdBusquedaNext.PerformClick()
+            Assert.Equal({"T" & u & "C"}, Columna(r.Grid, "No_inventario"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ModificarDejaElCambioPendienteEnElLog()
+        Dim id = Parte("M")
+        Using ui As New Ui
+            Dim r = Lista()
+            r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
+            r.tsbModificar.PerformClick()
+            r.txtobservaciones.Text = "GOLPEADA"
+            r.tsbGuardar.PerformClick()
+            Assert.Equal("GOLPEADA", Db("SELECT dato_nuevo FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Observaciones' AND aplicada = 0", id))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DobleClicAbreModificarRefaccionQueAplicaYRegistra()
+        Dim id = Parte("N")
+        Dim pos = Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id)
+        Using ui As New Ui
+            Dim r = Lista()
+            r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
+            Protegido(r.Grid, "OnCellDoubleClick", New DataGridViewCellEventArgs(2, 0))
+            Dim f = Forms.frmModificarRefaccion
+            Assert.Equal("T" & u & "N", f.txtTag1.Text)
+            f.txtSerie1.Text = "NUEVA" & u
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("NUEVA" & u, Db("SELECT serie FROM tblRefacciones WHERE idrefacciones = @p0", id))
+            Assert.Equal(pos, Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id))
+            Assert.Equal("S" & u & "N", Db("SELECT dato_anterior FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Serie'", id))
+            Assert.Empty(ui.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SolicitudDeDosPartesSurteUnaYDejaLaOtraSinStock()
+        Dim id = Componente()
+        Using ui As New Ui
+            Solicitar()
+            Assert.Equal({"Solicitud elaborada de: C" & u, "Solicitud elaborada de: C" & u}, ui.Messages)
+        End Using
+        Assert.Equal(id, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 1 AND estado = 1", "M" & u))
+        Assert.Equal(11, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", id))
+        Assert.Equal(-1, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 0", "M" & u))
+    End Sub
+
+    <Fact>
+    Public Sub SinStockSeAsignaCuandoLlegaLaParteYSeSurte()
+        Componente()
+        Using ui As New Ui
+            Solicitar()
+            Dim idb = Parte("B")
+            Principal().btn307.PerformClick()
+            Dim a = Forms.frmAtenderSolicitud
+            Assert.Contains("D" & u & "B", Columna(a.DataGridView1, "descripcion"))
+            a.ToolStripButton1.PerformClick()
+            Assert.DoesNotContain("D" & u & "B", Columna(a.DataGridView1, "descripcion"))
+            Assert.Equal(idb, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 1", "M" & u))
+            Principal().btn308.PerformClick()
+            Dim s = Forms.frmpreasignar
+            For Each r As DataGridViewRow In s.Grid.Rows
+                r.Selected = CStr(r.Cells("Orden").Value) = "M" & u
+            Next
+            s.tsbNuevo.PerformClick()
+            Assert.Equal(2, Db("SELECT COUNT(*) FROM tblSolicitudes_Ref WHERE motivo = @p0 AND estado = 2", "M" & u))
+            Assert.Equal(5, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idb))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CancelarUnaSolicitudAsignadaDevuelveLaParteAlAlmacen()
         Dim id = Componente()
         Using ui As New Ui
-            Dim f = Solicitar(ui)
+            Dim f = Solicitar()
             f.TabControl1.SelectedIndex = 1
             f.TabControl1.SelectedTab = CType(f.DataGridView2.Parent, TabPage)
             f.txtbfolio.Text = "M" & u
@@ -223,7 +234,7 @@ Public Class RefaccionesTests
         Dim id = Componente()
         Dim otra = CInt(Db("INSERT INTO tblRefacciones (no_inventario, cantidad, idalmacen, idcondicion, idrel, estado_ref, fecha_entrada) OUTPUT inserted.idrefacciones SELECT @p0, 1, idalmacen, idcondicion, idrel, 0, GETDATE() FROM tblRefacciones WHERE idrefacciones = @p1", "T" & u & "Z", id))
         Using ui As New Ui
-            Solicitar(ui)
+            Solicitar()
             Principal().btn308.PerformClick()
             Dim s = Forms.frmpreasignar
             Fila(s.Grid, "Orden", "M" & u)
@@ -244,7 +255,7 @@ Public Class RefaccionesTests
     Public Sub AtenderUnaSolicitudSinStockAsignaLasPartesYPreparaElCorreo()
         Componente()
         Using ui As New Ui
-            Solicitar(ui)
+            Solicitar()
             Dim idb = Parte("B")
             Principal().btn307.PerformClick()
             Dim a = Forms.frmAtenderSolicitud
@@ -302,7 +313,7 @@ Public Class RefaccionesTests
         Dim id = Parte("I")
         Dim otra = Parte("J")
         Entrada(otra)
-        Db("IF NOT EXISTS (SELECT 1 FROM tblCondiciones WHERE nombre_condicion = 'BAJA') INSERT INTO tblCondiciones (nombre_condicion) VALUES ('BAJA')")
+        CondicionBaja()
         IO.Directory.CreateDirectory("C:/ControlActivos")
         Array.ForEach(IO.Directory.GetFiles("C:/ControlActivos", "Inventario_NORTE_*"), AddressOf IO.File.Delete)
         Using ui As New Ui
@@ -335,21 +346,13 @@ Public Class RefaccionesTests
         Assert.Equal("G" & u, Db("SELECT guia FROM tblSalidas_salas WHERE idrefa = @p0", otra))
     End Sub
 
-    ''' <summary>Today's entry of the part by guide G{u}; returns the detail's id.</summary>
-    Private Function Entrada(id As Integer) As Object
-        Dim emp = Db("INSERT INTO tblEmpresas_entrega (nombre_empresa_entrega) OUTPUT inserted.idEmpresas_entrega VALUES (@p0)", "E" & u)
-        Dim ori = Db("INSERT INTO tblorigenes (nombre_origen) OUTPUT inserted.idorigenes VALUES (@p0)", "O" & u)
-        Dim ent = Db("INSERT INTO tblnuevaentrada (guia, idempresa, idorigen, fecha, fecha_apertura, estado) OUTPUT inserted.idnuevaentrada VALUES (@p0, @p1, @p2, GETDATE(), GETDATE(), 1)", "G" & u, emp, ori)
-        Return Db("INSERT INTO tbldetalles_guia (idref, identrada, guia, cantidad, fecha, motivo_entrada, Condicion_Entrada) OUTPUT inserted.iddetalles_guia VALUES (@p0, @p1, @p2, 1, GETDATE(), 'ORDEN', 'BUENO')", id, ent, "G" & u)
-    End Function
-
     <Fact>
     Public Sub ReportesListanLosMovimientosDelDiaYSeExportan()
         Dim id = Componente()
         Dim det = Entrada(id)
         IO.Directory.CreateDirectory("C:/ControlActivos")
         Using ui As New Ui
-            Solicitar(ui)
+            Solicitar()
             ui.Messages.Clear()
             Principal().btn313.PerformClick()
             Dim f = Forms.frmreportesrefa
@@ -375,9 +378,9 @@ Public Class RefaccionesTests
 
     <Fact>
     Public Sub ReportesHistoricosListanSinError()
-        Dim id = Componente()
+        Componente()
         Using ui As New Ui
-            Solicitar(ui)
+            Solicitar()
             ui.Messages.Clear()
             Principal().ReportesHistórico2023ToolStripMenuItem.PerformClick()
             Dim f = Forms.frmreportesRefaHist
@@ -447,7 +450,7 @@ Public Class RefaccionesTests
     <Fact>
     Public Sub BajaForzadaPideLosDetallesYDejaElCambioPendiente()
         Dim id = Parte("F")
-        Db("IF NOT EXISTS (SELECT 1 FROM tblCondiciones WHERE nombre_condicion = 'BAJA') INSERT INTO tblCondiciones (nombre_condicion) VALUES ('BAJA')")
+        CondicionBaja()
         Using ui As New Ui
             Dim r = Lista()
             r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
@@ -466,7 +469,7 @@ Public Class RefaccionesTests
         Dim id = Parte("X")
         Db("UPDATE tblRefacciones SET no_inventario = @p0 WHERE idrefacciones = @p1", "SIS" & u, id)
         Dim ub = Db("INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES (@p0)", "UB" & u)
-        Db("IF NOT EXISTS (SELECT 1 FROM tblCondiciones WHERE nombre_condicion = 'BAJA') INSERT INTO tblCondiciones (nombre_condicion) VALUES ('BAJA')")
+        CondicionBaja()
         Dim ruta = Libro("UBICACION", {({"TAG", "UBICACION"}), ({"SIS" & u, "UB" & u})}, "BAJAS", {({"TAG", "MOTIVO"}), ({"SIS" & u, "ACTA" & u})})
         Using ui As New Ui
             Dim r = Lista()
