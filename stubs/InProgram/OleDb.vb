@@ -50,7 +50,7 @@ Namespace Global.System.Data.OleDb
 
         Private Function OpenWorkbook() As Stream
             Dim csb As New OleDbConnectionStringBuilder With {.ConnectionString = ConnectionString}
-            Return File.Open(csb.DataSource.Trim(), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            Return New FileStream(csb.DataSource.Trim(), FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         End Function
 
         ' The sheet as ACE gives it with HDR=YES: first row as column names, a column whose cells share one type keeps it (numbers Double), else text.

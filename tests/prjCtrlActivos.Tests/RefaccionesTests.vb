@@ -314,8 +314,8 @@ Public Class RefaccionesTests
         Dim otra = Parte("J")
         Entrada(otra)
         CondicionBaja()
-        IO.Directory.CreateDirectory("C:/ControlActivos")
-        Array.ForEach(IO.Directory.GetFiles("C:/ControlActivos", "Inventario_NORTE_*"), AddressOf IO.File.Delete)
+        My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
+        For Each f In My.Computer.FileSystem.GetFiles("C:/ControlActivos", FileIO.SearchOption.SearchTopLevelOnly, "Inventario_NORTE_*") : My.Computer.FileSystem.DeleteFile(f) : Next
         Using ui As New Ui
             Principal().ToolStripMenuItem31.PerformClick()
             Dim f = Forms.frmInventories
@@ -350,7 +350,7 @@ Public Class RefaccionesTests
     Public Sub ReportesListanLosMovimientosDelDiaYSeExportan()
         Dim id = Componente()
         Dim det = Entrada(id)
-        IO.Directory.CreateDirectory("C:/ControlActivos")
+        My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
         Using ui As New Ui
             Solicitar()
             ui.Messages.Clear()
@@ -365,7 +365,7 @@ Public Class RefaccionesTests
             f.cmdBusquedaNext.PerformClick()
             Assert.Contains("M" & u, Columna(f.Grid, "Orden"))
             f.tsbExportarListado.PerformClick()
-            Assert.Contains("M" & u, IO.File.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
+            Assert.Contains("M" & u, My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
             f.ComboBox1.Text = "ENTRADAS"
             f.cmdBusquedaNext.PerformClick()
             Fila(f.Grid, "iddetalles_guia", det.ToString())
@@ -423,14 +423,14 @@ Public Class RefaccionesTests
     Public Sub HistorialYExportacionDelListado()
         Dim id = Parte("H")
         Entrada(id)
-        IO.Directory.CreateDirectory("C:/ControlActivos")
+        My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
         Using ui As New Ui
             Dim r = Lista()
             r.Grid.CurrentCell = r.Grid.Rows(0).Cells("clave")
             r.ToolStripButton1.PerformClick()
             Assert.Contains("ENTRADA GENERAL", Columna(Forms.frmhistrefa.DataGridView1, "TIPO"))
             r.tsbExportarListado.PerformClick()
-            Assert.Contains("T" & u & "H", IO.File.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
+            Assert.Contains("T" & u & "H", My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
             Assert.Empty(ui.Messages)
         End Using
     End Sub

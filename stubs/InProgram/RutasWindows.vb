@@ -1,0 +1,64 @@
+' Stand-in for System.IO.File and System.IO.Directory (the members the program calls), compiled into the program: Mono's
+' MONO_IOMAP maps Windows paths (C:\..., backslashes) when a file is opened, but not for Exists, Delete, Copy or
+' CreateDirectory; these map the path the same way (C:\x\y is C:/x/y under the working folder) and hand on to FileInfo,
+' DirectoryInfo and FileStream.
+
+Namespace Global.System.IO
+
+    Public NotInheritable Class File
+        Friend Shared Function Ruta(path As String) As String
+            If Global.System.IO.Path.DirectorySeparatorChar = "\"c OrElse path Is Nothing Then Return path
+            Return path.Replace("\"c, "/"c)
+        End Function
+
+        Public Shared Function Exists(path As String) As Boolean
+            Return Not String.IsNullOrEmpty(path) AndAlso New FileInfo(Ruta(path)).Exists
+        End Function
+
+        Public Shared Sub Delete(path As String)
+            Call New FileInfo(Ruta(path)).Delete()
+        End Sub
+
+        Public Shared Sub Copy(sourceFileName As String, destFileName As String, Optional overwrite As Boolean = False)
+            Call New FileInfo(Ruta(sourceFileName)).CopyTo(Ruta(destFileName), overwrite)
+        End Sub
+
+        Public Shared Function Create(path As String) As FileStream
+            Return New FileStream(Ruta(path), FileMode.Create)
+        End Function
+
+        Public Shared Function CreateText(path As String) As StreamWriter
+            Return New StreamWriter(Ruta(path))
+        End Function
+
+        Public Shared Function OpenText(path As String) As StreamReader
+            Return New StreamReader(Ruta(path))
+        End Function
+
+        Public Shared Sub WriteAllBytes(path As String, bytes As Byte())
+            Using fs = Create(path)
+                fs.Write(bytes, 0, bytes.Length)
+            End Using
+        End Sub
+
+        Public Shared Function ReadAllBytes(path As String) As Byte()
+            Using fs As New FileStream(Ruta(path), FileMode.Open, FileAccess.Read), ms As New MemoryStream
+                fs.CopyTo(ms)
+                Return ms.ToArray()
+            End Using
+        End Function
+    End Class
+
+    Public NotInheritable Class Directory
+        Public Shared Function Exists(path As String) As Boolean
+            Return Not String.IsNullOrEmpty(path) AndAlso New DirectoryInfo(File.Ruta(path)).Exists
+        End Function
+
+        Public Shared Function CreateDirectory(path As String) As DirectoryInfo
+            Dim d As New DirectoryInfo(File.Ruta(path))
+            d.Create()
+            Return d
+        End Function
+    End Class
+
+End Namespace
