@@ -1,8 +1,14 @@
 Imports System.Data.SqlClient
 Imports System.Reflection
+Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>Refacciones > Administración: the spare-parts catalogs and administration screens.</summary>
 Public Class RefaccionesAdminTests
+    ''' <summary>The code's C:\ControlActivos\... lies under the data folder, where the program runs (start.sh).</summary>
+    Public Sub New()
+        Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
+    End Sub
+
     ''' <summary>A control or menu item of a form by its name (designer members are Friend).</summary>
     Private Shared Function C(f As Form, nombre As String) As Object
         Return f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase).GetValue(f)
@@ -30,6 +36,38 @@ Public Class RefaccionesAdminTests
     Private Shared Sub Fila(grid As DataGridView, columna As String, valor As String)
         Dim r = grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(columna).Value) = valor)
         grid.CurrentCell = r.Cells(columna)
+    End Sub
+
+    ''' <summary>A workbook of one sheet with the given rows (the first the header); returns its path.</summary>
+    Private Shared Function Libro(hoja As String, ParamArray filas()() As Object) As String
+        Dim wb = New Excel.Application().Workbooks.Add()
+        wb.Worksheets(1).Name = hoja
+        For r = 0 To filas.Length - 1
+            For j = 0 To filas(r).Length - 1
+                wb.Worksheets(1).Cells(r + 1, j + 1) = filas(r)(j)
+            Next
+        Next
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), Nuevo() & ".xlsx")
+        wb.SaveAs(ruta)
+        Return ruta
+    End Function
+
+    ''' <summary>True when the first sheet of the workbook at the path holds the text in some cell.</summary>
+    Private Shared Function Contiene(ruta As String, texto As String) As Boolean
+        Return New Excel.Application().Workbooks.Open(ruta).Worksheets(1).Cells.Find(texto) IsNot Nothing
+    End Function
+
+    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
+    Private Shared Sub Archivo(ui As Ui, ruta As String)
+        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
+        ui.Then_(Function()
+                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                     If f Is Nothing Then Return False
+                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
+                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
+                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
+                     Return True
+                 End Function)
     End Sub
 
     ''' <summary>Adds, renames, finds and deletes an entry of a one-name catalog, checking table and grid.</summary>
@@ -109,5 +147,95 @@ Public Class RefaccionesAdminTests
     Public Sub Posiciones()
         Dim pasillo = CInt(Dato($"INSERT INTO tblPasillos (nombre_pasillo) OUTPUT inserted.idpasillos VALUES ('{Nuevo()}')"))
         Catalogo(Of frmPosiciones)("btn199", "tblPosiciones", "nombre", "txtmarca", pasillo)
+    End Sub
+
+    <Fact>
+    Public Sub Origenes()
+        Catalogo(Of frmOrigenes)("btn305", "tblOrigenes", "nombre_origen")
+    End Sub
+
+    <Fact>
+    Public Sub OrigenesImportaCorreoYZona()
+        Dim origen = Nuevo()
+        Dato($"INSERT INTO tblOrigenes (nombre_origen, correo, zona) VALUES ('{origen}', 'viejo@x', 'A')")
+        Dim ruta = Libro("ORIGENES", {"ORIGENES", "CORREO", "ZONA"}, {origen.ToLower, "nuevo@sala.mx", "norte"})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmOrigenes)("btn305")
+            Archivo(ui, ruta)
+            C(f, "ToolStripButton3").PerformClick()
+            Assert.Equal("NUEVO@SALA.MX|NORTE", Dato($"SELECT correo + '|' + zona FROM tblOrigenes WHERE nombre_origen = '{origen}'"))
+            Assert.Contains("Actualizado con éxito", ui.Messages)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Relaciones()
+        Dim k = Nuevo()
+        Dato($"INSERT INTO tblLineas (nombre_linea) VALUES ('L{k}'); INSERT INTO tblDescripcion_Ref (NombreDescripcion) VALUES ('D{k}');" &
+             $"INSERT INTO tblMarcas_Ref (nombre_marca_ref) VALUES ('M{k}'); INSERT INTO tblmodelos_Ref (nombre_modelo_ref) VALUES ('O{k}')")
+        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tblrelacion WHERE clave = '{k}'")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmrelaciones)("btn302")
+            Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+            C(f, "tsbNuevo").PerformClick()
+            C(f, "cblinea").Text = "L" & k
+            C(f, "cbdescripcion").Text = "D" & k
+            C(f, "cbmarca").Text = "M" & k
+            C(f, "cbmodelo").Text = "O" & k
+            C(f, "txtclave").Text = k
+            C(f, "txtModeloTerminal").Text = "T1"
+            C(f, "tsbGuardar").PerformClick()
+            Assert.Equal($"L{k}|D{k}|M{k}|O{k}|T1", campo("linea + '|' + descripcion + '|' + marca + '|' + modelo + '|' + modelo_terminal"))
+            Assert.Equal($"D{k}", Dato($"SELECT componente FROM tblbmc WHERE clavecom = '{k}'"))
+            Fila(grid, "clave", k)
+            C(f, "tsbModificar").PerformClick()
+            C(f, "txtModeloTerminal").Text = "T2"
+            C(f, "tsbGuardar").PerformClick()
+            Assert.Equal("T2", campo("modelo_terminal"))
+            C(f, "txtcolumna").Text = "Clave"
+            C(f, "txtbus").Text = k
+            C(f, "cmdBusquedaNext").PerformClick()
+            Assert.Equal({k}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("clave").Value)))
+            C(f, "tsbEliminar").PerformClick()
+            Assert.Null(campo("clave"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The import is offered to the importing profiles (2001...): a user of one opens the screen.</summary>
+    <Fact>
+    Public Sub RelacionesImportaYExporta()
+        Dim k = Nuevo()
+        Dato($"INSERT INTO tblrelacion (clave, linea, descripcion, modelo_terminal) VALUES ('{k}', 'L', 'D', 'T');" &
+             $"INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, '{k}', 'x', 1, 2001 FROM tblUsuarios")
+        Dim ruta = Libro("Relaciones", {"CLAVE", "LINEA", "MODELO_TERMINAL", "DESCRIPCION"}, {k, "L", "NT", "ND"})
+        Dim principal = If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Sesion.Entrar())
+        Dim usuario = principal.user
+        Using ui As New Ui
+            principal.user = k
+            Dim f = Abrir(Of frmrelaciones)("btn302")
+            principal.user = usuario
+            Archivo(ui, ruta)
+            C(f, "tsbImportar").PerformClick()
+            Assert.Equal("ND|NT", Dato($"SELECT descripcion + '|' + modelo_terminal FROM tblrelacion WHERE clave = '{k}'"))
+            C(f, "ToolStripButton2").PerformClick()
+            C(f, "tsbExportar").PerformClick()
+            Assert.True(Contiene("C:\ControlActivos\RELACIONES.xlsx", k))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RelacionBMCExporta()
+        Dim k = Nuevo()
+        Dato($"INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', 'L');" &
+             $"INSERT INTO tblbmc (clavecom, componente, clavesub, subcomponente, clave1, clave2) VALUES ('9', 'C{k}', '1', 'N/A', '{k}', '')")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBMC)("btn303")
+            C(f, "tsbExportar").PerformClick()
+            Assert.True(Contiene("C:\ControlActivos\RELACIONESBMC.xlsx", "C" & k))
+            f.Close()
+        End Using
     End Sub
 End Class
