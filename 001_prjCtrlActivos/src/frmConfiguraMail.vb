@@ -1,48 +1,26 @@
-Imports System.Configuration
-Imports System.Net.Configuration
-
 Public Class frmConfiguraMail
-    ' The mail helpers send with SmtpClient's defaults, which come from system.net/mailSettings/smtp
-    ' in this program's .config: the screen reads and saves that section.
-    Private config As Configuration
-
-    Private Function smtp() As SmtpSection
-        If config Is Nothing Then
-            Dim mapa As New ExeConfigurationFileMap
-            mapa.ExeConfigFilename = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile
-            config = ConfigurationManager.OpenMappedExeConfiguration(mapa, ConfigurationUserLevel.None)
-        End If
-        Return CType(config.GetSection("system.net/mailSettings/smtp"), SmtpSection)
-    End Function
+    ' The SMTP server the mail senders (mdlFunciones, "Correo") read on each send, kept in the
+    ' settings; until it is saved here they use the program's .config (system.net/mailSettings).
 
     Private Sub frmConfiguraMail_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        With smtp()
-            txtservidor.Text = .Network.Host
-            txtpuerto.Text = .Network.Port.ToString
-            txtusuario.Text = .Network.UserName
-            txtpass.Text = .Network.Password
-            txtremitente.Text = .From
-            chkssl.Checked = .Network.EnableSsl
-        End With
+        Using oSmtp As New Net.Mail.SmtpClient
+            txtservidor.Text = GetSetting(cstAplicacion, cstGeneral, "SmtpServidor", oSmtp.Host)
+            txtpuerto.Text = GetSetting(cstAplicacion, cstGeneral, "SmtpPuerto", oSmtp.Port.ToString)
+            chkssl.Checked = CBool(GetSetting(cstAplicacion, cstGeneral, "SmtpSSL", oSmtp.EnableSsl.ToString))
+        End Using
+        txtusuario.Text = GetSetting(cstAplicacion, cstGeneral, "SmtpUsuario", "")
+        txtpass.Text = GetSetting(cstAplicacion, cstGeneral, "SmtpPass", "")
+        txtremitente.Text = GetSetting(cstAplicacion, cstGeneral, "SmtpRemitente", "")
     End Sub
 
     Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbGuardar.Click
-        Try
-            With smtp()
-                .DeliveryMethod = Net.Mail.SmtpDeliveryMethod.Network
-                .Network.Host = txtservidor.Text.Trim
-                .Network.Port = CInt(Val(txtpuerto.Text))
-                .Network.UserName = txtusuario.Text.Trim
-                .Network.Password = txtpass.Text
-                .From = txtremitente.Text.Trim
-                .Network.EnableSsl = chkssl.Checked
-            End With
-            config.Save(ConfigurationSaveMode.Modified)
-            ConfigurationManager.RefreshSection("system.net/mailSettings/smtp")
-            MessageBox.Show("Configuración guardada")
-        Catch ex As Exception
-            MessageBox.Show("No se guardó la configuración: " & ex.Message)
-        End Try
+        SaveSetting(cstAplicacion, cstGeneral, "SmtpServidor", txtservidor.Text.Trim)
+        SaveSetting(cstAplicacion, cstGeneral, "SmtpPuerto", CInt(Val(txtpuerto.Text)).ToString)
+        SaveSetting(cstAplicacion, cstGeneral, "SmtpSSL", chkssl.Checked.ToString)
+        SaveSetting(cstAplicacion, cstGeneral, "SmtpUsuario", txtusuario.Text.Trim)
+        SaveSetting(cstAplicacion, cstGeneral, "SmtpPass", txtpass.Text)
+        SaveSetting(cstAplicacion, cstGeneral, "SmtpRemitente", txtremitente.Text.Trim)
+        MessageBox.Show("Configuración guardada")
     End Sub
 
     Private Sub tsbSalir_Click(sender As Object, e As EventArgs) Handles tsbSalir.Click

@@ -1029,12 +1029,18 @@ Module mdlFunciones
 
 #Region "Correo"
     ''' <summary>
-    ''' Sends an HTML mail through System.Net.Mail. Server, port and default sender come from the
-    ''' program's .config (system.net/mailSettings). Addresses in pstrPara are separated by "," or
-    ''' ";".
+    ''' Sends an HTML mail through System.Net.Mail. Server, port, login and default sender are the
+    ''' ones saved by frmConfiguraMail, read on each send; the program's .config
+    ''' (system.net/mailSettings) gives those not saved. Addresses in pstrPara are separated by ","
+    ''' or ";".
     ''' </summary>
     Private Sub lfEnviarCorreo(ByVal pstrAsunto As String, ByVal pstrPara As String, ByVal pstrCuerpo As String, ByVal pstrDe As String, ByVal pstrNombre As String)
         Using oCorreo As New Net.Mail.MailMessage, oSmtp As New Net.Mail.SmtpClient
+            oSmtp.Host = GetSetting(cstAplicacion, cstGeneral, "SmtpServidor", oSmtp.Host)
+            oSmtp.Port = CInt(GetSetting(cstAplicacion, cstGeneral, "SmtpPuerto", oSmtp.Port.ToString))
+            oSmtp.EnableSsl = CBool(GetSetting(cstAplicacion, cstGeneral, "SmtpSSL", oSmtp.EnableSsl.ToString))
+            If GetSetting(cstAplicacion, cstGeneral, "SmtpUsuario", "") <> "" Then oSmtp.Credentials = New Net.NetworkCredential(GetSetting(cstAplicacion, cstGeneral, "SmtpUsuario", ""), GetSetting(cstAplicacion, cstGeneral, "SmtpPass", ""))
+            If pstrDe = "" Then pstrDe = GetSetting(cstAplicacion, cstGeneral, "SmtpRemitente", "")
             If pstrDe <> "" Then oCorreo.From = New Net.Mail.MailAddress(pstrDe, pstrNombre)
             For Each strPara As String In pstrPara.Split(New Char() {","c, ";"c}, StringSplitOptions.RemoveEmptyEntries)
                 If strPara.Trim <> "" Then oCorreo.To.Add(strPara.Trim)

@@ -226,6 +226,40 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
+    ''' <summary>Configurar points the mail at an SMTP server of this test; Reenviar sends a kept mail there.</summary>
+    <Fact>
+    Public Sub ReenviarUsaElCorreoConfigurado()
+        Dim k = Nuevo(), para = k.ToLower & "@sala.mx"
+        Dato("INSERT INTO tblcorreos (asunto, paras, saludo, mensaje, de, nombre, puesto, tabla, comentarios, fecha) " &
+             $"VALUES ('Salida {k}', '{para}', 'Hola', 'Salida', 'almacen@x.mx', 'Almacén', 'Jefe', '<table></table>', 'ok', GETDATE())")
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim puerto = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Dim buzon = IO.Path.Combine(IO.Path.GetTempPath(), k)
+        Using smtp = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"-m aiosmtpd -n -l 127.0.0.1:{puerto} -c aiosmtpd.handlers.Mailbox {buzon}") With {.UseShellExecute = False}), ui As New Ui
+            Try
+                Ui.WaitUntil(Function() IO.Directory.Exists(buzon))
+                Dim cfg = Abrir(Of frmConfiguraMail)("ConfigurarToolStripMenuItem")
+                C(cfg, "txtservidor").Text = "127.0.0.1"
+                C(cfg, "txtpuerto").Text = puerto.ToString
+                C(cfg, "tsbGuardar").PerformClick()
+                cfg.Close()
+                Dim f = Abrir(Of frmReenviomail)("ReenviarToolStripMenuItem")
+                C(f, "cmdBusquedaNext").PerformClick()
+                Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+                grid.ClearSelection()
+                grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells("paras").Value) = para).Selected = True
+                C(f, "btnimprimir").PerformClick()
+                Assert.Equal({"Configuración guardada", "Enviados con éxito"}, ui.Messages)
+                Assert.True(Ui.WaitUntil(Function() IO.Directory.GetFiles(IO.Path.Combine(buzon, "new")).Any(Function(m) IO.File.ReadAllText(m).Contains(para))))
+                f.Close()
+            Finally
+                If Not smtp.HasExited Then smtp.Kill()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RelacionBMCExporta()
         Dim k = Nuevo()
