@@ -260,6 +260,26 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
+    ''' <summary>Formatos keeps the templates and names the spare-parts formats read.</summary>
+    <Fact>
+    Public Sub FormatosGuardaPlantillasYNombres()
+        Dim k = Nuevo(), claves = {"PSALAS", "refentrega", "formatosws"}
+        Dim antes = claves.Select(Function(n) GetSetting("ControldeActivos", "General", n)).ToArray
+        Using ui As New Ui
+            Dim f = Abrir(Of frmFormatos)("FormatosToolStripMenuItem")
+            C(f, "txtpsalas").Text = $"C:\ControlActivos\Plantillas\{k}.xlsx"
+            C(f, "txtentrega").Text = "ENTREGA " & k
+            C(f, "chkws").Checked = True
+            C(f, "tsbGuardar").PerformClick()
+            f.Close()
+        End Using
+        Dim despues = claves.Select(Function(n) GetSetting("ControldeActivos", "General", n)).ToArray
+        For i = 0 To claves.Length - 1
+            If antes(i) = "" Then DeleteSetting("ControldeActivos", "General", claves(i)) Else SaveSetting("ControldeActivos", "General", claves(i), antes(i))
+        Next
+        Assert.Equal({$"C:\ControlActivos\Plantillas\{k}.xlsx", "ENTREGA " & k, "1"}, despues)
+    End Sub
+
     <Fact>
     Public Sub RelacionBMCExporta()
         Dim k = Nuevo()
