@@ -174,7 +174,9 @@ class Session : IDisposable
     static string Text(TSqlFragment f) =>
         string.Concat(Enumerable.Range(f.FirstTokenIndex, f.LastTokenIndex - f.FirstTokenIndex + 1).Select(i => f.ScriptTokenStream[i].Text));
 
-    string Sql(TSqlFragment f) => Translator.Translate(f, server);
+    string Sql(TSqlFragment f) => Translator.Translate(f, server, out _, Scope);
+
+    void Scope(Translator t) => t.ColumnsOf = table => TableTypes(table).Keys;
 
     void Exec(TSqlStatement s)
     {
@@ -184,7 +186,7 @@ class Session : IDisposable
                 AssignSelect(sel, q);
                 break;
             case SelectStatement sel:
-                Query(Translator.Translate(sel, server, out var hints), hints, 0xC1);
+                Query(Translator.Translate(sel, server, out var hints, Scope), hints, 0xC1);
                 break;
             case InsertStatement ins:
                 string insert = Translator.Translate(ins, server, out _, t => ImplicitColumns(t, ins.InsertSpecification));

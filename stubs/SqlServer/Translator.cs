@@ -14,6 +14,8 @@ class Translator : TSqlFragmentVisitor
     readonly List<string>[] before, after;
     // Column name -> T-SQL type of the select-list expressions whose type SQLite can't tell (CONVERT, CAST, GETDATE...).
     public readonly Dictionary<string, string> Hints = new(StringComparer.OrdinalIgnoreCase);
+    // The columns of a table of the session's database; without it join conditions stay as written.
+    public Func<string, ICollection<string>> ColumnsOf;
 
     Translator(TSqlFragment f, Server server)
     {
@@ -194,6 +196,35 @@ class Translator : TSqlFragmentVisitor
             _ => null,
         };
         if (type != null) Hints[name] = type;
+    }
+
+    // A bare column in a join's ON names a table joined so far, as SQL Server binds it; SQLite looks through the whole
+    // FROM and finds a later table with the same column ambiguous, so the column is given the table in scope that has it.
+    public override void Visit(QualifiedJoin node)
+    {
+        if (ColumnsOf == null) return;
+        var scope = Collect<NamedTableReference>(node.FirstTableReference).Append(node.SecondTableReference).OfType<NamedTableReference>().ToList();
+        foreach (var col in Collect<ColumnReferenceExpression>(node.SearchCondition).Where(c => c.MultiPartIdentifier?.Count == 1))
+        {
+            string name = col.MultiPartIdentifier.Identifiers[0].Value;
+            var owners = scope.Where(t => ColumnsOf(t.SchemaObject.BaseIdentifier.Value).Contains(name)).ToList();
+            if (owners.Count == 1)
+                Replace(col.FirstTokenIndex, col.LastTokenIndex, Quote((owners[0].Alias ?? owners[0].SchemaObject.BaseIdentifier).Value) + "." + Quote(name));
+        }
+    }
+
+    static List<T> Collect<T>(TSqlFragment f) where T : TSqlFragment
+    {
+        var found = new Collector<T>();
+        f?.Accept(found);
+        return found.Items;
+    }
+
+    class Collector<T> : TSqlFragmentVisitor where T : TSqlFragment
+    {
+        public readonly List<T> Items = new();
+        public override void Visit(TSqlFragment f) { if (f is T t) Items.Add(t); }
+        public override void ExplicitVisit(ScalarSubquery node) { }
     }
 
     // INSERT ... OUTPUT inserted.c VALUES (...) becomes INSERT ... VALUES (...) RETURNING c.

@@ -280,6 +280,74 @@ Public Class RefaccionesAdminTests
         Assert.Equal({$"C:\ControlActivos\Plantillas\{k}.xlsx", "ENTREGA " & k, "1"}, despues)
     End Sub
 
+    ''' <summary>A lot of five pieces without serie (condition 2) at position P&lt;k&gt;, a secondary warehouse S&lt;k&gt;; returns S's id.</summary>
+    Private Shared Function Lote(k As String) As Integer
+        Dim p = Dato($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('P{k}')")
+        Dim rel = Dato($"INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L', 'D', 'M', 'O', 0)")
+        Dato("IF NOT EXISTS (SELECT * FROM tblCondiciones WHERE idcondiciones = 2) INSERT INTO tblCondiciones (idcondiciones, nombre_condicion) VALUES (2, 'USADA')")
+        For i = 1 To 5
+            Dato($"INSERT INTO tblRefacciones (clave, idrel, idalmacen, idcondicion, disponible, estado_ref, serie, no_inventario, llevaSerie) VALUES ('{k}', {rel}, {p}, 2, 1, 0, '', '', 0)")
+        Next
+        Return CInt(Dato($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('S{k}')"))
+    End Function
+
+    ''' <summary>The grid's rows of the lot: "cantidad" of each.</summary>
+    Private Shared Function Cantidades(grid As DataGridView, k As String) As IEnumerable(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) CStr(x.Cells("clave").Value) = k).Select(Function(x) CStr(x.Cells("cantidad").Value)).ToList
+    End Function
+
+    ''' <summary>Moving two pieces of a lot of five to a secondary warehouse leaves it as two lots, of three and of two.</summary>
+    <Fact>
+    Public Sub LoteDivididoEnDos()
+        Dim k = Nuevo(), secundario = Lote(k)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmControlXLote)("ToolStripMenuItem40")
+            Dim grid = DirectCast(C(f, "DataGridView1"), DataGridView)
+            C(f, "ComboBox1").SelectedIndex = 0
+            Assert.Equal({"5"}, Cantidades(grid, k))
+            grid.ClearSelection()
+            grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells("clave").Value) = k).Selected = True
+            C(f, "ToolStripButton1").PerformClick()
+            Dim confirma = Ui.Find(Of frmConfirmarCantidad)()
+            confirma.nudCantidad.Value = 2
+            confirma.cbAlmacen.SelectedValue = secundario
+            confirma.btnAceptar.PerformClick()
+            Assert.Equal({"3"}, Cantidades(grid, k))
+            C(f, "ComboBox1").SelectedIndex = 1
+            Assert.Equal({"2"}, Cantidades(grid, k))
+            Assert.Contains("Refacciones movidas: 2", ui.Messages)
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Dividir lote writes the lot's pieces to a workbook; filled in with series, Actualizar Lote reads them back.</summary>
+    <Fact>
+    Public Sub LoteDivididoSeActualizaYExporta()
+        Dim k = Nuevo()
+        Lote(k)
+        Dim libro = "C:\ControlActivos\Refacciones por lote.xlsx", llenado = IO.Path.Combine(IO.Path.GetTempPath(), k & ".xlsx")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmControlXLote)("ToolStripMenuItem40")
+            Dim grid = DirectCast(C(f, "DataGridView2"), DataGridView)
+            grid.ClearSelection()
+            grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells("clave").Value) = k).Selected = True
+            C(f, "tsbDividir").PerformClick()
+            Dim wb = New Excel.Application().Workbooks.Open(libro)
+            For r = 2 To 6
+                wb.Worksheets(1).Cells(r, 9) = $"S{k}-{r}"
+            Next
+            wb.SaveAs(llenado)
+            Archivo(ui, llenado)
+            C(f, "ToolStripButton7").PerformClick()
+            Assert.Equal(5, CInt(Dato($"SELECT COUNT(*) FROM tblRefacciones WHERE clave = '{k}' AND serie LIKE 'S{k}-%' AND llevaSerie = 1")))
+            ' Mono's File.Exists/Delete miss C:\ paths, so the code's delete leaves the SpreadsheetML it appends to.
+            IO.File.Delete("C:/ControlActivos/Refacciones por lote.xls")
+            C(f, "ToolStripButton4").PerformClick()
+            Assert.True(Contiene(libro, k))
+            f.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RelacionBMCExporta()
         Dim k = Nuevo()
