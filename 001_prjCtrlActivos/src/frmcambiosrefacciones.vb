@@ -75,13 +75,13 @@ Public Class frmcambiosrefacciones
         Dim Qhist As String = ""
         If isatendida = True Then
             Qhist = Qhist & "SELECT  idlogrefacciones, idrefaccion, identrada, iddetalles, fecha,no_inventario, cambio, dato_anterior,dato_nuevo, campo, aplicada, valor " & vbCrLf _
-        & "  FROM tblLogRefacciones inner join tblRefacciones on idrefacciones = idrefaccion where aplicada = 1 and (fecha>=" & FechaSQLinicio(dti.Value) & " and fecha<=" & FechaSQLinicio(dtf.Value) & ") order by  fecha  desc"
+        & "  FROM tblLogRefacciones inner join tblRefacciones on idrefacciones = idrefaccion where aplicada = 1 and (fecha>=" & FechaSQLinicio(dti.Value) & " and fecha<=" & FechaSQLfin(dtf.Value) & ") order by  fecha  desc"
             ' Apply and skip are offered only for the pending list.
             btnOmitir.Visible = False
             btnAplicar.Visible = False
         Else
             Qhist = Qhist & "SELECT  idlogrefacciones, idrefaccion, identrada, iddetalles, fecha,no_inventario, cambio, dato_anterior,dato_nuevo, campo, aplicada, valor " & vbCrLf _
-       & "  FROM tblLogRefacciones inner join tblRefacciones on idrefacciones = idrefaccion where aplicada = 0 and (fecha>=" & FechaSQLinicio(dti.Value) & " and fecha<=" & FechaSQLinicio(dtf.Value) & ") order by  fecha  desc"
+       & "  FROM tblLogRefacciones inner join tblRefacciones on idrefacciones = idrefaccion where aplicada = 0 and (fecha>=" & FechaSQLinicio(dti.Value) & " and fecha<=" & FechaSQLfin(dtf.Value) & ") order by  fecha  desc"
             btnOmitir.Visible = True
             btnAplicar.Visible = True
         End If
@@ -366,6 +366,10 @@ Public Class frmcambiosrefacciones
     End Sub
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles btnOmitir.Click
         Dim i As Integer = 0
+        If relacion = False Then
+            omitir2()
+            Exit Sub
+        End If
 
         Try
             For i = 0 To Grid.Rows.Count - 1
@@ -382,8 +386,7 @@ Public Class frmcambiosrefacciones
         Try
             For i = 0 To Grid.Rows.Count - 1
                 Dim chek As Boolean = Grid(0, i).Value
-                ' Reads columns 12 and 13 by the conversion layout that consultar produces,
-                ' whatever relacion holds.
+                ' Reads columns 12 and 13 by the conversion layout that consultar produces.
                 Dim idlog As String = Grid(12, i).Value
                 Dim idrefaccion As String = Grid(13, i).Value
                 Dim campo As String = Grid(10, i).Value
@@ -543,10 +546,8 @@ Public Class frmcambiosrefacciones
         Next
         strFile.WriteLine("            </Row>")
 
-        ' Stops at RowCount - 2 to leave out the last grid row, which is the empty new-row
-        ' placeholder while the grid allows adding rows. With 5 data rows RowCount is 6, and rows
-        ' 0 to 4 are written.
-        For row As Integer = 0 To DGV.RowCount - 2
+        ' The grid has no new-row line (AllowUserToAddRows is off), so every row is written.
+        For row As Integer = 0 To DGV.RowCount - 1
             Application.DoEvents()
             strFile.WriteLine("        <Row ss:StyleID=""ksg"" ss:utoFitHeight =""0"">")
 

@@ -4,9 +4,18 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>Refacciones > Administración: the spare-parts catalogs and administration screens.</summary>
 Public Class RefaccionesAdminTests
+    Implements IDisposable
+    Private ReadOnly carpeta As String = Environment.CurrentDirectory
+
     ''' <summary>The code's C:\ControlActivos\... lies under the data folder, where the program runs (start.sh).</summary>
     Public Sub New()
         Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Forms.frmPrincipalEx.Close()
+        Ui.WaitUntil(Function() Application.OpenForms.Count = 0, 5)
+        Environment.CurrentDirectory = carpeta
     End Sub
 
     ''' <summary>A control or menu item of a form by its name (designer members are Friend).</summary>
@@ -210,7 +219,7 @@ Public Class RefaccionesAdminTests
         Dato($"INSERT INTO tblrelacion (clave, linea, descripcion, modelo_terminal) VALUES ('{k}', 'L', 'D', 'T');" &
              $"INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, '{k}', 'x', 1, 2001 FROM tblUsuarios")
         Dim ruta = Libro("Relaciones", {"CLAVE", "LINEA", "MODELO_TERMINAL", "DESCRIPCION"}, {k, "L", "NT", "ND"})
-        Dim principal = If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Sesion.Entrar())
+        Dim principal = Sesion.Entrar()
         Dim usuario = principal.user
         Using ui As New Ui
             principal.user = k
@@ -344,6 +353,66 @@ Public Class RefaccionesAdminTests
             IO.File.Delete("C:/ControlActivos/Refacciones por lote.xls")
             C(f, "ToolStripButton4").PerformClick()
             Assert.True(Contiene(libro, k))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A part of a new relation at a new position; returns its id.</summary>
+    Private Shared Function Pieza(k As String, Optional rel As Object = Nothing) As Integer
+        Dato("IF NOT EXISTS (SELECT * FROM tblCondiciones WHERE idcondiciones = 2) INSERT INTO tblCondiciones (idcondiciones, nombre_condicion) VALUES (2, 'USADA')")
+        rel = If(rel, Dato($"INSERT INTO tblrelacion (clave, linea, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L', 1)"))
+        Dim p = Dato($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('P{k}')")
+        Return CInt(Dato($"INSERT INTO tblRefacciones (clave, idrel, idalmacen, idcondicion, disponible, estado_ref, serie, no_inventario, cantidad) OUTPUT inserted.idrefacciones VALUES ('{k}', {rel}, {p}, 2, 1, 0, 'ANTES', '{k}', 1)"))
+    End Function
+
+    ''' <summary>Ticks the first column of the grid's row whose column holds the value.</summary>
+    Private Shared Sub Marcar(grid As DataGridView, columna As Integer, valor As Object)
+        grid(0, grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(columna).Value) = CStr(valor)).Index).Value = True
+    End Sub
+
+    ''' <summary>Pending changes to parts: the applied one sets the part's field, the omitted one leaves it and leaves the list.</summary>
+    <Fact>
+    Public Sub CambiosDeRefaccionAplicadosYOmitidos()
+        Dim k = Nuevo(), a = Pieza(k & "A"), b = Pieza(k & "B")
+        Dim logA = Dato($"INSERT INTO tblLogRefacciones (idrefaccion, fecha, cambio, campo, valor, aplicada) OUTPUT inserted.idlogrefacciones VALUES ({a}, GETDATE(), 'SERIE', 'serie', 'NUEVA', 0)")
+        Dim logB = Dato($"INSERT INTO tblLogRefacciones (idrefaccion, fecha, cambio, campo, valor, aplicada) OUTPUT inserted.idlogrefacciones VALUES ({b}, GETDATE(), 'SERIE', 'serie', 'NUEVA', 0)")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmcambiosrefacciones)("CambioRefaccionesToolStripMenuItem")
+            Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+            C(f, "rbnatendida").Checked = True
+            C(f, "btnConsultar").PerformClick()
+            Marcar(grid, 1, logA)
+            C(f, "btnAplicar").PerformClick()
+            Marcar(grid, 1, logB)
+            C(f, "btnOmitir").PerformClick()
+            Assert.Equal({"NUEVA|1", "ANTES|-1"}, {a, b}.Select(Function(id) Dato($"SELECT serie + '|' + CONVERT(varchar, aplicada) FROM tblRefacciones INNER JOIN tblLogRefacciones ON idrefaccion = idrefacciones WHERE idrefacciones = {id}")))
+            Assert.Empty(grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) {logA, logB}.Contains(x.Cells(1).Value)))
+            C(f, "rbatendida").Checked = True
+            C(f, "btnConsultar").PerformClick()
+            Assert.Single(grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) logA.Equals(x.Cells(1).Value)))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Pending maintenance-relation changes: the applied one moves the part to the new relation, the omitted one leaves it.</summary>
+    <Fact>
+    Public Sub CambiosDeRelacionAplicadosYOmitidos()
+        Dim k = Nuevo(), nueva = Dato($"INSERT INTO tblrelacion (clave, linea) OUTPUT inserted.idrelacion VALUES ('N{k}', 'L')")
+        Dim a = Pieza(k & "A"), b = Pieza(k & "B")
+        Dim conversion = Function(id As Integer) Dato($"INSERT INTO tblconversion (idref, idrel, idrelant, fecha, estado) OUTPUT inserted.idconversion SELECT {id}, {nueva}, idrel, GETDATE(), 0 FROM tblRefacciones WHERE idrefacciones = {id}")
+        Dim convA = conversion(a), convB = conversion(b)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmcambiosrefacciones)("CambioRelaciónManttoToolStripMenuItem")
+            Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+            C(f, "rbnatendida").Checked = True
+            C(f, "btnConsultar").PerformClick()
+            Marcar(grid, 12, convA)
+            C(f, "btnAplicar").PerformClick()
+            Marcar(grid, 12, convB)
+            C(f, "btnOmitir").PerformClick()
+            Assert.Equal({$"{nueva}|1", "-1"}, {$"SELECT CONVERT(varchar, r.idrel) + '|' + CONVERT(varchar, tblconversion.estado) FROM tblRefacciones r INNER JOIN tblconversion ON idref = idrefacciones WHERE idrefacciones = {a}",
+                                                $"SELECT CONVERT(varchar, estado) FROM tblconversion WHERE idconversion = {convB}"}.Select(Function(q) Dato(q)))
+            Assert.NotEqual(nueva, Dato($"SELECT idrel FROM tblRefacciones WHERE idrefacciones = {b}"))
             f.Close()
         End Using
     End Sub
