@@ -20,7 +20,7 @@ Public Class RefaccionesAdminTests
 
     ''' <summary>A control or menu item of a form by its name (designer members are Friend).</summary>
     Private Shared Function C(f As Form, nombre As String) As Object
-        Return f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.IgnoreCase).GetValue(f)
+        Return f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(f)
     End Function
 
     Private Shared Function Dato(sql As String) As Object
@@ -413,6 +413,73 @@ Public Class RefaccionesAdminTests
             Assert.Equal({$"{nueva}|1", "-1"}, {$"SELECT CONVERT(varchar, r.idrel) + '|' + CONVERT(varchar, tblconversion.estado) FROM tblRefacciones r INNER JOIN tblconversion ON idref = idrefacciones WHERE idrefacciones = {a}",
                                                 $"SELECT CONVERT(varchar, estado) FROM tblconversion WHERE idconversion = {convB}"}.Select(Function(q) Dato(q)))
             Assert.NotEqual(nueva, Dato($"SELECT idrel FROM tblRefacciones WHERE idrefacciones = {b}"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Visibilidad frees a hidden part (estado 11) found by its inventory number; one a pending request recommends stays hidden.</summary>
+    <Fact>
+    Public Sub LiberarRefaccion()
+        Dim k = Nuevo()
+        While CInt(Dato("SELECT COUNT(*) FROM tblRefacciones")) < 10 ' the screen takes a one-digit id for none
+            Pieza(Nuevo())
+        End While
+        Dim libre = Pieza(k & "A"), pedida = Pieza(k & "B")
+        Dato($"UPDATE tblRefacciones SET estado_ref = 11 WHERE idrefacciones IN ({libre}, {pedida}); INSERT INTO tblSolicitudes_Ref (idRef_recomendada, estado) VALUES ({pedida}, 0)")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmLiberar)("ToolStripMenuItem28")
+            For Each inventario In {k & "A", k & "B"}
+                C(f, "txtbus").Text = inventario
+                C(f, "cmdBusquedaNext").PerformClick()
+                Assert.Equal(inventario, CStr(DirectCast(C(f, "Grid"), DataGridView).Rows(0).Cells("no_inventario").Value))
+                C(f, "tsbNuevo").PerformClick()
+            Next
+            Assert.Equal({"0", "11"}, {libre, pedida}.Select(Function(id) CStr(Dato($"SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = {id}"))))
+            Assert.Equal({"Liberada con éxito: 1", "No se puede liberar esta refacción existe relación con una solicitud"}, ui.Messages)
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Deshabilitadas lists the parts given estado 10 and finds text in them.</summary>
+    <Fact>
+    Public Sub RefaccionesDeshabilitadas()
+        Dim k = Nuevo(), baja = Pieza(k & "A")
+        Pieza(k & "B")
+        Dato($"UPDATE tblRefacciones SET estado_ref = 10 WHERE idrefacciones = {baja}")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmRefaccionesDes)("RefaccionesToolStripMenuItem")
+            Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+            Dim inventarios = grid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("NO_inventario").Value)).ToList
+            Assert.Contains(k & "A", inventarios)
+            Assert.DoesNotContain(k & "B", inventarios)
+            C(f, "txtBusquedagrid").Text = k & "A"
+            C(f, "Button2").PerformClick()
+            Assert.Equal(k & "A", CStr(grid.CurrentCell.Value))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Órdenes: the parts of an order kept aside are listed by its reason and entered into the stock with their guide detail.</summary>
+    <Fact>
+    Public Sub OrdenOcultaIngresa()
+        Dim k = Nuevo(), orden = "ORD" & k
+        Dato($"INSERT INTO tblDescripcion (NombreDescripcion) VALUES ('D{k}'); INSERT INTO tblMarcas_Ref (nombre_marca_ref) VALUES ('M{k}');" &
+             $"INSERT INTO tblmodelos_Ref (nombre_modelo_ref, idmarca_ref) SELECT 'O{k}', MAX(idmarcas_ref) FROM tblMarcas_Ref")
+        Dim rel = Dato($"INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L{k}', 'D{k}', 'M{k}', 'O{k}', 1)")
+        Dim entrada = Dato($"INSERT INTO tblnuevaentrada (guia, fecha) OUTPUT inserted.idnuevaentrada VALUES ('G{k}', GETDATE())")
+        Dato("INSERT INTO tblProvisionalog (idprovisional, clave, linea, inventario, cantidad, descripcion, marca, modelo, serie, condicion, observaciones, idlinea, iddescripcion, idmarca, idmodelo, " &
+             "idcondicion, idposicion, motivo, esnueva, llevaserie, idrelacion, actualiza, cerrado, aviso, guia) " &
+             $"VALUES ({entrada}, '{k}', 'L{k}', 'I{k}', '1', 'D{k}', 'M{k}', 'O{k}', 'S{k}', 'USADA', 'ok', 1, 'D{k}', 'M{k}', 'O{k}', 2, 1, '{orden}', '1', '1', {rel}, '0', '0', '', 'G{k}')")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmOrdenesOcultas)("ÓrdenesToolStripMenuItem")
+            Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+            C(f, "txtdato").Text = orden
+            C(f, "Button4").PerformClick()
+            Assert.Equal({k}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("Clave").Value)))
+            grid.Rows(0).Selected = True
+            C(f, "tsbNuevo").PerformClick()
+            Assert.Equal($"S{k}|G{k}", Dato("SELECT serie + '|' + guia FROM tblRefacciones INNER JOIN tbldetalles_guia ON idref = idrefacciones " &
+                                            $"WHERE no_inventario = 'I{k}' AND motivo_entrada = '{orden}' AND identrada = {entrada}"))
             f.Close()
         End Using
     End Sub
