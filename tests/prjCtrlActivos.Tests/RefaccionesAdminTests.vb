@@ -248,7 +248,7 @@ Public Class RefaccionesAdminTests
         Dim buzon = IO.Path.Combine(IO.Path.GetTempPath(), k)
         Using smtp = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"-m aiosmtpd -n -l 127.0.0.1:{puerto} -c aiosmtpd.handlers.Mailbox {buzon}") With {.UseShellExecute = False}), ui As New Ui
             Try
-                Ui.WaitUntil(Function() IO.Directory.Exists(buzon))
+                Ui.WaitUntil(Function() My.Computer.FileSystem.DirectoryExists(buzon))
                 Dim cfg = Abrir(Of frmConfiguraMail)("ConfigurarToolStripMenuItem")
                 C(cfg, "txtservidor").Text = "127.0.0.1"
                 C(cfg, "txtpuerto").Text = puerto.ToString
@@ -261,7 +261,7 @@ Public Class RefaccionesAdminTests
                 grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells("paras").Value) = para).Selected = True
                 C(f, "btnimprimir").PerformClick()
                 Assert.Equal({"Configuración guardada", "Enviados con éxito"}, ui.Messages)
-                Assert.True(Ui.WaitUntil(Function() IO.Directory.GetFiles(IO.Path.Combine(buzon, "new")).Any(Function(m) IO.File.ReadAllText(m).Contains(para))))
+                Assert.True(Ui.WaitUntil(Function() My.Computer.FileSystem.GetFiles(IO.Path.Combine(buzon, "new")).Any(Function(m) My.Computer.FileSystem.ReadAllText(m).Contains(para))))
                 f.Close()
             Finally
                 If Not smtp.HasExited Then smtp.Kill()
@@ -349,8 +349,6 @@ Public Class RefaccionesAdminTests
             Archivo(ui, llenado)
             C(f, "ToolStripButton7").PerformClick()
             Assert.Equal(5, CInt(Dato($"SELECT COUNT(*) FROM tblRefacciones WHERE clave = '{k}' AND serie LIKE 'S{k}-%' AND llevaSerie = 1")))
-            ' Mono's File.Exists/Delete miss C:\ paths, so the code's delete leaves the SpreadsheetML it appends to.
-            IO.File.Delete("C:/ControlActivos/Refacciones por lote.xls")
             C(f, "ToolStripButton4").PerformClick()
             Assert.True(Contiene(libro, k))
             f.Close()
