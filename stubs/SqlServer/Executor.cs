@@ -95,8 +95,9 @@ class Server
         }
     }
 
-    // Windows paths as the program writes them (C:\dir\file) are taken as /dir/file, as Mono's MONO_IOMAP does.
-    public static string MapPath(string p) => Regex.Replace(p, "^[A-Za-z]:", "").Replace('\\', '/');
+    // Windows paths as the program writes them (C:\dir\file) are taken as C:/dir/file under the data folder, where Mono's
+    // MONO_IOMAP puts them for the program, which runs in that folder.
+    public string MapPath(string p) => Path.Combine(DataDir, p.Replace('\\', '/'));
 }
 
 class Session : IDisposable
@@ -194,7 +195,10 @@ class Session : IDisposable
             case UpdateStatement up: NonQuery(Sql(up), 0xC5); break;
             case DeleteStatement del: NonQuery(Sql(del), 0xC4); break;
             case IfStatement iff:
-                if (Convert.ToInt64(Scalar($"SELECT CASE WHEN {Sql(iff.Predicate)} THEN 1 ELSE 0 END")) == 1) Exec(iff.ThenStatement);
+                // ScriptDom starts a bare IF EXISTS predicate at its "(", leaving EXISTS out.
+                string pred = Sql(iff.Predicate);
+                if (iff.Predicate is ExistsPredicate && !pred.StartsWith("EXISTS", StringComparison.OrdinalIgnoreCase)) pred = "EXISTS " + pred;
+                if (Convert.ToInt64(Scalar($"SELECT CASE WHEN {pred} THEN 1 ELSE 0 END")) == 1) Exec(iff.ThenStatement);
                 else if (iff.ElseStatement != null) Exec(iff.ElseStatement);
                 break;
             case BeginEndBlockStatement block:
@@ -451,7 +455,7 @@ class Session : IDisposable
     void Backup(string db, string device)
     {
         string name = server.Find(db) ?? throw new SqlError(911, $"Database '{db}' does not exist. Make sure that the name is entered correctly.");
-        string path = Server.MapPath(device);
+        string path = server.MapPath(device);
         if (!Directory.Exists(Path.GetDirectoryName(Path.GetFullPath(path))))
             throw new SqlError(3201, $"Cannot open backup device '{device}'. Operating system error 3(The system cannot find the path specified.).");
         using (var src = server.Open(name))
@@ -467,7 +471,7 @@ class Session : IDisposable
 
     void Restore(string db, string device)
     {
-        string path = Server.MapPath(device);
+        string path = server.MapPath(device);
         if (!File.Exists(path))
             throw new SqlError(3201, $"Cannot open backup device '{device}'. Operating system error 2(The system cannot find the file specified.).");
         string name = server.Find(db) ?? db;

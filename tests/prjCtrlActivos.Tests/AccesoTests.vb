@@ -30,6 +30,7 @@ Public Class AccesoTests
             c = c.Parent
         End While
         f.TabControl1.SelectedTab = CType(c, TabPage)
+        b.Visible = True ' Crear BDatos is kept hidden on its tab
         b.PerformClick()
     End Sub
 
@@ -116,5 +117,154 @@ Public Class AccesoTests
         Finally
             f.Close()
         End Try
+    End Sub
+    ''' <summary>Opens Configurar BD from the main window and returns it.</summary>
+    Private Shared Function ConfigDB(f As frmPrincipalEx) As frmConfigDB
+        f.catconfigurar.PerformClick()
+        Return Forms.frmConfigDB
+    End Function
+
+    <Fact>
+    Public Sub VerificarLaConexionConElServidorYConUnoQueNoEsta()
+        Dim servidor = GetSetting("ControldeActivos", "General", "Server", "")
+        Dim f = Entrar()
+        Try
+            Dim c = ConfigDB(f)
+            Using ui As New Ui
+                c.sql.Checked = True
+                c.cboDB.Text = GetSetting("ControldeActivos", "General", "DB", "")
+                c.txtUsuario.Text = GetSetting("ControldeActivos", "General", "Usuario", "")
+                c.txtPass.Text = GetSetting("ControldeActivos", "General", "Pass", "")
+                For Each s In {servidor, "127.0.0.1,1"}
+                    c.cboServer.Text = s
+                    Pulsar(c, c.btnVerificar)
+                Next
+                Assert.Equal("La prueba de Conexión es Correcta", ui.Messages(0))
+                Assert.NotEqual(ui.Messages(0), ui.Messages(1))
+            End Using
+        Finally
+            SaveSetting("ControldeActivos", "General", "Server", servidor)
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RespaldarEscribeElRespaldoYRestaurarDevuelveLosDatos()
+        Dim marca = Guid.NewGuid().ToString("N")
+        Dim ruta = "C:\respaldo_" & marca & ".bak"
+        Dim f = Entrar()
+        Try
+            Dim c = ConfigDB(f)
+            Using ui As New Ui
+                c.txtrutaserver.Text = ruta
+                Pulsar(c, c.Button11)
+                Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'respaldo', '" & marca & "')")
+                Pulsar(c, c.Button9)
+                Assert.True(IO.File.Exists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "respaldo_" & marca & ".bak")))
+                Dato("DELETE FROM tblLog WHERE usuario = '" & marca & "'")
+                c.Button10.Enabled = True ' as the administrator's unlock leaves it
+                Pulsar(c, c.Button10)
+                Assert.Equal({"Ruta de backup guardada con éxito", "La información fué respaldada con éxito", "La información fué restaurada"}, ui.Messages)
+            End Using
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblLog WHERE usuario = '" & marca & "'")))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConsultarMovimientosMasivosYCrearBDatosAbrenSusPantallas()
+        Dim marca = Guid.NewGuid().ToString("N")
+        Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'masivo', '" & marca & "')")
+        Dim f = Entrar()
+        Try
+            Dim c = ConfigDB(f)
+            c.btnConsultar.Enabled = True ' as the administrator's unlock leaves it
+            Pulsar(c, c.btnConsultar)
+            Assert.True(Forms.frmLog.Visible)
+            Assert.Contains(CType(Forms.frmLog.Grid.DataSource, DataTable).Rows.Cast(Of DataRow)(), Function(r) r("usuario").ToString = marca)
+            Forms.frmLog.Close()
+            Dim aviso As String = Nothing
+            Using ui As New Ui
+                ui.OnForm(Of frmCrearBD)(Sub(d)
+                                             aviso = d.LabelInfo.Text
+                                             d.Close()
+                                         End Sub)
+                Pulsar(c, c.Button7)
+            End Using
+            Assert.Equal("Indica la base de datos a crear y selecciona la instancia", aviso)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SQLManEjecutaLaConsultaEscrita()
+        Dim f = Entrar()
+        Try
+            f.ToolStripMenuItem37.PerformClick()
+            Dim s = Forms.frmSQLMan
+            s.Panel2.Enabled = True ' as the administrator's key leaves it
+            s.txtconsulta.Text = "SELECT usuNombre FROM tblUsuarios WHERE usuNombre = 'ADMIN'"
+            s.Button1.PerformClick()
+            Assert.Equal("Total: 1", s.lbltot.Text)
+            Assert.Equal("admin", s.DataGridView1.Rows(0).Cells(0).Value)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ElRegistroRechazaUnCodigoInventadoYLaSolicitudDelEquipo()
+        Dim f = Entrar()
+        Try
+            Dim r = Forms.frmRegistro
+            r.MdiParent = f
+            r.Show()
+            Using ui As New Ui
+                r.Button1.PerformClick()
+                Forms.frmRegistrando.Button1.PerformClick()
+                Dim solicitud = Forms.frmRegistrando.txtCode.Text
+                Assert.NotEqual("", solicitud)
+                For Each codigo In {solicitud, "AF350-0000-1111-2222"}
+                    r.txtCode.Text = codigo
+                    r.btnRegistrar.PerformClick()
+                Next
+                Assert.Equal({"Clave Incorrecta", "Clave Incorrecta"}, ui.Messages)
+            End Using
+            Assert.False(verRegistro())
+            Forms.frmRegistrando.Close()
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LosAyudantesDeDatosRecibenParametrosYLeenComoSqlServer()
+        Dim folio = New Random().Next(100000000, 999999999)
+        Dim fecha As New Date(2024, 3, 5, 14, 7, 9)
+        Dim doc As Byte() = {0, 1, 2, 255, 128}
+        Dim cmd As New SqlCommand With {.Connection = pfAbrirConexionEx()}
+        cmd.Connection.Open()
+        cmd.Parameters.AddWithValue("@folio", folio)
+        cmd.Parameters.AddWithValue("@fecha", fecha)
+        cmd.Parameters.AddWithValue("@cancelado", True)
+        cmd.Parameters.AddWithValue("@doc", doc)
+        Assert.Equal(2, pfExecQuery("INSERT INTO tblES (Folio, feReg, iscancelado) VALUES (@folio, @fecha, @cancelado); INSERT INTO tblrepofolios (idrepofolios, archivo) VALUES (@folio, @doc)", cmd))
+        cmd.Connection.Close()
+        Dim fila = pfExecQuerySelect("SELECT feReg, iscancelado, archivo FROM [tblES] INNER JOIN dbo.tblrepofolios ON idrepofolios = Folio WHERE Folio = " & folio).Tables(0).Rows(0)
+        Assert.Equal(fecha, fila("feReg"))
+        Assert.Equal(True, fila("iscancelado"))
+        Assert.Equal(doc, fila("archivo"))
+
+        Dim donde = " FROM tblES WHERE Folio = " & folio
+        Assert.Equal("1", getdato("SELECT TOP 1 COUNT(*) AS n" & donde & " AND iscancelado = 1 AND feReg BETWEEN " & FechaSQLinicio(fecha) & " AND " & FechaSQLfin(fecha), "n"))
+        Assert.Equal("5@2024@3@F" & folio, getdatos("SELECT DATEDIFF(day, feReg, CONVERT(DATETIME, '20240310', 112)), YEAR(feReg), MONTH(feReg), IIF(iscancelado = 1, 'F', 'X') + CAST(Folio AS VARCHAR(10))" & donde, 4))
+        Assert.Equal("admin", lfGetDato("SELECT usuNombre FROM JalvofenBD.dbo.tblUsuarios WHERE usuNombre = 'ADMIN' AND usuPass LIKE 'AD%'", "usuNombre"))
+        Assert.Equal(-1, pfExecQuery("IF NOT EXISTS (SELECT *" & donde & ") BEGIN DELETE FROM tblES END", Nothing))
+        Assert.Equal(1, pfExecQuery("IF EXISTS (SELECT *" & donde & ") BEGIN UPDATE tblES SET iscancelado = 'False' WHERE Folio = " & folio & " END ELSE BEGIN DELETE FROM tblES END", Nothing))
+        Assert.Equal("False", getdato("SELECT iscancelado" & donde, "iscancelado"))
+        Assert.True(getfolio() > folio)
+        Assert.NotEqual("", lfGetColumn("INSERT INTO tblDatosInv (descripcion) OUTPUT inserted.idDatosInv VALUES ('" & folio & "')"))
     End Sub
 End Class
