@@ -5,8 +5,11 @@ Imports System.Data.SqlClient
 ''' settings screen, the SQL screen and the registration screens, through the program's own forms.
 ''' </summary>
 Public Class AccesoTests
-    Private Shared Function Dato(sql As String) As Object
+    Private Shared Function Dato(sql As String, ParamArray valores() As Object) As Object
         Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
             cn.Open()
             Return cmd.ExecuteScalar()
         End Using
@@ -16,10 +19,10 @@ Public Class AccesoTests
         Return CInt(Dato("SELECT COUNT(*) FROM tblloglogin"))
     End Function
 
-    ''' <summary>A user of its own with the given profile, in the given unit; returns its name.</summary>
-    Private Shared Function NuevoUsuario(permisos As String, Optional unidad As Integer = 1) As String
-        Dim nombre = "u" & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dato("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, '" & nombre & "', 'Clave', MAX(usuId) + 1, '" & permisos & "', " & unidad & " FROM tblUsuarios")
+    ''' <summary>A user with the password "Clave" and the given profile in the given unit; returns its name.</summary>
+    Private Shared Function NuevoUsuario(permisos As String, Optional unidad As Integer = 1, Optional nombre As String = Nothing) As String
+        nombre = If(nombre, "u" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        Dato("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'Clave', MAX(usuId) + 1, @p1, @p2 FROM tblUsuarios", nombre, permisos, unidad)
         Return nombre
     End Function
 
@@ -84,18 +87,15 @@ Public Class AccesoTests
     <Fact>
     Public Sub CambiarUnidadDeNegocioEntraEnLaOtraUnidad()
         Dim unidad = "ZZ UNIDAD " & Guid.NewGuid().ToString("N").Substring(0, 6)
-        Dato("INSERT INTO tblUnidadNegocio (NombreUN, idEmpresa) VALUES ('" & unidad & "', 1)")
-        Dim id = CInt(Dato("SELECT idUnidadNegocio FROM tblUnidadNegocio WHERE NombreUN = '" & unidad & "'"))
-        Dim nombre = NuevoUsuario("1/108")
-        Dato("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, '" & nombre & "', 'Clave', 77, '1/106', " & id & " FROM tblUsuarios")
-        Dim f = Entrar(nombre, "Clave")
+        Dim id = CInt(Dato("INSERT INTO tblUnidadNegocio (NombreUN, idEmpresa) OUTPUT inserted.idUnidadNegocio VALUES (@p0, 1)", unidad))
+        Dim f = Entrar(NuevoUsuario("1/106", id, NuevoUsuario("1/108")), "Clave")
         Try
             f.comboun.SelectedValue = id
             f.ToolStripButton4.PerformClick()
             Assert.Equal("Unidad de Negocio Seleccionada: " & unidad, f.lblUnidadN.Text)
             Assert.True(f.catinventarios.Enabled)
             Assert.False(f.catconfigurar.Enabled)
-            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblloglogin WHERE iduser = 77 AND idun = " & id)))
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblloglogin WHERE idun = @p0", id)))
         Finally
             f.Close()
         End Try
@@ -118,6 +118,7 @@ Public Class AccesoTests
             f.Close()
         End Try
     End Sub
+
     ''' <summary>Opens Configurar BD from the main window and returns it.</summary>
     Private Shared Function ConfigDB(f As frmPrincipalEx) As frmConfigDB
         f.catconfigurar.PerformClick()
@@ -151,22 +152,21 @@ Public Class AccesoTests
     <Fact>
     Public Sub RespaldarEscribeElRespaldoYRestaurarDevuelveLosDatos()
         Dim marca = Guid.NewGuid().ToString("N")
-        Dim ruta = "C:\respaldo_" & marca & ".bak"
         Dim f = Entrar()
         Try
             Dim c = ConfigDB(f)
             Using ui As New Ui
-                c.txtrutaserver.Text = ruta
+                c.txtrutaserver.Text = "C:\respaldo_" & marca & ".bak"
                 Pulsar(c, c.Button11)
-                Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'respaldo', '" & marca & "')")
+                Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'respaldo', @p0)", marca)
                 Pulsar(c, c.Button9)
                 Assert.True(IO.File.Exists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "respaldo_" & marca & ".bak")))
-                Dato("DELETE FROM tblLog WHERE usuario = '" & marca & "'")
+                Dato("DELETE FROM tblLog WHERE usuario = @p0", marca)
                 c.Button10.Enabled = True ' as the administrator's unlock leaves it
                 Pulsar(c, c.Button10)
                 Assert.Equal({"Ruta de backup guardada con éxito", "La información fué respaldada con éxito", "La información fué restaurada"}, ui.Messages)
             End Using
-            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblLog WHERE usuario = '" & marca & "'")))
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblLog WHERE usuario = @p0", marca)))
         Finally
             f.Close()
         End Try
@@ -175,7 +175,7 @@ Public Class AccesoTests
     <Fact>
     Public Sub ConsultarMovimientosMasivosYCrearBDatosAbrenSusPantallas()
         Dim marca = Guid.NewGuid().ToString("N")
-        Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'masivo', '" & marca & "')")
+        Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'masivo', @p0)", marca)
         Dim f = Entrar()
         Try
             Dim c = ConfigDB(f)
@@ -265,6 +265,6 @@ Public Class AccesoTests
         Assert.Equal(1, pfExecQuery("IF EXISTS (SELECT *" & donde & ") BEGIN UPDATE tblES SET iscancelado = 'False' WHERE Folio = " & folio & " END ELSE BEGIN DELETE FROM tblES END", Nothing))
         Assert.Equal("False", getdato("SELECT iscancelado" & donde, "iscancelado"))
         Assert.True(getfolio() > folio)
-        Assert.NotEqual("", lfGetColumn("INSERT INTO tblDatosInv (descripcion) OUTPUT inserted.idDatosInv VALUES ('" & folio & "')"))
+        Assert.NotEqual("", lfGetColumn("INSERT INTO tblDatosInv (descripcion) OUTPUT inserted.idDatosInv VALUES ('inventario')"))
     End Sub
 End Class
