@@ -37,6 +37,25 @@ Public Class AccesoTests
         b.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Closes the main window, disposing first the login and the dialogs and message boxes its windows
+    ''' own: Mono's finalizer of a dialog whose owner is gone throws and ends the test run.
+    ''' </summary>
+    Private Shared Sub Salir(f As Form)
+        For Each d In f.MdiChildren.Concat({f, Forms.frmacceso})
+            Soltar(d)
+        Next
+        Forms.frmacceso.Dispose()
+        f.Close()
+    End Sub
+
+    Private Shared Sub Soltar(f As Form)
+        For Each o In f.OwnedForms
+            Soltar(o)
+            o.Dispose()
+        Next
+    End Sub
+
     <Fact>
     Public Sub ElAdministradorEntraConSusPermisosYSusPendientes()
         Dim antes = Sesiones()
@@ -48,7 +67,7 @@ Public Class AccesoTests
             Assert.Matches("^Pendientes: \d+$", f.lblpendientes.Text)
             Assert.Equal(antes + 1, Sesiones())
         Finally
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
@@ -60,7 +79,7 @@ Public Class AccesoTests
             Assert.True(f.catconfigurar.Enabled)
             Assert.False(f.catinventarios.Enabled)
         Finally
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
@@ -81,7 +100,7 @@ Public Class AccesoTests
             Assert.Equal({"El ususario indicado no es correcto", "La contraseña no es correcta"}, ui.Messages)
         End Using
         Assert.Equal("si", Forms.frmPrincipalEx.lblUsuario.Text)
-        Forms.frmPrincipalEx.Close()
+        Salir(Forms.frmPrincipalEx)
     End Sub
 
     <Fact>
@@ -97,7 +116,7 @@ Public Class AccesoTests
             Assert.False(f.catconfigurar.Enabled)
             Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblloglogin WHERE idun = @p0", id)))
         Finally
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
@@ -115,7 +134,7 @@ Public Class AccesoTests
             Assert.False(f.catconfigurar.Enabled)
             Assert.Equal(antes + 1, Sesiones())
         Finally
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
@@ -145,7 +164,7 @@ Public Class AccesoTests
             End Using
         Finally
             SaveSetting("ControldeActivos", "General", "Server", servidor)
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
@@ -168,7 +187,7 @@ Public Class AccesoTests
             End Using
             Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblLog WHERE usuario = @p0", marca)))
         Finally
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
@@ -194,7 +213,7 @@ Public Class AccesoTests
             End Using
             Assert.Equal("Indica la base de datos a crear y selecciona la instancia", aviso)
         Finally
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
@@ -210,7 +229,7 @@ Public Class AccesoTests
             Assert.Equal("Total: 1", s.lbltot.Text)
             Assert.Equal("admin", s.DataGridView1.Rows(0).Cells(0).Value)
         Finally
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
@@ -235,7 +254,7 @@ Public Class AccesoTests
             Assert.False(verRegistro())
             Forms.frmRegistrando.Close()
         Finally
-            f.Close()
+            Salir(f)
         End Try
     End Sub
 
