@@ -179,7 +179,7 @@ Public Class AccesoTests
                 Pulsar(c, c.Button11)
                 Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'respaldo', @p0)", marca)
                 Pulsar(c, c.Button9)
-                Assert.True(IO.File.Exists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "respaldo_" & marca & ".bak")))
+                Assert.True(My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "respaldo_" & marca & ".bak")))
                 Dato("DELETE FROM tblLog WHERE usuario = @p0", marca)
                 c.Button10.Enabled = True ' as the administrator's unlock leaves it
                 Pulsar(c, c.Button10)
