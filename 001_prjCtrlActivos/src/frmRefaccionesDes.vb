@@ -133,7 +133,7 @@ Public Class frmRefaccionesDes
 
 
                 For ccol = 0 To ncols
-                    For crow = 0 To nrows - 1
+                    For crow = 0 To nrows
                         Try
                             ' Cells are scanned column by column, top to bottom, so the match
                             ' order follows columns rather than rows. A cell whose value throws on
@@ -195,7 +195,7 @@ Public Class frmRefaccionesDes
 
 
                 For ccol = 0 To ncols
-                    For crow = 0 To nrows - 1
+                    For crow = 0 To nrows
                         Try
                             If Grid.Rows(crow).Cells(ccol).Value.ToString.ToUpper.Contains(buscar) Then
                                 encontrados += 1

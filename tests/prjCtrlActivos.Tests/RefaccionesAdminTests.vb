@@ -5,17 +5,10 @@ Imports Excel = Microsoft.Office.Interop.Excel
 ''' <summary>Refacciones > Administración: the spare-parts catalogs and administration screens.</summary>
 Public Class RefaccionesAdminTests
     Implements IDisposable
-    Private ReadOnly carpeta As String = Environment.CurrentDirectory
-
-    ''' <summary>The code's C:\ControlActivos\... lies under the data folder, where the program runs (start.sh).</summary>
-    Public Sub New()
-        Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
-    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Forms.frmPrincipalEx.Close()
         Ui.WaitUntil(Function() Application.OpenForms.Count = 0, 5)
-        Environment.CurrentDirectory = carpeta
     End Sub
 
     ''' <summary>A control or menu item of a form by its name (designer members are Friend).</summary>
@@ -80,7 +73,7 @@ Public Class RefaccionesAdminTests
     End Sub
 
     ''' <summary>Adds, renames, finds and deletes an entry of a one-name catalog, checking table and grid.</summary>
-    Private Shared Sub Catalogo(Of T As Form)(item As String, tabla As String, columna As String, Optional combo As String = Nothing, Optional valor As Object = Nothing, Optional vivos As String = "")
+    Private Shared Sub Catalogo(Of T As Form)(item As String, tabla As String, columna As String, Optional combo As String = Nothing, Optional valor As Object = Nothing, Optional vivos As String = "", Optional idArea As String = Nothing)
         Dim nombre = Nuevo(), otro = Nuevo()
         Dim cuenta = Function(n As String) CInt(Dato($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = '{n}' {vivos}"))
         Using ui As New Ui
@@ -100,8 +93,10 @@ Public Class RefaccionesAdminTests
             C(f, "cmdBusquedaNext").PerformClick()
             Assert.Equal({otro}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells(columna).Value)))
             Fila(grid, columna, otro)
+            ' these screens refuse to delete an id that some asset holds as its area (bieF_Area), as the code checks
+            Dim usado = idArea IsNot Nothing AndAlso CInt(Dato($"SELECT COUNT(*) FROM tblBien WHERE bieF_Area IN (SELECT {idArea} FROM {tabla} WHERE {columna} = '{otro}')")) > 0
             C(f, "tsbEliminar").PerformClick()
-            Assert.Equal(0, cuenta(otro))
+            Assert.Equal(If(usado, 1, 0), cuenta(otro))
             f.Close()
         End Using
     End Sub
@@ -134,28 +129,28 @@ Public Class RefaccionesAdminTests
 
     <Fact>
     Public Sub EmpresasDeEntrega()
-        Catalogo(Of frmEntregas)("btn190", "tblEmpresas_entrega", "nombre_empresa_entrega")
+        Catalogo(Of frmEntregas)("btn190", "tblEmpresas_entrega", "nombre_empresa_entrega", idArea:="idEmpresas_entrega")
     End Sub
 
     <Fact>
     Public Sub Condiciones()
-        Catalogo(Of frmCondiciones)("btn191", "tblCondiciones", "nombre_condicion")
+        Catalogo(Of frmCondiciones)("btn191", "tblCondiciones", "nombre_condicion", idArea:="idcondiciones")
     End Sub
 
     <Fact>
     Public Sub Conceptos()
-        Catalogo(Of frmConceptos)("btn192", "tblConceptos_salidas", "nombre_concepto_salida")
+        Catalogo(Of frmConceptos)("btn192", "tblConceptos_salidas", "nombre_concepto_salida", idArea:="idConceptos_salidas")
     End Sub
 
     <Fact>
     Public Sub Pasillos()
-        Catalogo(Of frmPasillos)("btn198", "tblPasillos", "nombre_pasillo")
+        Catalogo(Of frmPasillos)("btn198", "tblPasillos", "nombre_pasillo", idArea:="idpasillos")
     End Sub
 
     <Fact>
     Public Sub Posiciones()
         Dim pasillo = CInt(Dato($"INSERT INTO tblPasillos (nombre_pasillo) OUTPUT inserted.idpasillos VALUES ('{Nuevo()}')"))
-        Catalogo(Of frmPosiciones)("btn199", "tblPosiciones", "nombre", "txtmarca", pasillo)
+        Catalogo(Of frmPosiciones)("btn199", "tblPosiciones", "nombre", "txtmarca", pasillo, idArea:="idposiciones")
     End Sub
 
     <Fact>

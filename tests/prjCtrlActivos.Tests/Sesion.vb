@@ -19,8 +19,28 @@ Friend Module Sesion
                                 End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Closes what earlier tests left open, so each test starts from a fresh main window. The login and the
+    ''' dialogs and message boxes windows own are disposed first: Mono's finalizer of a dialog whose owner is
+    ''' gone throws and ends the test run.
+    ''' </summary>
+    Public Sub CerrarTodo()
+        Dim abiertas = Application.OpenForms.Cast(Of Form)().ToList()
+        For Each f In abiertas
+            For Each o In f.OwnedForms
+                o.Dispose()
+            Next
+        Next
+        Forms.frmacceso.Dispose()
+        abiertas.Reverse()
+        For Each f In abiertas
+            f.Close()
+        Next
+    End Sub
+
     ''' <summary>Shows the main window signed in as the seeded administrator and returns it.</summary>
     Public Function Entrar(Optional usuario As String = "admin", Optional pass As String = "admin") As frmPrincipalEx
+        CerrarTodo()
         Using ui As New Ui
             Login(ui, usuario, pass)
             Forms.frmPrincipalEx.Show()

@@ -16,6 +16,8 @@ Public Class Ui
     Public Answer As DialogResult = DialogResult.Yes
 
     Public Sub New()
+        ' the xunit console works in the tests' folder; the program's C:\ paths belong in the data folder (tests/run)
+        If Environment.GetEnvironmentVariable("ACTIVOS_DATA") IsNot Nothing Then Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
         tmr.Start()
     End Sub
 
