@@ -1,8 +1,7 @@
 ''' <summary>
 ''' Registro de CB: registers an exit folio (tblES) for assets of this unit, read by tag, going to
-''' another unit. Each asset moves to the destination's PENDIENTE cost centre, where
-''' frmPendienteUbica places it once the folio has been authorized, recorded by the guard and
-''' received; cancelling sends it back (frmCancelarFolios).
+''' another unit. The assets stay where they are until the guard records the exit (frmSalidaVig),
+''' which moves them to the destination's PENDIENTE cost centre.
 ''' </summary>
 Public Class frmMovimientos
     Dim AccesoSQL As New AccesoBD
@@ -85,17 +84,11 @@ Public Class frmMovimientos
             MessageBox.Show("Seleccione la unidad de negocio destino y el tipo de salida")
             Exit Sub
         End If
-        Dim cc As DataTable = lfConsulta("SELECT idCentroCostos FROM tblCentroCostos WHERE NombreCC = 'PENDIENTE' AND idUnidadNegocio = @une", "@une", cboUNE.SelectedValue)
-        If cc.Rows.Count = 0 Then
-            MessageBox.Show("La unidad de negocio destino no tiene centro de costos PENDIENTE")
-            Exit Sub
-        End If
         Dim folio As String = getfolio().ToString
         Dim iduser As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
         Dim firma As String = iduser & "_" & New cMd5Hash().Md5FromString(iduser & "_" & folio & "_" & "Sol")
         Dim _sql As String = "INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, isfacturado, iscambiofolio, iscancelado, idPisoS, idUNS, idUNE, idResponsable, idTipoSalida, feReg, folioAnt, entrega, notas, firmasol)"
-        _sql &= " VALUES (@folio, @idbien, 0, 0, 0, 0, 0, 0, @piso, @uns, @une, @resp, @tipo, @fecha, 0, @entrega, @notas, @firma);"
-        _sql &= " UPDATE tblBien SET bieF_Centro_Costos = @cc WHERE bieIdBien = @idbien"
+        _sql &= " VALUES (@folio, @idbien, 0, 0, 0, 0, 0, 0, @piso, @uns, @une, @resp, @tipo, @fecha, 0, @entrega, @notas, @firma)"
         Try
             Using cn As SqlClient.SqlConnection = AccesoSQL.CadenaSQL()
                 cn.Open()
@@ -112,7 +105,6 @@ Public Class frmMovimientos
                         cmd.Parameters.AddWithValue("@entrega", txtEntrega.Text.Trim.ToUpper)
                         cmd.Parameters.AddWithValue("@notas", txtNotas.Text.Trim)
                         cmd.Parameters.AddWithValue("@firma", firma)
-                        cmd.Parameters.AddWithValue("@cc", cc.Rows(0)(0))
                         cmd.ExecuteNonQuery()
                     End Using
                 Next

@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Salidas de Vigilancia: the guard records that an authorized exit folio of this unit left
-''' (istransito), after which frmEntradaVig can receive it at the destination.
+''' (istransito): its assets go to the destination's PENDIENTE cost centre, where frmEntradaVig
+''' receives them and frmPendienteUbica places them.
 ''' </summary>
 Public Class frmSalidaVig
     Dim AccesoSQL As New AccesoBD
@@ -68,7 +69,10 @@ Public Class frmSalidaVig
         Dim iduser As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
         Dim firma As String = iduser & "_" & New cMd5Hash().Md5FromString(iduser & "_" & folio & "_" & "Vigs")
         Try
-            Using cmd As New SqlClient.SqlCommand("UPDATE tblES SET istransito = 1, feTransito = @fecha, firmavigs = @firma WHERE Folio = @folio AND iscancelado = 0", AccesoSQL.CadenaSQL())
+            Dim _sql As String = "UPDATE tblES SET istransito = 1, feTransito = @fecha, firmavigs = @firma WHERE Folio = @folio AND iscancelado = 0;"
+            _sql &= " UPDATE tblBien SET bieF_Centro_Costos = (SELECT MIN(idCentroCostos) FROM tblCentroCostos WHERE NombreCC = 'PENDIENTE' AND idUnidadNegocio ="
+            _sql &= " (SELECT MAX(idUNE) FROM tblES WHERE Folio = @folio)) WHERE bieIdBien IN (SELECT idBien FROM tblES WHERE Folio = @folio AND iscancelado = 0)"
+            Using cmd As New SqlClient.SqlCommand(_sql, AccesoSQL.CadenaSQL())
                 cmd.Parameters.AddWithValue("@fecha", Now)
                 cmd.Parameters.AddWithValue("@firma", firma)
                 cmd.Parameters.AddWithValue("@folio", CInt(folio))
