@@ -51,12 +51,16 @@ Public Class frmpendientes
             ' If Fill throws, the column clear and rebind below are skipped, so the grid keeps
             ' whatever it showed before, behind the error message.
             daBase.Fill(dsBase, "BienCon")
+            ' Mono's grid sizes every column to all cells as each column is added, before the rows
+            ' already there have a cell for it: the sizing waits until the columns are in.
+            dgrdBienes.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             dgrdBienes.Columns.Clear()
 
             Dim selectCol As New DataGridViewCheckBoxColumn
             dgrdBienes.Columns.Add(selectCol)
 
             dgrdBienes.DataSource = dsBase.Tables("BienCon")
+            dgrdBienes.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally

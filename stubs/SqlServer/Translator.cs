@@ -176,6 +176,13 @@ class Translator : TSqlFragmentVisitor
         Append(node.LastTokenIndex, " LIMIT " + Original(top.FirstTokenIndex, top.LastTokenIndex));
     }
 
+    // (SELECT ...) UNION ALL (SELECT ...): SQLite takes no parenthesized operand, so each becomes SELECT * FROM (...).
+    public override void Visit(BinaryQueryExpression node)
+    {
+        foreach (var q in new[] { node.FirstQueryExpression, node.SecondQueryExpression })
+            if (q is QueryParenthesisExpression) before[q.FirstTokenIndex - first].Add("SELECT * FROM ");
+    }
+
     public override void Visit(SelectScalarExpression node)
     {
         string name = node.ColumnName?.Value ?? (node.Expression as ColumnReferenceExpression)?.MultiPartIdentifier?.Identifiers.Last().Value;
