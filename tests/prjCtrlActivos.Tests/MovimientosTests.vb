@@ -1,0 +1,160 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' Exit folios (tblES) through the Salidas and Entradas screens of the main window: registered,
+''' authorized, recorded by the guard, received at the destination and placed.
+''' </summary>
+Public Class MovimientosTests
+
+    Private Shared Function Db(sql As String, ParamArray p() As Object) As Object
+        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
+            For i = 0 To p.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, p(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Ins(sql As String, ParamArray p() As Object) As Integer
+        Return CInt(Db(sql & "; SELECT CAST(SCOPE_IDENTITY() AS int)", p))
+    End Function
+
+    ''' <summary>
+    ''' Two assets of the signed-in unit (1) and a receiving unit, named to sort after it in the
+    ''' login list, with its PENDIENTE and a working cost centre, a floor and admin as a user; a
+    ''' manager of unit 1 gets the exit mails.
+    ''' </summary>
+    Private Class Datos
+        Public S As String, Tags(1) As String, Ids(1) As Integer, Une As Integer
+        Public CcPendiente, Cc, Tipo, Region, Ubicacion, Edificio, Piso, Area As Integer
+    End Class
+
+    Private Shared Function Preparar() As Datos
+        Dim d As New Datos With {.S = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper}
+        d.Une = Ins("INSERT INTO tblUnidadNegocio (NombreUN, idEmpresa, isBodega, Exportar) VALUES (@p0, 1, 0, 0)", "UNIDAD RECEPTORA " & d.S)
+        d.CcPendiente = Ins("INSERT INTO tblCentroCostos (NombreCC, idUnidadNegocio) VALUES ('PENDIENTE', @p0)", d.Une)
+        d.Cc = Ins("INSERT INTO tblCentroCostos (NombreCC, idUnidadNegocio) VALUES (@p0, @p1)", "CC " & d.S, d.Une)
+        Dim cc = Ins("INSERT INTO tblCentroCostos (NombreCC, idUnidadNegocio) VALUES (@p0, 1)", "CC " & d.S)
+        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, 'admin', 'admin', 1, (SELECT usuPermisos FROM tblUsuarios WHERE usuId = 1), @p0, 1 FROM tblUsuarios", d.Une)
+        Dim perfil = Ins("INSERT INTO tblPerfiles (Nombre, Perfil, idtp) VALUES (@p0, '', 0)", "GERENTE " & d.S)
+        Dim fun = Ins("INSERT INTO tblFuncionarios (funNombre_Usuario, fun_mail) VALUES (@p0, @p1)", "GERENTE " & d.S, "gerente" & d.S & "@localhost")
+        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, @p0, 'x', @p1, '', 1, @p2 FROM tblUsuarios", "ger" & d.S, fun, perfil)
+        d.Region = Ins("INSERT INTO tblRegion (NombreRegion) VALUES (@p0)", "REGION " & d.S)
+        d.Ubicacion = Ins("INSERT INTO tblUbicacion (NombreUbicacion, idRegion) VALUES (@p0, @p1)", "UBICACION " & d.S, d.Region)
+        d.Edificio = Ins("INSERT INTO tblEdificio (NombreEdificio, idUbicacion, idUN) VALUES (@p0, @p1, @p2)", "EDIFICIO " & d.S, d.Ubicacion, d.Une)
+        d.Piso = Ins("INSERT INTO tblPiso (NombrePiso, idEdificio) VALUES (@p0, @p1)", "PISO " & d.S, d.Edificio)
+        d.Area = Ins("INSERT INTO tblArea (NombreArea) VALUES (@p0)", "AREA " & d.S)
+        d.Tipo = Ins("INSERT INTO tblTipoSalida (TipoSalida, CambiaUN, Factura, Deshabilita, Proveedor, CambiaUbi) VALUES (@p0, 1, 1, 0, 0, 0)", "TRASPASO " & d.S)
+        Dim clase = Ins("INSERT INTO tblClaseActivo (NombreCA) VALUES (@p0)", "CLASE " & d.S)
+        Dim ta = Ins("INSERT INTO tblTipoActivo (NombreTA, idClaseActivo, ForzarResguardo) VALUES (@p0, @p1, 0)", "TIPO " & d.S, clase)
+        Dim tp = Ins("INSERT INTO tblTipoPropiedad (NombreTP) VALUES (@p0)", "PROPIA " & d.S)
+        Dim est = Ins("INSERT INTO tblEstacion (NombreEstacion) VALUES (@p0)", "ESTACION " & d.S)
+        Dim des = Ins("INSERT INTO tblDescripcion (NombreDescripcion) VALUES (@p0)", "MONITOR " & d.S)
+        Dim mar = Ins("INSERT INTO tblMarca (NombreMarca) VALUES (@p0)", "MARCA " & d.S)
+        Dim model = Ins("INSERT INTO tblModelo (NombreModelo) VALUES (@p0)", "MODELO " & d.S)
+        For i = 0 To 1
+            d.Tags(i) = "T" & i & d.S
+            d.Ids(i) = Ins("INSERT INTO tblBien (bieF_Tag, bieC_Serie, bieF_Tipo_Activo, bieF_Area, bieF_Piso, bieF_Centro_Costos, bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Marca, bieF_Tipo_Propiedad) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10)",
+                           d.Tags(i), "SERIE" & i & d.S, ta, d.Area, d.Piso, cc, est, des, model, mar, tp)
+        Next
+        Return d
+    End Function
+
+    Private Shared Function Pendientes(p As frmPrincipalEx) As Integer
+        Return CInt(p.lblpendientes.Text.Replace("Pendientes:", ""))
+    End Function
+
+    ''' <summary>The step the pending summary (frmpendientes) shows for the tag, "" when it lists none.</summary>
+    Private Shared Function Resumen(p As frmPrincipalEx, tag As String) As String
+        p.ToolStripMenuItem32.PerformClick()
+        Dim f = Forms.frmpendientes
+        Dim fila = f.dgrdBienes.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(r) CStr(r.Cells("TAG").Value) = tag)
+        Dim paso = If(fila Is Nothing, "", CStr(fila.Cells("TIPO").Value))
+        f.Close()
+        Return paso
+    End Function
+
+    Private Shared Sub Unidad(p As frmPrincipalEx, id As Integer)
+        p.comboun.SelectedValue = id
+        p.ToolStripButton4.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub FolioGoesFromRegistrationToPlacement()
+        Dim d = Preparar()
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                Dim antes = Pendientes(p)
+                p.cates.PerformClick()
+                Dim m = Forms.frmMovimientos
+                For Each t In d.Tags
+                    m.txtTag.Text = t
+                    m.cmdAgregar.PerformClick()
+                Next
+                m.cboUNE.SelectedValue = d.Une
+                m.cboTipoSalida.SelectedValue = d.Tipo
+                m.txtEntrega.Text = "receptor"
+                m.tsbGuardar.PerformClick()
+                m.Close()
+                Dim folio = CInt(Db("SELECT MAX(Folio) FROM tblES WHERE idBien = @p0", d.Ids(0)))
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND ispendiente = 0 AND idUNE = @p1 AND entrega = 'RECEPTOR'", folio, d.Une)))
+                Assert.Equal(antes + 2, Pendientes(p))
+                Assert.Equal("Autorización de salida(Gerente)", Resumen(p, d.Tags(1)))
+
+                p.btnreg.PerformClick()
+                Dim a = Forms.frmPermisosES
+                a.txtFolios.SelectedItem = folio.ToString
+                a.tsbModificar.PerformClick()
+                a.Close()
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND ispendiente = 1 AND firmapen LIKE '1[_]%'", folio)))
+                Dim correo = CStr(Db("SELECT tabla FROM tblcorreos WHERE paras LIKE @p0", "%gerente" & d.S & "@localhost%"))
+                Assert.Contains(d.Tags(0), correo)
+                Assert.Contains(d.Tags(1), correo)
+                Assert.Equal(antes + 2, Pendientes(p))
+                Assert.Equal("Salida de vigilancia(Ejecutivo)", Resumen(p, d.Tags(1)))
+
+                p.btnsalida.PerformClick()
+                Dim g = Forms.frmSalidaVig
+                g.txtFolios.SelectedIndex = g.txtFolios.FindStringExact(folio.ToString)
+                g.tsbGuardar.PerformClick()
+                g.Close()
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES INNER JOIN tblBien ON bieIdBien = idBien WHERE Folio = @p0 AND istransito = 1 AND bieF_Centro_Costos = @p1", folio, d.CcPendiente)))
+                Assert.Equal(antes, Pendientes(p))
+                Assert.Equal("", Resumen(p, d.Tags(1)))
+
+                Unidad(p, d.Une)
+                Assert.Equal(2, Pendientes(p))
+                Assert.Equal("Autorización de Entrada(Gerente)", Resumen(p, d.Tags(1)))
+                p.btnaut.PerformClick()
+                Dim v = Forms.frmEntradaVig
+                v.txtFolios.SelectedItem = folio.ToString
+                v.tsbGuardar.PerformClick()
+                v.Close()
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND iscompleto = 1", folio)))
+                Assert.Equal(2, Pendientes(p))
+                Assert.Equal("Pendientes de ubicación(Ejecutivo)", Resumen(p, d.Tags(1)))
+
+                p.btnpendiente.PerformClick()
+                Dim u = Forms.frmPendienteUbica
+                u.txtRegion.SelectedValue = d.Region
+                u.txtUbicacion.SelectedValue = d.Ubicacion
+                u.txtEdificio.SelectedValue = d.Edificio
+                u.txtPiso.SelectedValue = d.Piso
+                u.txtCC.SelectedValue = d.Cc
+                u.txtArea.SelectedValue = d.Area
+                u.CheckBox1.Checked = True
+                u.tsbModificar.PerformClick()
+                u.Close()
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Centro_Costos = @p0 AND bieF_Piso = @p1", d.Cc, d.Piso)))
+                Assert.Equal(0, Pendientes(p))
+                Assert.Equal("", Resumen(p, d.Tags(1)))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
+
+End Class
