@@ -214,10 +214,14 @@ Public Class frmFolios
 
             laDaConsult.Fill(ldsGrid, "BienCon")
 
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
+            Grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             Grid.Columns.Clear()
             With Grid
                 .DataSource = ldsGrid.Tables("BienCon")
             End With
+            Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
 
         Catch exc As Exception
 
@@ -249,12 +253,16 @@ Public Class frmFolios
 
             laDaConsult.Fill(ldsGrid, "BienCon")
 
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.Columns.Clear()
             Dim chkcell1 As New DataGridViewCheckBoxColumn()
             DataGridView1.Columns.Add(chkcell1)
             With DataGridView1
                 .DataSource = ldsGrid.Tables("BienCon")
             End With
+            DataGridView1.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
 
         Catch exc As Exception
 

@@ -51,8 +51,8 @@ Public Class frmpendientes
             ' If Fill throws, the column clear and rebind below are skipped, so the grid keeps
             ' whatever it showed before, behind the error message.
             daBase.Fill(dsBase, "BienCon")
-            ' Mono's grid sizes every column to all cells as each column is added, before the rows
-            ' already there have a cell for it: the sizing waits until the columns are in.
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
             dgrdBienes.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             dgrdBienes.Columns.Clear()
 
@@ -60,7 +60,7 @@ Public Class frmpendientes
             dgrdBienes.Columns.Add(selectCol)
 
             dgrdBienes.DataSource = dsBase.Tables("BienCon")
-            dgrdBienes.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
+            dgrdBienes.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally

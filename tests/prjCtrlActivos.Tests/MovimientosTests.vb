@@ -6,6 +6,11 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class MovimientosTests
 
+    ''' <summary>The program runs in the data folder (start.sh), whose C: is the code's drive C.</summary>
+    Public Sub New()
+        Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
+    End Sub
+
     Private Shared Function Db(sql As String, ParamArray p() As Object) As Object
         Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
             For i = 0 To p.Length - 1
@@ -59,6 +64,16 @@ Public Class MovimientosTests
                            d.Tags(i), "SERIE" & i & d.S, ta, d.Area, d.Piso, cc, est, des, model, mar, tp)
         Next
         Return d
+    End Function
+
+    ''' <summary>A folio of both assets from unit 1 to the receiving unit, at the step the flags give.</summary>
+    Private Shared Function Folio(d As Datos, Optional flags As String = "0, 0, 0") As Integer
+        Dim f = CInt(Db("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES"))
+        For Each id In d.Ids
+            Db("INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, isfacturado, iscambiofolio, iscancelado, idPisoS, idUNS, idUNE, idResponsable, idTipoSalida, feReg, folioAnt, entrega, firmasol)" &
+               " VALUES (@p0, @p1, " & flags & ", 0, 0, 0, @p2, 1, @p3, 1, @p4, GETDATE(), 0, 'RECEPTOR', '1_firma')", f, id, d.Piso, d.Une, d.Tipo)
+        Next
+        Return f
     End Function
 
     Private Shared Function Pendientes(p As frmPrincipalEx) As Integer
@@ -157,4 +172,26 @@ Public Class MovimientosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FolioQueryListsAndExportsItsAssets()
+        Dim d = Preparar()
+        Dim f = Folio(d)
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                p.ToolStripMenuItem16.PerformClick()
+                Dim c = Forms.frmFolios
+                c.TextBox1.Text = f.ToString
+                c.Button8.PerformClick()
+                Assert.Equal(2, c.Grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) d.Tags.Contains(CStr(r.Cells("TAG").Value))))
+                c.tsbExportarListado.PerformClick()
+                Dim hoja = IO.File.ReadAllText("C:\ControlActivos\CONSULTA.xls")
+                Assert.Contains("<Data ss:Type=""String"">" & d.Tags(1) & "</Data>", hoja)
+                c.Close()
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
 End Class
