@@ -274,7 +274,9 @@ Public Class frmCancelarFolios
         consultatraeca = "Update tblBien set bieF_Centro_Costos = " & condca & " where bieIdBien ="
 
         Try
-            Dim ultimaFila = Grid.Rows.Count - 1
+            ' Up to the last asset: on Mono, making the new row's cell current adds a blank row,
+            ' whose empty id the loop below would put in the updates.
+            Dim ultimaFila = Grid.Rows.Count - 2
             contando = 0
             While contando <= ultimaFila
                 Grid.ClearSelection()

@@ -194,4 +194,39 @@ Public Class MovimientosTests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub CancelledFolioRestoresItsAssets()
+        Dim d = Preparar()
+        Dim registrado = Folio(d)
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                Dim antes = Pendientes(p)
+                p.btncambios.PerformClick()
+                Dim c = Forms.frmCambiosCancel
+                c.txtFolios.SelectedItem = registrado.ToString
+                c.txtdetalles.Text = "no sale"
+                c.Button2.PerformClick()
+                c.Close()
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND iscancelado = 1 AND detalles = 'NO SALE'", registrado)))
+                Assert.Equal(antes - 2, Pendientes(p))
+                Assert.Contains(d.Tags(1), CStr(Db("SELECT tabla FROM tblcorreos WHERE asunto = 'Cancelacion de folio' AND paras LIKE @p0", "%gerente" & d.S & "@localhost%")))
+
+                ' once out, an admin cancellation sends them back to the origin's PENDIENTE
+                Dim enCamino = Folio(d, "1, 1, 0")
+                Db("UPDATE tblBien SET bieF_Centro_Costos = @p0 WHERE bieF_Tag LIKE @p1", d.CcPendiente, "%" & d.S)
+                p.ToolStripMenuItem35.PerformClick()
+                Dim a = Forms.frmCancelarFolios
+                a.txtFolios.Text = enCamino.ToString
+                a.Button3.PerformClick()
+                a.Button2.PerformClick()
+                a.Close()
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND iscancelado = 1", enCamino)))
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien INNER JOIN tblCentroCostos ON bieF_Centro_Costos = idCentroCostos WHERE bieF_Tag LIKE @p0 AND NombreCC = 'PENDIENTE' AND idUnidadNegocio = 1", "%" & d.S)))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
 End Class
