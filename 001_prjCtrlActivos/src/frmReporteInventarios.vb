@@ -189,8 +189,12 @@ Public Class frmReporteInventarios
             dad.Fill(dSet, "BienCon")
             ' Clears the old columns before rebinding, because the two queries return different
             ' column sets.
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
+            Grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             Grid.Columns.Clear()
             Grid.DataSource = dSet.Tables("BienCon")
+            Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
@@ -402,8 +406,10 @@ Public Class frmReporteInventarios
 
         Try
             dad.Fill(dSet, "BienCon")
+            Grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             Grid.Columns.Clear()
             Grid.DataSource = dSet.Tables("BienCon")
+            Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally

@@ -65,8 +65,12 @@ Public Class frmReportePendientesubicacion
             dta.Fill(dts, "BienCon")
             ' The old columns are cleared first because ubica() and ubicat() return different
             ' column names. Otherwise columns from the previous query would stay in the grid.
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
+            Grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             Grid.Columns.Clear()
             Grid.DataSource = dts.Tables("BienCon")
+            Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         Catch exc As Exception
             MessageBox.Show(exc.Message)
         Finally
@@ -101,8 +105,10 @@ Public Class frmReportePendientesubicacion
         'Al llenar el dataset se trae toda la informacion de la tabla
         Try
             dta.Fill(dts, "BienCon")
+            Grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             Grid.Columns.Clear()
             Grid.DataSource = dts.Tables("BienCon")
+            Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         Catch exc As Exception
             MessageBox.Show(exc.Message)
         Finally

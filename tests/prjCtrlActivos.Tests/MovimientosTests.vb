@@ -32,7 +32,7 @@ Public Class MovimientosTests
     ''' </summary>
     Private Class Datos
         Public S As String, Tags(1) As String, Ids(1) As Integer, Une As Integer
-        Public CcPendiente, Cc, Tipo, Region, Ubicacion, Edificio, Piso, Area As Integer
+        Public CcPendiente, Cc, Tipo, Region, Ubicacion, Edificio, Piso, Area, TipoActivo As Integer
     End Class
 
     Private Shared Function Preparar() As Datos
@@ -52,12 +52,13 @@ Public Class MovimientosTests
         d.Area = Ins("INSERT INTO tblArea (NombreArea) VALUES (@p0)", "AREA " & d.S)
         d.Tipo = Ins("INSERT INTO tblTipoSalida (TipoSalida, CambiaUN, Factura, Deshabilita, Proveedor, CambiaUbi) VALUES (@p0, 1, 1, 0, 0, 0)", "TRASPASO " & d.S)
         Dim clase = Ins("INSERT INTO tblClaseActivo (NombreCA) VALUES (@p0)", "CLASE " & d.S)
-        Dim ta = Ins("INSERT INTO tblTipoActivo (NombreTA, idClaseActivo, ForzarResguardo) VALUES (@p0, @p1, 0)", "TIPO " & d.S, clase)
+        Dim ta = Ins("INSERT INTO tblTipoActivo (NombreTA, idClaseActivo, ForzarResguardo, AvisoGerente) VALUES (@p0, @p1, 0, 1)", "TIPO " & d.S, clase)
         Dim tp = Ins("INSERT INTO tblTipoPropiedad (NombreTP) VALUES (@p0)", "PROPIA " & d.S)
         Dim est = Ins("INSERT INTO tblEstacion (NombreEstacion) VALUES (@p0)", "ESTACION " & d.S)
         Dim des = Ins("INSERT INTO tblDescripcion (NombreDescripcion) VALUES (@p0)", "MONITOR " & d.S)
         Dim mar = Ins("INSERT INTO tblMarca (NombreMarca) VALUES (@p0)", "MARCA " & d.S)
         Dim model = Ins("INSERT INTO tblModelo (NombreModelo) VALUES (@p0)", "MODELO " & d.S)
+        d.TipoActivo = ta
         For i = 0 To 1
             d.Tags(i) = "T" & i & d.S
             d.Ids(i) = Ins("INSERT INTO tblBien (bieF_Tag, bieC_Serie, bieF_Tipo_Activo, bieF_Area, bieF_Piso, bieF_Centro_Costos, bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Marca, bieF_Tipo_Propiedad) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10)",
@@ -88,6 +89,15 @@ Public Class MovimientosTests
         Dim paso = If(fila Is Nothing, "", CStr(fila.Cells("TIPO").Value))
         f.Close()
         Return paso
+    End Function
+
+    ''' <summary>The values of the unit's row in a report grid.</summary>
+    Private Shared Function Fila(g As DataGridView, unidad As String) As DataGridViewRow
+        Return g.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = unidad)
+    End Function
+
+    Private Shared Function Correo(asunto As String, encabezado As String) As String
+        Return CStr(Db("SELECT tabla FROM tblcorreos WHERE asunto = @p0 AND tabla LIKE @p1", asunto, "%" & encabezado & "%"))
     End Function
 
     Private Shared Sub Unidad(p As frmPrincipalEx, id As Integer)
@@ -223,6 +233,38 @@ Public Class MovimientosTests
                 a.Close()
                 Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND iscancelado = 1", enCamino)))
                 Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien INNER JOIN tblCentroCostos ON bieF_Centro_Costos = idCentroCostos WHERE bieF_Tag LIKE @p0 AND NombreCC = 'PENDIENTE' AND idUnidadNegocio = 1", "%" & d.S)))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
+    <Fact>
+    Public Sub ReportsCountAndMailEachUnitsMovements()
+        Dim d = Preparar()
+        Folio(d, "1, 1, 0")
+        Db("UPDATE tblBien SET bieF_Centro_Costos = @p0 WHERE bieF_Tag LIKE @p1", d.CcPendiente, "%" & d.S)
+        Dim unidad = "UNIDAD RECEPTORA " & d.S, asunto = "TortebexTrack notifica a: " & unidad
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                p.UnidadesDeNegocioToolStripMenuItem.PerformClick()
+                Dim r = Forms.frmReportePendientesubicacion
+                Assert.Equal(2, CInt(Fila(r.Grid, unidad).Cells("Autorizacion_Entrada_Gerente").Value))
+                r.ToolStripButton1.PerformClick()
+                r.Close()
+                Assert.Contains("<td>2</td>", Correo(asunto, "PENDIENTES DE UBICACION"))
+
+                p.ReporteInventariosToolStripMenuItem.PerformClick()
+                Dim i = Forms.frmReporteInventarios
+                i.txttipoactivo.SelectedValue = d.TipoActivo
+                i.checktipo.Checked = True
+                i.btnConsultar.PerformClick()
+                Dim f = Fila(i.Grid, unidad)
+                Assert.Equal({"2", "2", "0"}, {"Total_Activos", "Total_Entradas", "Total_Salidas"}.Select(Function(c) CStr(f.Cells(c).Value)))
+                i.ToolStripButton1.PerformClick()
+                i.Close()
+                Assert.Contains("<td>2</td>", Correo(asunto, "TOTAL DE ACTIVOS"))
             Finally
                 Console.WriteLine(String.Join(" | ", ui.Messages))
                 p.Close()
