@@ -229,9 +229,13 @@ Public Class frmFoliosFacturados
 
             ' Clearing first lets the grid generate columns from the new table only; the colour
             ' loops read columns by position and rely on this query's column order.
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
+            Grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             Grid.Columns.Clear()
 
             Grid.DataSource = dstDatos.Tables("BienCon")
+            Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
 
             ' Rows.Count includes the blank new-row line the grid shows for user entry, hence the
             ' minus one: 3 assets give 4 rows and "Total: 3".

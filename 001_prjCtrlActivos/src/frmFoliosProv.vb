@@ -106,8 +106,12 @@ Public Class frmFoliosProv
 
             consultaDatos.Fill(dataSet, "BienCon")
 
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.Columns.Clear()
             DataGridView1.DataSource = dataSet.Tables("BienCon")
+            DataGridView1.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
 
         Catch ex As Exception
 
@@ -138,8 +142,10 @@ Public Class frmFoliosProv
 
             ' Clearing the columns drops those generated for the previous query before the new
             ' table binds.
+            Grid.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             Grid.Columns.Clear()
             Grid.DataSource = dataSet.Tables("BienCon")
+            Grid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
 
         Catch ex As Exception
 

@@ -68,11 +68,15 @@ Public Class frmUNPendientes
 
         Try
             Da.Fill(ds, "BienCon")
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.Columns.Clear()
             Dim chkColum1 As New DataGridViewCheckBoxColumn()
 
             DataGridView1.Columns.Add(chkColum1)
             DataGridView1.DataSource = ds.Tables("BienCon")
+            DataGridView1.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
@@ -97,11 +101,13 @@ Public Class frmUNPendientes
 
         Try
             Da.Fill(ds, "BienCon")
+            dgrdBienes.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             dgrdBienes.Columns.Clear()
             Dim chkColum1 As New DataGridViewCheckBoxColumn()
 
             dgrdBienes.Columns.Add(chkColum1)
             dgrdBienes.DataSource = ds.Tables("BienCon")
+            dgrdBienes.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally

@@ -38,6 +38,9 @@ Public Class frmUNS
         Try
             'LLENADO DEL DATASET
             adaptador.Fill(dstBienCon, "BienCon")
+            ' Mono's grid sizes every column to all cells as each column is added, before the new
+            ' row has a cell for it: the columns are sized once they are all in.
+            DataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.None
             DataGridView1.Columns.Clear()
 
             'AGREGAR UNA COLUMNA CHEKBOX
@@ -46,6 +49,7 @@ Public Class frmUNS
 
             'CARGA 
             DataGridView1.DataSource = dstBienCon.Tables("BienCon")
+            DataGridView1.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
         Catch oExcept As Exception
             MessageBox.Show(oExcept.Message)
         Finally
@@ -106,7 +110,8 @@ Public Class frmUNS
 
         'todos los registros ahora obtener registros seleccionados
         For i = 0 To DataGridView1.Rows.Count - 1
-            Dim N As String = "'" & DataGridView1.Item(1, i).Value.ToString().Trim().ToUpper().Replace("'", "''") & "'"
+            ' Convert.ToString: on Mono the row walk above leaves a new row whose cells hold Nothing.
+            Dim N As String = "'" & Convert.ToString(DataGridView1.Item(1, i).Value).Trim().ToUpper().Replace("'", "''") & "'"
             If setting.Contains(N) Then
                 DataGridView1.Item(0, i).Value = True
             End If
