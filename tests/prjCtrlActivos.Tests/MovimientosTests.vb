@@ -271,4 +271,79 @@ Public Class MovimientosTests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub AdministratorPlacesAndReceivesForAnyUnit()
+        Dim d = Preparar()
+        Dim llegado = Folio(d, "1, 1, 1")
+        Db("UPDATE tblBien SET bieF_Centro_Costos = @p0 WHERE bieF_Tag LIKE @p1", d.CcPendiente, "%" & d.S)
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                p.toolPendientesUbicacion.PerformClick()
+                Dim u = Forms.frmPendienteUbicaMas
+                u.txtUN.SelectedValue = d.Une
+                u.Button1.PerformClick()
+                u.txtRegion.SelectedValue = d.Region
+                u.txtUbicacion.SelectedValue = d.Ubicacion
+                u.txtEdificio.SelectedValue = d.Edificio
+                u.txtPiso.SelectedValue = d.Piso
+                u.txtCC.SelectedValue = d.Cc
+                u.txtArea.SelectedValue = d.Area
+                u.CheckBox1.Checked = True
+                u.tsbModificar.PerformClick()
+                u.Close()
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Centro_Costos = @p0", d.Cc)))
+
+                ' Salidas/Entradas de Folios: the entries of a unit the administrator belongs to
+                Dim enCamino = Folio(d, "1, 1, 0")
+                p.EntradasDeFoliosToolStripMenuItem.PerformClick()
+                Dim e = Forms.frmUNPendientes
+                e.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = d.Une).Cells(0).Value = True
+                e.txtopcion.Text = "MOVIMIENTOS PENDIENTES"
+                e.ToolStripButton1.PerformClick()
+                For Each r In e.dgrdBienes.Rows.Cast(Of DataGridViewRow).Where(Function(x) Convert.ToString(x.Cells("Folio").Value) = enCamino.ToString)
+                    r.Cells(0).Value = True
+                Next
+                e.ToolStripButton2.PerformClick()
+                e.Close()
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND iscompleto = 1 AND firmavige LIKE '1[_]%'", enCamino)))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceableFoliosAreInvoiced()
+        Dim d = Preparar()
+        Dim uno = Folio(d, "1, 1, 1"), otro = Folio(d, "1, 1, 1")
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                p.tsbFoliosFact.PerformClick()
+                Dim f = Forms.frmFoliosFacturados
+                f.txtFolios.SelectedItem = uno.ToString
+                Assert.Equal(2, f.Grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) d.Tags.Contains(CStr(r.Cells("TAG").Value))))
+                f.tsbModificar.PerformClick()
+                Assert.DoesNotContain(uno.ToString, f.txtFolios.Items.Cast(Of String))
+                f.Close()
+
+                p.ToolStripMenuItem16.PerformClick()
+                Dim c = Forms.frmFolios
+                c.txtTipoMov.Text = "REQUIEREN FACTURAR"
+                c.txtTipoReporte.Text = "PENDIENTES DE FACTURAR"
+                c.dti.Value = Today
+                c.dtf.Value = Today
+                c.Button7.PerformClick()
+                c.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) Convert.ToString(r.Cells("Folio").Value) = otro.ToString).Cells(0).Value = True
+                c.tsbModificar.PerformClick()
+                c.Close()
+                Assert.Equal(4, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio IN (@p0, @p1) AND isfacturado = 1", uno, otro)))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
 End Class
