@@ -37,6 +37,8 @@ Partial Class frmMovimientos
         Me.txtTag = New System.Windows.Forms.TextBox()
         Me.cmdAgregar = New System.Windows.Forms.Button()
         Me.lblTotal = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.dtpRegreso = New System.Windows.Forms.DateTimePicker()
         Me.Grid = New System.Windows.Forms.DataGridView()
         Me.tlbToolbar.SuspendLayout()
         CType(Me.Grid, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -150,6 +152,21 @@ Partial Class frmMovimientos
         Me.lblTotal.Name = "lblTotal"
         Me.lblTotal.Text = "Total: 0"
         '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(560, 98)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Text = "Regreso:"
+        '
+        'dtpRegreso
+        '
+        Me.dtpRegreso.Format = System.Windows.Forms.DateTimePickerFormat.Short
+        Me.dtpRegreso.Location = New System.Drawing.Point(620, 95)
+        Me.dtpRegreso.Name = "dtpRegreso"
+        Me.dtpRegreso.Size = New System.Drawing.Size(100, 20)
+        Me.dtpRegreso.TabIndex = 8
+        '
         'Grid
         '
         Me.Grid.AllowUserToAddRows = False
@@ -170,6 +187,8 @@ Partial Class frmMovimientos
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(800, 500)
         Me.Controls.Add(Me.Grid)
+        Me.Controls.Add(Me.dtpRegreso)
+        Me.Controls.Add(Me.Label6)
         Me.Controls.Add(Me.lblTotal)
         Me.Controls.Add(Me.cmdAgregar)
         Me.Controls.Add(Me.txtTag)
@@ -208,4 +227,6 @@ Partial Class frmMovimientos
     Friend WithEvents cmdAgregar As System.Windows.Forms.Button
     Friend WithEvents lblTotal As System.Windows.Forms.Label
     Friend WithEvents Grid As System.Windows.Forms.DataGridView
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents dtpRegreso As System.Windows.Forms.DateTimePicker
 End Class

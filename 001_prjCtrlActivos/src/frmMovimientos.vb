@@ -73,7 +73,8 @@ Public Class frmMovimientos
 
     ''' <summary>
     ''' One tblES row per asset under a new folio (getfolio), signed by the user in firmasol the way
-    ''' the later steps sign (id_md5(id_folio_Sol)).
+    ''' the later steps sign (id_md5(id_folio_Sol)). An exit to a supplier (tblTipoSalida.Proveedor)
+    ''' keeps the date it must come back by in fePermisoProv (frmFoliosProv, frmFolios' reports).
     ''' </summary>
     Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbGuardar.Click
         If dtBienes Is Nothing OrElse dtBienes.Rows.Count = 0 Then
@@ -87,8 +88,9 @@ Public Class frmMovimientos
         Dim folio As String = getfolio().ToString
         Dim iduser As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
         Dim firma As String = iduser & "_" & New cMd5Hash().Md5FromString(iduser & "_" & folio & "_" & "Sol")
-        Dim _sql As String = "INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, isfacturado, iscambiofolio, iscancelado, idPisoS, idUNS, idUNE, idResponsable, idTipoSalida, feReg, folioAnt, entrega, notas, firmasol)"
-        _sql &= " VALUES (@folio, @idbien, 0, 0, 0, 0, 0, 0, @piso, @uns, @une, @resp, @tipo, @fecha, 0, @entrega, @notas, @firma)"
+        Dim _sql As String = "INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, isfacturado, iscambiofolio, iscancelado, idPisoS, idUNS, idUNE, idResponsable, idTipoSalida, feReg, folioAnt, entrega, notas, firmasol, fePermisoProv)"
+        _sql &= " VALUES (@folio, @idbien, 0, 0, 0, 0, 0, 0, @piso, @uns, @une, @resp, @tipo, @fecha, 0, @entrega, @notas, @firma,"
+        _sql &= " CASE WHEN (SELECT Proveedor FROM tblTipoSalida WHERE idTipoSalida = @tipo) = 1 THEN @regreso END)"
         Try
             Using cn As SqlClient.SqlConnection = AccesoSQL.CadenaSQL()
                 cn.Open()
@@ -105,6 +107,7 @@ Public Class frmMovimientos
                         cmd.Parameters.AddWithValue("@entrega", txtEntrega.Text.Trim.ToUpper)
                         cmd.Parameters.AddWithValue("@notas", txtNotas.Text.Trim)
                         cmd.Parameters.AddWithValue("@firma", firma)
+                        cmd.Parameters.AddWithValue("@regreso", dtpRegreso.Value.Date)
                         cmd.ExecuteNonQuery()
                     End Using
                 Next

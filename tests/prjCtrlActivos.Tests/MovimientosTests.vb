@@ -346,4 +346,35 @@ Public Class MovimientosTests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub SupplierExitIsOverdueAfterItsReturnDate()
+        Dim d = Preparar()
+        Dim proveedor = Ins("INSERT INTO tblTipoSalida (TipoSalida, CambiaUN, Factura, Deshabilita, Proveedor, CambiaUbi) VALUES (@p0, 0, 0, 0, 1, 0)", "PROVEEDOR " & d.S)
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                p.cates.PerformClick()
+                Dim m = Forms.frmMovimientos
+                m.txtTag.Text = d.Tags(0)
+                m.cmdAgregar.PerformClick()
+                m.cboUNE.SelectedValue = d.Une
+                m.cboTipoSalida.SelectedValue = proveedor
+                m.dtpRegreso.Value = Today.AddDays(-1)
+                m.tsbGuardar.PerformClick()
+                m.Close()
+                Dim folio = CInt(Db("SELECT Folio FROM tblES WHERE idBien = @p0 AND idTipoSalida = @p1", d.Ids(0), proveedor))
+
+                p.tsbSalidasProv.PerformClick()
+                Dim f = Forms.frmFoliosProv
+                Assert.Contains(folio.ToString, f.txtFolios.Items.Cast(Of String))
+                f.TextBox1.Text = folio.ToString
+                f.Button1.PerformClick()
+                Assert.Equal(Drawing.Color.Red, f.DataGridView1.Rows(0).DefaultCellStyle.BackColor)
+                f.Close()
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
 End Class
