@@ -377,4 +377,35 @@ Public Class MovimientosTests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub PermittedUnitsWidenTheFolioQuery()
+        Dim d = Preparar()
+        Dim f = Folio(d)
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                Dim porEntrada = Function() As Boolean
+                                     p.ToolStripMenuItem16.PerformClick()
+                                     Dim c = Forms.frmFolios
+                                     c.radioentrada.Checked = True
+                                     c.TextBox1.Text = f.ToString
+                                     c.Button8.PerformClick()
+                                     Dim hay = c.DataGridView1.Rows.Cast(Of DataGridViewRow).Any(Function(r) Convert.ToString(r.Cells("Folio").Value) = f.ToString)
+                                     c.Close()
+                                     Return hay
+                                 End Function
+                Assert.False(porEntrada())
+                p.UnidadesDeNEgocioPermitidasToolStripMenuItem.PerformClick()
+                Dim u = Forms.frmUNS
+                For Each r In u.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(x) {"UNIDAD PRINCIPAL", "UNIDAD RECEPTORA " & d.S}.Contains(Convert.ToString(x.Cells("NombreUN").Value)))
+                    r.Cells(0).Value = True
+                Next
+                u.tsbModificar.PerformClick()
+                Assert.True(porEntrada())
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
 End Class
