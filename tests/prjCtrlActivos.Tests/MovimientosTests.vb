@@ -408,4 +408,46 @@ Public Class MovimientosTests
             End Try
         End Using
     End Sub
+    <Fact>
+    Public Sub SignedFolioUploadIsKeptWithTheFolio()
+        Dim d = Preparar()
+        Dim f = Folio(d)
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "firmado" & d.S & ".pdf")
+        IO.File.WriteAllBytes(pdf, Text.Encoding.ASCII.GetBytes("%PDF-1.4 folio " & f))
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                p.ToolStripMenuItem16.PerformClick()
+                Dim c = Forms.frmFolios
+                c.TextBox1.Text = f.ToString
+                c.Button8.PerformClick()
+                c.DataGridView1.CurrentCell = c.DataGridView1.Rows(0).Cells(1)
+                ui.Then_(Function()
+                             Dim dlg = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType.Name = "DialogForm")
+                             If dlg Is Nothing Then Return False
+                             Controles(dlg).OfType(Of ComboBox).First(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown).Text = pdf
+                             Controles(dlg).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                             Return True
+                         End Function)
+                ui.Then_(Function()
+                             ' a dialog the step could not fill is closed, so the test ends
+                             For Each dlg In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType.Name = "DialogForm").ToList()
+                                 dlg.DialogResult = DialogResult.Cancel
+                             Next
+                             Return True
+                         End Function)
+                c.ToolStripButton3.PerformClick()
+                c.Close()
+                Assert.Equal(IO.File.ReadAllBytes(pdf), CType(Db("SELECT archivo FROM tblrepofolios WHERE idrepofolios = @p0 AND extension = 'pdf'", f), Byte()))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+                IO.File.Delete(pdf)
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function Controles(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(h) {h}.Concat(Controles(h)))
+    End Function
 End Class
