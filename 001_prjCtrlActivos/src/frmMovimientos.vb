@@ -1,8 +1,7 @@
 ''' <summary>
 ''' Registro de CB: registers an exit folio (tblES) for assets of this unit, read by tag, going to
-''' another unit. Each asset moves to the destination's PENDIENTE cost centre, where
-''' frmPendienteUbica places it once the folio has been authorized, recorded by the guard and
-''' received; cancelling sends it back (frmCancelarFolios).
+''' another unit. The assets stay where they are until the guard records the exit (frmSalidaVig),
+''' which moves them to the destination's PENDIENTE cost centre.
 ''' </summary>
 Public Class frmMovimientos
     Dim AccesoSQL As New AccesoBD
@@ -74,7 +73,8 @@ Public Class frmMovimientos
 
     ''' <summary>
     ''' One tblES row per asset under a new folio (getfolio), signed by the user in firmasol the way
-    ''' the later steps sign (id_md5(id_folio_Sol)).
+    ''' the later steps sign (id_md5(id_folio_Sol)). An exit to a supplier (tblTipoSalida.Proveedor)
+    ''' keeps the date it must come back by in fePermisoProv (frmFoliosProv, frmFolios' reports).
     ''' </summary>
     Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbGuardar.Click
         If dtBienes Is Nothing OrElse dtBienes.Rows.Count = 0 Then
@@ -85,17 +85,12 @@ Public Class frmMovimientos
             MessageBox.Show("Seleccione la unidad de negocio destino y el tipo de salida")
             Exit Sub
         End If
-        Dim cc As DataTable = lfConsulta("SELECT idCentroCostos FROM tblCentroCostos WHERE NombreCC = 'PENDIENTE' AND idUnidadNegocio = @une", "@une", cboUNE.SelectedValue)
-        If cc.Rows.Count = 0 Then
-            MessageBox.Show("La unidad de negocio destino no tiene centro de costos PENDIENTE")
-            Exit Sub
-        End If
         Dim folio As String = getfolio().ToString
         Dim iduser As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
         Dim firma As String = iduser & "_" & New cMd5Hash().Md5FromString(iduser & "_" & folio & "_" & "Sol")
-        Dim _sql As String = "INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, isfacturado, iscambiofolio, iscancelado, idPisoS, idUNS, idUNE, idResponsable, idTipoSalida, feReg, folioAnt, entrega, notas, firmasol)"
-        _sql &= " VALUES (@folio, @idbien, 0, 0, 0, 0, 0, 0, @piso, @uns, @une, @resp, @tipo, @fecha, 0, @entrega, @notas, @firma);"
-        _sql &= " UPDATE tblBien SET bieF_Centro_Costos = @cc WHERE bieIdBien = @idbien"
+        Dim _sql As String = "INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, isfacturado, iscambiofolio, iscancelado, idPisoS, idUNS, idUNE, idResponsable, idTipoSalida, feReg, folioAnt, entrega, notas, firmasol, fePermisoProv)"
+        _sql &= " VALUES (@folio, @idbien, 0, 0, 0, 0, 0, 0, @piso, @uns, @une, @resp, @tipo, @fecha, 0, @entrega, @notas, @firma,"
+        _sql &= " CASE WHEN (SELECT Proveedor FROM tblTipoSalida WHERE idTipoSalida = @tipo) = 1 THEN @regreso END)"
         Try
             Using cn As SqlClient.SqlConnection = AccesoSQL.CadenaSQL()
                 cn.Open()
@@ -112,7 +107,7 @@ Public Class frmMovimientos
                         cmd.Parameters.AddWithValue("@entrega", txtEntrega.Text.Trim.ToUpper)
                         cmd.Parameters.AddWithValue("@notas", txtNotas.Text.Trim)
                         cmd.Parameters.AddWithValue("@firma", firma)
-                        cmd.Parameters.AddWithValue("@cc", cc.Rows(0)(0))
+                        cmd.Parameters.AddWithValue("@regreso", dtpRegreso.Value.Date)
                         cmd.ExecuteNonQuery()
                     End Using
                 Next
