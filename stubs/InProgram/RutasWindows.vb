@@ -1,7 +1,7 @@
-' Stand-in for System.IO.File and System.IO.Directory (the members the program calls), compiled into the program: Mono's
-' MONO_IOMAP maps Windows paths (C:\..., backslashes) when a file is opened, but not for Exists, Delete, Copy or
-' CreateDirectory; these map the path the same way (C:\x\y is C:/x/y under the working folder) and hand on to FileInfo,
-' DirectoryInfo and FileStream.
+' Stand-in for System.IO.File, System.IO.Directory and My.Computer.FileSystem (the members the program calls), compiled
+' into the program: Mono's MONO_IOMAP maps Windows paths (C:\..., backslashes) when a file is opened, but not for
+' Exists, Delete, Copy or CreateDirectory; these map the path the same way (C:\x\y is C:/x/y under the working folder)
+' and hand on to FileInfo, DirectoryInfo and FileStream.
 
 Namespace Global.System.IO
 
@@ -61,4 +61,28 @@ Namespace Global.System.IO
         End Function
     End Class
 
+End Namespace
+
+Namespace My
+    Partial Friend Class MyComputer
+        Public Shadows ReadOnly Property FileSystem As New RutasFileSystem
+    End Class
+
+    Friend NotInheritable Class RutasFileSystem
+        Public Function FileExists(file As String) As Boolean
+            Return Global.System.IO.File.Exists(file)
+        End Function
+
+        Public Function DirectoryExists(directory As String) As Boolean
+            Return Global.System.IO.Directory.Exists(directory)
+        End Function
+
+        Public Sub CreateDirectory(directory As String)
+            Global.System.IO.Directory.CreateDirectory(directory)
+        End Sub
+
+        Public Function GetFileInfo(file As String) As Global.System.IO.FileInfo
+            Return New Global.System.IO.FileInfo(Global.System.IO.File.Ruta(file))
+        End Function
+    End Class
 End Namespace

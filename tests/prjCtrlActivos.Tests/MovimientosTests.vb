@@ -195,7 +195,7 @@ Public Class MovimientosTests
                 c.Button8.PerformClick()
                 Assert.Equal(2, c.Grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) d.Tags.Contains(CStr(r.Cells("TAG").Value))))
                 c.tsbExportarListado.PerformClick()
-                Dim hoja = IO.File.ReadAllText("C:\ControlActivos\CONSULTA.xls")
+                Dim hoja = My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls")
                 Assert.Contains("<Data ss:Type=""String"">" & d.Tags(1) & "</Data>", hoja)
                 c.Close()
             Finally
@@ -413,7 +413,7 @@ Public Class MovimientosTests
         Dim d = Preparar()
         Dim f = Folio(d)
         Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), "firmado" & d.S & ".pdf")
-        IO.File.WriteAllBytes(pdf, Text.Encoding.ASCII.GetBytes("%PDF-1.4 folio " & f))
+        My.Computer.FileSystem.WriteAllBytes(pdf, Text.Encoding.ASCII.GetBytes("%PDF-1.4 folio " & f), False)
         Dim p = Sesion.Entrar()
         Using ui As New Ui
             Try
@@ -438,11 +438,11 @@ Public Class MovimientosTests
                          End Function)
                 c.ToolStripButton3.PerformClick()
                 c.Close()
-                Assert.Equal(IO.File.ReadAllBytes(pdf), CType(Db("SELECT archivo FROM tblrepofolios WHERE idrepofolios = @p0 AND extension = 'pdf'", f), Byte()))
+                Assert.Equal(My.Computer.FileSystem.ReadAllBytes(pdf), CType(Db("SELECT archivo FROM tblrepofolios WHERE idrepofolios = @p0 AND extension = 'pdf'", f), Byte()))
             Finally
                 Console.WriteLine(String.Join(" | ", ui.Messages))
                 p.Close()
-                IO.File.Delete(pdf)
+                My.Computer.FileSystem.DeleteFile(pdf)
             End Try
         End Using
     End Sub
