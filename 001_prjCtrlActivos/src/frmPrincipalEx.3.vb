@@ -142,8 +142,14 @@ Partial Public Class frmPrincipalEx
         ' Clears only the local variable; the default instance stays alive.
         af = Nothing
     End Sub
-    Private Sub tsbCatStatusBaja_Click(sender As System.Object, e As System.EventArgs)
-
+    Private Sub tsbCatStatusBaja_Click(sender As System.Object, e As System.EventArgs) Handles tsbCatStatusBaja.Click
+        With frmCatStatusBaja
+            .MdiParent = Me
+            .Location = locLocation
+            .StartPosition = FormStartPosition.Manual
+            .lfCargarLista()
+            .Show()
+        End With
     End Sub
     Private Sub catempleados_Click(sender As System.Object, e As System.EventArgs) Handles catempleados.Click
         Me.Cursor = Cursors.WaitCursor

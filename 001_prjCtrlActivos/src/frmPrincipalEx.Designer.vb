@@ -551,7 +551,7 @@ Partial Class frmPrincipalEx
         'tsbCatalogos
         '
         Me.tsbCatalogos.DropDownButtonWidth = 30
-        Me.tsbCatalogos.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.catempresa, Me.catun, Me.catcc, Me.catca, Me.catregiones, Me.catubicacion, Me.catedificio, Me.catpiso, Me.catdescripcion, Me.catmarca, Me.catmodelo, Me.catarea, Me.catec, Me.catestacion, Me.catts, Me.catpuestos, Me.catta, Me.cattp, Me.tsbCatTipoBaja})
+        Me.tsbCatalogos.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.catempresa, Me.catun, Me.catcc, Me.catca, Me.catregiones, Me.catubicacion, Me.catedificio, Me.catpiso, Me.catdescripcion, Me.catmarca, Me.catmodelo, Me.catarea, Me.catec, Me.catestacion, Me.catts, Me.catpuestos, Me.catta, Me.cattp, Me.tsbCatTipoBaja, Me.tsbCatStatusBaja})
         Me.tsbCatalogos.Image = CType(resources.GetObject("tsbCatalogos.Image"), System.Drawing.Image)
         Me.tsbCatalogos.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.tsbCatalogos.ImageTransparentColor = System.Drawing.Color.Magenta
