@@ -51,10 +51,9 @@ Public Class frmCatStatusBaja
             ' Cleared on every reload so the manual column is not added twice.
             dgrdLista.Columns.Clear()
 
-            dgrdLista.DataSource = ds.Tables("Bien")
-
             dgrdLista.Columns.Add("stbStatusBaja", "Status Baja")
             dgrdLista.Columns("stbStatusBaja").DataPropertyName = "stbStatusBaja"
+            dgrdLista.DataSource = ds.Tables("Bien")
             ' Leaves 120 px of the grid for the rest of the row, e.g. a 342 px grid gives a 222 px
             ' column.
             dgrdLista.Columns("stbStatusBaja").Width = dgrdLista.Width - 120

@@ -53,10 +53,6 @@ Public Class frmEmpleados
             ' DataPropertyName must equal a column alias in the SELECT above, or that grid column
             ' stays empty.
             dgrdLista.Columns.Clear()
-            dgrdLista.DataSource = dtsPartes.Tables("Bien")
-
-            lblTot.Text = "Total: " & dgrdLista.Rows.Count
-
             ' funId must stay the first column added. lfEliminar reads the id from Cells(0).
             dgrdLista.Columns.Add("funId", "funId")
             dgrdLista.Columns.Add("bloqueado", "bloqueado")
@@ -78,6 +74,9 @@ Public Class frmEmpleados
             dgrdLista.Columns.Item("funImagen").DataPropertyName = "funImagen"
             dgrdLista.Columns.Item("funTag").DataPropertyName = "funTag"
             dgrdLista.Columns.Item("fun_mail").DataPropertyName = "fun_mail"
+            dgrdLista.DataSource = dtsPartes.Tables("Bien")
+
+            lblTot.Text = "Total: " & dgrdLista.Rows.Count
 
             dgrdLista.Columns.Item("funId").Visible = False
             dgrdLista.Columns.Item("bloqueado").Width = 50
@@ -140,7 +139,6 @@ Public Class frmEmpleados
             dgrdLista.AllowUserToResizeRows = False
 
             dgrdLista.Columns.Clear()
-            dgrdLista.DataSource = dtsPartes.Tables("Bien")
 
             dgrdLista.Columns.Add("funId", "funId")
             dgrdLista.Columns.Add("bloqueado", "bloqueado")
@@ -162,6 +160,7 @@ Public Class frmEmpleados
             dgrdLista.Columns.Item("funImagen").DataPropertyName = "funImagen"
             dgrdLista.Columns.Item("funTag").DataPropertyName = "funTag"
             dgrdLista.Columns.Item("fun_mail").DataPropertyName = "fun_mail"
+            dgrdLista.DataSource = dtsPartes.Tables("Bien")
 
             dgrdLista.Columns.Item("funId").Visible = False
             dgrdLista.Columns.Item("bloqueado").Width = 50

@@ -160,8 +160,6 @@ Public Class frmUsuariosEx
 
             dgrdLista.Columns.Clear()
 
-            dgrdLista.DataSource = dstDataSet.Tables("Bien")
-
             dgrdLista.Columns.Add("usuId", "usuId")
             dgrdLista.Columns.Add("usuNombre", "Nombre")
             dgrdLista.Columns.Add("usuPass", "Password")
@@ -175,6 +173,7 @@ Public Class frmUsuariosEx
             dgrdLista.Columns("usuIdFunc").DataPropertyName = "usuIdFunc"
             dgrdLista.Columns("usuPermisos").DataPropertyName = "usuPermisos"
             dgrdLista.Columns("funNombre_Usuario").DataPropertyName = "funNombre_Usuario"
+            dgrdLista.DataSource = dstDataSet.Tables("Bien")
 
             dgrdLista.Columns("usuId").Visible = False
             dgrdLista.Columns("usuNombre").Width = 100
