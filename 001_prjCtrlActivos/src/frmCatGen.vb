@@ -397,8 +397,8 @@ Public Class frmCatGen
             MsgBox(qMessage, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Me.Text)
 
 
-            ' The row is removed from the grid directly instead of reloading the list.
-            dgrdLista.Rows.Remove(dgrdLista.CurrentRow)
+            ' The list is re-read, as after an insert.
+            lfCargarLista(Val(lblCatalogo.Text))
         Catch ex As System.Exception
             MsgBox("Error to remove this item" & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Me.Text)
         End Try
