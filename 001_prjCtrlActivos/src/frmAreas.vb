@@ -285,14 +285,15 @@ Public Class frmAreas
             fs.WriteLine("            </Cell>")
         Next
         fs.WriteLine("            </Row>")
-        ' Stops at RowCount - 2 to leave out the blank new-row line at the bottom of the grid.
-        For intRow As Integer = 0 To DGV.RowCount - 2
+        ' The blank new-row line at the bottom of the grid, where there is one, is left out.
+        For intRow As Integer = 0 To DGV.RowCount - 1
+            If DGV.Rows(intRow).IsNewRow Then Continue For
             Application.DoEvents()
             fs.WriteLine("        <Row ss:StyleID=""ksg"" ss:utoFitHeight =""0"">")
             For intCol As Integer = 0 To DGV.Columns.Count - 1
                 Application.DoEvents()
                 fs.WriteLine("        <Cell ss:StyleID=""isi"">")
-                fs.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV(intCol, intRow).Value.ToString().Trim())
+                fs.WriteLine("            <Data ss:Type=""String"">{0}</Data>", Convert.ToString(DGV(intCol, intRow).Value).Trim())
                 fs.WriteLine("        </Cell>")
             Next
             fs.WriteLine("        </Row>")
