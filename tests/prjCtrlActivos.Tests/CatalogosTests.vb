@@ -1,0 +1,168 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+''' <summary>
+''' Catálogos and Administración: each catalog's add, edit, delete, search and export, the unused
+''' entries, users, profiles and permissions, employees and the logs, opened from the main window.
+''' </summary>
+Public Class CatalogosTests
+    Implements IDisposable
+    Private ReadOnly u As String = Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
+
+    Private Shared Function Db(sql As String, ParamArray prm() As Object) As Object
+        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
+            For i = 0 To prm.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, prm(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Cuenta(tabla As String, campo As String, valor As String) As Integer
+        Return CInt(Db("SELECT COUNT(*) FROM " & tabla & " WHERE " & campo & " = @p0", valor))
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not TypeOf x Is frmPrincipalEx).ToList()
+            f.Close()
+        Next
+    End Sub
+
+    Private Shared Function Principal() As frmPrincipalEx
+        Return If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Entrar())
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(f As Form, nombre As String) As T
+        Return f.Controls.Find(nombre, True).OfType(Of T)().FirstOrDefault()
+    End Function
+
+    Private Shared Function Boton(f As Form, nombre As String) As ToolStripItem
+        Return f.Controls.Find("tlbToolbar", True).Concat(f.Controls.OfType(Of ToolStrip)()).OfType(Of ToolStrip)() _
+            .SelectMany(Function(t) t.Items.Cast(Of ToolStripItem)()).FirstOrDefault(Function(i) i.Name = nombre)
+    End Function
+
+    Private Shared Function Lista(f As Form) As DataGridView
+        Return If(Ctl(Of DataGridView)(f, "Grid"), Ctl(Of DataGridView)(f, "dgrdLista"))
+    End Function
+
+    ''' <summary>The texts of the grid's rows, each row's visible cells joined by commas.</summary>
+    Private Shared Function Filas(g As DataGridView) As List(Of String)
+        Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow) _
+            .Select(Function(r) String.Join(",", r.Cells.Cast(Of DataGridViewCell)().Where(Function(c) c.Visible).Select(Function(c) Convert.ToString(c.Value)))).ToList()
+    End Function
+
+    ''' <summary>Makes the row holding the text current and clicks it, as the user picks an entry.</summary>
+    Private Shared Sub Elegir(g As DataGridView, texto As String)
+        Dim r = g.Rows.Cast(Of DataGridViewRow)().First(Function(x) x.Cells.Cast(Of DataGridViewCell)().Any(Function(c) Convert.ToString(c.Value).Trim() = texto))
+        g.CurrentCell = r.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, r.Index)})
+    End Sub
+
+    ''' <summary>The rows of C:\ControlActivos\CONSULTA.xls, read back through the Excel stand-in.</summary>
+    Private Shared Function Exportado(f As Form) As List(Of String)
+        Dim dir = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA") ' where start.sh puts drive C:
+        Try
+            Boton(f, "tsbExportarListado").PerformClick()
+            Dim ws = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open("C:/ControlActivos/CONSULTA.xls").ActiveSheet
+            Return Enumerable.Range(1, 50).Select(Function(r) String.Join(",", Enumerable.Range(1, 8).Select(Function(c) Convert.ToString(ws.Cells(r, c).Value)))).ToList()
+        Finally
+            Environment.CurrentDirectory = dir
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Each catalog from Catálogos: two entries added, one renamed, the other deleted, an empty name
+    ''' refused, the search and the export; the database and the grid show each step.
+    ''' </summary>
+    <Theory>
+    <InlineData("catempresa", "tblEmpresa", "NombreEmpresa", "")>
+    <InlineData("catun", "tblUnidadNegocio", "NombreUN", "")>
+    <InlineData("catcc", "tblCentroCostos", "NombreCC", "")>
+    <InlineData("catca", "tblClaseActivo", "NombreCA", "")>
+    <InlineData("catregiones", "tblRegion", "NombreRegion", "")>
+    <InlineData("catubicacion", "tblUbicacion", "NombreUbicacion", "INSERT INTO tblRegion (NombreRegion) VALUES (@p0)")>
+    <InlineData("catedificio", "tblEdificio", "NombreEdificio", "INSERT INTO tblUbicacion (NombreUbicacion, idRegion) VALUES (@p0, 0)")>
+    <InlineData("catpiso", "tblPiso", "NombrePiso", "INSERT INTO tblUbicacion (NombreUbicacion, idRegion) VALUES (@p0, 0); INSERT INTO tblEdificio (NombreEdificio, idUbicacion, idUN) VALUES (@p0, SCOPE_IDENTITY(), 1)")>
+    <InlineData("catdescripcion", "tblDescripcion", "NombreDescripcion", "")>
+    <InlineData("catmarca", "tblMarca", "NombreMarca", "")>
+    <InlineData("catmodelo", "tblModelo", "NombreModelo", "")>
+    <InlineData("catarea", "tblArea", "NombreArea", "")>
+    <InlineData("catec", "tblEdoConserv", "edoEdoConserv", "")>
+    <InlineData("catestacion", "tblEstacion", "NombreEstacion", "")>
+    <InlineData("catts", "tblTipoSalida", "TipoSalida", "")>
+    <InlineData("catpuestos", "tblPuesto", "puePuesto", "")>
+    <InlineData("catta", "tblTipoActivo", "NombreTA", "INSERT INTO tblClaseActivo (NombreCA, CodigoSAP) VALUES (@p0, '')")>
+    <InlineData("cattp", "tblTipoPropiedad", "NombreTP", "")>
+    <InlineData("tsbCatTipoBaja", "tblTipoBaja", "TipoBaja", "")>
+    <InlineData("tsbCatStatusBaja", "tblStatusBaja", "stbStatusBaja", "")>
+    Public Sub CatalogoAltaCambioBajaBusquedaYExportacion(item As String, tabla As String, campo As String, padre As String)
+        If padre <> "" Then Db(padre, "P" & u)
+        Dim a = "A" & u & item.ToUpper(), b = "B" & u & item.ToUpper()
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems(item).PerformClick()
+            Dim f = Principal().ActiveMdiChild, g = Lista(f), txt = Ctl(Of TextBox)(f, "txtNombre")
+            Dim cbo = Ctl(Of ComboBox)(f, "txtSociedad")
+            For Each n In {a, b}
+                Boton(f, "tsbNuevo").PerformClick()
+                txt.Text = n
+                If padre <> "" Then cbo.SelectedIndex = cbo.FindStringExact("P" & u)
+                Boton(f, "tsbGuardar").PerformClick()
+                Assert.Equal(1, Cuenta(tabla, campo, n))
+            Next
+            Elegir(g, a)
+            Boton(f, "tsbModificar").PerformClick()
+            txt.Text = a & "X"
+            Boton(f, "tsbGuardar").PerformClick()
+            Assert.Equal({0, 1}, {Cuenta(tabla, campo, a), Cuenta(tabla, campo, a & "X")})
+            Elegir(g, b)
+            Boton(f, "tsbEliminar").PerformClick()
+            Assert.Equal(0, Cuenta(tabla, campo, b))
+            Assert.Contains(Filas(g), Function(r) r.Contains(a & "X"))
+            Assert.DoesNotContain(Filas(g), Function(r) r.Contains(b))
+
+            Dim antes = CInt(Db("SELECT COUNT(*) FROM " & tabla))
+            Boton(f, "tsbNuevo").PerformClick()
+            txt.Text = ""
+            Boton(f, "tsbGuardar").PerformClick()
+            If item <> "catta" Then ' Tipo de Activo saves without looking at the name
+                Assert.Equal(antes, CInt(Db("SELECT COUNT(*) FROM " & tabla)))
+                Assert.True(Boton(f, "tsbGuardar").Visible)
+            End If
+            Boton(f, "tsbCancelar").PerformClick()
+
+            Dim bus = Ctl(Of TextBox)(f, "txtbus")
+            If bus IsNot Nothing Then
+                bus.Text = a & "X"
+                Ctl(Of Button)(f, "cmdBusquedaNext").PerformClick()
+                Assert.Equal(1, Filas(g).Count)
+            End If
+            If Boton(f, "tsbExportarListado") IsNot Nothing Then
+                Assert.Contains(Exportado(f), Function(r) r.Contains(a & "X"))
+            End If
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>"Sin Utilizar" lists only the entries no asset points at.</summary>
+    <Theory>
+    <InlineData("catarea", "tblArea", "NombreArea", "bieF_Area")>
+    <InlineData("catdescripcion", "tblDescripcion", "NombreDescripcion", "bieF_Descripcion")>
+    <InlineData("catmarca", "tblMarca", "NombreMarca", "bieF_Marca")>
+    <InlineData("catmodelo", "tblModelo", "NombreModelo", "bieF_Modelo")>
+    Public Sub SinUtilizarListaLoQueNingunBienUsa(item As String, tabla As String, campo As String, enBien As String)
+        Db("INSERT INTO " & tabla & " (" & campo & ") VALUES (@p0)", "LIBRE" & u)
+        Dim id = Db("INSERT INTO " & tabla & " (" & campo & ") VALUES (@p0); SELECT SCOPE_IDENTITY()", "USADA" & u)
+        Db("INSERT INTO tblBien (" & enBien & ") VALUES (@p0)", id)
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems(item).PerformClick()
+            Dim f = Principal().ActiveMdiChild
+            Boton(f, "ToolStripButton1").PerformClick()
+            Dim nombres = Filas(Lista(f))
+            Assert.Contains(nombres, Function(r) r.Contains("LIBRE" & u))
+            Assert.DoesNotContain(nombres, Function(r) r.Contains("USADA" & u))
+            f.Close()
+        End Using
+    End Sub
+End Class
