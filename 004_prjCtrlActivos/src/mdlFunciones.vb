@@ -864,9 +864,12 @@ Module mdlFunciones
         lfCargarCatalogoCon(pcboCombo, "SELECT LTrim(RTrim(" & pstrSourceFldName & ")) AS " & pstrSourceFldName & " FROM " & pstrSourceTblName & " ORDER BY " & pstrSourceFldName, pstrSourceFldName)
     End Sub
 
+    ''' <summary>
+    ''' The cells show and hold the name: frmUsuariosEx looks the chosen profile up by its name.
+    ''' </summary>
     Public Sub lfCargarCatalogoConIdgrid(ByVal pdgcColumna As DataGridViewComboBoxColumn, ByVal pstrSourceFldName As String, ByVal pstrSourceFldId As String, ByVal pstrSourceTblName As String)
         pdgcColumna.DisplayMember = pstrSourceFldName
-        pdgcColumna.ValueMember = pstrSourceFldId
+        pdgcColumna.ValueMember = pstrSourceFldName
         pdgcColumna.DataSource = lfTabla("SELECT " & pstrSourceFldName & ", " & pstrSourceFldId & " FROM " & pstrSourceTblName & " ORDER BY " & pstrSourceFldName)
     End Sub
 #End Region
