@@ -59,6 +59,11 @@ Public Class CatalogosTests
         GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {New DataGridViewCellEventArgs(g.CurrentCell.ColumnIndex, r.Index)})
     End Sub
 
+    ''' <summary>Raises a button's Click, as PerformClick does for a button the user can see.</summary>
+    Private Shared Sub Clic(b As Button)
+        GetType(Button).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>The rows of C:\ControlActivos\CONSULTA.xls, read back through the Excel stand-in.</summary>
     Private Shared Function Exportado(f As Form) As List(Of String)
         Dim dir = Environment.CurrentDirectory
@@ -163,6 +168,88 @@ Public Class CatalogosTests
             Assert.Contains(nombres, Function(r) r.Contains("LIBRE" & u))
             Assert.DoesNotContain(nombres, Function(r) r.Contains("USADA" & u))
             f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Perfiles makes a profile of the ticked permissions; Usuarios makes a user of an employee in
+    ''' the unit and gives it the profile; that user signs in with only the profile's items, and the
+    ''' login log lists the sign-in.
+    ''' </summary>
+    <Fact>
+    Public Sub UsuarioNuevoConPerfilVeSoloLoQueElPerfilPermite()
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, bloqueado) VALUES (@p0, @p1, 0)", "E" & u, "EMP" & u)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem4.PerformClick()
+            Dim pf = Forms.frmPermisos
+            pf.tsbNuevo.PerformClick()
+            pf.txtNombre.Text = "PERF" & u
+            For Each n As TreeNode In pf.trvPermisos.Nodes
+                n.Checked = CStr(n.Tag) = "21"
+                For Each h As TreeNode In n.Nodes
+                    h.Checked = False
+                Next
+            Next
+            pf.tsbGuardar.PerformClick()
+            Assert.Equal("21", Db("SELECT Perfil FROM tblPerfiles WHERE Nombre = @p0", "PERF" & u))
+            pf.Close()
+
+            Principal().catusuarios.PerformClick()
+            Dim fu = Forms.frmUsuariosEx
+            fu.tsbNuevo.PerformClick()
+            fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
+            fu.txtNombre.Text = "U" & u
+            fu.txtPass.Text = "clave"
+            fu.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(2).Value) = "UNIDAD PRINCIPAL").Cells(0).Value = True
+            fu.tsbGuardar.PerformClick()
+            Assert.Equal(1, Cuenta("tblUsuarios", "usuNombre", "U" & u))
+            fu.dgrdLista.Rows(0).Cells(2).Value = "PERF" & u
+            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fu.dgrdLista, {New DataGridViewCellEventArgs(1, 0)})
+            Assert.Equal("21", Db("SELECT usuPermisos FROM tblUsuarios WHERE usuNombre = @p0", "U" & u))
+            fu.Close()
+        End Using
+        Principal().Close()
+
+        Dim p = Entrar("U" & u, "clave")
+        Assert.Equal({True, False, False, False}, {p.catempresa.Enabled, p.catun.Enabled, p.tsbCatBienes.Enabled, p.ToolStripSplitButton4.Enabled})
+        p.Close()
+
+        Using ui As New Ui
+            Principal().ToolStripMenuItem5.PerformClick()
+            Dim ll = Forms.frmLogLogins
+            ll.radiosin.Checked = True
+            ll.cmdBusquedaNext.PerformClick()
+            Assert.Contains(Filas(ll.Grid), Function(r) r.StartsWith("EMP" & u & "," & Date.Today.ToString("yyyy-MM-dd")))
+            Elegir(ll.Grid, "EMP" & u)
+            GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ll.Grid, {New DataGridViewCellEventArgs(0, ll.Grid.CurrentRow.Index)})
+            Assert.Contains(Filas(ll.Grid), Function(r) r.StartsWith("EMP" & u & ",") AndAlso r.EndsWith(",UNIDAD PRINCIPAL"))
+            ll.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' In a user's permissions, "Pegar Perfil" brings one profile's permissions and "Guardar perfil"
+    ''' stores them under another profile.
+    ''' </summary>
+    <Fact>
+    Public Sub PerfilSeCopiaAOtro()
+        Db("INSERT INTO tblPerfiles (Nombre, Perfil, idtp) VALUES (@p0, '21/6', -1)", "ORIGEN" & u)
+        Db("INSERT INTO tblPerfiles (Nombre, Perfil, idtp) VALUES (@p0, '1', -1)", "JEFE" & u)
+        Using ui As New Ui
+            Principal().catusuarios.PerformClick()
+            ui.OnForm(Of frmPermisosEx)(Sub(f)
+                                            f.cboperfil.Text = "ORIGEN" & u
+                                            f.Button4.PerformClick()
+                                        End Sub)
+            ui.OnForm(Of frmPermisosEx)(Sub(f)
+                                            f.cboperfil.Text = "JEFE" & u
+                                            f.BeginInvoke(New MethodInvoker(AddressOf f.Button3.PerformClick))
+                                        End Sub)
+            ui.Then_(Function() ui.Messages.Contains("Perfil Guardado"))
+            ui.OnForm(Of frmPermisosEx)(Sub(f) f.cmdCancelar.PerformClick())
+            Clic(Forms.frmUsuariosEx.cmdPermisos) ' hidden in the designer
+            Assert.Equal("6/21", Db("SELECT Perfil FROM tblPerfiles WHERE Nombre = @p0", "JEFE" & u))
+            Assert.Contains("Perfil Guardado", ui.Messages)
         End Using
     End Sub
 End Class
