@@ -252,4 +252,91 @@ Public Class CatalogosTests
             Assert.Contains("Perfil Guardado", ui.Messages)
         End Using
     End Sub
+
+    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
+    Private Shared Sub Archivo(ui As Ui, ruta As String)
+        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
+        ui.Then_(Function()
+                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                     If f Is Nothing Then Return False
+                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
+                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
+                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
+                     Return True
+                 End Function)
+    End Sub
+
+    ''' <summary>The row of the employee's number in the employees' grid, clicked as the user picks it.</summary>
+    Private Shared Sub ElegirEmpleado(f As frmEmpleados, clave As String)
+        Elegir(f.dgrdLista, clave)
+        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.dgrdLista, {New DataGridViewCellEventArgs(1, f.dgrdLista.CurrentRow.Index)})
+    End Sub
+
+    ''' <summary>
+    ''' Empleados: an employee added and edited; blocking removes the employee's users and marks it,
+    ''' releasing clears the mark; the export holds it; deleting removes it.
+    ''' </summary>
+    <Fact>
+    Public Sub EmpleadoAltaCambioBloqueoExportacionYBaja()
+        Db("INSERT INTO tblPuesto (puePuesto) VALUES (@p0)", "AUX" & u)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem29.PerformClick()
+            Dim f = Forms.frmEmpleados
+            f.tsbNuevo.PerformClick()
+            f.txtClave.Text = "E" & u
+            f.txtNombre.Text = "emp" & u
+            f.cboPuesto.Text = "AUX" & u
+            f.txtmail.Text = "e@x"
+            f.tsbGuardar.PerformClick()
+            Dim id = Db("SELECT funId FROM tblFuncionarios WHERE funNombre_Usuario = @p0", "EMP" & u)
+            Assert.True(id IsNot Nothing, String.Join("|", ui.Messages))
+
+            ElegirEmpleado(f, "E" & u)
+            f.tsbModificar.PerformClick()
+            f.txtNombre.Text = "otro" & u
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("OTRO" & u, Db("SELECT funNombre_Usuario FROM tblFuncionarios WHERE funId = @p0", id))
+
+            Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'x', @p1, 1 FROM tblUsuarios", "U" & u, id)
+            ElegirEmpleado(f, "E" & u)
+            f.ToolStripButton1.PerformClick()
+            Assert.Equal({0, 1}, {Cuenta("tblUsuarios", "usuIdFunc", CStr(id)), CInt(Db("SELECT bloqueado FROM tblFuncionarios WHERE funId = @p0", id))})
+            Assert.Contains(Filas(f.dgrdLista), Function(r) r.StartsWith("BLOQUEADO,E" & u))
+            ElegirEmpleado(f, "E" & u)
+            f.btnliberar.PerformClick()
+            Assert.Equal(0, CInt(Db("SELECT bloqueado FROM tblFuncionarios WHERE funId = @p0", id)))
+
+            Assert.Contains(Exportado(f), Function(r) r.Contains(",E" & u & ",OTRO" & u & ",AUX" & u & ","))
+            ElegirEmpleado(f, "E" & u)
+            f.tsbEliminar.PerformClick()
+            Assert.Equal(0, Cuenta("tblFuncionarios", "funId", CStr(id)))
+            Assert.DoesNotContain(Filas(f.dgrdLista), Function(r) r.Contains("E" & u))
+        End Using
+    End Sub
+
+    ''' <summary>Empleados' import reads the Funcionarios sheet: new numbers are added, known ones updated.</summary>
+    <Fact>
+    Public Sub EmpleadosSeImportanDeExcel()
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario) VALUES (@p0, 'ANTES')", "I" & u)
+        Dim xl As New Microsoft.Office.Interop.Excel.Application
+        Dim wb = xl.Workbooks.Add()
+        Dim ws = wb.Worksheets(1)
+        ws.Name = "Funcionarios"
+        Dim datos = {New Object() {"NUMERO", "NOMBRE", "PUESTO", "MAIL"}, New Object() {"I" & u, "Importado", "Jefe", "i@x"}, New Object() {"N" & u, "Nuevo", "Aux", "n@x"}}
+        For r = 0 To 2
+            For c = 0 To 3
+                ws.Cells(r + 1, c + 1) = datos(r)(c)
+            Next
+        Next
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "F" & u & ".xlsx")
+        wb.SaveAs(ruta)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem29.PerformClick()
+            Archivo(ui, ruta)
+            Forms.frmEmpleados.tsbResguardo.PerformClick()
+            Assert.Equal({"IMPORTADO", "NUEVO"}, {Db("SELECT funNombre_Usuario FROM tblFuncionarios WHERE funNo_Empleado = @p0", "I" & u), Db("SELECT funNombre_Usuario FROM tblFuncionarios WHERE funNo_Empleado = @p0", "N" & u)})
+            Assert.Equal(1, Cuenta("tblFuncionarios", "funNo_Empleado", "I" & u))
+            Assert.Contains(ui.Messages, Function(m) m.StartsWith("Importación finalizado"))
+        End Using
+    End Sub
 End Class
