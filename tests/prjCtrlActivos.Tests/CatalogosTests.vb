@@ -173,8 +173,8 @@ Public Class CatalogosTests
 
     ''' <summary>
     ''' Perfiles makes a profile of the ticked permissions; Usuarios makes a user of an employee in
-    ''' the unit and gives it the profile; that user signs in with only the profile's items, and the
-    ''' login log lists the sign-in.
+    ''' the unit and gives it the profile, listed by Perfiles por unidad; that user signs in with only
+    ''' the profile's items, and the login log lists the sign-in.
     ''' </summary>
     <Fact>
     Public Sub UsuarioNuevoConPerfilVeSoloLoQueElPerfilPermite()
@@ -207,6 +207,13 @@ Public Class CatalogosTests
             GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fu.dgrdLista, {New DataGridViewCellEventArgs(1, 0)})
             Assert.Equal("21", Db("SELECT usuPermisos FROM tblUsuarios WHERE usuNombre = @p0", "U" & u))
             fu.Close()
+
+            Principal().btnconsultaperfiles.PerformClick()
+            Dim pu = Forms.frmperfilesUN
+            pu.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "PERF" & u).Cells(0).Value = True
+            pu.Button1.PerformClick()
+            Assert.Equal({"UNIDAD PRINCIPAL,U" & u & ",clave,EMP" & u & ",PERF" & u & ",E" & u}, Filas(pu.dgrdBienes))
+            pu.Close()
         End Using
         Principal().Close()
 
@@ -337,6 +344,49 @@ Public Class CatalogosTests
             Assert.Equal({"IMPORTADO", "NUEVO"}, {Db("SELECT funNombre_Usuario FROM tblFuncionarios WHERE funNo_Empleado = @p0", "I" & u), Db("SELECT funNombre_Usuario FROM tblFuncionarios WHERE funNo_Empleado = @p0", "N" & u)})
             Assert.Equal(1, Cuenta("tblFuncionarios", "funNo_Empleado", "I" & u))
             Assert.Contains(ui.Messages, Function(m) m.StartsWith("Importación finalizado"))
+        End Using
+    End Sub
+
+    ''' <summary>Log de Cambios lists an asset's logged change of the chosen days with the asset's data.</summary>
+    <Fact>
+    Public Sub LogDeCambiosListaElCambioDelBien()
+        Dim Id = Function(sql As String, v As Object) CInt(Db(sql & "; SELECT SCOPE_IDENTITY()", v))
+        Dim ta = Id("INSERT INTO tblTipoActivo (NombreTA, idClaseActivo, AvisoGerente, ForzarResguardo, idperfil) VALUES ('T', @p0, 0, 0, 1)", Id("INSERT INTO tblClaseActivo (NombreCA, CodigoSAP) VALUES (@p0, '')", "C" & u))
+        Dim ub = Id("INSERT INTO tblUbicacion (NombreUbicacion, idRegion) VALUES ('U', @p0)", Id("INSERT INTO tblRegion (NombreRegion) VALUES (@p0)", "R" & u))
+        Dim pi = Id("INSERT INTO tblPiso (NombrePiso, idEdificio) VALUES ('P', @p0)", Id("INSERT INTO tblEdificio (NombreEdificio, idUbicacion, idUN) VALUES ('E', @p0, 1)", ub))
+        Dim otros = {ta, Id("INSERT INTO tblArea (NombreArea) VALUES (@p0)", "A" & u), pi, 1, Id("INSERT INTO tblEstacion (NombreEstacion) VALUES (@p0)", "S" & u),
+            Id("INSERT INTO tblDescripcion (NombreDescripcion) VALUES (@p0)", "D" & u), Id("INSERT INTO tblModelo (NombreModelo) VALUES (@p0)", "M" & u),
+            Id("INSERT INTO tblMarca (NombreMarca) VALUES (@p0)", "K" & u), Id("INSERT INTO tblTipoPropiedad (NombreTP) VALUES (@p0)", "Q" & u)}
+        Dim bien = Id("INSERT INTO tblBien (bieF_Tag, bieF_Tipo_Activo, bieF_Area, bieF_Piso, bieF_Centro_Costos, bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Marca, bieF_Tipo_Propiedad) VALUES (@p0, " & String.Join(", ", otros) & ")", "TAG" & u)
+        Db("INSERT INTO tbllogcambios (idbien, campo, anterior, nuevo, fecha, idResponsable) VALUES (@p0, 'bieC_Serie', 'S1', 'S2', GETDATE(), 1)", bien)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem6.PerformClick()
+            Dim f = Forms.logCambios
+            f.cmdBusquedaNext.PerformClick()
+            Assert.Contains(Filas(f.Grid), Function(r) r.StartsWith("TAG" & u & ",S1,S2,bieC_Serie,") AndAlso r.Contains(",ADMINISTRADOR,") AndAlso r.Contains(",D" & u & ",K" & u & ",M" & u & ","))
+            f.dti.Value = Date.Today.AddDays(1)
+            f.dtf.Value = Date.Today.AddDays(1)
+            f.cmdBusquedaNext.PerformClick()
+            Assert.DoesNotContain(Filas(f.Grid), Function(r) r.StartsWith("TAG" & u))
+        End Using
+    End Sub
+
+    ''' <summary>Unidades Inventariadas: Modificar opens the dates of the chosen unit, saved for it and shown.</summary>
+    <Fact>
+    Public Sub UnidadInventariadaGuardaSuPeriodo()
+        Db("INSERT INTO tblUnidadNegocio (NombreUN, idEmpresa, CBSAP, isBodega, Exportar) VALUES (@p0, 1, '', 0, 0)", "UN" & u)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem7.PerformClick()
+            Dim f = Forms.frmTermino
+            Elegir(f.Grid, "UN" & u)
+            f.tsbModificar.PerformClick()
+            Dim fe = Forms.frmFechas
+            fe.DateTimePicker1.Value = New Date(2026, 3, 1)
+            fe.DateTimePicker2.Value = New Date(2026, 3, 31)
+            fe.cmdBusquedaNext.PerformClick()
+            Assert.Equal(New Date(2026, 3, 31).Date, CDate(Db("SELECT fecha_fin FROM tbltermino t INNER JOIN tblUnidadNegocio ON idUN = idUnidadNegocio WHERE NombreUN = @p0", "UN" & u)).Date)
+            Assert.Contains(Filas(f.Grid), Function(r) r.StartsWith("UN" & u & ",") AndAlso r.Contains("2026"))
+            Assert.Contains("Datos actualizados correctamente!", ui.Messages)
         End Using
     End Sub
 End Class
