@@ -52,6 +52,7 @@ Partial Class frmPrincipalEx
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents tsbCatTipoBaja As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbCatTipoBaja", .Text = "Tipo de Baja"}
     Friend WithEvents tsbCatStatusBaja As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbCatStatusBaja", .Text = "Status de Baja"}
+    Friend WithEvents tsbPermisosCrear As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbPermisosCrear", .Text = "Crear Permisos", .Tag = "180"}
     Friend WithEvents AltasMasivasToolStripMenuItem As New System.Windows.Forms.ToolStripMenuItem With {.Name = "AltasMasivasToolStripMenuItem", .Text = "Altas Masivas"}
     Friend WithEvents tsbFoliosFact As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbFoliosFact", .Text = "Folios Facturados"}
     Friend WithEvents tsbSalidasProv As New System.Windows.Forms.ToolStripMenuItem With {.Name = "tsbSalidasProv", .Text = "Salidas a Proveedor"}

@@ -385,6 +385,10 @@ Partial Public Class frmPrincipalEx
         Me.Cursor = Cursors.Default
     End Sub
 
+    Private Sub tsbPermisosCrear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbPermisosCrear.Click
+        frmPermisosCrear.ShowDialog()
+    End Sub
+
     Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
         Me.Cursor = Cursors.WaitCursor
         With frmLogLogins

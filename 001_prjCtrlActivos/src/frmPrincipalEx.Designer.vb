@@ -736,7 +736,7 @@ Partial Class frmPrincipalEx
         'ToolStripSplitButton4
         '
         Me.ToolStripSplitButton4.DropDownButtonWidth = 30
-        Me.ToolStripSplitButton4.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.catusuarios, Me.ToolStripMenuItem21, Me.catempleados, Me.ToolStripMenuItem37, Me.catconfigurar, Me.catimportar, Me.ToolStripMenuItem4, Me.ToolStripMenuItem35, Me.ToolStripMenuItem1, Me.ToolStripMenuItem5, Me.ToolStripMenuItem6, Me.ToolStripMenuItem7, Me.toolPendientesUbicacion, Me.EntradasDeFoliosToolStripMenuItem, Me.EstadosGeneralesDeMovimientosToolStripMenuItem, Me.btnconsultaperfiles, Me.ReporteInventariosToolStripMenuItem, Me.tsbSistemaAnterior})
+        Me.ToolStripSplitButton4.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.catusuarios, Me.ToolStripMenuItem21, Me.catempleados, Me.ToolStripMenuItem37, Me.catconfigurar, Me.catimportar, Me.ToolStripMenuItem4, Me.tsbPermisosCrear, Me.ToolStripMenuItem35, Me.ToolStripMenuItem1, Me.ToolStripMenuItem5, Me.ToolStripMenuItem6, Me.ToolStripMenuItem7, Me.toolPendientesUbicacion, Me.EntradasDeFoliosToolStripMenuItem, Me.EstadosGeneralesDeMovimientosToolStripMenuItem, Me.btnconsultaperfiles, Me.ReporteInventariosToolStripMenuItem, Me.tsbSistemaAnterior})
         Me.ToolStripSplitButton4.Image = CType(resources.GetObject("ToolStripSplitButton4.Image"), System.Drawing.Image)
         Me.ToolStripSplitButton4.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.ToolStripSplitButton4.ImageTransparentColor = System.Drawing.Color.Magenta
