@@ -389,4 +389,19 @@ Public Class CatalogosTests
             Assert.Contains("Datos actualizados correctamente!", ui.Messages)
         End Using
     End Sub
+
+    ''' <summary>Administración > Crear Permisos opens the permission catalog the profiles' tree is made of.</summary>
+    <Fact>
+    Public Sub CrearPermisosListaElCatalogoDePermisos()
+        Dim nombres As New List(Of String)
+        Using ui As New Ui
+            ui.OnForm(Of frmPermisosCrear)(Sub(f)
+                                               nombres.AddRange(f.dgvPermisos.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("perNombre").Value)))
+                                               f.cmdCancelar.PerformClick()
+                                           End Sub)
+            Principal().tsbPermisosCrear.PerformClick()
+        End Using
+        Assert.Equal(CInt(Db("SELECT COUNT(*) FROM tblPermisos")), nombres.Where(Function(n) n IsNot Nothing).Count())
+        Assert.Contains("Empresa - Crear", nombres)
+    End Sub
 End Class
