@@ -244,6 +244,7 @@ Public Class frmUsuariosEx
             strSql = "UPDATE tblUsuarios SET "
             strSql += " usuPermisos = '" & lfSqlTexto(permisos) & "'"
             strSql = strSql & " where usuNombre = '" & lfSqlTexto(nom) & "' and idUnidadNegocio = " & uni
+            pfExecQuery(strSql, Nothing)
 
             lfCargarLista2(cboFuncionario.Text)
 
