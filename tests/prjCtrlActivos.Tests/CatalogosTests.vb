@@ -404,4 +404,31 @@ Public Class CatalogosTests
         Assert.Equal(CInt(Db("SELECT COUNT(*) FROM tblPermisos")), nombres.Where(Function(n) n IsNot Nothing).Count())
         Assert.Contains("Empresa - Crear", nombres)
     End Sub
+
+    ''' <summary>
+    ''' Usuarios: the permissions ticked for a user (checking a section checks its items) are stored in
+    ''' the units ticked when the user is saved.
+    ''' </summary>
+    <Fact>
+    Public Sub PermisosMarcadosSeGuardanEnElUsuario()
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, bloqueado) VALUES (@p0, @p1, 0)", "E" & u, "EMP" & u)
+        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'x', MAX(funId), '1', 1 FROM tblUsuarios, tblFuncionarios", "U" & u)
+        Using ui As New Ui
+            Principal().catusuarios.PerformClick()
+            Dim fu = Forms.frmUsuariosEx
+            fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
+            Elegir(fu.dgrdLista, "UNIDAD PRINCIPAL")
+            fu.tsbModificar.PerformClick()
+            ui.OnForm(Of frmPermisosEx)(Sub(f)
+                                            For Each n As TreeNode In f.trvPermisos.Nodes
+                                                n.Checked = CStr(n.Tag) = "6"
+                                            Next
+                                            f.cmdAceptar.PerformClick()
+                                        End Sub)
+            Clic(fu.cmdPermisos) ' hidden in the designer
+            fu.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(2).Value) = "UNIDAD PRINCIPAL").Cells(0).Value = True
+            fu.tsbGuardar.PerformClick()
+            Assert.Equal("6/7/8/9", Db("SELECT usuPermisos FROM tblUsuarios WHERE usuNombre = @p0", "U" & u))
+        End Using
+    End Sub
 End Class
