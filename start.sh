@@ -22,9 +22,11 @@ if [ ! -f "$settings/values.xml" ]; then
     for kv in "ServerP=10.15.254.153" "Server=127.0.0.1,$port" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Password=Activos2024" "Security=False"; do
       echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
     done
-    # the template settings that have no default in the code name the templates installed above
+    # the template settings that have no default in the code name the templates installed above; the data folder
+    # (set in frmConfigDB) is drive C:'s ControlActivos
     for kv in "PlantillaListado=C:\ControlActivos\Plantillas\Plantilla Listado.xls" "PlantillaSalidas=C:\ControlActivos\Plantillas\Formato Resguardo.xls" \
-      "PMANTOS=C:\ControlActivos\Plantillas\LABOM.xlsx" "PBAJAS=C:\ControlActivos\Plantillas\LABORM.xlsx" "PSALAS=C:\ControlActivos\Plantillas\SALAS.xlsx"; do
+      "PMANTOS=C:\ControlActivos\Plantillas\LABOM.xlsx" "PBAJAS=C:\ControlActivos\Plantillas\LABORM.xlsx" "PSALAS=C:\ControlActivos\Plantillas\SALAS.xlsx" \
+      "RutaDatos=C:\ControlActivos"; do
       echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
     done
     echo "</values>"
