@@ -1,0 +1,97 @@
+Imports System.Data.SqlClient
+
+''' <summary>Bienes: the asset catalogue and the screens beside it, opened from the main window.</summary>
+Public Class BienesTests
+    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
+        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(texto, cn)
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Nuevo() As String
+        Return "B" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
+    End Function
+
+    ''' <summary>Adds a row with the given columns and values and returns its id.</summary>
+    Private Shared Function Fila(tabla As String, columnas As String, ParamArray valores() As Object) As Integer
+        Dim ps = String.Join(",", valores.Select(Function(v, i) "@p" & i))
+        Return CInt(Sql($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.{If(tabla = "tblBien", "bieIdBien", "id" & tabla.Substring(3))} VALUES ({ps})", valores))
+    End Function
+
+    ''' <summary>An asset of the unit with every catalogue link the listings join; returns its id.</summary>
+    Private Shared Function Bien(tag As String, Optional idUN As Integer = 1) As Integer
+        Dim ta = Fila("tblTipoActivo", "NombreTA, idClaseActivo", "TA" & tag, Fila("tblClaseActivo", "NombreCA", "CA" & tag))
+        Dim ub = Fila("tblUbicacion", "NombreUbicacion, idRegion", "UB" & tag, Fila("tblRegion", "NombreRegion", "RG" & tag))
+        Dim pi = Fila("tblPiso", "NombrePiso, idEdificio", "PI" & tag, Fila("tblEdificio", "NombreEdificio, idUbicacion", "ED" & tag, ub))
+        Return Fila("tblBien", "bieF_Tag, bieC_Serie, bieF_Tipo_Activo, bieF_Piso, bieF_Area, bieF_Centro_Costos, bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Marca, bieF_Tipo_Propiedad",
+                    tag, "S" & tag, ta, pi, Fila("tblArea", "NombreArea", "AR" & tag), Fila("tblCentroCostos", "NombreCC, idUnidadNegocio", "CC" & tag, idUN),
+                    Fila("tblEstacion", "NombreEstacion", "ES" & tag), Fila("tblDescripcion", "NombreDescripcion", "DE" & tag),
+                    Fila("tblModelo", "NombreModelo", "MO" & tag), Fila("tblMarca", "NombreMarca", "MA" & tag), Fila("tblTipoPropiedad", "NombreTP", "TP" & tag))
+    End Function
+
+    ''' <summary>Signs in, clicks the main window's item and returns the screen it opened.</summary>
+    Private Shared Function Abrir(Of T As Form)(item As Func(Of frmPrincipalEx, ToolStripItem)) As T
+        item(Sesion.Entrar()).PerformClick()
+        Ui.WaitUntil(Function() Ui.Find(Of T)() IsNot Nothing AndAlso Ui.Find(Of T)().Visible)
+        Return Ui.Find(Of T)()
+    End Function
+
+    Private Shared Function Columna(grid As DataGridView, nombre As String) As List(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(nombre).Value)).ToList()
+    End Function
+
+    Private Shared Sub Cerrar()
+        Forms.frmPrincipalEx.Close()
+        Ui.WaitUntil(Function() Application.OpenForms.Count = 0, 5)
+    End Sub
+
+    <Fact>
+    Public Sub CatalogoListaLosBienesDeLaUnidadYBuscaPorTag()
+        Dim tag = Nuevo(), otro = Nuevo()
+        Bien(tag)
+        Bien(otro, Fila("tblUnidadNegocio", "NombreUN, idEmpresa", "ZUN" & otro, 1))
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes)
+            Assert.Contains(tag, Columna(f.dgrdBienes, "TAG"))
+            Assert.DoesNotContain(otro, Columna(f.dgrdBienes, "TAG"))
+            f.txtBusqueda.Text = tag.Substring(2)
+            f.cmdBuscar.PerformClick()
+            Assert.Equal({tag}, Columna(f.dgrdBienes, "TAG"))
+            Cerrar()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AltaRapidaAgregaDosBienesQueAparecen()
+        Dim tags = {Nuevo(), Nuevo()}
+        Dim licencia = GetSetting("ControldeActivos", "General", "NoActivos", "")
+        SaveSetting("ControldeActivos", "General", "NoActivos", "AF350")
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes)
+                For Each tag In tags
+                    f.txtBusqueda.Text = tag
+                    f.tsbAltaRapida.PerformClick()
+                    Dim n = Ui.Find(Of frmBienesNew)()
+                    Assert.Equal(tag, n.txtFTag.Text)
+                    n.txtCSerie.Text = "S" & tag
+                    n.btnGuardar.PerformClick()
+                    Ui.WaitUntil(Function() Ui.Find(Of frmBienesNew)() Is Nothing)
+                Next
+                Assert.Equal(2, ui.Messages.Where(Function(m) m.Contains("guardado")).Count)
+                Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0 AND bieC_Serie = @p1", tags(1), "S" & tags(1))))
+                f.txtBusqueda.Text = ""
+                f.cmdBuscar.PerformClick()
+                Assert.Contains(tags(0), Columna(f.dgrdBienes, "TAG"))
+                Assert.Contains(tags(1), Columna(f.dgrdBienes, "TAG"))
+                Cerrar()
+            End Using
+        Finally
+            SaveSetting("ControldeActivos", "General", "NoActivos", licencia)
+        End Try
+    End Sub
+End Class
