@@ -181,7 +181,6 @@ Partial Class Insidencias
         '
         'Grid
         '
-        Me.Grid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
         Me.Grid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.Grid.Location = New System.Drawing.Point(13, 129)
         Me.Grid.Name = "Grid"
