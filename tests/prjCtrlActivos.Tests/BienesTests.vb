@@ -33,6 +33,14 @@ Public Class BienesTests
                     Fila("tblModelo", "NombreModelo", "MO" & tag), Fila("tblMarca", "NombreMarca", "MA" & tag), Fila("tblTipoPropiedad", "NombreTP", "TP" & tag))
     End Function
 
+    ''' <summary>A movement of the asset between units of the given type, with the next folio; returns the folio.</summary>
+    Private Shared Function Movimiento(idBien As Integer, tipo As String, Optional uns As Integer = 1, Optional une As Integer = 1) As Integer
+        Dim folio = CInt(Sql("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES"))
+        Sql("INSERT INTO tblES (Folio, idBien, idUNS, idUNE, idResponsable, idTipoSalida, feReg, iscancelado, iscompleto) VALUES (@p0, @p1, @p2, @p3, 1, @p4, GETDATE(), 0, 0)",
+            folio, idBien, uns, une, Fila("tblTipoSalida", "TipoSalida", tipo))
+        Return folio
+    End Function
+
     ''' <summary>Signs in, clicks the main window's item and returns the screen it opened.</summary>
     Private Shared Function Abrir(Of T As Form)(item As Func(Of frmPrincipalEx, ToolStripItem)) As T
         item(Sesion.Entrar()).PerformClick()
@@ -93,5 +101,40 @@ Public Class BienesTests
         Finally
             SaveSetting("ControldeActivos", "General", "NoActivos", licencia)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub HistorialMuestraLosMovimientosDelBien()
+        Dim tag = Nuevo()
+        Movimiento(Bien(tag), "SALIDA " & tag)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes)
+            f.txtBusqueda.Text = tag
+            f.cmdBuscar.PerformClick()
+            f.dgrdBienes.CurrentCell = f.dgrdBienes.Rows(0).Cells("TAG")
+            f.tsbHistorial.PerformClick()
+            Dim h = Ui.Find(Of frmHistorial)()
+            Assert.Equal({"SALIDA " & tag}, Columna(h.DataGridView1, "TipoSalida"))
+            Assert.Equal({tag}, Columna(h.DataGridView1, "TAG"))
+            Cerrar()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BienesInactivosListaExportaYOfreceElFolio()
+        Dim tag = Nuevo()
+        Dim id = Bien(tag)
+        Dim folio = Movimiento(id, "BAJA " & tag)
+        Sql("INSERT INTO tblBienBaja SELECT * FROM tblBien WHERE bieIdBien = @p0; DELETE FROM tblBien WHERE bieIdBien = @p0", id)
+        My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
+        Using ui As New Ui
+            Dim f = Abrir(Of BienesInactivos)(Function(p) p.tsbCatBienesBaja)
+            Dim fila = f.dgrdBienes.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TAG").Value) = tag)
+            f.dgrdBienes.CurrentCell = fila.Cells("TAG")
+            Assert.Equal("Imprimir Folio: " & folio, f.btnimprimir.Text)
+            f.tsbExportarListado.PerformClick()
+            Assert.Contains(tag, IO.File.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
+            Cerrar()
+        End Using
     End Sub
 End Class
