@@ -129,12 +129,42 @@ Public Class BienesTests
         My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
         Using ui As New Ui
             Dim f = Abrir(Of BienesInactivos)(Function(p) p.tsbCatBienesBaja)
-            Dim fila = f.dgrdBienes.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("TAG").Value) = tag)
-            f.dgrdBienes.CurrentCell = fila.Cells("TAG")
+            f.dgrdBienes.CurrentCell = f.dgrdBienes.Rows(Columna(f.dgrdBienes, "TAG").IndexOf(tag)).Cells("TAG")
             Assert.Equal("Imprimir Folio: " & folio, f.btnimprimir.Text)
             f.tsbExportarListado.PerformClick()
             Assert.Contains(tag, IO.File.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
             Cerrar()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub DuplicadosAplicaUnoYOmiteOtro()
+        Dim a = Nuevo(), b = Nuevo()
+        Dim ida = Bien(a), idb = Bien(b)
+        Dim un = Fila("tblUnidadNegocio", "NombreUN, idEmpresa", "ZUN" & a, 1)
+        Dim pendiente = Fila("tblCentroCostos", "NombreCC, idUnidadNegocio", "PENDIENTE", un)
+        For Each tag In {a, b}
+            Sql("INSERT INTO tblDuplicados (TAG, idUnidadNegocio, fecha, idUNRegistrado, isatendido, isaplicado) VALUES (@p0, @p1, GETDATE(), 1, 0, 0)", tag, un)
+        Next
+        Using ui As New Ui
+            Dim f = Abrir(Of BienesDuplicados)(Function(p) p.DuplicadosToolStripMenuItem)
+            f.rbnatendida.Checked = True
+            f.btnConsultar.PerformClick()
+            Dim fila = Function(tag As String) f.dgrdbienes.Rows(Columna(f.dgrdbienes, "TAG").IndexOf(tag))
+            f.dgrdbienes.CurrentCell = fila(a).Cells("TAG")
+            f.ToolStripButton1.PerformClick()
+            Assert.Equal({"ZUN" & a}, Columna(Ui.Find(Of BienesDup)().dgrdBienes, "UnidadNegocioEncontrado"))
+            fila(a).Cells(0).Value = True
+            f.btnAplicar.PerformClick()
+            fila(b).Cells(0).Value = True
+            f.btnOmitir.PerformClick()
+            Assert.Empty(Columna(f.dgrdbienes, "TAG").Intersect({a, b}))
+            Cerrar()
+        End Using
+        Dim estado = Function(tag As String) CStr(Sql("SELECT CONCAT(isatendido, isaplicado) FROM tblDuplicados WHERE TAG = @p0", tag))
+        Assert.Equal({"11", "10"}, {estado(a), estado(b)})
+        Assert.Equal(pendiente, CInt(Sql("SELECT bieF_Centro_Costos FROM tblBien WHERE bieIdBien = @p0", ida)))
+        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM tblES WHERE idBien = @p0 AND idUNS = 1 AND idUNE = @p1", ida, un)))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblES WHERE idBien = @p0", idb)))
     End Sub
 End Class
