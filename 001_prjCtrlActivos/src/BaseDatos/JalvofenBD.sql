@@ -583,13 +583,14 @@ CREATE TABLE dbo.[tblDuplicados] (
     [iddup] int
 );
 
+-- Detected changes: COLUMNA names the tblBien column that Aplicar sets to NUEVO; FECHA is the day (one row a tag a day).
 CREATE TABLE dbo.[tblInsidencias] (
     [ID] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [TAG] nvarchar(100),
-    [COLUMNA] int,
+    [COLUMNA] nvarchar(100),
     [ANTERIOR] nvarchar(255),
     [NUEVO] nvarchar(255),
-    [FECHA] datetime,
+    [FECHA] date,
     [ISREALIZADO] bit DEFAULT 0,
     [IDRESP] int,
     [IDAUTH] int,
