@@ -181,6 +181,7 @@ Partial Class Insidencias
         '
         'Grid
         '
+        Me.Grid.AllowUserToAddRows = False
         Me.Grid.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.Grid.Location = New System.Drawing.Point(13, 129)
         Me.Grid.Name = "Grid"

@@ -497,7 +497,7 @@ Public Class Insidencias
         Next
         writer.WriteLine("            </Row>")
         ''**DATOS**
-        For i As Integer = 0 To DGV.RowCount - 2
+        For i As Integer = 0 To DGV.RowCount - 1
             Application.DoEvents()
             writer.WriteLine("        <Row ss:StyleID=""ksg"" ss:utoFitHeight =""0"">")
 
