@@ -167,4 +167,32 @@ Public Class BienesTests
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM tblES WHERE idBien = @p0 AND idUNS = 1 AND idUNE = @p1", ida, un)))
         Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblES WHERE idBien = @p0", idb)))
     End Sub
+
+    <Fact>
+    Public Sub IncidenciasAplicaUnCambioYOmiteOtro()
+        Dim tag = Nuevo()
+        Dim id = Bien(tag)
+        For Each c In {"bieC_Serie", "bieF_Placa_Anterior"}
+            Sql("INSERT INTO tblInsidencias (TAG, COLUMNA, ANTERIOR, NUEVO, FECHA, ISREALIZADO, IDRESP, IDAUTH, IDUN) VALUES (@p0, @p1, '', @p2, GETDATE(), 0, 1, 0, 1)", tag, c, c.Substring(5, 1) & tag)
+        Next
+        Using ui As New Ui
+            Dim f = Abrir(Of Insidencias)(Function(p) p.catincidencias)
+            f.rbnatendida.Checked = True
+            f.btnConsultar.PerformClick()
+            My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
+            f.tsbExportarListado.PerformClick()
+            Dim hoja = IO.File.ReadAllText("C:/ControlActivos/CONSULTA.xls")
+            Assert.True(hoja.Contains("bieC_Serie") AndAlso hoja.Contains("bieF_Placa_Anterior"))
+            Dim fila = Function(c As String) f.Grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CStr(r.Cells("TAG").Value) = tag AndAlso CStr(r.Cells("COLUMNA").Value) = c)
+            fila("bieC_Serie").Cells(0).Value = True
+            f.btnAplicar.PerformClick()
+            fila("bieF_Placa_Anterior").Cells(0).Value = True
+            f.btnOmitir.PerformClick()
+            Assert.Equal({"Incidencias aplicadas : 1", "Incidencias marcada como leidas: 1"}, ui.Messages)
+            Assert.DoesNotContain(tag, Columna(f.Grid, "TAG"))
+            Cerrar()
+        End Using
+        Assert.Equal("S" & tag & "|", CStr(Sql("SELECT CONCAT(bieC_Serie, '|', bieF_Placa_Anterior) FROM tblBien WHERE bieIdBien = @p0", id)))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM tblInsidencias WHERE TAG = @p0 AND ISREALIZADO = 1", tag)))
+    End Sub
 End Class
