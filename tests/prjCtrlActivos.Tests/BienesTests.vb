@@ -195,4 +195,20 @@ Public Class BienesTests
         Assert.Equal("S" & tag & "|", CStr(Sql("SELECT CONCAT(bieC_Serie, '|', bieF_Placa_Anterior) FROM tblBien WHERE bieIdBien = @p0", id)))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM tblInsidencias WHERE TAG = @p0 AND ISREALIZADO = 1", tag)))
     End Sub
+
+    <Fact>
+    Public Sub DisponibilidadEnAlmacenesListaLosBienesDelAlmacen()
+        Dim tag = Nuevo()
+        Dim bodega = Fila("tblUnidadNegocio", "NombreUN, idEmpresa, isBodega", "ZBOD" & tag, 1, 1)
+        Bien(tag, bodega)
+        Bien(Nuevo())
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBodegas)(Function(p) p.ToolStripButton2)
+            f.txtbodegas.SelectedValue = bodega
+            f.cmdBusquedaNext.PerformClick()
+            Assert.Equal({tag}, Columna(f.Grid, "TAG"))
+            Assert.Equal("Total: 1", f.lblTotal.Text)
+            Cerrar()
+        End Using
+    End Sub
 End Class
