@@ -72,20 +72,17 @@ Public Class frmBienesAltasMasivas
                         r.Cells(2).Value = Val(xlValues(i, 2)) & ""
                         r.Cells(3).Value = Mid(pfVerifStr(xlValues(i, 3)), 1, 15) & "'"
                         r.Cells(4).Value = IIf(IsDate(xlValues(i, 4)), xlValues(i, 4), "01-01-1900")
-                        ' Cells that aren't dates take 01-01-1900 before pfFechaSQL formats them.
-                        r.Cells(4).Value = pfFechaSQL(IIf(IsDate(xlValues(i, 4)), xlValues(i, 4), "01-01-1900"))
+                        ' Cells that aren't dates take 01-01-1900; saving formats the date with pfFechaSQL.
                         r.Cells(5).Value = Mid(pfVerifStr(xlValues(i, 5)), 1, 25) & "'"
                         r.Cells(6).Value = Mid(pfVerifStr(xlValues(i, 6)), 1, 50) & "'"
                         r.Cells(7).Value = Mid(pfVerifStr(xlValues(i, 7)), 1, 25) & "'"
                         r.Cells(8).Value = Mid(pfVerifStr(xlValues(i, 8)), 1, 2) & "'"
                         r.Cells(9).Value = IIf(IsDate(xlValues(i, 9)), xlValues(i, 9), "01-01-1900")
-                        r.Cells(9).Value = pfFechaSQL(IIf(IsDate(xlValues(i, 9)), xlValues(i, 9), "01-01-1900"))
                         r.Cells(10).Value = Mid(pfVerifStr(xlValues(i, 10)), 1, 15) & "'"
                         r.Cells(11).Value = Val(xlValues(i, 11)) & ""
                         r.Cells(12).Value = Mid(pfVerifStr(xlValues(i, 12)), 1, 2) & "'"
                         r.Cells(13).Value = Mid(pfVerifStr(xlValues(i, 13)), 1, 2) & "'"
                         r.Cells(14).Value = IIf(IsDate(xlValues(i, 14)), xlValues(i, 14), "01-01-1900")
-                        r.Cells(14).Value = pfFechaSQL(IIf(IsDate(xlValues(i, 14)), xlValues(i, 14), "01-01-1900"))
                         r.Cells(15).Value = Val(xlValues(i, 15)) & ""
                         r.Cells(16).Value = Val(xlValues(i, 16)) & ""
                         r.Cells(17).Value = Val(xlValues(i, 17)) & ""
@@ -96,7 +93,6 @@ Public Class frmBienesAltasMasivas
                         r.Cells(22).Value = Val(xlValues(i, 22)) & ""
                         r.Cells(23).Value = Val(xlValues(i, 23)) & ""
                         r.Cells(24).Value = IIf(IsDate(xlValues(i, 24)), xlValues(i, 24), "01-01-1900")
-                        r.Cells(24).Value = pfFechaSQL(IIf(IsDate(xlValues(i, 24)), xlValues(i, 24), "01-01-1900"))
                         r.Cells(25).Value = Mid(pfVerifStr(xlValues(i, 25)), 1, 100) & "'"
                         r.Cells(26).Value = Mid(pfVerifStr(xlValues(i, 26)), 1, 100) & "'"
                         r.Cells(27).Value = Mid(pfVerifStr(xlValues(i, 27)), 1, 100) & "'"
@@ -121,9 +117,7 @@ Public Class frmBienesAltasMasivas
                         r.Cells(46).Value = Mid(pfVerifStr(xlValues(i, 46)), 1, 10) & "'"
                         r.Cells(47).Value = Mid(pfVerifStr(xlValues(i, 47)), 1, 50) & "'"
                         r.Cells(48).Value = IIf(IsDate(xlValues(i, 48)), xlValues(i, 48), "01-01-1900")
-                        r.Cells(48).Value = pfFechaSQL(IIf(IsDate(xlValues(i, 48)), xlValues(i, 48), "01-01-1900"))
                         r.Cells(49).Value = IIf(IsDate(xlValues(i, 49)), xlValues(i, 49), "01-01-1900")
-                        r.Cells(49).Value = pfFechaSQL(IIf(IsDate(xlValues(i, 49)), xlValues(i, 49), "01-01-1900"))
                         ' Value - (Minimum - 1) is the 1-based position. With rows 6 to 105 the
                         ' first row shows "1 de 100".
                         lblProgreso.Text = "Importando registro " & pgbProgreso.Value - (pgbProgreso.Minimum - 1) & " de " & pgbProgreso.Maximum - (pgbProgreso.Minimum - 1) & " registros."
