@@ -211,4 +211,34 @@ Public Class BienesTests
             Cerrar()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AltasMasivasCargaUnLibroYGuardaSusBienes()
+        Dim tags = {Nuevo(), Nuevo()}
+        Dim cc = Fila("tblCentroCostos", "NombreCC, idUnidadNegocio", "CC" & tags(0), 1)
+        Dim libro = New Microsoft.Office.Interop.Excel.Application().Workbooks.Add()
+        Dim hoja = libro.Worksheets(1)
+        hoja.Range("B1").Value = "CONSECUTIVO"
+        For i = 0 To 1
+            hoja.Range("B" & i + 2).Value = i + 1
+            hoja.Range("E" & i + 2).Value = New Date(2024, 3, 5 + i)
+            hoja.Range("H" & i + 2).Value = "S" & tags(i)
+            hoja.Range("AH" & i + 2).Value = cc
+            hoja.Range("AN" & i + 2).Value = tags(i)
+        Next
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), tags(0) & ".xlsx")
+        libro.SaveAs(ruta)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBienesAltasMasivas)(Function(p) p.AltasMasivasToolStripMenuItem)
+            f.txtRuta.Text = ruta
+            f.cmdImportar.PerformClick()
+            Assert.Equal(2, f.dgrdBienes.Rows.Count)
+            f.cmdAceptar.PerformClick()
+            Assert.Equal({"Se han detectado 2 registros en el documento. ¿Desea continuar con la importación?", "El proceso ha terminado exitosamente.", "El proceso ha terminado exitosamente."}, ui.Messages)
+            Cerrar()
+        End Using
+        For i = 0 To 1
+            Assert.Equal($"S{tags(i)}|{cc}|2024-03-0{5 + i}", CStr(Sql("SELECT CONCAT(bieC_Serie, '|', bieF_Centro_Costos, '|', CONVERT(varchar(10), bieC_Fecha_Adquisicion, 23)) FROM tblBien WHERE bieF_Tag = @p0", tags(i))))
+        Next
+    End Sub
 End Class
