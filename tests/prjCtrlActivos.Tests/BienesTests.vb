@@ -19,7 +19,7 @@ Public Class BienesTests
     ''' <summary>Adds a row with the given columns and values and returns its id.</summary>
     Private Shared Function Fila(tabla As String, columnas As String, ParamArray valores() As Object) As Integer
         Dim ps = String.Join(",", valores.Select(Function(v, i) "@p" & i))
-        Return CInt(Sql($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.{If(tabla = "tblBien", "bieIdBien", "id" & tabla.Substring(3))} VALUES ({ps})", valores))
+        Return CInt(Sql($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.{If(tabla = "tblBien", "bieIdBien", If(tabla = "tblFuncionarios", "funId", "id" & tabla.Substring(3)))} VALUES ({ps})", valores))
     End Function
 
     ''' <summary>An asset of the unit with every catalogue link the listings join; returns its id.</summary>
@@ -101,6 +101,45 @@ Public Class BienesTests
         Finally
             SaveSetting("ControldeActivos", "General", "NoActivos", licencia)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub AltaRapidaSinLicenciaNoAgregaMasBienes()
+        Dim tag = Nuevo()
+        Bien(Nuevo())
+        Dim licencia = GetSetting("ControldeActivos", "General", "NoActivos", "")
+        SaveSetting("ControldeActivos", "General", "NoActivos", "")
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes)
+                f.txtBusqueda.Text = tag
+                f.tsbAltaRapida.PerformClick()
+                Ui.Find(Of frmBienesNew)().btnGuardar.PerformClick()
+                Assert.Equal({"Su licencia no permite mas activos, es necesario que aplie su licencia"}, ui.Messages)
+                Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0", tag)))
+                Cerrar()
+            End Using
+        Finally
+            SaveSetting("ControldeActivos", "General", "NoActivos", licencia)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CatalogoDeUnPerfilConTiposDeActivoMuestraSoloEsos()
+        Dim suyo = Nuevo(), otro = Nuevo()
+        Dim tipo = CInt(Sql("SELECT bieF_Tipo_Activo FROM tblBien WHERE bieIdBien = @p0", Bien(suyo)))
+        Bien(otro)
+        Dim perfil = CInt(Sql("INSERT INTO tblPerfiles (Nombre, Perfil, idtp) OUTPUT inserted.idPerfil SELECT @p0, Perfil, @p1 FROM tblPerfiles WHERE idPerfil = 1", suyo, tipo))
+        Sql("UPDATE tblTipoActivo SET idperfil = @p0 WHERE idTipoActivo = @p1", perfil, tipo)
+        Sql("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, @p0, 'clave', @p1, (SELECT usuPermisos FROM tblUsuarios WHERE usuId = 1), 1, @p2 FROM tblUsuarios",
+            suyo, Fila("tblFuncionarios", "funNombre_Usuario", suyo), perfil)
+        Using ui As New Ui
+            Sesion.Entrar(suyo, "clave").tsbCatBienes.PerformClick()
+            Dim tags = Columna(Ui.Find(Of frmBienesEx)().dgrdBienes, "TAG")
+            Assert.Contains(suyo, tags)
+            Assert.DoesNotContain(otro, tags)
+            Cerrar()
+        End Using
     End Sub
 
     <Fact>
