@@ -77,7 +77,7 @@ Public Class BienesTests
     Public Sub AltaRapidaAgregaDosBienesQueAparecen()
         Dim tags = {Nuevo(), Nuevo()}
         Dim licencia = GetSetting("ControldeActivos", "General", "NoActivos", "")
-        SaveSetting("ControldeActivos", "General", "NoActivos", "AF350")
+        SaveSetting("ControldeActivos", "General", "NoActivos", "AF40K")
         Try
             Using ui As New Ui
                 Dim f = Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes)
