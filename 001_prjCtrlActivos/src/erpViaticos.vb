@@ -22,7 +22,7 @@ Public Class erpViaticos
             MessageBox.Show(ex.Message)
         End Try
         Try
-            Grid.Columns("idcontactos").Visible = False
+            Grid.Columns("idviaticos").Visible = False
             lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
@@ -86,7 +86,7 @@ Public Class erpViaticos
         Call lfHabilitarControles(False)
 
         Try
-            Consultar("select * from tbl_contactos inner join tbl_contactos on idcontactos= idgiro")
+            Consultar("select * from tbl_viaticos")
 
         Catch ex As Exception
 
@@ -136,7 +136,7 @@ Public Class erpViaticos
                 MessageBox.Show("Error al insertar")
             End Try
             Try
-                Consultar("select * from tbl_contactos inner join tbl_contactos on idcontactos= idgiro")
+                Consultar("select * from tbl_viaticos")
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString())
             End Try
@@ -154,11 +154,7 @@ Public Class erpViaticos
         If resultado = DialogResult.Yes Then
             Dim CadenaGuardar As String = ""
 
-            If Val(lfGetDato("Select count(Giro) as conteo from tbl_contactos where idgiro = " & idselec & "", "conteo")) > 0 Then
-                MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de contactos", "TortebexTrack")
-                Exit Sub
-            End If
-            CadenaGuardar = "DELETE FROM tbl_contactos where idcontactos = " & idselec
+            CadenaGuardar = "DELETE FROM tbl_viaticos where idviaticos = " & idselec
             Try
                 CadenaGuardar = pfExecQuery(CadenaGuardar, Nothing)
 
@@ -174,7 +170,7 @@ Public Class erpViaticos
             End Try
 
             Try
-                Consultar("select * from tbl_contactos inner join tbl_contactos on idcontactos= idgiro")
+                Consultar("select * from tbl_viaticos")
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString())
             End Try

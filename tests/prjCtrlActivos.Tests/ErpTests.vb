@@ -84,4 +84,190 @@ Public Class ErpTests
             Catalogo(Forms.erpempresasentrega, "tbl_empresasentrega", "Nombre_Empresa_Entrega", Sub(f) f.txtTelefono.Text = "555")
         End Using
     End Sub
+
+    ''' <summary>A customer of a new giro, by SQL; returns its id.</summary>
+    Private Shared Function NuevoCliente(k As String) As Integer
+        Dim giro = Dato($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
+        Return CInt(Dato($"INSERT INTO tbl_clientes (Nombre_Comercial, Nombre, Razon, RFC, idgiro, Estado_cliente) OUTPUT inserted.idclientes VALUES ('{k}', 'N{k}', 'R{k}', 'RFC{k}', {giro}, 'CLIENTE')"))
+    End Function
+
+    <Fact>
+    Public Sub Clientes()
+        Dim k = Nuevo(), giro = Dato($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
+        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_clientes WHERE Nombre = 'N{k}'")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpclientes)("ToolStripMenuItem13")
+            f.tsbNuevo.PerformClick()
+            f.txtNombre.Text = "n" & k
+            f.txtNombreComercial.Text = k
+            f.txtrfc.Text = "rfc"
+            f.txtgiro.SelectedValue = giro
+            f.txtestadocliente.SelectedIndex = 0
+            f.txtpais.Text = "México"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal($"{k}|RFC|MÉXICO|PROSPECTO|{giro}", campo("Nombre_Comercial + '|' + RFC + '|' + Pais + '|' + Estado_cliente + '|' + CAST(idgiro AS varchar)"))
+            Fila(f, "Nombre", "N" & k)
+            f.tsbModificar.PerformClick()
+            f.txtestadocliente.SelectedIndex = 1
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("CLIENTE", campo("Estado_cliente"))
+            Fila(f, "Nombre", "N" & k)
+            f.tsbEliminar.PerformClick()
+            Assert.Null(campo("idclientes"))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Contactos()
+        Dim k = Nuevo(), id = NuevoCliente(k)
+        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_contactos WHERE idcliente = {id}")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpContactos)("ToolStripMenuItem14")
+            f.tsbNuevo.PerformClick()
+            f.txtclientes.SelectedValue = id
+            f.txtnombre.Text = "Ana " & k
+            f.txtcorreo.Text = "ana@x.mx"
+            f.txttelefono.Text = "555"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal($"ANA {k}|ANA@X.MX|555|{k}", campo("Nombre + '|' + Correo + '|' + Telefono + '|' + Empresa"))
+            Fila(f, "Nombre_Contacto", "ANA " & k)
+            f.tsbModificar.PerformClick()
+            f.txtpuesto.Text = "compras"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("COMPRAS", campo("Puesto"))
+            Fila(f, "Nombre_Contacto", "ANA " & k)
+            f.tsbEliminar.PerformClick()
+            Assert.Null(campo("idcontactos"))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Direcciones()
+        Dim k = Nuevo(), id = NuevoCliente(k)
+        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_Direcciones WHERE idcliente = {id}")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpDirecciones)("ToolStripMenuItem15")
+            f.txtclientes.SelectedValue = id
+            f.tsbNuevo.PerformClick()
+            f.txtdescripcion.Text = "planta " & k
+            f.txtdireccion.Text = "calle " & k
+            f.txtcp.Text = "64000"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal($"PLANTA {k}|CALLE {k}|64000", campo("Descripcion + '|' + Direccion + '|' + CP"))
+            Fila(f, "Descripcion", "PLANTA " & k)
+            f.tsbModificar.PerformClick()
+            f.txtcp.Text = "64100"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("64100", campo("CP"))
+            Fila(f, "Descripcion", "PLANTA " & k)
+            f.tsbEliminar.PerformClick()
+            Assert.Null(campo("idDirecciones"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A project of the customer, by SQL; returns its id.</summary>
+    Private Shared Function NuevoProyecto(k As String, cliente As Integer) As Integer
+        Return CInt(Dato($"INSERT INTO tbl_proyectos (idcliente, iduser, Nombre, Descripcion, Fecha_Alta, Estado, importancia) OUTPUT inserted.idproyectos VALUES ({cliente}, 1, 'P{k}', 'D{k}', GETDATE(), 'PLATICAS', 'ALTA')"))
+    End Function
+
+    <Fact>
+    Public Sub Softwares()
+        Dim k = Nuevo()
+        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_softwares WHERE Nombre = '{k}'")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpSoftwares)("ToolStripMenuItem19")
+            f.tsbNuevo.PerformClick()
+            f.txtNombre.Text = k
+            f.txtdescripcion.Text = "erp"
+            f.txtprecio.Text = "100,5"
+            f.txtmoneda.SelectedIndex = 1
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("ERP|100.5|USD", campo("Descripcion + '|' + CAST(Precio AS varchar) + '|' + moneda"))
+            Fila(f, "Nombre", k)
+            f.tsbModificar.PerformClick()
+            f.txtprecio.Text = "120"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal(120D, CDec(campo("Precio")))
+            Fila(f, "Nombre", k)
+            f.tsbEliminar.PerformClick()
+            Assert.Null(campo("idsoftwares"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A product of a lot type gets a component (a product of a raw-material type) through erpComponentes.</summary>
+    <Fact>
+    Public Sub MercanciasYComponentes()
+        Dim k = Nuevo()
+        Dim lote = Dato($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp, VentaDirecta, Fabricacion, istag) OUTPUT inserted.idtiposmcia VALUES ('L{k}', 1, 0, 0, 0, 0)")
+        Dim mp = Dato($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp, VentaDirecta, Fabricacion, istag) OUTPUT inserted.idtiposmcia VALUES ('M{k}', 1, 1, 0, 0, 0)")
+        Dim comp = Dato($"INSERT INTO tbl_mercancias (Nombre, Marca, Modelo, Cantidad, idtipomcia, Precio_Compra, Precio_Venta, Moneda) OUTPUT inserted.idmercancias VALUES ('C{k}', 'M', 'C{k}', 9, {mp}, 1, 2, 'MXN')")
+        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_mercancias WHERE Nombre = '{k}'")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpMercancias)("ToolStripMenuItem18")
+            f.tsbNuevo.PerformClick()
+            f.txtNombre.Text = k
+            f.txtmarca.Text = "ACME"
+            f.txtmodelo.Text = "X" & k
+            f.txtcantidad.Text = "5"
+            f.txttipo.SelectedValue = lote
+            f.txtmoneda.SelectedIndex = 0
+            f.txtpreciocompra.Text = "10"
+            f.txtprecioventa.Text = "12.5"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("ACME|5|MXN", campo("Marca + '|' + CAST(Cantidad AS varchar) + '|' + Moneda"))
+            Assert.Equal(12.5D, CDec(campo("Precio_Venta")))
+            Fila(f, "Nombre", k)
+            f.tsbModificar.PerformClick()
+            f.txtprecioventa.Text = "15"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal(15D, CDec(campo("Precio_Venta")))
+            Fila(f, "Nombre", k)
+            Dim c = Abrir(Of erpComponentes)("ToolStripButton1", f)
+            c.tsbNuevo.PerformClick()
+            c.txtcomponente.Text = "C" & k
+            c.txtcantidad.Text = "2"
+            c.tsbGuardar.PerformClick()
+            Assert.Equal(2, CInt(Dato($"SELECT cantidad FROM tbl_componentes WHERE idmercancia_comp = {comp} AND idmercancia_master = {campo("idmercancias")}")))
+            Assert.Equal({"C" & k}, c.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("Nombre").Value)))
+            c.Close()
+            f.tsbEliminar.PerformClick()
+            Assert.Null(campo("idmercancias"))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Viaticos()
+        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
+        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_viaticos WHERE Descripcion_viaticos = 'VIAJE {k}'")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpViaticos)("ToolStripMenuItem8")
+            f.tsbNuevo.PerformClick()
+            f.txtdinero.Text = "500"
+            f.txtdescripcion.Text = "viaje " & k
+            f.txtcliente.SelectedValue = cliente
+            f.txtproyecto.SelectedValue = proyecto
+            f.isproyecto.Checked = True
+            f.txtusuario.SelectedValue = 1
+            f.tsbGuardar.PerformClick()
+            Assert.Equal($"500|{cliente}|{proyecto}|1", campo("CAST(Asignado AS varchar) + '|' + CAST(idcliente AS varchar) + '|' + CAST(idproyecto AS varchar) + '|' + CAST(idusuario AS varchar)"))
+            Fila(f, "Descripcion_viaticos", "VIAJE " & k)
+            f.tsbModificar.PerformClick()
+            f.txtdinero.Text = "650"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("650", CStr(campo("Asignado")))
+            ' a contact with the trip's id stays: the delete takes the trip alone
+            Dim id = campo("idviaticos")
+            Dato($"SET IDENTITY_INSERT tbl_contactos ON; INSERT INTO tbl_contactos (idcontactos, idcliente, Nombre) SELECT {id}, {cliente}, 'C{k}' WHERE NOT EXISTS (SELECT * FROM tbl_contactos WHERE idcontactos = {id})")
+            Dim contactos = Dato($"SELECT COUNT(*) FROM tbl_contactos")
+            Fila(f, "Descripcion_viaticos", "VIAJE " & k)
+            f.tsbEliminar.PerformClick()
+            Assert.Equal({Nothing, contactos}, {campo("idviaticos"), Dato($"SELECT COUNT(*) FROM tbl_contactos")})
+            f.Close()
+        End Using
+    End Sub
 End Class
