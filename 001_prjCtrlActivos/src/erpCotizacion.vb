@@ -281,7 +281,6 @@ Public Class erpCotizacion
                     Double.TryParse(dtbData.Rows(i).Item("Cambio").ToString.Trim, cambio)
                     Dim moneda As String = dtbData.Rows(i).Item("Moneda").ToString.Trim
                     Dim subtotal As String = dtbData.Rows(i).Item("PrecioTotal").ToString.Trim
-                    subtotal = subtotal.Replace(".", ",")
                     Dim total2 As Double
 
                     If moneda.Contains("US") Then
@@ -376,7 +375,6 @@ Public Class erpCotizacion
             Double.TryParse(txtcambio.Text, cambio)
             Dim moneda As String = Grid.Rows(x).Cells("Moneda").Value.ToString
             Dim subtotal As String = Grid.Rows(x).Cells("SubTotal").Value.ToString
-            subtotal = subtotal.Replace(".", ",")
             Dim total As Double
 
             If moneda.Contains("US") Then

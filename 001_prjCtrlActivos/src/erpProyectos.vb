@@ -230,7 +230,9 @@ Public Class erpProyectos
     Private Sub txtclientes_SelectedValueChanged_1(sender As Object, e As EventArgs) Handles txtclientes.SelectedValueChanged
         Try
 
-            If txtclientes.SelectedValue.ToString.Contains(".") = False Then
+            ' Consultar lists every project whatever the client, so it runs once here: a row's RowEnter selects its
+            ' client in this list, and listing again from there rebinds the grid inside its own binding.
+            If txtclientes.SelectedValue.ToString.Contains(".") = False AndAlso Grid.DataSource Is Nothing Then
                 Consultar("Select * from tbl_proyectos where idclientes=" & txtclientes.SelectedValue.ToString)
             End If
         Catch ex As Exception

@@ -270,4 +270,67 @@ Public Class ErpTests
             f.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Proyectos()
+        Dim k = Nuevo(), cliente = NuevoCliente(k)
+        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_proyectos WHERE idcliente = {cliente}")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpProyectos)("ToolStripMenuItem23")
+            f.txtclientes.SelectedValue = cliente
+            f.tsbNuevo.PerformClick()
+            f.txtNombre.Text = "obra " & k
+            f.txtDescripcion.Text = "red"
+            f.txtestado.SelectedIndex = 1
+            f.txtimportancia.SelectedIndex = 2
+            f.tsbGuardar.PerformClick()
+            Assert.Equal($"OBRA {k}|RED|PLATICAS|ALTA|1", campo("Nombre + '|' + Descripcion + '|' + Estado + '|' + importancia + '|' + CAST(iduser AS varchar)"))
+            Fila(f, "Nombre_Proyecto", "OBRA " & k)
+            f.tsbModificar.PerformClick()
+            f.txtestado.SelectedIndex = 2
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("COTIZADO", campo("Estado"))
+            Fila(f, "Nombre_Proyecto", "OBRA " & k)
+            f.tsbEliminar.PerformClick()
+            Assert.Null(campo("idproyectos"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A quotation of a product and a software for a project's contact: its lines, totals and PDF.</summary>
+    <Fact>
+    Public Sub CotizacionConDosProductos()
+        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
+        Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre, Telefono, Correo) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}', '555', 'ana@x.mx')")
+        Dim tipo = Dato($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp) OUTPUT inserted.idtiposmcia VALUES ('L{k}', 1, 0)")
+        Dim merc = Dato($"INSERT INTO tbl_mercancias (Nombre, Descripcion, Marca, Modelo, idtipomcia, Precio_Venta, Moneda) OUTPUT inserted.idmercancias VALUES ('LECTOR {k}', 'RFID', 'ACME', 'R1', {tipo}, 100, 'MXN')")
+        Dim soft = Dato($"INSERT INTO tbl_softwares (Nombre, Descripcion, Precio, moneda) OUTPUT inserted.idsoftwares VALUES ('SISTEMA {k}', 'ACTIVOS', 50, 'USD')")
+        ' the folder the folio screens create on first use
+        My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:/ControlActivos/Folios"))
+        Using ui As New Ui
+            Dim f = Abrir(Of erpCotizacion)("ToolStripMenuItem24")
+            f.txtclientes.SelectedValue = cliente
+            f.txtproyectos.SelectedValue = proyecto
+            f.txtusuarios.SelectedValue = contacto
+            Dim a = Abrir(Of erpagregar)("tsbModificar", f)
+            a.txtproducto.SelectedValue = merc
+            a.txtcantidad.Text = "2"
+            a.tsbNuevo.PerformClick()
+            a = Abrir(Of erpagregar)("ToolStripButton1", f)
+            a.txtproducto.SelectedValue = soft
+            a.tsbNuevo.PerformClick()
+            f.txtcambio.Text = "20"
+            f.Button1.PerformClick()
+            Assert.Equal("Total: $1392 MXN", f.lbltotal.Text)
+            f.tsbNuevo.PerformClick()
+            Dim folio = Dato($"SELECT MAX(folio) FROM tbl_cotizaciones WHERE idproyecto = {proyecto}")
+            Assert.Equal($"2|250|{proyecto}", Dato($"SELECT CAST(COUNT(*) AS varchar) + '|' + CAST(CAST(SUM(PrecioTotal) AS int) AS varchar) + '|' + CAST(MAX(idproyecto) AS varchar) FROM tbl_cotizaciones WHERE folio = {folio} AND estado = 0 AND idcontacto = {contacto}"))
+            Dim pdf = $"C:/ControlActivos/Folios/Folios-{folio}_0.pdf"
+            Dim texto = Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+            For Each t In {"Proyecto:P" & k, "ANA " & k, "RFC" & k, "RFID, Marca:ACME, Modelo: R1", "ACTIVOS, Marca:NA", "Total      $ 1392 MXN"}
+                Assert.Contains(t, texto)
+            Next
+            f.Close()
+        End Using
+    End Sub
 End Class
