@@ -333,4 +333,217 @@ Public Class ErpTests
             f.Close()
         End Using
     End Sub
+
+    ''' <summary>A quotation's folio of two lines for the project's contact, by SQL; returns the folio.</summary>
+    Private Shared Function NuevaCotizacion(k As String, proyecto As Integer, contacto As Object) As Integer
+        Dim folio = CInt(Val(Dato("SELECT MAX(folio) FROM tbl_cotizaciones").ToString) + 1)
+        For Each n In {"LECTOR", "ANTENA"}
+            Dato("INSERT INTO tbl_cotizaciones (Nombre, Marca, Modelo, Descripcion, idsoftware, idproducto, idlicencia, estado, cantidad, PrecioUnitario, moneda, PrecioTotal, Cambio, idproyecto, folio, fecha, idcontacto) " &
+                 $"VALUES ('{n} {k}', 'ACME', 'R1', 'RFID', -1, -1, -1, 0, 1, 10, 'MXN', 10, '20', {proyecto}, {folio}, GETDATE(), {contacto})")
+        Next
+        Return folio
+    End Function
+
+    ''' <summary>The text of a PDF the program wrote under the data folder.</summary>
+    Private Shared Function TextoPdf(ruta As String) As String
+        Return Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{ruta}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+    End Function
+
+    ''' <summary>A license and a free line (erpadicionales, which wants its concept, quantity and currency) join the quotation's grid and totals.</summary>
+    <Fact>
+    Public Sub LicenciaYAdicionalEnLaCotizacion()
+        Dim k = Nuevo()
+        Dato($"INSERT INTO tbl_softwares (Nombre, Descripcion, Precio, moneda) VALUES ('SISTEMA {k}', 'ACTIVOS', 50, 'USD')")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpCotizacion)("ToolStripMenuItem24")
+            Dim l = Abrir(Of erplicencia)("ToolStripButton3", f)
+            l.txtproducto.Text = "SISTEMA " & k
+            l.txtprecio.Text = "30"
+            l.txtmoneda.SelectedIndex = 0
+            l.RadioButton2.Checked = True
+            l.tsbNuevo.PerformClick()
+            l.Close()
+            Dim a = Abrir(Of erpadicionales)("ToolStripButton2", f)
+            a.txtnombre.Text = "Flete"
+            a.txtcantidad.Text = "2"
+            a.txtprecio.Text = "15"
+            a.tsbNuevo.PerformClick()
+            Assert.Equal({"Ingrese el concepto, la cantidad y la moneda"}, ui.Messages)
+            a.txtmoneda.SelectedIndex = 0
+            a.tsbNuevo.PerformClick()
+            Dim filas = f.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) String.Join("|", x.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value)))
+            Assert.Equal({$"1|Licencia|NA|NA|Licencia para:SISTEMA {k} de tipo de renovación PERMANENTE|30|30|MXN|-1|-1|1", "2|Flete|NA|NA||15|30|MXN|-1|-1|-1"}, filas)
+            f.txtcambio.Text = "20"
+            f.Button1.PerformClick()
+            Assert.Equal("Total: $69.6 MXN", f.lbltotal.Text)
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The project's quotation history lists its folio and prints it again for its contact.</summary>
+    <Fact>
+    Public Sub HistorialDeCotizaciones()
+        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
+        Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre, Telefono, Correo) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}', '555', 'ana@x.mx')")
+        Dim folio = NuevaCotizacion(k, proyecto, contacto)
+        My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:/ControlActivos/Folios"))
+        Using ui As New Ui
+            Dim p = Abrir(Of erpProyectos)("ToolStripMenuItem23")
+            Fila(p, "Nombre_Proyecto", "P" & k)
+            Dim h = Abrir(Of erpHistCot)("ToolStripButton1", p)
+            Assert.Equal({"LECTOR " & k, "ANTENA " & k}, h.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("nombre").Value)))
+            h.Grid.CurrentCell = h.Grid.Rows(1).Cells("folio")
+            h.tsbNuevo.PerformClick()
+            Dim texto = TextoPdf($"C:/ControlActivos/Folios/Folios-{folio}_0.pdf")
+            Assert.Contains("ANA " & k, texto)
+            Assert.Contains("Total      $ 23.2 MXN", texto)
+            h.Close()
+            p.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Orden de compra marks every line of the chosen folio ordered, and no other folio.</summary>
+    <Fact>
+    Public Sub OrdenDeCompra()
+        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
+        Dim otro = NuevaCotizacion(k, proyecto, 0), folio = NuevaCotizacion(k, proyecto, 0)
+        Using ui As New Ui
+            Dim f = Abrir(Of erpOrdendecompra)("ToolStripMenuItem25")
+            f.txtclientes.SelectedValue = cliente
+            f.txtproyectos.SelectedValue = proyecto
+            f.txtfolios.SelectedValue = folio
+            Assert.Equal({"PENDIENTE", "PENDIENTE"}, f.Grid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Estado").Value)))
+            f.tsbNuevo.PerformClick()
+            Assert.Equal({"ORDENADA", "ORDENADA"}, f.Grid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Estado").Value)))
+            Assert.Equal({$"Orden de compra generada de la cotización {folio}"}, ui.Messages)
+            Assert.Equal("2|0", Dato($"SELECT CAST(SUM(IIF(folio = {folio}, estado, 0)) AS varchar) + '|' + CAST(SUM(IIF(folio = {otro}, estado, 0)) AS varchar) FROM tbl_cotizaciones WHERE idproyecto = {proyecto}"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
+    Private Shared Sub Archivo(ui As Ui, ruta As String)
+        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
+        ui.Then_(Function()
+                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                     If f Is Nothing Then Return False
+                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
+                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
+                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
+                     Return True
+                 End Function)
+    End Sub
+
+    ''' <summary>A file kept in the project's repository (in the database) comes back as a file of its extension, and is deleted.</summary>
+    <Fact>
+    Public Sub Repositorio()
+        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente), ext = k.ToLower
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), "plano." & ext), bytes = Text.Encoding.UTF8.GetBytes("plano " & k)
+        My.Computer.FileSystem.WriteAllBytes(ruta, bytes, False)
+        Dim devueltos = Function() My.Computer.FileSystem.GetFiles(IO.Path.GetTempPath(), FileIO.SearchOption.SearchTopLevelOnly, "*." & ext).Where(Function(x) x <> ruta)
+        Using ui As New Ui
+            Dim p = Abrir(Of erpProyectos)("ToolStripMenuItem23")
+            Fila(p, "Nombre_Proyecto", "P" & k)
+            Dim f = Abrir(Of erpRepositorio)("ToolStripButton3", p)
+            Archivo(ui, ruta)
+            f.Button9.PerformClick()
+            f.txtdescripcionarchivo.Text = "plano"
+            f.tsbNuevo.PerformClick()
+            Assert.Equal($"plano|{ext}|1", Dato($"SELECT descripcion + '|' + extension + '|' + CAST(tipo AS varchar) FROM tbl_repositorio WHERE idlink = {proyecto}"))
+            Fila(f, "descripcion", "plano")
+            f.ToolStripButton2.PerformClick()
+            Assert.Equal(bytes, My.Computer.FileSystem.ReadAllBytes(devueltos().Single()))
+            f.tsbCancelar.PerformClick()
+            Assert.Null(Dato($"SELECT idrepositorio FROM tbl_repositorio WHERE idlink = {proyecto}"))
+            f.Close()
+            p.Close()
+            For Each x In devueltos().Append(ruta)
+                My.Computer.FileSystem.DeleteFile(x)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>An event with a contact and a project, listed on the screen and in the project's history of events.</summary>
+    <Fact>
+    Public Sub EventosYSuHistorial()
+        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
+        Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}')")
+        Using ui As New Ui
+            Dim f = Abrir(Of erpEventos)("EventosToolStripMenuItem")
+            f.txtclientes.SelectedValue = cliente
+            f.tsbNuevo.PerformClick()
+            f.txtmedio.SelectedIndex = 0
+            f.iscontacto.Checked = True
+            f.txtcontactos.SelectedValue = contacto
+            f.isproyecto.Checked = True
+            f.txtproyectos.SelectedValue = proyecto
+            f.txtresultado.Text = "pide cotización"
+            f.tsbGuardar.PerformClick()
+            Dim lista = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) $"{x.Cells("Evento").Value}|{x.Cells("Medio").Value}|{x.Cells("Es_Proyecto").Value}|{x.Cells("Contacto").Value}|{x.Cells("Quien_Realiza").Value}")
+            Dim esperado = {$"PIDE COTIZACIÓN|TELEFONO|P{k}|ANA {k}|ADMINISTRADOR"}
+            Assert.Equal(esperado, lista(f.Grid))
+            f.Close()
+            Dim p = Abrir(Of erpProyectos)("ToolStripMenuItem23")
+            p.txtclientes.SelectedValue = cliente
+            Dim h = Abrir(Of erpHistEventos)("ToolStripButton2", p)
+            Assert.Equal(esperado, lista(h.Grid))
+            h.Close()
+            p.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A task given to a user is recorded, mailed to the user from the mail screen it opens, listed in Mi agenda and deleted by whoever gave it.</summary>
+    <Fact>
+    Public Sub AgendarYMiAgenda()
+        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
+        Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}')")
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim puerto = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Dim buzon = IO.Path.Combine(IO.Path.GetTempPath(), k)
+        Dim antes = {GetSetting("ControldeActivos", "General", "SmtpServidor"), GetSetting("ControldeActivos", "General", "SmtpPuerto")}
+        SaveSetting("ControldeActivos", "General", "SmtpServidor", "127.0.0.1")
+        SaveSetting("ControldeActivos", "General", "SmtpPuerto", puerto.ToString)
+        Using smtp = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"-m aiosmtpd -n -l 127.0.0.1:{puerto} -c aiosmtpd.handlers.Mailbox {buzon}") With {.UseShellExecute = False}), ui As New Ui
+            Try
+                Ui.WaitUntil(Function() My.Computer.FileSystem.DirectoryExists(buzon))
+                Dim f = Abrir(Of erpagendar)("ToolStripMenuItem11")
+                f.txtclientes.SelectedValue = cliente
+                f.iscontacto.Checked = True
+                f.txtcontactos.SelectedValue = contacto
+                f.isproyecto.Checked = True
+                f.txtproyectos.SelectedValue = proyecto
+                f.isuser.Checked = True
+                f.txtuser.SelectedValue = 1
+                f.fecha.SetDate(#2030-03-04#)
+                f.horas.Value = 9
+                f.minutos.Value = 5
+                f.txttarea.Text = "visita " & k
+                f.tsbNuevo.PerformClick()
+                Assert.Equal("2030-03-04 09:05", CDate(Dato($"SELECT Fecha_Acuerdo FROM tbl_acuerdos WHERE Descripcion_Acuerdo = 'VISITA {k}' AND idcliente = {cliente} AND idcontacto = {contacto} AND idproyecto = {proyecto} AND iduser = 1 AND idasigna = 1")).ToString("yyyy-MM-dd HH:mm"))
+                Dim correo = Ui.Find(Of frmmail_refacciones)()
+                Assert.Equal("admin@localhost|Tarea Asignada", correo.txtpara.Text & "|" & correo.txtasunto.Text)
+                correo.tsbEnviar.PerformClick()
+                ' the body goes as base64 after the headers
+                Dim cuerpo = Function(m As String) Text.Encoding.UTF8.GetString(Convert.FromBase64String(My.Computer.FileSystem.ReadAllText(m).Split({vbLf & vbLf}, 2, StringSplitOptions.None)(1)))
+                Assert.True(Ui.WaitUntil(Function() My.Computer.FileSystem.GetFiles(IO.Path.Combine(buzon, "new")).Any(Function(m) cuerpo(m).Contains("actividad: visita " & k))))
+                Dim a = Abrir(Of erpAgenda)("ToolStripMenuItem10")
+                a.isclientes.Checked = True
+                a.txtcliente.SelectedValue = cliente
+                a.cmdBusquedaNext.PerformClick()
+                Assert.Equal({$"VISITA {k}|P{k}|ANA {k}|ADMINISTRADOR"}, a.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) $"{x.Cells("Tarea").Value}|{x.Cells("Proyecto").Value}|{x.Cells("Contacto").Value}|{x.Cells("Asignado_a").Value}"))
+                a.Close()
+                Fila(f, "Tarea", "VISITA " & k)
+                f.tsbCancelar.PerformClick()
+                Assert.Null(Dato($"SELECT idacuerdos FROM tbl_acuerdos WHERE idcliente = {cliente}"))
+                f.Close()
+            Finally
+                If Not smtp.HasExited Then smtp.Kill()
+                My.Computer.FileSystem.DeleteDirectory(buzon, FileIO.DeleteDirectoryOption.DeleteAllContents)
+                SaveSetting("ControldeActivos", "General", "SmtpServidor", antes(0))
+                SaveSetting("ControldeActivos", "General", "SmtpPuerto", antes(1))
+            End Try
+        End Using
+    End Sub
 End Class
