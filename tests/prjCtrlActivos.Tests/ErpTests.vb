@@ -36,9 +36,7 @@ Public Class ErpTests
     ''' <summary>Puts the grid's current row on the row whose column holds the value.</summary>
     Private Shared Sub Fila(f As Form, columna As String, valor As String)
         Dim grid = DirectCast(C(f, "Grid"), DataGridView)
-        Dim r = grid.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(x) CStr(x.Cells(columna).Value) = valor)
-        If r Is Nothing Then Throw New Exception(grid.Rows.Count & ":" & String.Join(",", grid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells(columna).Value))) & " dt:" & String.Join(",", CType(grid.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(x) CStr(x(columna)))))
-        grid.CurrentCell = r.Cells(columna)
+        grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow).First(Function(x) CStr(x.Cells(columna).Value) = valor).Cells(columna)
     End Sub
 
     ''' <summary>Adds an entry through Nuevo/Guardar, renames it through Modificar/Guardar and deletes it, checking the table.</summary>
@@ -59,6 +57,50 @@ Public Class ErpTests
         C(f, "tsbEliminar").PerformClick()
         Assert.Equal(0, cuenta(otro))
         f.Close()
+    End Sub
+
+    ''' <summary>A customer of a new giro, by SQL; returns its id.</summary>
+    Private Shared Function NuevoCliente(k As String) As Integer
+        Dim giro = Dato($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
+        Return CInt(Dato($"INSERT INTO tbl_clientes (Nombre_Comercial, Nombre, Razon, RFC, idgiro, Estado_cliente) OUTPUT inserted.idclientes VALUES ('{k}', 'N{k}', 'R{k}', 'RFC{k}', {giro}, 'CLIENTE')"))
+    End Function
+
+    ''' <summary>A project of the customer, by SQL; returns its id.</summary>
+    Private Shared Function NuevoProyecto(k As String, cliente As Integer) As Integer
+        Return CInt(Dato($"INSERT INTO tbl_proyectos (idcliente, iduser, Nombre, Descripcion, Fecha_Alta, Estado, importancia) OUTPUT inserted.idproyectos VALUES ({cliente}, 1, 'P{k}', 'D{k}', GETDATE(), 'PLATICAS', 'ALTA')"))
+    End Function
+
+    ''' <summary>A quotation's folio of two lines for the project's contact, by SQL; returns the folio.</summary>
+    Private Shared Function NuevaCotizacion(k As String, proyecto As Integer, contacto As Object) As Integer
+        Dim folio = CInt(Val(Dato("SELECT MAX(folio) FROM tbl_cotizaciones").ToString) + 1)
+        For Each n In {"LECTOR", "ANTENA"}
+            Dato("INSERT INTO tbl_cotizaciones (Nombre, Marca, Modelo, Descripcion, idsoftware, idproducto, idlicencia, estado, cantidad, PrecioUnitario, moneda, PrecioTotal, Cambio, idproyecto, folio, fecha, idcontacto) " &
+                 $"VALUES ('{n} {k}', 'ACME', 'R1', 'RFID', -1, -1, -1, 0, 1, 10, 'MXN', 10, '20', {proyecto}, {folio}, GETDATE(), {contacto})")
+        Next
+        Return folio
+    End Function
+
+    ''' <summary>The text of a folio's PDF the program wrote; the folder is the one the folio screens create on first use.</summary>
+    Private Shared Function TextoPdf(folio As Object) As String
+        Dim ruta = $"C:/ControlActivos/Folios/Folios-{folio}_0.pdf"
+        Return Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{ruta}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+    End Function
+
+    Private Shared Sub Folios()
+        My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:/ControlActivos/Folios"))
+    End Sub
+
+    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
+    Private Shared Sub Archivo(ui As Ui, ruta As String)
+        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
+        ui.Then_(Function()
+                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                     If f Is Nothing Then Return False
+                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
+                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
+                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
+                     Return True
+                 End Function)
     End Sub
 
     <Fact>
@@ -84,12 +126,6 @@ Public Class ErpTests
             Catalogo(Forms.erpempresasentrega, "tbl_empresasentrega", "Nombre_Empresa_Entrega", Sub(f) f.txtTelefono.Text = "555")
         End Using
     End Sub
-
-    ''' <summary>A customer of a new giro, by SQL; returns its id.</summary>
-    Private Shared Function NuevoCliente(k As String) As Integer
-        Dim giro = Dato($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
-        Return CInt(Dato($"INSERT INTO tbl_clientes (Nombre_Comercial, Nombre, Razon, RFC, idgiro, Estado_cliente) OUTPUT inserted.idclientes VALUES ('{k}', 'N{k}', 'R{k}', 'RFC{k}', {giro}, 'CLIENTE')"))
-    End Function
 
     <Fact>
     Public Sub Clientes()
@@ -167,11 +203,6 @@ Public Class ErpTests
             f.Close()
         End Using
     End Sub
-
-    ''' <summary>A project of the customer, by SQL; returns its id.</summary>
-    Private Shared Function NuevoProyecto(k As String, cliente As Integer) As Integer
-        Return CInt(Dato($"INSERT INTO tbl_proyectos (idcliente, iduser, Nombre, Descripcion, Fecha_Alta, Estado, importancia) OUTPUT inserted.idproyectos VALUES ({cliente}, 1, 'P{k}', 'D{k}', GETDATE(), 'PLATICAS', 'ALTA')"))
-    End Function
 
     <Fact>
     Public Sub Softwares()
@@ -305,8 +336,7 @@ Public Class ErpTests
         Dim tipo = Dato($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp) OUTPUT inserted.idtiposmcia VALUES ('L{k}', 1, 0)")
         Dim merc = Dato($"INSERT INTO tbl_mercancias (Nombre, Descripcion, Marca, Modelo, idtipomcia, Precio_Venta, Moneda) OUTPUT inserted.idmercancias VALUES ('LECTOR {k}', 'RFID', 'ACME', 'R1', {tipo}, 100, 'MXN')")
         Dim soft = Dato($"INSERT INTO tbl_softwares (Nombre, Descripcion, Precio, moneda) OUTPUT inserted.idsoftwares VALUES ('SISTEMA {k}', 'ACTIVOS', 50, 'USD')")
-        ' the folder the folio screens create on first use
-        My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:/ControlActivos/Folios"))
+        Folios()
         Using ui As New Ui
             Dim f = Abrir(Of erpCotizacion)("ToolStripMenuItem24")
             f.txtclientes.SelectedValue = cliente
@@ -325,29 +355,13 @@ Public Class ErpTests
             f.tsbNuevo.PerformClick()
             Dim folio = Dato($"SELECT MAX(folio) FROM tbl_cotizaciones WHERE idproyecto = {proyecto}")
             Assert.Equal($"2|250|{proyecto}", Dato($"SELECT CAST(COUNT(*) AS varchar) + '|' + CAST(CAST(SUM(PrecioTotal) AS int) AS varchar) + '|' + CAST(MAX(idproyecto) AS varchar) FROM tbl_cotizaciones WHERE folio = {folio} AND estado = 0 AND idcontacto = {contacto}"))
-            Dim pdf = $"C:/ControlActivos/Folios/Folios-{folio}_0.pdf"
-            Dim texto = Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{pdf}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+            Dim texto = TextoPdf(folio)
             For Each t In {"Proyecto:P" & k, "ANA " & k, "RFC" & k, "RFID, Marca:ACME, Modelo: R1", "ACTIVOS, Marca:NA", "Total      $ 1392 MXN"}
                 Assert.Contains(t, texto)
             Next
             f.Close()
         End Using
     End Sub
-
-    ''' <summary>A quotation's folio of two lines for the project's contact, by SQL; returns the folio.</summary>
-    Private Shared Function NuevaCotizacion(k As String, proyecto As Integer, contacto As Object) As Integer
-        Dim folio = CInt(Val(Dato("SELECT MAX(folio) FROM tbl_cotizaciones").ToString) + 1)
-        For Each n In {"LECTOR", "ANTENA"}
-            Dato("INSERT INTO tbl_cotizaciones (Nombre, Marca, Modelo, Descripcion, idsoftware, idproducto, idlicencia, estado, cantidad, PrecioUnitario, moneda, PrecioTotal, Cambio, idproyecto, folio, fecha, idcontacto) " &
-                 $"VALUES ('{n} {k}', 'ACME', 'R1', 'RFID', -1, -1, -1, 0, 1, 10, 'MXN', 10, '20', {proyecto}, {folio}, GETDATE(), {contacto})")
-        Next
-        Return folio
-    End Function
-
-    ''' <summary>The text of a PDF the program wrote under the data folder.</summary>
-    Private Shared Function TextoPdf(ruta As String) As String
-        Return Process.Start(New ProcessStartInfo("pdftotext", $"-layout ""{ruta}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
-    End Function
 
     ''' <summary>A license and a free line (erpadicionales, which wants its concept, quantity and currency) join the quotation's grid and totals.</summary>
     <Fact>
@@ -386,7 +400,7 @@ Public Class ErpTests
         Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
         Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre, Telefono, Correo) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}', '555', 'ana@x.mx')")
         Dim folio = NuevaCotizacion(k, proyecto, contacto)
-        My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:/ControlActivos/Folios"))
+        Folios()
         Using ui As New Ui
             Dim p = Abrir(Of erpProyectos)("ToolStripMenuItem23")
             Fila(p, "Nombre_Proyecto", "P" & k)
@@ -394,7 +408,7 @@ Public Class ErpTests
             Assert.Equal({"LECTOR " & k, "ANTENA " & k}, h.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("nombre").Value)))
             h.Grid.CurrentCell = h.Grid.Rows(1).Cells("folio")
             h.tsbNuevo.PerformClick()
-            Dim texto = TextoPdf($"C:/ControlActivos/Folios/Folios-{folio}_0.pdf")
+            Dim texto = TextoPdf(folio)
             Assert.Contains("ANA " & k, texto)
             Assert.Contains("Total      $ 23.2 MXN", texto)
             h.Close()
@@ -419,19 +433,6 @@ Public Class ErpTests
             Assert.Equal("2|0", Dato($"SELECT CAST(SUM(IIF(folio = {folio}, estado, 0)) AS varchar) + '|' + CAST(SUM(IIF(folio = {otro}, estado, 0)) AS varchar) FROM tbl_cotizaciones WHERE idproyecto = {proyecto}"))
             f.Close()
         End Using
-    End Sub
-
-    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
-    Private Shared Sub Archivo(ui As Ui, ruta As String)
-        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
-        ui.Then_(Function()
-                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                     If f Is Nothing Then Return False
-                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
-                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
-                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
-                     Return True
-                 End Function)
     End Sub
 
     ''' <summary>A file kept in the project's repository (in the database) comes back as a file of its extension, and is deleted.</summary>
