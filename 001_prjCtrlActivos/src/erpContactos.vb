@@ -146,6 +146,10 @@ Public Class erpContactos
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
         If MessageBox.Show("Está seguro de eliminar?, la información relacionada al dato se eliminará", "TortebexTrack", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
             Dim consulta As String = ""
+            If Val(mdlFunciones.lfGetDato("Select count(Giro) as conteo from tbl_contactos where idgiro = " + idselec + "", "conteo")) > 0 Then
+                MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de contactos", "TortebexTrack")
+                Exit Sub
+            End If
 
             consulta = "DELETE FROM tbl_contactos where idcontactos = " + idselec
             Try

@@ -194,6 +194,11 @@ Public Class erpMercancias
             End If
             Dim Sql As String = ""
             If ismod Then
+                Dim nconsul As String = "SELECT count(Nombre_Comercial) as conteo FROM tbl_contactos WHERE Giro = '" & lfSqlTexto(txtNombre.Text.Trim.ToUpper) & "'"
+                If Val(lfGetDato(nconsul, "conteo")) > 0 Then
+                    MessageBox.Show("Este dato existe en la tabla", "TortebexTrack")
+                    Exit Sub
+                End If
                 Sql = ""
                 Sql = Sql & " UPDATE tbl_mercancias SET Nombre='" & lfSqlTexto(txtNombre.Text.ToUpper()) & "',Descripcion='" & lfSqlTexto(txtdescripcion.Text.ToUpper) & "',Marca='" & lfSqlTexto(txtmarca.Text.ToUpper) & "',Modelo='" & lfSqlTexto(txtmodelo.Text.ToUpper) & "',Serie='" & lfSqlTexto(txtserie.Text.ToUpper) & "',Cantidad=" & Val(txtcantidad.Text.ToUpper) & ",Almacen='" & lfSqlTexto(txtalmacen.Text.ToUpper) & "',Posicion='" & lfSqlTexto(txtposicion.Text.ToUpper) & "',Ubicacion='" & lfSqlTexto(txtubicacion.Text.ToUpper) & "',idtipomcia=" & Val(txttipo.SelectedValue.ToString) & ",min_stock=" & Val(txtminstock.Text.ToUpper) & ",Precio_Compra=" & txtpreciocompra.Text.ToUpper & ",Precio_Venta=" & txtprecioventa.Text & " ,Moneda='" & lfSqlTexto(txtmoneda.Text) & "' "
                 Sql = Sql & " WHERE idmercancias = " & idselec

@@ -154,6 +154,10 @@ Public Class erpViaticos
         If resultado = DialogResult.Yes Then
             Dim CadenaGuardar As String = ""
 
+            If Val(lfGetDato("Select count(Giro) as conteo from tbl_contactos where idgiro = " & idselec & "", "conteo")) > 0 Then
+                MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de contactos", "TortebexTrack")
+                Exit Sub
+            End If
             CadenaGuardar = "DELETE FROM tbl_viaticos where idviaticos = " & idselec
             Try
                 CadenaGuardar = pfExecQuery(CadenaGuardar, Nothing)

@@ -157,6 +157,10 @@ Public Class erpclientes
 
             Dim miSQL As String = ""
 
+            If Val(lfGetDato("Select count(Giro) as conteo from tbl_clientes where idgiro = " & idselec & "", "conteo")) > 0 Then
+                MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de Clientes", "TortebexTrack")
+                Exit Sub
+            End If
 
             miSQL += "DELETE FROM tbl_clientes where idclientes = " & idselec
 

@@ -723,13 +723,17 @@ Module mdlFunciones
     End Function
 
     ''' <summary>
-    ''' The named field of the first row; "" when there is no row or the value is null. Errors reach
-    ''' the caller.
+    ''' The named field of the first row; "" when there is no row, the value is null or the query
+    ''' fails (as getdatos and lfGetColumn).
     ''' </summary>
     Public Function lfGetDato(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
-        Dim oTabla As DataTable = lfTabla(pstrSQL)
-        If oTabla.Rows.Count = 0 Then Return ""
-        Return oTabla.Rows(0)(pstrCampo).ToString
+        Try
+            Dim oTabla As DataTable = lfTabla(pstrSQL)
+            If oTabla.Rows.Count = 0 Then Return ""
+            Return oTabla.Rows(0)(pstrCampo).ToString
+        Catch ex As Exception
+            Return ""
+        End Try
     End Function
 
     ''' <summary>
