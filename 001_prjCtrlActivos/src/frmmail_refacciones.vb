@@ -25,8 +25,11 @@ Public Class frmmail_refacciones
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
-        ' enviacorreocodere also keeps the mail in tblcorreos, from where Reenviar sends it again.
-        Dim enviado As Boolean = enviacorreocodere(txtasunto.Text, txtpara.Text.Trim, txtsaludo.Text, txtmensaje.Text, txtde.Text, txtnombre.Text, txtpuesto.Text, txttabla.Text, txtcomentarios.Text)
+        ' Most screens fill de with the sender's name and nombre with the address (frmbajaconfirmar the other
+        ' way round); the helper takes the address first. It also keeps the mail in tblcorreos for Reenviar.
+        Dim correo As String = If(txtnombre.Text.Contains("@"), txtnombre.Text, txtde.Text)
+        Dim remitente As String = If(correo = txtde.Text, txtnombre.Text, txtde.Text)
+        Dim enviado As Boolean = enviacorreocodere(txtasunto.Text, txtpara.Text.Trim, txtsaludo.Text, txtmensaje.Text, correo, remitente, txtpuesto.Text, txttabla.Text, txtcomentarios.Text)
         Me.Cursor = Cursors.Default
         If enviado Then
             MessageBox.Show("Correo enviado")
