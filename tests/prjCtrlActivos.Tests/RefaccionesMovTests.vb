@@ -1,0 +1,158 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+''' <summary>Refacciones > Entradas and Salidas: guides, parts received, rooms, maintenance and retirement.</summary>
+Public Class RefaccionesMovTests
+    ''' <summary>The code's C:\ControlActivos\... lies under the data folder, where the program runs (start.sh).</summary>
+    Public Sub New()
+        Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
+    End Sub
+
+    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
+        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(texto, cn)
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Adds a row and returns its identity (named as the code names it).</summary>
+    Private Shared Function Fila(tabla As String, id As String, columnas As String, ParamArray valores() As Object) As Integer
+        Dim ps = String.Join(",", valores.Select(Function(v, i) "@p" & i))
+        Return CInt(Sql($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.{id} VALUES ({ps})", valores))
+    End Function
+
+    ''' <summary>A unique key for this test's names; numeric so the guide checks that read it as a number apply.</summary>
+    Private Shared Function Nuevo() As String
+        Return (100000000 + New Random().Next(899999999)).ToString
+    End Function
+
+    ''' <summary>The catalogues a part needs: origin, company, line, description, brand, model, relation, aisle, position, conditions.</summary>
+    Private Class Cat
+        Public k, origen, empresa, clave, posicion As String
+        Public idOrigen, idEmpresa, idRel, idRelSerie, idPos, idNueva, idDanada, idBaja As Integer
+        Sub New()
+            k = Nuevo()
+            origen = "ORIGEN " & k : empresa = "EMPRESA " & k : clave = "CL" & k : posicion = "POS" & k
+            idOrigen = Fila("tblorigenes", "idorigenes", "nombre_origen, CORREO, MANTENIMIENTO", origen, $"sitio{k}@example.com; jefe{k}@example.com", 0)
+            idEmpresa = Fila("tblEmpresas_entrega", "idEmpresas_entrega", "nombre_empresa_entrega", empresa)
+            Fila("tblLineas", "idLineas", "nombre_linea", "LIN" & k)
+            Fila("tblDescripcion", "idDescripcion", "NombreDescripcion", "DESC" & k)
+            Dim marca = Fila("tblMarcas_ref", "idmarcas_ref", "nombre_marca_ref", "MAR" & k)
+            Fila("tblmodelos_Ref", "idmodelos_ref", "nombre_modelo_ref, idmarca_ref", "MOD" & k, marca)
+            idRel = Fila("tblrelacion", "idrelacion", "clave, linea, descripcion, marca, modelo, llevaserie, modelo_terminal",
+                         clave, "LIN" & k, "DESC" & k, "MAR" & k, "MOD" & k, "False", "TERM" & k)
+            Fila("tblmodelos_Ref", "idmodelos_ref", "nombre_modelo_ref, idmarca_ref", "MODS" & k, marca)
+            idRelSerie = Fila("tblrelacion", "idrelacion", "clave, linea, descripcion, marca, modelo, llevaserie, modelo_terminal",
+                         "S" & clave, "LIN" & k, "DESC" & k, "MAR" & k, "MODS" & k, "True", "TERM" & k)
+            idPos = Fila("tblposiciones", "idposiciones", "nombre, idpasillo", posicion, Fila("tblpasillos", "idpasillos", "nombre_pasillo", "PAS" & k))
+            idNueva = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "NUEVA " & k, "1")
+            idDanada = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "DAÑADA " & k, "0")
+            idBaja = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "BAJA " & k, "0")
+        End Sub
+    End Class
+
+    ''' <summary>Signs in, clicks the main window's item and returns the screen it opened.</summary>
+    Private Shared Function Abrir(Of T As Form)(item As Func(Of frmPrincipalEx, ToolStripItem)) As T
+        item(Sesion.Entrar()).PerformClick()
+        Ui.WaitUntil(Function() Ui.Find(Of T)() IsNot Nothing AndAlso Ui.Find(Of T)().Visible)
+        Return Ui.Find(Of T)()
+    End Function
+
+    ''' <summary>Signs in and presses Ctrl+key on the main window's unit list (its shortcuts).</summary>
+    Private Shared Function Atajo(Of T As Form)(tecla As Keys) As T
+        Dim p = Sesion.Entrar()
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p.comboun, {New KeyEventArgs(Keys.Control Or tecla)})
+        Ui.WaitUntil(Function() Ui.Find(Of T)() IsNot Nothing AndAlso Ui.Find(Of T)().Visible)
+        Return Ui.Find(Of T)()
+    End Function
+
+    Private Shared Sub Cerrar()
+        Forms.frmPrincipalEx.Close()
+        Ui.WaitUntil(Function() Application.OpenForms.Count = 0, 5)
+    End Sub
+
+    ''' <summary>Registers a guide on frmNueva; returns the messages shown.</summary>
+    Private Shared Function Registrar(f As frmNueva, c As Cat, guia As String, ui As Ui) As List(Of String)
+        f.txtOrigen.Text = c.origen
+        f.txtEmpresa.SelectedValue = c.idEmpresa
+        f.txtguia.Text = guia
+        ui.Messages.Clear()
+        f.tsbNuevo.PerformClick()
+        Return ui.Messages
+    End Function
+
+    <Fact>
+    Public Sub RegistroDeGuiaAbreLaGuia()
+        Dim c As New Cat, guia = "9" & c.k
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmNueva)(Function(p) p.btn315)
+                Assert.Equal({"Datos insertados correctamente!"}, Registrar(f, c, guia, ui))
+                Assert.Equal("", f.txtguia.Text)
+            End Using
+            Assert.Equal(CLng(0), CLng(Sql("SELECT finalizado FROM tblnuevaentrada WHERE guia = @p0 AND idorigen = @p1 AND idempresa = @p2", guia, c.idOrigen, c.idEmpresa)))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    ''' <summary>Adds a part on frmagregaRefaccion, opened from frmEntradasRef's Agregar: found by its key, at the position, new.</summary>
+    Private Shared Sub Agregar(f As frmEntradasRef, c As Cat, clave As String, cantidad As String, tag As String, serie As String, orden As String)
+        f.tsbModificar.PerformClick()
+        Dim a = Ui.Find(Of frmagregaRefaccion)()
+        a.txtclave.Text = clave
+        a.Button1.PerformClick()
+        a.txtposicion.Text = c.posicion
+        a.txtcondicion.SelectedValue = c.idNueva
+        If tag = "" Then a.txtcant.Text = cantidad Else a.txtTag.Text = tag : a.txtserie.Text = serie
+        a.txtmotivo.Text = orden
+        a.rbsi.Checked = True
+        a.tsbNavNext.PerformClick()
+    End Sub
+
+    ''' <summary>The mail with this subject that reached the SMTP stand-in (start.sh's Maildir): headers and decoded body.</summary>
+    Private Shared Function Correo(asunto As String) As String
+        Dim buzon = IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "mail", "new"), texto As String = Nothing
+        Ui.WaitUntil(Function()
+                         texto = If(IO.Directory.Exists(buzon), IO.Directory.GetFiles(buzon).Select(AddressOf IO.File.ReadAllText).FirstOrDefault(Function(t) t.Contains("Subject: " & asunto & vbLf)), Nothing)
+                         Return texto IsNot Nothing
+                     End Function, 10)
+        Assert.NotNull(texto)
+        Dim partes = texto.Split({vbLf & vbLf}, 2, StringSplitOptions.None)
+        Return partes(0) & vbLf & Text.Encoding.UTF8.GetString(Convert.FromBase64String(partes(1)))
+    End Function
+
+    <Fact>
+    Public Sub EntradaDeGuiaRecibeDosRefaccionesYCierra()
+        Dim c As New Cat, guia = "8" & c.k
+        Dim idEntrada = Fila("tblnuevaentrada", "idnuevaentrada", "guia, idempresa, idorigen, fecha, fecha_apertura, finalizado", guia, c.idEmpresa, c.idOrigen, Now, Now, 0)
+        Try
+            Using ui As New Ui
+                Dim f = Atajo(Of frmEntradasRef)(Keys.E)
+                f.txtOrigen.SelectedValue = idEntrada
+                f.Button4.PerformClick()
+                Assert.Equal(c.origen, f.lblorigen.Text)
+                Agregar(f, c, c.clave, "2", "", "", "OR" & c.k)
+                Agregar(f, c, "S" & c.clave, "", "T" & c.k, "SER" & c.k, "OS" & c.k)
+                Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
+                f.tsbNuevo.PerformClick()
+                Ui.Find(Of frmmail_refacciones)().tsbEnviar.PerformClick()
+                Assert.Contains("Correo enviado", ui.Messages)
+                Assert.DoesNotContain(f.txtOrigen.Items.Cast(Of DataRowView), Function(r) CStr(r("dato")) = guia)
+            End Using
+            Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tblRefacciones WHERE idrel = @p0 AND cantidad = 1 AND motivo = @p1 AND estado_ref = 0", c.idRel, "OR" & c.k)))
+            Assert.Equal("SER" & c.k, Sql("SELECT serie FROM tblRefacciones WHERE idrel = @p0 AND no_inventario = @p1 AND idalmacen = @p2", c.idRelSerie, "T" & c.k, c.idPos))
+            Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tbldetalles_guia WHERE identrada = @p0 AND guia = @p1", idEntrada, guia)))
+            Assert.Equal(1, CInt(Sql("SELECT finalizado FROM tblnuevaentrada WHERE idnuevaentrada = @p0", idEntrada)))
+            Assert.Equal(0, CInt(Sql("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
+            Dim m = Correo($"Entrada: {c.origen} {c.empresa} {guia}")
+            Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", m)
+            Assert.Contains($"<td>T{c.k}</td> <td>1</td> <td>DESC{c.k}</td> <td>MAR{c.k}</td> <td>MODS{c.k}</td> <td>SER{c.k}</td>", m)
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+End Class
