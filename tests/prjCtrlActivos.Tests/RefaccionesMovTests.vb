@@ -155,4 +155,39 @@ Public Class RefaccionesMovTests
             Cerrar()
         End Try
     End Sub
+
+    ''' <summary>A part in stock (estado_ref 0) under the condition, with its relation and position; returns its id.</summary>
+    Private Shared Function Refaccion(c As Cat, idCond As Integer, tag As String, Optional estado As Integer = 0) As Integer
+        Return Fila("tblRefacciones", "idrefacciones", "clave, idrel, idalmacen, idcondicion, no_inventario, serie, cantidad, estado_ref, llevaSerie, isnew, motivo",
+                    "S" & c.clave, c.idRelSerie, c.idPos, idCond, tag, "SER" & tag, 1, estado, 1, 0, "OR" & tag)
+    End Function
+
+    <Fact>
+    Public Sub HistorialMuestraLaGuiaYCierraLaOrden()
+        Dim c As New Cat, guia = "7" & c.k
+        Dim idEntrada = Fila("tblnuevaentrada", "idnuevaentrada", "guia, idempresa, idorigen, fecha, fecha_apertura, finalizado", guia, c.idEmpresa, c.idOrigen, Now, Now, 1)
+        Dim idDet = Fila("tbldetalles_guia", "iddetalles_guia", "guia, idref, identrada, cantidad, fecha, cerrado, motivo_entrada", guia, Refaccion(c, c.idNueva, "H" & c.k), idEntrada, 1, Now, "", "OH" & c.k)
+        Try
+            Using ui As New Ui
+                Abrir(Of frmEntradasRef)(Function(p) p.btn310).tsbGuardar.PerformClick()
+                Dim h = Ui.Find(Of frmHistorialEntradas)()
+                h.TextBox1.Text = guia
+                h.cmdBusquedaNext.PerformClick()
+                Assert.Equal({guia, "CERRADA"}, {h.DataGridView1.Item(1, 0).Value, h.DataGridView1.Item(2, 0).Value})
+                h.DataGridView1.Item(0, 0).Value = True
+                h.Button2.PerformClick()
+                Assert.Equal("H" & c.k, h.Grid.Rows(0).Cells("NO_inventario").Value)
+                Assert.Equal("Total: 1", h.lblTotal.Text)
+                h.Grid.CurrentCell = h.Grid.Rows(0).Cells(1)
+                h.tsbModificar.PerformClick()
+                Dim ce = Ui.Find(Of frmCerrarEntrada)()
+                ce.txtOR.Text = "CERRADA OH" & c.k
+                ce.tsbNuevo.PerformClick()
+                Assert.Equal({"Consulta realizada con éxito", "Entrada cerrada correctamente!"}, ui.Messages)
+            End Using
+            Assert.Equal("CERRADA OH" & c.k, Sql("SELECT cerrado FROM tbldetalles_guia WHERE iddetalles_guia = @p0", idDet))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
 End Class
