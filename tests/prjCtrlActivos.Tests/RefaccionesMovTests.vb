@@ -32,7 +32,7 @@ Public Class RefaccionesMovTests
     ''' <summary>The catalogues a part needs: origin, company, line, description, brand, model, relation, aisle, position, conditions.</summary>
     Private Class Cat
         Public k, origen, empresa, clave, posicion As String
-        Public idOrigen, idEmpresa, idRel, idRelSerie, idPos, idNueva, idDanada, idBaja As Integer
+        Public idOrigen, idEmpresa, idRel, idRelSerie, idPos, idNueva, idDanada, idBaja, idReparada, idProveedor As Integer
         Sub New()
             k = Nuevo()
             origen = "ORIGEN " & k : empresa = "EMPRESA " & k : clave = "CL" & k : posicion = "POS" & k
@@ -51,6 +51,8 @@ Public Class RefaccionesMovTests
             idNueva = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "NUEVA " & k, "1")
             idDanada = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "DAÑADA " & k, "0")
             idBaja = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "BAJA " & k, "0")
+            idReparada = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "REPARADA " & k, "0")
+            idProveedor = Fila("tblorigenes", "idorigenes", "nombre_origen, CORREO, MANTENIMIENTO", "PROVEEDOR " & k, $"taller{k}@example.com", 1)
         End Sub
     End Class
 
@@ -186,6 +188,122 @@ Public Class RefaccionesMovTests
                 Assert.Equal({"Consulta realizada con éxito", "Entrada cerrada correctamente!"}, ui.Messages)
             End Using
             Assert.Equal("CERRADA OH" & c.k, Sql("SELECT cerrado FROM tbldetalles_guia WHERE iddetalles_guia = @p0", idDet))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    ''' <summary>Starts the spare-parts web service stand-in and points the program's HTTP at it as its proxy; returns the file of the calls it records.</summary>
+    Private Shared Function Servicio(ByRef proceso As Process) As String
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "ws" & Nuevo()), puerto = New Random().Next(20000, 30000)
+        Dim script = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "WebService", "refacciones_ws.py")
+        proceso = Process.Start(New ProcessStartInfo("/usr/bin/python3", $"""{script}"" --listen 127.0.0.1:{puerto} --dir ""{dir}"" --record ""{dir}.jsonl""") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Assert.StartsWith("http: listening", proceso.StandardOutput.ReadLine())
+        Environment.SetEnvironmentVariable("http_proxy", $"http://127.0.0.1:{puerto}")
+        Return dir & ".jsonl"
+    End Function
+
+    <Fact>
+    Public Sub SalidaASalaEnviaLaGuiaConCorreoYServicio()
+        Dim c As New Cat, guia = "GS" & c.k, ws As Process = Nothing
+        Dim idRef = Refaccion(c, c.idNueva, "R" & c.k, 5)
+        Dim idSol = Fila("tblSolicitudes_Ref", "idSolicitudes_Ref", "idRef_asignada, cant, motivo, estado, idDestino, Fecha_Registro, fecha_Asignacion", idRef, 1, "OS" & c.k, 2, c.idOrigen, Now, Now)
+        Dim registro = Servicio(ws)
+        SaveSetting("ControldeActivos", "General", "formatosws", "1")
+        Try
+            Using ui As New Ui
+                Dim f = Atajo(Of frmMovimientoSalas)(Keys.S)
+                f.Grid.ClearSelection()
+                f.Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CInt(r.Cells("idSolicitudes_Ref").Value) = idSol).Selected = True
+                f.tsbNuevo.PerformClick()
+                Dim g = Ui.Find(Of frmAsignarguiamov)()
+                g.txtguia.Text = guia
+                g.txtEmpresa.SelectedValue = c.idEmpresa
+                g.Button2.PerformClick()
+                Dim a = Ui.Find(Of frmagregacolumna)()
+                a.DataGridView1.Rows.Add("3", "NI" & c.k, "CABLE", "MARCA", "MODELO", "", "OS" & c.k)
+                a.Button1.PerformClick()
+                g.tsbNuevo.PerformClick()
+                Ui.Find(Of frmmail_refacciones)().tsbEnviar.PerformClick()
+                Assert.Contains("Correo enviado", ui.Messages)
+                Assert.Contains(ui.Messages, Function(t) t.StartsWith("Archivo generado:"))
+                Assert.DoesNotContain(f.Grid.Rows.Cast(Of DataGridViewRow), Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("idSolicitudes_Ref").Value) = idSol)
+            End Using
+            Dim folio = CInt(Sql("SELECT folio FROM tblSalidas_salas WHERE idrefa = @p0 AND guia = @p1 AND iddestino = @p2 AND idsolicitud = @p3", idRef, guia, c.idOrigen, idSol))
+            Assert.Equal(6, CInt(Sql("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idRef)))
+            Assert.Equal(3, CInt(Sql("SELECT estado FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)))
+            Assert.Equal(3, CInt(Sql("SELECT Cantidad FROM tblnoinv WHERE Folio_n = @p0 AND inventario = @p1", folio, "NI" & c.k)))
+            Dim llamadas = IO.File.ReadAllLines(registro)
+            Assert.Contains($"""INVENTARIO"": ""R{c.k}""", llamadas(0))
+            Assert.Contains("/salas.php", llamadas(0))
+            Assert.Contains("/descargar.php?download=true", llamadas(1))
+            Dim m = Correo($"Envio {c.empresa} {guia}")
+            Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", m)
+            Assert.Contains($"<td>R{c.k}</td>", m)
+            Assert.Contains($"<td>NI{c.k}</td> <td>3</td> <td>CABLE</td>", m)
+            Forms.frmPrincipalEx.btn304.PerformClick()
+            Dim sala = Ui.Find(Of frmRefaccionessalas)().Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("no_inventario").Value) = "R" & c.k)
+            Assert.Equal({c.origen, guia, "OS" & c.k}, {sala.Cells("destino").Value, sala.Cells("guia").Value, sala.Cells("orden").Value})
+        Finally
+            SaveSetting("ControldeActivos", "General", "formatosws", "0")
+            Environment.SetEnvironmentVariable("http_proxy", Nothing)
+            ws.Kill()
+            Cerrar()
+        End Try
+    End Sub
+
+    ''' <summary>Selects the grid's row whose cell holds the value and makes it current, as a click does.</summary>
+    Private Shared Sub Elegir(g As DataGridView, columna As String, valor As String)
+        g.ClearSelection()
+        Dim fila = g.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(columna).Value) = valor)
+        g.CurrentCell = fila.Cells(columna)
+        fila.Selected = True
+    End Sub
+
+    ''' <summary>Loads frmsalidasmanto's list of the given kind, selects the part in it and takes the list's action.</summary>
+    Private Shared Sub Lista(f As frmsalidasmanto, tipo As Integer, tag As String)
+        f.txttipo.SelectedIndex = tipo
+        f.Button1.PerformClick()
+        Elegir(f.Grid, "no_inventario", tag)
+        f.tsbNuevo.PerformClick()
+    End Sub
+
+    Private Shared Function Dato(columna As String, idRef As Integer) As Object
+        Return Sql($"SELECT {columna} FROM tblRefacciones WHERE idrefacciones = @p0", idRef)
+    End Function
+
+    <Fact>
+    Public Sub MantenimientoSaleAlProveedorYRegresaAlAlmacen()
+        Dim c As New Cat, tag = "D" & c.k
+        Dim idRef = Refaccion(c, c.idDanada, tag)
+        Try
+            Using ui As New Ui
+                Dim f = Atajo(Of frmsalidasmanto)(Keys.M)
+                Lista(f, 0, tag)
+                Dim s = Ui.Find(Of frmsalida_manto)()
+                s.txtOrigen.SelectedValue = c.idProveedor
+                s.txtmotivo.Text = "NO ENCIENDE " & c.k
+                s.tsbNuevo.PerformClick()
+                Assert.Equal(1, CInt(Dato("estado_ref", idRef)))
+                Lista(f, 1, tag)
+                Dim a = Ui.Find(Of frmAsignarGuiaSalida)()
+                a.txtpersona.Text = "RECIBE " & c.k
+                a.tsbNuevo.PerformClick()
+                Ui.Find(Of frmmail_refacciones)().tsbEnviar.PerformClick()
+                Assert.Equal(2, CInt(Dato("estado_ref", idRef)))
+                Lista(f, 2, tag)
+                Dim e = Ui.Find(Of frmEntradaManto)()
+                e.txtposicion.Text = c.posicion
+                e.txtestado.SelectedValue = c.idReparada
+                e.txtpersona.Text = "CAMBIO DE FUENTE " & c.k
+                e.tsbNuevo.PerformClick()
+                Assert.Contains("Correo enviado", ui.Messages)
+            End Using
+            Assert.Equal({0, c.idReparada, c.idPos}, {CInt(Dato("estado_ref", idRef)), CInt(Dato("idcondicion", idRef)), CInt(Dato("idalmacen", idRef))})
+            Assert.Equal("RECIBE " & c.k, Sql("SELECT recibe FROM tblsalidas_manto_ref WHERE idref = @p0 AND iddestino = @p1 AND estado = 2 AND comentarios = @p2 AND comentarios_recepcion = @p3", idRef, c.idProveedor, "NO ENCIENDE " & c.k, "CAMBIO DE FUENTE " & c.k))
+            Dim m = Correo($"Envio a PROVEEDOR {c.k} MANTO-" & CStr(Sql("SELECT folio FROM tblsalidas_manto_ref WHERE idref = @p0", idRef)))
+            Assert.Contains($"To: taller{c.k}@example.com", m)
+            Assert.Contains($"<td>{tag}</td> <td>1</td> <td>LIN{c.k}</td> <td>DESC{c.k}</td>", m)
         Finally
             Cerrar()
         End Try
