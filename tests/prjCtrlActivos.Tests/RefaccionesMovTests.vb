@@ -3,9 +3,19 @@ Imports System.Reflection
 
 ''' <summary>Refacciones > Entradas and Salidas: guides, parts received, rooms, maintenance and retirement.</summary>
 Public Class RefaccionesMovTests
-    ''' <summary>The code's C:\ControlActivos\... lies under the data folder, where the program runs (start.sh).</summary>
+    ''' <summary>The code's C:\ControlActivos\... lies under the data folder, where the program runs (start.sh), and
+    ''' start.sh starts the mail server without waiting for it: the mails sent here need it listening.</summary>
     Public Sub New()
         Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
+        Ui.WaitUntil(Function()
+                         Try
+                             Using t As New Net.Sockets.TcpClient("127.0.0.1", 2525)
+                             End Using
+                             Return True
+                         Catch ex As Net.Sockets.SocketException
+                             Return False
+                         End Try
+                     End Function, 10)
     End Sub
 
     Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
