@@ -174,10 +174,7 @@ class Session : IDisposable
     static string Text(TSqlFragment f) =>
         string.Concat(Enumerable.Range(f.FirstTokenIndex, f.LastTokenIndex - f.FirstTokenIndex + 1).Select(i => f.ScriptTokenStream[i].Text));
 
-    string Sql(TSqlFragment f) => Translator.Translate(f, server, out _, Scope);
-
-    // The translator reads the tables' columns to scope the ON clauses as SQL Server does.
-    void Scope(Translator t) => t.Columns = table => TableTypes(table).Keys;
+    string Sql(TSqlFragment f) => Translator.Translate(f, server);
 
     void Exec(TSqlStatement s)
     {
@@ -187,10 +184,10 @@ class Session : IDisposable
                 AssignSelect(sel, q);
                 break;
             case SelectStatement sel:
-                Query(Translator.Translate(sel, server, out var hints, Scope), hints, 0xC1);
+                Query(Translator.Translate(sel, server, out var hints), hints, 0xC1);
                 break;
             case InsertStatement ins:
-                string insert = Translator.Translate(ins, server, out _, t => { Scope(t); ImplicitColumns(t, ins.InsertSpecification); });
+                string insert = Translator.Translate(ins, server, out _, t => ImplicitColumns(t, ins.InsertSpecification));
                 if (ins.InsertSpecification.OutputClause != null) Query(insert, new(), 0xC3);
                 else NonQuery(insert, 0xC3);
                 break;
@@ -303,7 +300,6 @@ class Session : IDisposable
         var targets = q.SelectElements.Cast<SelectSetVariable>().ToList();
         string sql = Translator.Translate(sel, server, out _, t =>
         {
-            Scope(t);
             foreach (var v in targets) t.Replace(v.FirstTokenIndex, v.Expression.FirstTokenIndex - 1, "");
         });
         var rows = Rows(sql, out _);

@@ -14,8 +14,6 @@ class Translator : TSqlFragmentVisitor
     readonly List<string>[] before, after;
     // Column name -> T-SQL type of the select-list expressions whose type SQLite can't tell (CONVERT, CAST, GETDATE...).
     public readonly Dictionary<string, string> Hints = new(StringComparer.OrdinalIgnoreCase);
-    // A table's column names, when the session gives them.
-    public Func<string, ICollection<string>> Columns;
 
     Translator(TSqlFragment f, Server server)
     {
@@ -123,36 +121,6 @@ class Translator : TSqlFragmentVisitor
         var ids = node.MultiPartIdentifier?.Identifiers;
         if (ids != null && ids.Count > 2)
             Replace(node.FirstTokenIndex, node.LastTokenIndex, string.Join(".", ids.Skip(ids.Count - 2).Select(i => Quote(i.Value))));
-    }
-
-    // In an ON clause SQL Server sees only the tables joined so far, SQLite all of the FROM: a bare column that one of
-    // those tables has is given its table, so that a later table with a column of that name makes it no ambiguity.
-    public override void Visit(QualifiedJoin node)
-    {
-        if (Columns == null) return;
-        var tables = Tables(node.FirstTableReference).Concat(Tables(node.SecondTableReference)).ToList();
-        var refs = new Refs();
-        node.SearchCondition.Accept(refs);
-        foreach (var r in refs.Found.Where(r => r.MultiPartIdentifier?.Count == 1))
-        {
-            string column = r.MultiPartIdentifier.Identifiers[0].Value;
-            var owners = tables.Where(t => Columns(t.Name).Contains(column)).ToList();
-            if (owners.Count == 1) Replace(r.FirstTokenIndex, r.LastTokenIndex, Quote(owners[0].Alias ?? owners[0].Name) + "." + Quote(column));
-        }
-    }
-
-    static IEnumerable<(string Name, string Alias)> Tables(TableReference t) => t switch
-    {
-        NamedTableReference n => new[] { (n.SchemaObject.BaseIdentifier.Value, n.Alias?.Value) },
-        JoinTableReference j => Tables(j.FirstTableReference).Concat(Tables(j.SecondTableReference)),
-        JoinParenthesisTableReference p => Tables(p.Join),
-        _ => Enumerable.Empty<(string, string)>(),
-    };
-
-    class Refs : TSqlFragmentVisitor
-    {
-        public readonly List<ColumnReferenceExpression> Found = new();
-        public override void Visit(ColumnReferenceExpression node) => Found.Add(node);
     }
 
     // DATEDIFF(day, a, b), DATENAME(m, d): the date part becomes a string argument of the SQLite function.
