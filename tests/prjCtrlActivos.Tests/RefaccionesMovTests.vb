@@ -3,10 +3,8 @@ Imports System.Reflection
 
 ''' <summary>Refacciones > Entradas and Salidas: guides, parts received, rooms, maintenance and retirement.</summary>
 Public Class RefaccionesMovTests
-    ''' <summary>The code's C:\ControlActivos\... lies under the data folder, where the program runs (start.sh), and
-    ''' start.sh starts the mail server without waiting for it: the mails sent here need it listening.</summary>
+    ''' <summary>start.sh starts the mail server without waiting for it: the mails sent here need it listening.</summary>
     Public Sub New()
-        Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
         Ui.WaitUntil(Function()
                          Try
                              Using t As New Net.Sockets.TcpClient("127.0.0.1", 2525)
@@ -53,10 +51,10 @@ Public Class RefaccionesMovTests
             Dim marca = Fila("tblMarcas_ref", "idmarcas_ref", "nombre_marca_ref", "MAR" & k)
             Fila("tblmodelos_Ref", "idmodelos_ref", "nombre_modelo_ref, idmarca_ref", "MOD" & k, marca)
             idRel = Fila("tblrelacion", "idrelacion", "clave, linea, descripcion, marca, modelo, llevaserie, modelo_terminal",
-                         clave, "LIN" & k, "DESC" & k, "MAR" & k, "MOD" & k, "False", "TERM" & k)
+                         clave, "LIN" & k, "DESC" & k, "MAR" & k, "MOD" & k, 0, "TERM" & k)
             Fila("tblmodelos_Ref", "idmodelos_ref", "nombre_modelo_ref, idmarca_ref", "MODS" & k, marca)
             idRelSerie = Fila("tblrelacion", "idrelacion", "clave, linea, descripcion, marca, modelo, llevaserie, modelo_terminal",
-                         "S" & clave, "LIN" & k, "DESC" & k, "MAR" & k, "MODS" & k, "True", "TERM" & k)
+                         "S" & clave, "LIN" & k, "DESC" & k, "MAR" & k, "MODS" & k, 1, "TERM" & k)
             idPos = Fila("tblposiciones", "idposiciones", "nombre, idpasillo", posicion, Fila("tblpasillos", "idpasillos", "nombre_pasillo", "PAS" & k))
             idNueva = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "NUEVA " & k, "1")
             idDanada = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "DAÑADA " & k, "0")
@@ -129,7 +127,7 @@ Public Class RefaccionesMovTests
     Private Shared Function Correo(asunto As String) As String
         Dim buzon = IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "mail", "new"), texto As String = Nothing
         Ui.WaitUntil(Function()
-                         texto = If(IO.Directory.Exists(buzon), IO.Directory.GetFiles(buzon).Select(AddressOf IO.File.ReadAllText).FirstOrDefault(Function(t) t.Contains("Subject: " & asunto & vbLf)), Nothing)
+                         texto = If(My.Computer.FileSystem.DirectoryExists(buzon), My.Computer.FileSystem.GetFiles(buzon).Select(Function(m) My.Computer.FileSystem.ReadAllText(m)).FirstOrDefault(Function(t) t.Contains("Subject: " & asunto & vbLf)), Nothing)
                          Return texto IsNot Nothing
                      End Function, 10)
         Assert.NotNull(texto)
@@ -243,7 +241,7 @@ Public Class RefaccionesMovTests
             Assert.Equal(6, CInt(Sql("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idRef)))
             Assert.Equal(3, CInt(Sql("SELECT estado FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)))
             Assert.Equal(3, CInt(Sql("SELECT Cantidad FROM tblnoinv WHERE Folio_n = @p0 AND inventario = @p1", folio, "NI" & c.k)))
-            Dim llamadas = IO.File.ReadAllLines(registro)
+            Dim llamadas = My.Computer.FileSystem.ReadAllText(registro).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
             Assert.Contains($"""INVENTARIO"": ""R{c.k}""", llamadas(0))
             Assert.Contains("/salas.php", llamadas(0))
             Assert.Contains("/descargar.php?download=true", llamadas(1))
@@ -314,6 +312,40 @@ Public Class RefaccionesMovTests
             Dim m = Correo($"Envio a PROVEEDOR {c.k} MANTO-" & CStr(Sql("SELECT folio FROM tblsalidas_manto_ref WHERE idref = @p0", idRef)))
             Assert.Contains($"To: taller{c.k}@example.com", m)
             Assert.Contains($"<td>{tag}</td> <td>1</td> <td>LIN{c.k}</td> <td>DESC{c.k}</td>", m)
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BajaRetiraLaRefaccionConSuActa()
+        Dim c As New Cat, tag = "B" & c.k
+        Dim idRef = Refaccion(c, c.idBaja, tag)
+        My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "ControlActivos", "Folios"))
+        Try
+            Using ui As New Ui
+                Dim f = Atajo(Of frmBajaRefacciones)(Keys.B)
+                Elegir(f.Grid, "no_inventario", tag)
+                f.tsbNuevo.PerformClick()
+                Dim b = Ui.Find(Of frmbajaconfirmar)()
+                b.Button2.PerformClick()
+                Dim n = Ui.Find(Of frmnoinv)()
+                n.DataGridView1.Rows.Add("2", "NB" & c.k, "MOUSE", "MARCA", "MODELO", "", "ROTO")
+                n.Button1.PerformClick()
+                b.txtpersona.Text = "ACTA " & c.k
+                b.tsbNuevo.PerformClick()
+                Dim m = Ui.Find(Of frmmail_refacciones)()
+                m.txtpara.Text = $"bajas{c.k}@example.com"
+                m.tsbEnviar.PerformClick()
+                Assert.Equal({"Las refacciones seleccionadas se deshabilitarán del sistema, desea continuar?", "Correo enviado"}, {ui.Messages.First, ui.Messages.Last})
+                Assert.DoesNotContain(f.Grid.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("no_inventario").Value) = tag)
+            End Using
+            Assert.Equal({"10", "ACTA " & c.k}, {CStr(Dato("estado_ref", idRef)), CStr(Dato("acta_baja", idRef))})
+            Dim folio = CInt(Sql("SELECT folio FROM tblSalidas_salas WHERE idrefa = @p0 AND isbaja = 1", idRef))
+            Assert.Equal(2, CInt(Sql("SELECT Cantidad FROM tblnoinvref WHERE Folio_n = @p0 AND inventario = @p1", folio, "NB" & c.k)))
+            Assert.True(My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "ControlActivos", "Folios", $"Folios-BAJA-BAJA-{folio}_0.pdf")))
+            Dim mail = Correo("Registro de baja")
+            Assert.Contains($"<td>{tag}</td> <td>1</td> <td>DESC{c.k}</td>", mail)
         Finally
             Cerrar()
         End Try

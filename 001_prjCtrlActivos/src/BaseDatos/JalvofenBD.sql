@@ -743,13 +743,14 @@ CREATE TABLE dbo.[tblRefacciones] (
 );
 
 -- frmagregaRefaccion reads SELECT * as 8 positional fields: 1 linea, 2 descripcion, 3 marca, 4 modelo, 7 modelo_terminal.
+-- llevaserie is written as 1/0, compared with =1/=0 and read back as text holding "rue": bit.
 CREATE TABLE dbo.[tblrelacion] (
     [clave] nvarchar(100),
     [linea] nvarchar(255),
     [descripcion] nvarchar(255),
     [marca] nvarchar(255),
     [modelo] nvarchar(255),
-    [llevaserie] nvarchar(50),
+    [llevaserie] bit,
     [idrelacion] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [modelo_terminal] nvarchar(255)
 );
