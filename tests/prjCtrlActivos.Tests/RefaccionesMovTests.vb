@@ -109,6 +109,11 @@ Public Class RefaccionesMovTests
         End Try
     End Sub
 
+    ''' <summary>A PDF the code wrote under C:\ControlActivos\Folios (the data folder's C:, where the program runs).</summary>
+    Private Shared Function Pdf(nombre As String) As Boolean
+        Return My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "ControlActivos", "Folios", nombre))
+    End Function
+
     ''' <summary>Adds a part on frmagregaRefaccion, opened from frmEntradasRef's Agregar: found by its key, at the position, new.</summary>
     Private Shared Sub Agregar(f As frmEntradasRef, c As Cat, clave As String, cantidad As String, tag As String, serie As String, orden As String)
         f.tsbModificar.PerformClick()
@@ -123,16 +128,16 @@ Public Class RefaccionesMovTests
         a.tsbNavNext.PerformClick()
     End Sub
 
-    ''' <summary>The mail with this subject that reached the SMTP stand-in (start.sh's Maildir): headers and decoded body.</summary>
-    Private Shared Function Correo(asunto As String) As String
+    ''' <summary>The mail with this subject and this text that reached the SMTP stand-in (start.sh's Maildir): headers and decoded body.</summary>
+    Private Shared Function Correo(asunto As String, dato As String) As String
         Dim buzon = IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "mail", "new"), texto As String = Nothing
         Ui.WaitUntil(Function()
-                         texto = If(My.Computer.FileSystem.DirectoryExists(buzon), My.Computer.FileSystem.GetFiles(buzon).Select(Function(m) My.Computer.FileSystem.ReadAllText(m)).FirstOrDefault(Function(t) t.Contains("Subject: " & asunto & vbLf)), Nothing)
+                         texto = If(My.Computer.FileSystem.DirectoryExists(buzon), My.Computer.FileSystem.GetFiles(buzon).Select(Function(m) My.Computer.FileSystem.ReadAllText(m).Split({vbLf & vbLf}, 2, StringSplitOptions.None)).
+                             Where(Function(t) t(0).Contains("Subject: " & asunto & vbLf)).Select(Function(t) t(0) & vbLf & Text.Encoding.UTF8.GetString(Convert.FromBase64String(t(1)))).FirstOrDefault(Function(t) t.Contains(dato)), Nothing)
                          Return texto IsNot Nothing
                      End Function, 10)
         Assert.NotNull(texto)
-        Dim partes = texto.Split({vbLf & vbLf}, 2, StringSplitOptions.None)
-        Return partes(0) & vbLf & Text.Encoding.UTF8.GetString(Convert.FromBase64String(partes(1)))
+        Return texto
     End Function
 
     <Fact>
@@ -148,6 +153,8 @@ Public Class RefaccionesMovTests
                 Agregar(f, c, c.clave, "2", "", "", "OR" & c.k)
                 Agregar(f, c, "S" & c.clave, "", "T" & c.k, "SER" & c.k, "OS" & c.k)
                 Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
+                f.ToolStripButton1.PerformClick()
+                Assert.True(Pdf("entradas.pdf"))
                 f.tsbNuevo.PerformClick()
                 Ui.Find(Of frmmail_refacciones)().tsbEnviar.PerformClick()
                 Assert.Contains("Correo enviado", ui.Messages)
@@ -158,7 +165,7 @@ Public Class RefaccionesMovTests
             Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tbldetalles_guia WHERE identrada = @p0 AND guia = @p1", idEntrada, guia)))
             Assert.Equal(1, CInt(Sql("SELECT finalizado FROM tblnuevaentrada WHERE idnuevaentrada = @p0", idEntrada)))
             Assert.Equal(0, CInt(Sql("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
-            Dim m = Correo($"Entrada: {c.origen} {c.empresa} {guia}")
+            Dim m = Correo($"Entrada: {c.origen} {c.empresa} {guia}", "SER" & c.k)
             Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", m)
             Assert.Contains($"<td>T{c.k}</td> <td>1</td> <td>DESC{c.k}</td> <td>MAR{c.k}</td> <td>MODS{c.k}</td> <td>SER{c.k}</td>", m)
         Finally
@@ -245,7 +252,7 @@ Public Class RefaccionesMovTests
             Assert.Contains($"""INVENTARIO"": ""R{c.k}""", llamadas(0))
             Assert.Contains("/salas.php", llamadas(0))
             Assert.Contains("/descargar.php?download=true", llamadas(1))
-            Dim m = Correo($"Envio {c.empresa} {guia}")
+            Dim m = Correo($"Envio {c.empresa} {guia}", "R" & c.k)
             Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", m)
             Assert.Contains($"<td>R{c.k}</td>", m)
             Assert.Contains($"<td>NI{c.k}</td> <td>3</td> <td>CABLE</td>", m)
@@ -309,7 +316,9 @@ Public Class RefaccionesMovTests
             End Using
             Assert.Equal({0, c.idReparada, c.idPos}, {CInt(Dato("estado_ref", idRef)), CInt(Dato("idcondicion", idRef)), CInt(Dato("idalmacen", idRef))})
             Assert.Equal("RECIBE " & c.k, Sql("SELECT recibe FROM tblsalidas_manto_ref WHERE idref = @p0 AND iddestino = @p1 AND estado = 2 AND comentarios = @p2 AND comentarios_recepcion = @p3", idRef, c.idProveedor, "NO ENCIENDE " & c.k, "CAMBIO DE FUENTE " & c.k))
-            Dim m = Correo($"Envio a PROVEEDOR {c.k} MANTO-" & CStr(Sql("SELECT folio FROM tblsalidas_manto_ref WHERE idref = @p0", idRef)))
+            Dim folio = CStr(Sql("SELECT folio FROM tblsalidas_manto_ref WHERE idref = @p0", idRef))
+            Assert.True(Pdf($"Folios-MANTO-{folio}_0.pdf"))
+            Dim m = Correo($"Envio a PROVEEDOR {c.k} MANTO-{folio}", tag)
             Assert.Contains($"To: taller{c.k}@example.com", m)
             Assert.Contains($"<td>{tag}</td> <td>1</td> <td>LIN{c.k}</td> <td>DESC{c.k}</td>", m)
         Finally
@@ -343,8 +352,8 @@ Public Class RefaccionesMovTests
             Assert.Equal({"10", "ACTA " & c.k}, {CStr(Dato("estado_ref", idRef)), CStr(Dato("acta_baja", idRef))})
             Dim folio = CInt(Sql("SELECT folio FROM tblSalidas_salas WHERE idrefa = @p0 AND isbaja = 1", idRef))
             Assert.Equal(2, CInt(Sql("SELECT Cantidad FROM tblnoinvref WHERE Folio_n = @p0 AND inventario = @p1", folio, "NB" & c.k)))
-            Assert.True(My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "ControlActivos", "Folios", $"Folios-BAJA-BAJA-{folio}_0.pdf")))
-            Dim mail = Correo("Registro de baja")
+            Assert.True(Pdf($"Folios-BAJA-BAJA-{folio}_0.pdf"))
+            Dim mail = Correo("Registro de baja", tag)
             Assert.Contains($"<td>{tag}</td> <td>1</td> <td>DESC{c.k}</td>", mail)
         Finally
             Cerrar()
