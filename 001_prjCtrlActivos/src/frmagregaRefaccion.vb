@@ -624,7 +624,7 @@ Public Class frmagregaRefaccion
                 insertTab = insertTab & "  BEGIN"
                 Dim CLAVE As String = (renglon2("CLAVE").ToString.Trim.ToUpper)
                 If CLAVE.Length > 0 Then
-                    Dim repuesto = getdatos("select linea, descripcion,marca,modelo,llevaserie, modelo_terminal from tblrelacion where clave  ='" & CLAVE & "'", 5).Split("@")
+                    Dim repuesto = getdatos("select linea, descripcion,marca,modelo,llevaserie, modelo_terminal from tblrelacion where clave  ='" & CLAVE & "'", 6).Split("@")
 
                     If repuesto.Length <= 2 Then
                         MessageBox.Show("No existe la relación con clave = " & CLAVE & ", el proceso se cancelará")

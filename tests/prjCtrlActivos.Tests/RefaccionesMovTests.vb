@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.Reflection
+Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>Refacciones > Entradas and Salidas: guides, parts received, rooms, maintenance and retirement.</summary>
 Public Class RefaccionesMovTests
@@ -355,6 +356,49 @@ Public Class RefaccionesMovTests
             Assert.True(Pdf($"Folios-BAJA-BAJA-{folio}_0.pdf"))
             Dim mail = Correo("Registro de baja", tag)
             Assert.Contains($"<td>{tag}</td> <td>1</td> <td>DESC{c.k}</td>", mail)
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    ''' <summary>Answers the next open-file dialog with a workbook, made by the Excel stand-in, of one sheet and its rows (the first the header).</summary>
+    Private Shared Sub Libro(ui As Ui, hoja As String, ParamArray filas()() As Object)
+        Dim wb = New Excel.Application().Workbooks.Add()
+        wb.Worksheets(1).Name = hoja
+        For r = 0 To filas.Length - 1
+            For c = 0 To filas(r).Length - 1
+                wb.Worksheets(1).Cells(r + 1, c + 1) = filas(r)(c)
+            Next
+        Next
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), Nuevo() & ".xlsx")
+        wb.SaveAs(ruta)
+        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
+        ui.Then_(Function()
+                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                     If f Is Nothing Then Return False
+                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
+                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
+                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
+                     Return True
+                 End Function)
+    End Sub
+
+    <Fact>
+    Public Sub EntradaImportaLasRefaccionesDeExcel()
+        Dim c As New Cat, guia = "6" & c.k
+        Dim idEntrada = Fila("tblnuevaentrada", "idnuevaentrada", "guia, idempresa, idorigen, fecha, fecha_apertura, finalizado", guia, c.idEmpresa, c.idOrigen, Now, Now, 0)
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmEntradasRef)(Function(p) p.btn310)
+                f.txtOrigen.SelectedValue = idEntrada
+                f.tsbModificar.PerformClick()
+                Libro(ui, "ENTRADAS", {"CLAVE", "INVENTARIO", "SERIE", "OBSERVACIONES", "POSICION", "CONDICION", "CERRADO", "MOTIVO", "CANTIDAD", "AVISO", "DETALLES"},
+                      {c.clave, "", "", "CAJA", c.posicion, "NUEVA " & c.k, "SI", "OX" & c.k, "4", "NA", ""},
+                      {"S" & c.clave, "X" & c.k, "SX" & c.k, "", c.posicion, "NUEVA " & c.k, "NO", "OY" & c.k, "1", "SI", "PENDIENTE"})
+                Ui.Find(Of frmagregaRefaccion)().tsbExportarListado.PerformClick()
+                Assert.Equal({"/4/OX" & c.k, "X" & c.k & "/1/PENDIENTE"}, f.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells("Inventario").Value}/{r.Cells("Cantidad").Value}/{r.Cells("Cerrado").Value}"))
+            End Using
+            Assert.Equal("SX" & c.k, Sql("SELECT serie FROM tblProvisional WHERE guia = @p0 AND inventario = @p1 AND cerrado = 'PENDIENTE' AND llevaserie = '1'", idEntrada.ToString, "X" & c.k))
         Finally
             Cerrar()
         End Try
