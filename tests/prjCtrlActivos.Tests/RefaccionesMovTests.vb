@@ -86,9 +86,9 @@ Public Class RefaccionesMovTests
     End Sub
 
     ''' <summary>Registers a guide on frmNueva; returns the messages shown.</summary>
-    Private Shared Function Registrar(f As frmNueva, c As Cat, guia As String, ui As Ui) As List(Of String)
-        f.txtOrigen.Text = c.origen
-        f.txtEmpresa.SelectedValue = c.idEmpresa
+    Private Shared Function Registrar(f As frmNueva, origen As String, idEmpresa As Integer, guia As String, ui As Ui) As List(Of String)
+        f.txtOrigen.Text = origen
+        f.txtEmpresa.SelectedValue = idEmpresa
         f.txtguia.Text = guia
         ui.Messages.Clear()
         f.tsbNuevo.PerformClick()
@@ -101,7 +101,7 @@ Public Class RefaccionesMovTests
         Try
             Using ui As New Ui
                 Dim f = Abrir(Of frmNueva)(Function(p) p.btn315)
-                Assert.Equal({"Datos insertados correctamente!"}, Registrar(f, c, guia, ui))
+                Assert.Equal({"Datos insertados correctamente!"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
                 Assert.Equal("", f.txtguia.Text)
             End Using
             Assert.Equal(CLng(0), CLng(Sql("SELECT finalizado FROM tblnuevaentrada WHERE guia = @p0 AND idorigen = @p1 AND idempresa = @p2", guia, c.idOrigen, c.idEmpresa)))
@@ -114,6 +114,32 @@ Public Class RefaccionesMovTests
     Private Shared Function Pdf(nombre As String) As Boolean
         Return My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "ControlActivos", "Folios", nombre))
     End Function
+
+    <Fact>
+    Public Sub RegistroDeGuiaRechazaLaAbiertaYReabreLaCerrada()
+        Dim c As New Cat, guia = "5" & c.k
+        Dim mudanza = Fila("tblEmpresas_entrega", "idEmpresas_entrega", "nombre_empresa_entrega", "MUDANZAS " & c.k)
+        Dim filas = Function() CInt(Sql("SELECT count(*) FROM tblnuevaentrada WHERE guia = @p0", guia))
+        Try
+            Using ui As New Ui
+                Dim f = Atajo(Of frmNueva)(Keys.G)
+                Assert.Equal({"Seleccione nuevamente le destino"}, Registrar(f, "OTRO " & c.k, c.idEmpresa, guia, ui))
+                Assert.Equal({"Datos insertados correctamente!"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
+                Assert.Equal({"La guía se encuentra abierta"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
+                Assert.Equal(1, filas())
+                Assert.Equal({"Datos insertados correctamente!"}, Registrar(f, c.origen, mudanza, guia, ui))
+                Sql("UPDATE tblnuevaentrada SET finalizado = 1 WHERE guia = @p0", guia)
+                ui.Answer = DialogResult.No
+                Assert.Equal({"Esta guia ya se ha registrado, desea volver a habilitar la guía?", "Proceso cancelado"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
+                Assert.Equal(2, filas())
+                ui.Answer = DialogResult.Yes
+                Assert.Equal({"Esta guia ya se ha registrado, desea volver a habilitar la guía?", "Datos insertados correctamente!"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
+            End Using
+            Assert.Equal(1, CInt(Sql("SELECT count(*) FROM tblnuevaentrada WHERE guia = @p0 AND finalizado = 0", guia)))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
 
     ''' <summary>Adds a part on frmagregaRefaccion, opened from frmEntradasRef's Agregar: found by its key, at the position, new.</summary>
     Private Shared Sub Agregar(f As frmEntradasRef, c As Cat, clave As String, cantidad As String, tag As String, serie As String, orden As String)
