@@ -303,11 +303,11 @@ Public Class RefaccionesMovTests
     End Sub
 
     ''' <summary>Loads frmsalidasmanto's list of the given kind, selects the part in it and takes the list's action.</summary>
-    Private Shared Sub Lista(f As frmsalidasmanto, tipo As Integer, tag As String)
+    Private Shared Sub Lista(f As frmsalidasmanto, tipo As Integer, tag As String, Optional cancelar As Boolean = False)
         f.txttipo.SelectedIndex = tipo
         f.Button1.PerformClick()
         Elegir(f.Grid, "no_inventario", tag)
-        f.tsbNuevo.PerformClick()
+        If cancelar Then f.btncancel.PerformClick() Else f.tsbNuevo.PerformClick()
     End Sub
 
     Private Shared Function Dato(columna As String, idRef As Integer) As Object
@@ -348,6 +348,36 @@ Public Class RefaccionesMovTests
             Dim m = Correo($"Envio a PROVEEDOR {c.k} MANTO-{folio}", tag)
             Assert.Contains($"To: taller{c.k}@example.com", m)
             Assert.Contains($"<td>{tag}</td> <td>1</td> <td>LIN{c.k}</td> <td>DESC{c.k}</td>", m)
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MantenimientoPideFolioDeLaboratorioYCancelaLaSalida()
+        Dim c As New Cat, tag = "L" & c.k
+        Dim idRef = Refaccion(c, c.idDanada, tag)
+        Dim lab = Fila("tblorigenes", "idorigenes", "nombre_origen, MANTENIMIENTO", "LABORATORIO " & c.k, 1)
+        Dim usado = Fila("tblsalidas_manto_ref", "folio_registro", "idref, iddestino, estado, folio_registro", Refaccion(c, c.idDanada, "U" & c.k), lab, 2, CInt(c.k.Substring(0, 6)))
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmsalidasmanto)(Function(p) p.btn311)
+                Lista(f, 0, tag)
+                Dim s = Ui.Find(Of frmsalida_manto)()
+                s.txtOrigen.SelectedValue = lab
+                Assert.True(s.txtfolio.Visible)
+                s.txtfolio.Text = usado.ToString
+                s.tsbNuevo.PerformClick()
+                Assert.Equal({"El folio ya existe, ingrese uno distinto"}, ui.Messages)
+                s.txtfolio.Text = (usado + 1).ToString
+                s.tsbNuevo.PerformClick()
+                Lista(f, 1, tag, cancelar:=True)
+                Dim x = Ui.Find(Of frmcancelarsalida)()
+                x.txtpersona.Text = "SIN PRESUPUESTO " & c.k
+                x.tsbNuevo.PerformClick()
+            End Using
+            Assert.Equal(0, CInt(Dato("estado_ref", idRef)))
+            Assert.Equal(-1, CInt(Sql("SELECT estado FROM tblsalidas_manto_ref WHERE idref = @p0 AND folio_registro = @p1 AND motivo_cancelacion = @p2", idRef, usado + 1, "SIN PRESUPUESTO " & c.k)))
         Finally
             Cerrar()
         End Try
