@@ -294,6 +294,42 @@ Public Class RefaccionesMovTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SalidaASalaADosDestinosSoloConMudanzaYRecordatorio()
+        Dim c As New Cat, sala2 = Fila("tblorigenes", "idorigenes", "nombre_origen, CORREO", "SALA2 " & c.k, $"sala2{c.k}@example.com")
+        Dim mudanza = Fila("tblEmpresas_entrega", "idEmpresas_entrega", "nombre_empresa_entrega", "MUDANZAS " & c.k)
+        Dim sol = Function(tag As String, destino As Integer) Fila("tblSolicitudes_Ref", "idSolicitudes_Ref", "idRef_asignada, cant, motivo, estado, idDestino, Fecha_Registro, fecha_Asignacion", Refaccion(c, c.idNueva, tag, 5), 1, "O" & tag, 2, destino, Now, Now)
+        Dim s1 = sol("Q1" & c.k, c.idOrigen), s2 = sol("Q2" & c.k, sala2), s3 = sol("Q3" & c.k, c.idOrigen)
+        Dim estado = Function(idSol As Integer) $"{Sql("SELECT estado FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)}/{Sql("SELECT Correos_Enviados FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)}"
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmMovimientoSalas)(Function(p) p.btn196)
+                Elegir(f.Grid, "inventario", "Q1" & c.k)
+                f.Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("inventario").Value) = "Q2" & c.k).Selected = True
+                f.tsbNuevo.PerformClick()
+                Dim g = Ui.Find(Of frmAsignarguiamov)()
+                g.txtguia.Text = "GX" & c.k
+                g.txtEmpresa.SelectedValue = c.idEmpresa
+                g.tsbNuevo.PerformClick()
+                Assert.Equal({"La selección va dirigida a diferentes destinos, no puede mandarla con la empresa seleccionada"}, ui.Messages)
+                Assert.Equal("2/", estado(s1))
+                g.txtEmpresa.SelectedValue = mudanza
+                g.tsbNuevo.PerformClick()
+                Elegir(f.Grid, "inventario", "Q3" & c.k)
+                f.ToolStripButton1.PerformClick()
+                Ui.Find(Of frmmail_refacciones)().tsbEnviar.PerformClick()
+                Assert.Contains("Correo enviado", ui.Messages)
+            End Using
+            Dim folio = CInt(Sql("SELECT folio FROM tblSalidas_salas WHERE guia = @p0 AND idsolicitud = @p1", "GX" & c.k, s2))
+            Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tblSalidas_salas WHERE folio = @p0", folio)))
+            Assert.True(Pdf($"Folios-SALA-SALA-{folio}_0.pdf"))
+            Assert.Equal({"3/", "3/", "3/1"}, {estado(s1), estado(s2), estado(s3)})
+            Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", Correo("Recordatorio", $"<td>Q3{c.k}</td>"))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
     ''' <summary>Selects the grid's row whose cell holds the value and makes it current, as a click does.</summary>
     Private Shared Sub Elegir(g As DataGridView, columna As String, valor As String)
         g.ClearSelection()
