@@ -200,6 +200,38 @@ Public Class RefaccionesMovTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub EntradaCierraSoloLaElegidaQuitaOtraYEliminaLaGuia()
+        Dim c As New Cat, guia = "4" & c.k
+        Dim idEntrada = Fila("tblnuevaentrada", "idnuevaentrada", "guia, idempresa, idorigen, fecha, fecha_apertura, finalizado", guia, c.idEmpresa, c.idOrigen, Now, Now, 0)
+        Dim estados = Function() String.Join(",", {"T" & c.k, "OR" & c.k}.Select(Function(m) Sql("SELECT status FROM tblProvisional WHERE guia = @p0 AND (inventario = @p1 OR motivo = @p1)", idEntrada.ToString, m)))
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmEntradasRef)(Function(p) p.btn310)
+                f.txtOrigen.SelectedValue = idEntrada
+                Agregar(f, c, c.clave, "1", "", "", "OR" & c.k)
+                Agregar(f, c, "S" & c.clave, "", "T" & c.k, "SER" & c.k, "OS" & c.k)
+                f.Button4.PerformClick()
+                Elegir(f.Grid, "Inventario", "T" & c.k)
+                f.Button5.PerformClick()
+                Assert.Equal("1,0", estados())
+                Assert.Equal($"Entrada: {c.origen} {c.empresa} {guia}", Ui.Find(Of frmmail_refacciones)().txtasunto.Text)
+                Elegir(f.Grid, "Motivo", "OR" & c.k)
+                f.Button3.PerformClick()
+                Assert.Equal("1,-1", estados())
+                ui.Messages.Clear()
+                f.Button1.PerformClick()
+                Assert.Equal({"Está seguro de eliminar esta guía?", "Guía eliminada"}, ui.Messages)
+                Assert.DoesNotContain(f.txtOrigen.Items.Cast(Of DataRowView), Function(r) CStr(r("dato")) = guia)
+            End Using
+            Assert.Equal("SER" & c.k, Sql("SELECT serie FROM tblRefacciones WHERE no_inventario = @p0 AND idrel = @p1", "T" & c.k, c.idRelSerie))
+            Assert.Equal(0, CInt(Sql("SELECT count(*) FROM tblRefacciones WHERE motivo = @p0", "OR" & c.k)))
+            Assert.Equal(-1, CInt(Sql("SELECT estado FROM tblnuevaentrada WHERE idnuevaentrada = @p0", idEntrada)))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
     ''' <summary>A part in stock (estado_ref 0) under the condition, with its relation and position; returns its id.</summary>
     Private Shared Function Refaccion(c As Cat, idCond As Integer, tag As String, Optional estado As Integer = 0) As Integer
         Return Fila("tblRefacciones", "idrefacciones", "clave, idrel, idalmacen, idcondicion, no_inventario, serie, cantidad, estado_ref, llevaSerie, isnew, motivo",
