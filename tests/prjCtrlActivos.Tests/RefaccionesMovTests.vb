@@ -232,6 +232,26 @@ Public Class RefaccionesMovTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub EntradaRechazaUnInventarioYaRegistradoOEnExistencia()
+        Dim c As New Cat, guia = "3" & c.k
+        Dim idEntrada = Fila("tblnuevaentrada", "idnuevaentrada", "guia, idempresa, idorigen, fecha, fecha_apertura, finalizado", guia, c.idEmpresa, c.idOrigen, Now, Now, 0)
+        Refaccion(c, c.idNueva, "E" & c.k)
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmEntradasRef)(Function(p) p.btn310)
+                f.txtOrigen.SelectedValue = idEntrada
+                Agregar(f, c, "S" & c.clave, "", "T" & c.k, "SER" & c.k, "OS" & c.k)
+                Agregar(f, c, "S" & c.clave, "", "T" & c.k, "SEX" & c.k, "OT" & c.k)
+                Agregar(f, c, "S" & c.clave, "", "E" & c.k, "SEY" & c.k, "OU" & c.k)
+                Assert.Equal({$"Ese número de inventario (T{c.k}) ha sido registrado en la guía: {guia}", $"Ese número de inventario (E{c.k}) ha sido asignado a otra refacción, asigne uno nuevo"}, ui.Messages)
+            End Using
+            Assert.Equal(1, CInt(Sql("SELECT count(*) FROM tblProvisional WHERE guia = @p0", idEntrada.ToString)))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
     ''' <summary>A part in stock (estado_ref 0) under the condition, with its relation and position; returns its id.</summary>
     Private Shared Function Refaccion(c As Cat, idCond As Integer, tag As String, Optional estado As Integer = 0) As Integer
         Return Fila("tblRefacciones", "idrefacciones", "clave, idrel, idalmacen, idcondicion, no_inventario, serie, cantidad, estado_ref, llevaSerie, isnew, motivo",
