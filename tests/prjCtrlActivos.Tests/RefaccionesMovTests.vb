@@ -331,6 +331,7 @@ Public Class RefaccionesMovTests
             Assert.Contains($"""INVENTARIO"": ""R{c.k}""", llamadas(0))
             Assert.Contains("/salas.php", llamadas(0))
             Assert.Contains("/descargar.php?download=true", llamadas(1))
+            Assert.True(My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "ControlActivos", "inventario.xlsx")))
             Dim m = Correo($"Envio {c.empresa} {guia}", "R" & c.k)
             Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", m)
             Assert.Contains($"<td>R{c.k}</td>", m)
