@@ -205,6 +205,32 @@ Public Class MovimientosTests
         End Using
     End Sub
     <Fact>
+    Public Sub FolioPrintsAsPdfWithItsAssets()
+        Dim d = Preparar()
+        Dim f = Folio(d)
+        Dim pdf = "C:/ControlActivos/Folios/Folios-" & f & "_0.pdf"
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                p.ToolStripMenuItem16.PerformClick()
+                Dim c = Forms.frmFolios
+                c.TextBox1.Text = f.ToString
+                c.Button8.PerformClick()
+                c.DataGridView1.Rows(0).Cells(0).Value = True
+                c.btnimprimir.PerformClick()
+                c.Close()
+                Using t = Process.Start(New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Dim texto = t.StandardOutput.ReadToEnd()
+                    Assert.Contains(d.Tags(0), texto)
+                    Assert.Contains("UNIDAD RECEPTORA " & d.S, texto)
+                End Using
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
+    <Fact>
     Public Sub CancelledFolioRestoresItsAssets()
         Dim d = Preparar()
         Dim registrado = Folio(d)
