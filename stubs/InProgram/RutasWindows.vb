@@ -1,7 +1,7 @@
-' Stand-in for System.IO.File, System.IO.Directory and My.Computer.FileSystem (the members the program calls), compiled
-' into the program: Mono's MONO_IOMAP maps Windows paths (C:\..., backslashes) when a file is opened, but not for
-' Exists, Delete, Copy or CreateDirectory; these map the path the same way (C:\x\y is C:/x/y under the working folder)
-' and hand on to FileInfo, DirectoryInfo and FileStream.
+' Stand-in for System.IO.File, System.IO.Directory, My.Computer.FileSystem and Image.FromFile (the members the program
+' calls), compiled into the program: Mono's MONO_IOMAP maps Windows paths (C:\..., backslashes) when a file is opened,
+' but not for Exists, Delete, Copy, CreateDirectory or Image.FromFile; these map the path the same way (C:\x\y is C:/x/y
+' under the working folder) and hand on to FileInfo, DirectoryInfo, FileStream and System.Drawing.Image.
 
 Namespace Global.System.IO
 
@@ -62,6 +62,14 @@ Namespace Global.System.IO
     End Class
 
 End Namespace
+
+' The program calls Image.FromFile unqualified (and uses Image for nothing else): this class in its root namespace is
+' the one those calls reach.
+Friend NotInheritable Class Image
+    Public Shared Function FromFile(filename As String) As Global.System.Drawing.Image
+        Return Global.System.Drawing.Image.FromFile(Global.System.IO.File.Ruta(filename))
+    End Function
+End Class
 
 Namespace My
     Partial Friend Class MyComputer

@@ -321,6 +321,35 @@ Public Class CatalogosTests
         End Using
     End Sub
 
+    ''' <summary>Empleados: the photo picked for an employee is kept in the images folder and shows when the employee is opened again.</summary>
+    <Fact>
+    Public Sub EmpleadoGuardaSuFotoYLaMuestra()
+        Dim foto = IO.Path.Combine(IO.Path.GetTempPath(), "foto" & u & ".jpg")
+        Using b As New Drawing.Bitmap(7, 5)
+            b.Save(foto, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Db("INSERT INTO tblPuesto (puePuesto) VALUES (@p0)", "FOT" & u)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem29.PerformClick()
+            Dim f = Forms.frmEmpleados
+            f.tsbNuevo.PerformClick()
+            f.txtClave.Text = "F" & u
+            f.txtNombre.Text = "foto" & u
+            f.cboPuesto.Text = "FOT" & u
+            f.txtmail.Text = "f@x"
+            Archivo(ui, foto)
+            Clic(f.Button1)
+            f.tsbGuardar.PerformClick()
+            f.Close()
+            Assert.Equal("foto" & u & ".jpg", Db("SELECT funImagen FROM tblFuncionarios WHERE funNo_Empleado = @p0", "F" & u))
+
+            Principal().ToolStripMenuItem29.PerformClick()
+            f = Forms.frmEmpleados
+            ElegirEmpleado(f, "F" & u)
+            Assert.Equal(New Drawing.Size(7, 5), f.logo.BackgroundImage?.Size)
+        End Using
+    End Sub
+
     ''' <summary>Empleados' import reads the Funcionarios sheet: new numbers are added, known ones updated.</summary>
     <Fact>
     Public Sub EmpleadosSeImportanDeExcel()
