@@ -192,6 +192,27 @@ Public Class AccesoTests
     End Sub
 
     <Fact>
+    Public Sub ExportarInformacionEscribeCadaTablaEnLaCarpetaDelDia()
+        Dim marca = Guid.NewGuid().ToString("N")
+        Dato("INSERT INTO tblArea (NombreArea) VALUES (@p0)", "AREA " & marca)
+        Dim f = Entrar()
+        Try
+            Dim c = ConfigDB(f)
+            Using ui As New Ui
+                c.txtrutaserver.Text = "C:\exportar_" & marca & ".bak" ' the backup that ends the export goes where Respaldar's does
+                Pulsar(c, c.Button11)
+                Pulsar(c, c.Button12)
+                Assert.Equal("La información fué respaldada con éxito", ui.Messages.Last())
+            End Using
+            Dim hoja = My.Computer.FileSystem.ReadAllText("C:/ControlActivos/RESPALDO" & Now.Day & Now.Month & Now.Year & "/AREA.xls")
+            Assert.Contains("<Data ss:Type=""String"">AREA " & marca & "</Data>", hoja)
+            Assert.True(My.Computer.FileSystem.FileExists("C:/exportar_" & marca & ".bak"))
+        Finally
+            Salir(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ConsultarMovimientosMasivosYCrearBDatosAbrenSusPantallas()
         Dim marca = Guid.NewGuid().ToString("N")
         Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'masivo', @p0)", marca)
