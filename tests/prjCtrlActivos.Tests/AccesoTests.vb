@@ -5,24 +5,15 @@ Imports System.Data.SqlClient
 ''' settings screen, the SQL screen and the registration screens, through the program's own forms.
 ''' </summary>
 Public Class AccesoTests
-    Private Shared Function Dato(sql As String, ParamArray valores() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Function Sesiones() As Integer
-        Return CInt(Dato("SELECT COUNT(*) FROM tblloglogin"))
+        Return CInt(Db("SELECT COUNT(*) FROM tblloglogin"))
     End Function
 
     ''' <summary>A user with the password "Clave" and the given profile in the given unit; returns its name.</summary>
     Private Shared Function NuevoUsuario(permisos As String, Optional unidad As Integer = 1, Optional nombre As String = Nothing) As String
         nombre = If(nombre, "u" & Guid.NewGuid().ToString("N").Substring(0, 8))
-        Dato("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'Clave', MAX(usuId) + 1, @p1, @p2 FROM tblUsuarios", nombre, permisos, unidad)
+        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'Clave', MAX(usuId) + 1, @p1, @p2 FROM tblUsuarios", nombre, permisos, unidad)
         Return nombre
     End Function
 
@@ -106,7 +97,7 @@ Public Class AccesoTests
     <Fact>
     Public Sub CambiarUnidadDeNegocioEntraEnLaOtraUnidad()
         Dim unidad = "ZZ UNIDAD " & Guid.NewGuid().ToString("N").Substring(0, 6)
-        Dim id = CInt(Dato("INSERT INTO tblUnidadNegocio (NombreUN, idEmpresa) OUTPUT inserted.idUnidadNegocio VALUES (@p0, 1)", unidad))
+        Dim id = CInt(Db("INSERT INTO tblUnidadNegocio (NombreUN, idEmpresa) OUTPUT inserted.idUnidadNegocio VALUES (@p0, 1)", unidad))
         Dim f = Entrar(NuevoUsuario("1/106", id, NuevoUsuario("1/108")), "Clave")
         Try
             f.comboun.SelectedValue = id
@@ -114,7 +105,7 @@ Public Class AccesoTests
             Assert.Equal("Unidad de Negocio Seleccionada: " & unidad, f.lblUnidadN.Text)
             Assert.True(f.catinventarios.Enabled)
             Assert.False(f.catconfigurar.Enabled)
-            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblloglogin WHERE idun = @p0", id)))
+            Assert.Equal(1, CInt(Db("SELECT COUNT(*) FROM tblloglogin WHERE idun = @p0", id)))
         Finally
             Salir(f)
         End Try
@@ -177,15 +168,15 @@ Public Class AccesoTests
             Using ui As New Ui
                 c.txtrutaserver.Text = "C:\respaldo_" & marca & ".bak"
                 Pulsar(c, c.Button11)
-                Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'respaldo', @p0)", marca)
+                Db("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'respaldo', @p0)", marca)
                 Pulsar(c, c.Button9)
                 Assert.True(My.Computer.FileSystem.FileExists(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "respaldo_" & marca & ".bak")))
-                Dato("DELETE FROM tblLog WHERE usuario = @p0", marca)
+                Db("DELETE FROM tblLog WHERE usuario = @p0", marca)
                 c.Button10.Enabled = True ' as the administrator's unlock leaves it
                 Pulsar(c, c.Button10)
                 Assert.Equal({"Ruta de backup guardada con éxito", "La información fué respaldada con éxito", "La información fué restaurada"}, ui.Messages)
             End Using
-            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblLog WHERE usuario = @p0", marca)))
+            Assert.Equal(1, CInt(Db("SELECT COUNT(*) FROM tblLog WHERE usuario = @p0", marca)))
         Finally
             Salir(f)
         End Try
@@ -194,7 +185,7 @@ Public Class AccesoTests
     <Fact>
     Public Sub ExportarInformacionEscribeCadaTablaEnLaCarpetaDelDia()
         Dim marca = Guid.NewGuid().ToString("N")
-        Dato("INSERT INTO tblArea (NombreArea) VALUES (@p0)", "AREA " & marca)
+        Db("INSERT INTO tblArea (NombreArea) VALUES (@p0)", "AREA " & marca)
         Dim f = Entrar()
         Try
             Dim c = ConfigDB(f)
@@ -215,7 +206,7 @@ Public Class AccesoTests
     <Fact>
     Public Sub ConsultarMovimientosMasivosYCrearBDatosAbrenSusPantallas()
         Dim marca = Guid.NewGuid().ToString("N")
-        Dato("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'masivo', @p0)", marca)
+        Db("INSERT INTO tblLog (fecha, tipo, usuario) VALUES (GETDATE(), 'masivo', @p0)", marca)
         Dim f = Entrar()
         Try
             Dim c = ConfigDB(f)

@@ -2,15 +2,6 @@ Imports System.Data.SqlClient
 
 ''' <summary>Bienes: the asset catalogue and the screens beside it, opened from the main window.</summary>
 Public Class BienesTests
-    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(texto, cn)
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Function Nuevo() As String
         Return "B" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
@@ -19,7 +10,7 @@ Public Class BienesTests
     ''' <summary>Adds a row with the given columns and values and returns its id.</summary>
     Private Shared Function Fila(tabla As String, columnas As String, ParamArray valores() As Object) As Integer
         Dim ps = String.Join(",", valores.Select(Function(v, i) "@p" & i))
-        Return CInt(Sql($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.{If(tabla = "tblBien", "bieIdBien", If(tabla = "tblFuncionarios", "funId", "id" & tabla.Substring(3)))} VALUES ({ps})", valores))
+        Return CInt(Db($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.{If(tabla = "tblBien", "bieIdBien", If(tabla = "tblFuncionarios", "funId", "id" & tabla.Substring(3)))} VALUES ({ps})", valores))
     End Function
 
     ''' <summary>An asset of the unit with every catalogue link the listings join; returns its id.</summary>
@@ -35,8 +26,8 @@ Public Class BienesTests
 
     ''' <summary>A movement of the asset between units of the given type, with the next folio; returns the folio.</summary>
     Private Shared Function Movimiento(idBien As Integer, tipo As String, Optional uns As Integer = 1, Optional une As Integer = 1) As Integer
-        Dim folio = CInt(Sql("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES"))
-        Sql("INSERT INTO tblES (Folio, idBien, idUNS, idUNE, idResponsable, idTipoSalida, feReg, iscancelado, iscompleto) VALUES (@p0, @p1, @p2, @p3, 1, @p4, GETDATE(), 0, 0)",
+        Dim folio = CInt(Db("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES"))
+        Db("INSERT INTO tblES (Folio, idBien, idUNS, idUNE, idResponsable, idTipoSalida, feReg, iscancelado, iscompleto) VALUES (@p0, @p1, @p2, @p3, 1, @p4, GETDATE(), 0, 0)",
             folio, idBien, uns, une, Fila("tblTipoSalida", "TipoSalida", tipo))
         Return folio
     End Function
@@ -91,7 +82,7 @@ Public Class BienesTests
                     Ui.WaitUntil(Function() Ui.Find(Of frmBienesNew)() Is Nothing)
                 Next
                 Assert.Equal(2, ui.Messages.Where(Function(m) m.Contains("guardado")).Count)
-                Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0 AND bieC_Serie = @p1", tags(1), "S" & tags(1))))
+                Assert.Equal(1, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0 AND bieC_Serie = @p1", tags(1), "S" & tags(1))))
                 f.txtBusqueda.Text = ""
                 f.cmdBuscar.PerformClick()
                 Assert.Contains(tags(0), Columna(f.dgrdBienes, "TAG"))
@@ -116,7 +107,7 @@ Public Class BienesTests
                 f.tsbAltaRapida.PerformClick()
                 Ui.Find(Of frmBienesNew)().btnGuardar.PerformClick()
                 Assert.Equal({"Su licencia no permite mas activos, es necesario que aplie su licencia"}, ui.Messages)
-                Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0", tag)))
+                Assert.Equal(0, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0", tag)))
                 Cerrar()
             End Using
         Finally
@@ -127,11 +118,11 @@ Public Class BienesTests
     <Fact>
     Public Sub CatalogoDeUnPerfilConTiposDeActivoMuestraSoloEsos()
         Dim suyo = Nuevo(), otro = Nuevo()
-        Dim tipo = CInt(Sql("SELECT bieF_Tipo_Activo FROM tblBien WHERE bieIdBien = @p0", Bien(suyo)))
+        Dim tipo = CInt(Db("SELECT bieF_Tipo_Activo FROM tblBien WHERE bieIdBien = @p0", Bien(suyo)))
         Bien(otro)
-        Dim perfil = CInt(Sql("INSERT INTO tblPerfiles (Nombre, Perfil, idtp) OUTPUT inserted.idPerfil SELECT @p0, Perfil, @p1 FROM tblPerfiles WHERE idPerfil = 1", suyo, tipo))
-        Sql("UPDATE tblTipoActivo SET idperfil = @p0 WHERE idTipoActivo = @p1", perfil, tipo)
-        Sql("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, @p0, 'clave', @p1, (SELECT usuPermisos FROM tblUsuarios WHERE usuId = 1), 1, @p2 FROM tblUsuarios",
+        Dim perfil = CInt(Db("INSERT INTO tblPerfiles (Nombre, Perfil, idtp) OUTPUT inserted.idPerfil SELECT @p0, Perfil, @p1 FROM tblPerfiles WHERE idPerfil = 1", suyo, tipo))
+        Db("UPDATE tblTipoActivo SET idperfil = @p0 WHERE idTipoActivo = @p1", perfil, tipo)
+        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, @p0, 'clave', @p1, (SELECT usuPermisos FROM tblUsuarios WHERE usuId = 1), 1, @p2 FROM tblUsuarios",
             suyo, Fila("tblFuncionarios", "funNombre_Usuario", suyo), perfil)
         Using ui As New Ui
             Sesion.Entrar(suyo, "clave").tsbCatBienes.PerformClick()
@@ -164,7 +155,7 @@ Public Class BienesTests
         Dim tag = Nuevo()
         Dim id = Bien(tag)
         Dim folio = Movimiento(id, "BAJA " & tag)
-        Sql("INSERT INTO tblBienBaja SELECT * FROM tblBien WHERE bieIdBien = @p0; DELETE FROM tblBien WHERE bieIdBien = @p0", id)
+        Db("INSERT INTO tblBienBaja SELECT * FROM tblBien WHERE bieIdBien = @p0; DELETE FROM tblBien WHERE bieIdBien = @p0", id)
         My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
         Using ui As New Ui
             Dim f = Abrir(Of BienesInactivos)(Function(p) p.tsbCatBienesBaja)
@@ -183,7 +174,7 @@ Public Class BienesTests
         Dim un = Fila("tblUnidadNegocio", "NombreUN, idEmpresa", "ZUN" & a, 1)
         Dim pendiente = Fila("tblCentroCostos", "NombreCC, idUnidadNegocio", "PENDIENTE", un)
         For Each tag In {a, b}
-            Sql("INSERT INTO tblDuplicados (TAG, idUnidadNegocio, fecha, idUNRegistrado, isatendido, isaplicado) VALUES (@p0, @p1, GETDATE(), 1, 0, 0)", tag, un)
+            Db("INSERT INTO tblDuplicados (TAG, idUnidadNegocio, fecha, idUNRegistrado, isatendido, isaplicado) VALUES (@p0, @p1, GETDATE(), 1, 0, 0)", tag, un)
         Next
         Using ui As New Ui
             Dim f = Abrir(Of BienesDuplicados)(Function(p) p.DuplicadosToolStripMenuItem)
@@ -200,11 +191,11 @@ Public Class BienesTests
             Assert.Empty(Columna(f.dgrdbienes, "TAG").Intersect({a, b}))
             Cerrar()
         End Using
-        Dim estado = Function(tag As String) CStr(Sql("SELECT CONCAT(isatendido, isaplicado) FROM tblDuplicados WHERE TAG = @p0", tag))
+        Dim estado = Function(tag As String) CStr(Db("SELECT CONCAT(isatendido, isaplicado) FROM tblDuplicados WHERE TAG = @p0", tag))
         Assert.Equal({"11", "10"}, {estado(a), estado(b)})
-        Assert.Equal(pendiente, CInt(Sql("SELECT bieF_Centro_Costos FROM tblBien WHERE bieIdBien = @p0", ida)))
-        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM tblES WHERE idBien = @p0 AND idUNS = 1 AND idUNE = @p1", ida, un)))
-        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblES WHERE idBien = @p0", idb)))
+        Assert.Equal(pendiente, CInt(Db("SELECT bieF_Centro_Costos FROM tblBien WHERE bieIdBien = @p0", ida)))
+        Assert.Equal(1, CInt(Db("SELECT COUNT(*) FROM tblES WHERE idBien = @p0 AND idUNS = 1 AND idUNE = @p1", ida, un)))
+        Assert.Equal(0, CInt(Db("SELECT COUNT(*) FROM tblES WHERE idBien = @p0", idb)))
     End Sub
 
     <Fact>
@@ -212,7 +203,7 @@ Public Class BienesTests
         Dim tag = Nuevo()
         Dim id = Bien(tag)
         For Each c In {"bieC_Serie", "bieF_Placa_Anterior"}
-            Sql("INSERT INTO tblInsidencias (TAG, COLUMNA, ANTERIOR, NUEVO, FECHA, ISREALIZADO, IDRESP, IDAUTH, IDUN) VALUES (@p0, @p1, '', @p2, GETDATE(), 0, 1, 0, 1)", tag, c, c.Substring(5, 1) & tag)
+            Db("INSERT INTO tblInsidencias (TAG, COLUMNA, ANTERIOR, NUEVO, FECHA, ISREALIZADO, IDRESP, IDAUTH, IDUN) VALUES (@p0, @p1, '', @p2, GETDATE(), 0, 1, 0, 1)", tag, c, c.Substring(5, 1) & tag)
         Next
         Using ui As New Ui
             Dim f = Abrir(Of Insidencias)(Function(p) p.catincidencias)
@@ -231,8 +222,8 @@ Public Class BienesTests
             Assert.DoesNotContain(tag, Columna(f.Grid, "TAG"))
             Cerrar()
         End Using
-        Assert.Equal("S" & tag & "|", CStr(Sql("SELECT CONCAT(bieC_Serie, '|', bieF_Placa_Anterior) FROM tblBien WHERE bieIdBien = @p0", id)))
-        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM tblInsidencias WHERE TAG = @p0 AND ISREALIZADO = 1", tag)))
+        Assert.Equal("S" & tag & "|", CStr(Db("SELECT CONCAT(bieC_Serie, '|', bieF_Placa_Anterior) FROM tblBien WHERE bieIdBien = @p0", id)))
+        Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblInsidencias WHERE TAG = @p0 AND ISREALIZADO = 1", tag)))
     End Sub
 
     <Fact>
@@ -277,7 +268,7 @@ Public Class BienesTests
             Cerrar()
         End Using
         For i = 0 To 1
-            Assert.Equal($"S{tags(i)}|{cc}|2024-03-0{5 + i}", CStr(Sql("SELECT CONCAT(bieC_Serie, '|', bieF_Centro_Costos, '|', CONVERT(varchar(10), bieC_Fecha_Adquisicion, 23)) FROM tblBien WHERE bieF_Tag = @p0", tags(i))))
+            Assert.Equal($"S{tags(i)}|{cc}|2024-03-0{5 + i}", CStr(Db("SELECT CONCAT(bieC_Serie, '|', bieF_Centro_Costos, '|', CONVERT(varchar(10), bieC_Fecha_Adquisicion, 23)) FROM tblBien WHERE bieF_Tag = @p0", tags(i))))
         Next
     End Sub
 End Class

@@ -9,16 +9,6 @@ Public Class CatalogosTests
     Implements IDisposable
     Private ReadOnly u As String = Guid.NewGuid().ToString("N").Substring(0, 6).ToUpper()
 
-    Private Shared Function Db(sql As String, ParamArray prm() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
-            For i = 0 To prm.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, prm(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Cuenta(tabla As String, campo As String, valor As String) As Integer
         Return CInt(Db("SELECT COUNT(*) FROM " & tabla & " WHERE " & campo & " = @p0", valor))
     End Function
@@ -258,19 +248,6 @@ Public Class CatalogosTests
             Assert.Equal("6/21", Db("SELECT Perfil FROM tblPerfiles WHERE Nombre = @p0", "JEFE" & u))
             Assert.Contains("Perfil Guardado", ui.Messages)
         End Using
-    End Sub
-
-    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
-    Private Shared Sub Archivo(ui As Ui, ruta As String)
-        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
-        ui.Then_(Function()
-                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                     If f Is Nothing Then Return False
-                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
-                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
-                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
-                     Return True
-                 End Function)
     End Sub
 
     ''' <summary>The row of the employee's number in the employees' grid, clicked as the user picks it.</summary>

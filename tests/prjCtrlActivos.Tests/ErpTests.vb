@@ -15,13 +15,6 @@ Public Class ErpTests
         Return f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(f)
     End Function
 
-    Private Shared Function Dato(sql As String) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Nuevo() As String
         Return "T" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
     End Function
@@ -42,7 +35,7 @@ Public Class ErpTests
     ''' <summary>Adds an entry through Nuevo/Guardar, renames it through Modificar/Guardar and deletes it, checking the table.</summary>
     Private Shared Sub Catalogo(Of T As Form)(f As T, tabla As String, columna As String, llenar As Action(Of T))
         Dim nombre = Nuevo(), otro = Nuevo()
-        Dim cuenta = Function(n As String) CInt(Dato($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = '{n}'"))
+        Dim cuenta = Function(n As String) CInt(Db($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = '{n}'"))
         C(f, "tsbNuevo").PerformClick()
         llenar(f)
         C(f, "txtNombre").Text = nombre.ToLower
@@ -61,20 +54,20 @@ Public Class ErpTests
 
     ''' <summary>A customer of a new giro, by SQL; returns its id.</summary>
     Private Shared Function NuevoCliente(k As String) As Integer
-        Dim giro = Dato($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
-        Return CInt(Dato($"INSERT INTO tbl_clientes (Nombre_Comercial, Nombre, Razon, RFC, idgiro, Estado_cliente) OUTPUT inserted.idclientes VALUES ('{k}', 'N{k}', 'R{k}', 'RFC{k}', {giro}, 'CLIENTE')"))
+        Dim giro = Db($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
+        Return CInt(Db($"INSERT INTO tbl_clientes (Nombre_Comercial, Nombre, Razon, RFC, idgiro, Estado_cliente) OUTPUT inserted.idclientes VALUES ('{k}', 'N{k}', 'R{k}', 'RFC{k}', {giro}, 'CLIENTE')"))
     End Function
 
     ''' <summary>A project of the customer, by SQL; returns its id.</summary>
     Private Shared Function NuevoProyecto(k As String, cliente As Integer) As Integer
-        Return CInt(Dato($"INSERT INTO tbl_proyectos (idcliente, iduser, Nombre, Descripcion, Fecha_Alta, Estado, importancia) OUTPUT inserted.idproyectos VALUES ({cliente}, 1, 'P{k}', 'D{k}', GETDATE(), 'PLATICAS', 'ALTA')"))
+        Return CInt(Db($"INSERT INTO tbl_proyectos (idcliente, iduser, Nombre, Descripcion, Fecha_Alta, Estado, importancia) OUTPUT inserted.idproyectos VALUES ({cliente}, 1, 'P{k}', 'D{k}', GETDATE(), 'PLATICAS', 'ALTA')"))
     End Function
 
     ''' <summary>A quotation's folio of two lines for the project's contact, by SQL; returns the folio.</summary>
     Private Shared Function NuevaCotizacion(k As String, proyecto As Integer, contacto As Object) As Integer
-        Dim folio = CInt(Val(Dato("SELECT MAX(folio) FROM tbl_cotizaciones").ToString) + 1)
+        Dim folio = CInt(Val(Db("SELECT MAX(folio) FROM tbl_cotizaciones").ToString) + 1)
         For Each n In {"LECTOR", "ANTENA"}
-            Dato("INSERT INTO tbl_cotizaciones (Nombre, Marca, Modelo, Descripcion, idsoftware, idproducto, idlicencia, estado, cantidad, PrecioUnitario, moneda, PrecioTotal, Cambio, idproyecto, folio, fecha, idcontacto) " &
+            Db("INSERT INTO tbl_cotizaciones (Nombre, Marca, Modelo, Descripcion, idsoftware, idproducto, idlicencia, estado, cantidad, PrecioUnitario, moneda, PrecioTotal, Cambio, idproyecto, folio, fecha, idcontacto) " &
                  $"VALUES ('{n} {k}', 'ACME', 'R1', 'RFID', -1, -1, -1, 0, 1, 10, 'MXN', 10, '20', {proyecto}, {folio}, GETDATE(), {contacto})")
         Next
         Return folio
@@ -88,19 +81,6 @@ Public Class ErpTests
 
     Private Shared Sub Folios()
         My.Computer.FileSystem.CreateDirectory(IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:/ControlActivos/Folios"))
-    End Sub
-
-    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
-    Private Shared Sub Archivo(ui As Ui, ruta As String)
-        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
-        ui.Then_(Function()
-                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                     If f Is Nothing Then Return False
-                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
-                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
-                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
-                     Return True
-                 End Function)
     End Sub
 
     <Fact>
@@ -129,8 +109,8 @@ Public Class ErpTests
 
     <Fact>
     Public Sub Clientes()
-        Dim k = Nuevo(), giro = Dato($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
-        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_clientes WHERE Nombre = 'N{k}'")
+        Dim k = Nuevo(), giro = Db($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
+        Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_clientes WHERE Nombre = 'N{k}'")
         Using ui As New Ui
             Dim f = Abrir(Of erpclientes)("ToolStripMenuItem13")
             f.tsbNuevo.PerformClick()
@@ -157,7 +137,7 @@ Public Class ErpTests
     <Fact>
     Public Sub Contactos()
         Dim k = Nuevo(), id = NuevoCliente(k)
-        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_contactos WHERE idcliente = {id}")
+        Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_contactos WHERE idcliente = {id}")
         Using ui As New Ui
             Dim f = Abrir(Of erpContactos)("ToolStripMenuItem14")
             f.tsbNuevo.PerformClick()
@@ -182,7 +162,7 @@ Public Class ErpTests
     <Fact>
     Public Sub Direcciones()
         Dim k = Nuevo(), id = NuevoCliente(k)
-        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_Direcciones WHERE idcliente = {id}")
+        Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_Direcciones WHERE idcliente = {id}")
         Using ui As New Ui
             Dim f = Abrir(Of erpDirecciones)("ToolStripMenuItem15")
             f.txtclientes.SelectedValue = id
@@ -207,7 +187,7 @@ Public Class ErpTests
     <Fact>
     Public Sub Softwares()
         Dim k = Nuevo()
-        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_softwares WHERE Nombre = '{k}'")
+        Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_softwares WHERE Nombre = '{k}'")
         Using ui As New Ui
             Dim f = Abrir(Of erpSoftwares)("ToolStripMenuItem19")
             f.tsbNuevo.PerformClick()
@@ -233,10 +213,10 @@ Public Class ErpTests
     <Fact>
     Public Sub MercanciasYComponentes()
         Dim k = Nuevo()
-        Dim lote = Dato($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp, VentaDirecta, Fabricacion, istag) OUTPUT inserted.idtiposmcia VALUES ('L{k}', 1, 0, 0, 0, 0)")
-        Dim mp = Dato($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp, VentaDirecta, Fabricacion, istag) OUTPUT inserted.idtiposmcia VALUES ('M{k}', 1, 1, 0, 0, 0)")
-        Dim comp = Dato($"INSERT INTO tbl_mercancias (Nombre, Marca, Modelo, Cantidad, idtipomcia, Precio_Compra, Precio_Venta, Moneda) OUTPUT inserted.idmercancias VALUES ('C{k}', 'M', 'C{k}', 9, {mp}, 1, 2, 'MXN')")
-        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_mercancias WHERE Nombre = '{k}'")
+        Dim lote = Db($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp, VentaDirecta, Fabricacion, istag) OUTPUT inserted.idtiposmcia VALUES ('L{k}', 1, 0, 0, 0, 0)")
+        Dim mp = Db($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp, VentaDirecta, Fabricacion, istag) OUTPUT inserted.idtiposmcia VALUES ('M{k}', 1, 1, 0, 0, 0)")
+        Dim comp = Db($"INSERT INTO tbl_mercancias (Nombre, Marca, Modelo, Cantidad, idtipomcia, Precio_Compra, Precio_Venta, Moneda) OUTPUT inserted.idmercancias VALUES ('C{k}', 'M', 'C{k}', 9, {mp}, 1, 2, 'MXN')")
+        Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_mercancias WHERE Nombre = '{k}'")
         Using ui As New Ui
             Dim f = Abrir(Of erpMercancias)("ToolStripMenuItem18")
             f.tsbNuevo.PerformClick()
@@ -262,7 +242,7 @@ Public Class ErpTests
             c.txtcomponente.Text = "C" & k
             c.txtcantidad.Text = "2"
             c.tsbGuardar.PerformClick()
-            Assert.Equal(2, CInt(Dato($"SELECT cantidad FROM tbl_componentes WHERE idmercancia_comp = {comp} AND idmercancia_master = {campo("idmercancias")}")))
+            Assert.Equal(2, CInt(Db($"SELECT cantidad FROM tbl_componentes WHERE idmercancia_comp = {comp} AND idmercancia_master = {campo("idmercancias")}")))
             Assert.Equal({"C" & k}, c.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("Nombre").Value)))
             c.Close()
             f.tsbEliminar.PerformClick()
@@ -274,7 +254,7 @@ Public Class ErpTests
     <Fact>
     Public Sub Viaticos()
         Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
-        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_viaticos WHERE Descripcion_viaticos = 'VIAJE {k}'")
+        Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_viaticos WHERE Descripcion_viaticos = 'VIAJE {k}'")
         Using ui As New Ui
             Dim f = Abrir(Of erpViaticos)("ToolStripMenuItem8")
             f.tsbNuevo.PerformClick()
@@ -293,11 +273,11 @@ Public Class ErpTests
             Assert.Equal("650", CStr(campo("Asignado")))
             ' a contact with the trip's id stays: the delete takes the trip alone
             Dim id = campo("idviaticos")
-            Dato($"SET IDENTITY_INSERT tbl_contactos ON; INSERT INTO tbl_contactos (idcontactos, idcliente, Nombre) SELECT {id}, {cliente}, 'C{k}' WHERE NOT EXISTS (SELECT * FROM tbl_contactos WHERE idcontactos = {id})")
-            Dim contactos = Dato($"SELECT COUNT(*) FROM tbl_contactos")
+            Db($"SET IDENTITY_INSERT tbl_contactos ON; INSERT INTO tbl_contactos (idcontactos, idcliente, Nombre) SELECT {id}, {cliente}, 'C{k}' WHERE NOT EXISTS (SELECT * FROM tbl_contactos WHERE idcontactos = {id})")
+            Dim contactos = Db($"SELECT COUNT(*) FROM tbl_contactos")
             Fila(f, "Descripcion_viaticos", "VIAJE " & k)
             f.tsbEliminar.PerformClick()
-            Assert.Equal({Nothing, contactos}, {campo("idviaticos"), Dato($"SELECT COUNT(*) FROM tbl_contactos")})
+            Assert.Equal({Nothing, contactos}, {campo("idviaticos"), Db($"SELECT COUNT(*) FROM tbl_contactos")})
             f.Close()
         End Using
     End Sub
@@ -305,7 +285,7 @@ Public Class ErpTests
     <Fact>
     Public Sub Proyectos()
         Dim k = Nuevo(), cliente = NuevoCliente(k)
-        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tbl_proyectos WHERE idcliente = {cliente}")
+        Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_proyectos WHERE idcliente = {cliente}")
         Using ui As New Ui
             Dim f = Abrir(Of erpProyectos)("ToolStripMenuItem23")
             f.txtclientes.SelectedValue = cliente
@@ -332,10 +312,10 @@ Public Class ErpTests
     <Fact>
     Public Sub CotizacionConDosProductos()
         Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
-        Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre, Telefono, Correo) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}', '555', 'ana@x.mx')")
-        Dim tipo = Dato($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp) OUTPUT inserted.idtiposmcia VALUES ('L{k}', 1, 0)")
-        Dim merc = Dato($"INSERT INTO tbl_mercancias (Nombre, Descripcion, Marca, Modelo, idtipomcia, Precio_Venta, Moneda) OUTPUT inserted.idmercancias VALUES ('LECTOR {k}', 'RFID', 'ACME', 'R1', {tipo}, 100, 'MXN')")
-        Dim soft = Dato($"INSERT INTO tbl_softwares (Nombre, Descripcion, Precio, moneda) OUTPUT inserted.idsoftwares VALUES ('SISTEMA {k}', 'ACTIVOS', 50, 'USD')")
+        Dim contacto = Db($"INSERT INTO tbl_contactos (idcliente, Nombre, Telefono, Correo) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}', '555', 'ana@x.mx')")
+        Dim tipo = Db($"INSERT INTO tbl_tiposmcia (Tipo, islote, ismp) OUTPUT inserted.idtiposmcia VALUES ('L{k}', 1, 0)")
+        Dim merc = Db($"INSERT INTO tbl_mercancias (Nombre, Descripcion, Marca, Modelo, idtipomcia, Precio_Venta, Moneda) OUTPUT inserted.idmercancias VALUES ('LECTOR {k}', 'RFID', 'ACME', 'R1', {tipo}, 100, 'MXN')")
+        Dim soft = Db($"INSERT INTO tbl_softwares (Nombre, Descripcion, Precio, moneda) OUTPUT inserted.idsoftwares VALUES ('SISTEMA {k}', 'ACTIVOS', 50, 'USD')")
         Folios()
         Using ui As New Ui
             Dim f = Abrir(Of erpCotizacion)("ToolStripMenuItem24")
@@ -353,8 +333,8 @@ Public Class ErpTests
             f.Button1.PerformClick()
             Assert.Equal("Total: $1392 MXN", f.lbltotal.Text)
             f.tsbNuevo.PerformClick()
-            Dim folio = Dato($"SELECT MAX(folio) FROM tbl_cotizaciones WHERE idproyecto = {proyecto}")
-            Assert.Equal($"2|250|{proyecto}", Dato($"SELECT CAST(COUNT(*) AS varchar) + '|' + CAST(CAST(SUM(PrecioTotal) AS int) AS varchar) + '|' + CAST(MAX(idproyecto) AS varchar) FROM tbl_cotizaciones WHERE folio = {folio} AND estado = 0 AND idcontacto = {contacto}"))
+            Dim folio = Db($"SELECT MAX(folio) FROM tbl_cotizaciones WHERE idproyecto = {proyecto}")
+            Assert.Equal($"2|250|{proyecto}", Db($"SELECT CAST(COUNT(*) AS varchar) + '|' + CAST(CAST(SUM(PrecioTotal) AS int) AS varchar) + '|' + CAST(MAX(idproyecto) AS varchar) FROM tbl_cotizaciones WHERE folio = {folio} AND estado = 0 AND idcontacto = {contacto}"))
             Dim texto = TextoPdf(folio)
             For Each t In {"Proyecto:P" & k, "ANA " & k, "RFC" & k, "RFID, Marca:ACME, Modelo: R1", "ACTIVOS, Marca:NA", "Total      $ 1392 MXN"}
                 Assert.Contains(t, texto)
@@ -367,7 +347,7 @@ Public Class ErpTests
     <Fact>
     Public Sub LicenciaYAdicionalEnLaCotizacion()
         Dim k = Nuevo()
-        Dato($"INSERT INTO tbl_softwares (Nombre, Descripcion, Precio, moneda) VALUES ('SISTEMA {k}', 'ACTIVOS', 50, 'USD')")
+        Db($"INSERT INTO tbl_softwares (Nombre, Descripcion, Precio, moneda) VALUES ('SISTEMA {k}', 'ACTIVOS', 50, 'USD')")
         Using ui As New Ui
             Dim f = Abrir(Of erpCotizacion)("ToolStripMenuItem24")
             Dim l = Abrir(Of erplicencia)("ToolStripButton3", f)
@@ -398,7 +378,7 @@ Public Class ErpTests
     <Fact>
     Public Sub HistorialDeCotizaciones()
         Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
-        Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre, Telefono, Correo) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}', '555', 'ana@x.mx')")
+        Dim contacto = Db($"INSERT INTO tbl_contactos (idcliente, Nombre, Telefono, Correo) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}', '555', 'ana@x.mx')")
         Dim folio = NuevaCotizacion(k, proyecto, contacto)
         Folios()
         Using ui As New Ui
@@ -430,7 +410,7 @@ Public Class ErpTests
             f.tsbNuevo.PerformClick()
             Assert.Equal({"ORDENADA", "ORDENADA"}, f.Grid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("Estado").Value)))
             Assert.Equal({$"Orden de compra generada de la cotización {folio}"}, ui.Messages)
-            Assert.Equal("2|0", Dato($"SELECT CAST(SUM(IIF(folio = {folio}, estado, 0)) AS varchar) + '|' + CAST(SUM(IIF(folio = {otro}, estado, 0)) AS varchar) FROM tbl_cotizaciones WHERE idproyecto = {proyecto}"))
+            Assert.Equal("2|0", Db($"SELECT CAST(SUM(IIF(folio = {folio}, estado, 0)) AS varchar) + '|' + CAST(SUM(IIF(folio = {otro}, estado, 0)) AS varchar) FROM tbl_cotizaciones WHERE idproyecto = {proyecto}"))
             f.Close()
         End Using
     End Sub
@@ -450,12 +430,12 @@ Public Class ErpTests
             f.Button9.PerformClick()
             f.txtdescripcionarchivo.Text = "plano"
             f.tsbNuevo.PerformClick()
-            Assert.Equal($"plano|{ext}|1", Dato($"SELECT descripcion + '|' + extension + '|' + CAST(tipo AS varchar) FROM tbl_repositorio WHERE idlink = {proyecto}"))
+            Assert.Equal($"plano|{ext}|1", Db($"SELECT descripcion + '|' + extension + '|' + CAST(tipo AS varchar) FROM tbl_repositorio WHERE idlink = {proyecto}"))
             Fila(f, "descripcion", "plano")
             f.ToolStripButton2.PerformClick()
             Assert.Equal(bytes, My.Computer.FileSystem.ReadAllBytes(devueltos().Single()))
             f.tsbCancelar.PerformClick()
-            Assert.Null(Dato($"SELECT idrepositorio FROM tbl_repositorio WHERE idlink = {proyecto}"))
+            Assert.Null(Db($"SELECT idrepositorio FROM tbl_repositorio WHERE idlink = {proyecto}"))
             f.Close()
             p.Close()
             For Each x In devueltos().Append(ruta)
@@ -468,7 +448,7 @@ Public Class ErpTests
     <Fact>
     Public Sub EventosYSuHistorial()
         Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
-        Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}')")
+        Dim contacto = Db($"INSERT INTO tbl_contactos (idcliente, Nombre) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}')")
         Using ui As New Ui
             Dim f = Abrir(Of erpEventos)("EventosToolStripMenuItem")
             f.txtclientes.SelectedValue = cliente
@@ -497,7 +477,7 @@ Public Class ErpTests
     <Fact>
     Public Sub AgendarYMiAgenda()
         Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
-        Dim contacto = Dato($"INSERT INTO tbl_contactos (idcliente, Nombre) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}')")
+        Dim contacto = Db($"INSERT INTO tbl_contactos (idcliente, Nombre) OUTPUT inserted.idcontactos VALUES ({cliente}, 'ANA {k}')")
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
         Dim puerto = CType(l.LocalEndpoint, Net.IPEndPoint).Port
@@ -522,7 +502,7 @@ Public Class ErpTests
                 f.minutos.Value = 5
                 f.txttarea.Text = "visita " & k
                 f.tsbNuevo.PerformClick()
-                Assert.Equal("2030-03-04 09:05", CDate(Dato($"SELECT Fecha_Acuerdo FROM tbl_acuerdos WHERE Descripcion_Acuerdo = 'VISITA {k}' AND idcliente = {cliente} AND idcontacto = {contacto} AND idproyecto = {proyecto} AND iduser = 1 AND idasigna = 1")).ToString("yyyy-MM-dd HH:mm"))
+                Assert.Equal("2030-03-04 09:05", CDate(Db($"SELECT Fecha_Acuerdo FROM tbl_acuerdos WHERE Descripcion_Acuerdo = 'VISITA {k}' AND idcliente = {cliente} AND idcontacto = {contacto} AND idproyecto = {proyecto} AND iduser = 1 AND idasigna = 1")).ToString("yyyy-MM-dd HH:mm"))
                 Dim correo = Ui.Find(Of frmmail_refacciones)()
                 Assert.Equal("admin@localhost|Tarea Asignada", correo.txtpara.Text & "|" & correo.txtasunto.Text)
                 correo.tsbEnviar.PerformClick()
@@ -537,7 +517,7 @@ Public Class ErpTests
                 a.Close()
                 Fila(f, "Tarea", "VISITA " & k)
                 f.tsbCancelar.PerformClick()
-                Assert.Null(Dato($"SELECT idacuerdos FROM tbl_acuerdos WHERE idcliente = {cliente}"))
+                Assert.Null(Db($"SELECT idacuerdos FROM tbl_acuerdos WHERE idcliente = {cliente}"))
                 f.Close()
             Finally
                 If Not smtp.HasExited Then smtp.Kill()

@@ -5,15 +5,6 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 ''' <summary>Importar BD and Actualización masiva: workbooks made here, read through OleDb and Excel.</summary>
 Public Class ImportarTests
-    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(texto, cn)
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
 
     Private Shared Function Nuevo() As String
         Return "I" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
@@ -22,7 +13,7 @@ Public Class ImportarTests
     ''' <summary>Adds a row with the given columns and values and returns its id (id + table name).</summary>
     Private Shared Function Fila(tabla As String, columnas As String, ParamArray valores() As Object) As Integer
         Dim ps = String.Join(",", valores.Select(Function(v, i) "@p" & i))
-        Return CInt(Sql($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.id{tabla.Substring(3)} VALUES ({ps})", valores))
+        Return CInt(Db($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.id{tabla.Substring(3)} VALUES ({ps})", valores))
     End Function
 
     ''' <summary>A workbook written by the Excel stand-in: each sheet's name, then its rows (the first the header); returns its path.</summary>
@@ -43,19 +34,6 @@ Public Class ImportarTests
         wb.SaveAs(ruta)
         Return ruta
     End Function
-
-    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
-    Private Shared Sub Archivo(ui As Ui, ruta As String)
-        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
-        ui.Then_(Function()
-                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                     If f Is Nothing Then Return False
-                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
-                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
-                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
-                     Return True
-                 End Function)
-    End Sub
 
     ''' <summary>Signs in, clicks the main window's item and returns the screen it opened.</summary>
     Private Shared Function Abrir(Of T As Form)(item As Func(Of frmPrincipalEx, ToolStripItem)) As T
@@ -95,7 +73,7 @@ Public Class ImportarTests
         Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
         Dim cat = Catalogos(k, ids)
         Dim ruta = Libro("ALTA", {Alta, FilaAlta(k & "A", cat, "S1"), FilaAlta(k & "B", cat, "S2")})
-        Dim antes = CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout'"))
+        Dim antes = CInt(Db("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout'"))
         Using ui As New Ui
             Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
             Archivo(ui, ruta)
@@ -103,9 +81,9 @@ Public Class ImportarTests
             Assert.Equal({"Bienes actualizados: 2", "Terminado con éxito"}, ui.Messages)
             Cerrar()
         End Using
-        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag LIKE @p0 AND bieF_Marca = @p1 AND bieF_Piso = @p2 AND bieF_Centro_Costos = @p3 AND bieF_Tipo_Activo = @p4", k & "%", ids("marca"), ids("piso"), ids("cc"), ids("ta"))))
-        Assert.Equal("S2", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
-        Assert.Equal(antes + 1, CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout'")))
+        Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag LIKE @p0 AND bieF_Marca = @p1 AND bieF_Piso = @p2 AND bieF_Centro_Costos = @p3 AND bieF_Tipo_Activo = @p4", k & "%", ids("marca"), ids("piso"), ids("cc"), ids("ta"))))
+        Assert.Equal("S2", Db("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
+        Assert.Equal(antes + 1, CInt(Db("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout'")))
     End Sub
 
     <Fact>
@@ -128,9 +106,9 @@ Public Class ImportarTests
             Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(1).Value) = "MARCA NUEVA " & k AndAlso CStr(r.Cells(2).Value) = "NUEVO DATO Marca")
             Cerrar()
         End Using
-        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0", k & "A")))
-        Assert.True(CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout (conteo )'")) > 0)
-        Assert.True(CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout (validacion MARCAS NUEVAS)'")) > 0)
+        Assert.Equal(0, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0", k & "A")))
+        Assert.True(CInt(Db("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout (conteo )'")) > 0)
+        Assert.True(CInt(Db("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout (validacion MARCAS NUEVAS)'")) > 0)
     End Sub
 
     <Fact>
@@ -151,12 +129,12 @@ Public Class ImportarTests
             Assert.Contains("CENTRO DE COSTOS||ERRORES|1", grid)
             Cerrar()
         End Using
-        Assert.Equal("S1", Sql("SELECT SociedadSAP FROM tblEmpresa WHERE NombreEmpresa = @p0", "EM" & k))
-        Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM tblEmpresa WHERE NombreEmpresa = @p0", "EN" & k)))
-        Assert.Equal(77, CInt(Sql("SELECT CodigoSAP FROM tblClaseActivo WHERE NombreCA = @p0", "CA" & k)))
-        Assert.Equal(1, CInt(Sql("SELECT idUnidadNegocio FROM tblCentroCostos WHERE NombreCC = @p0", "CC" & k)))
-        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM tblCentroCostos WHERE NombreCC = @p0", "CX" & k)))
-        Assert.Equal("ANA@X", Sql("SELECT fun_mail FROM tblFuncionarios WHERE funNo_Empleado = @p0 AND funNombre_Usuario = 'ANA'", "F" & k))
+        Assert.Equal("S1", Db("SELECT SociedadSAP FROM tblEmpresa WHERE NombreEmpresa = @p0", "EM" & k))
+        Assert.Equal(1, CInt(Db("SELECT COUNT(*) FROM tblEmpresa WHERE NombreEmpresa = @p0", "EN" & k)))
+        Assert.Equal(77, CInt(Db("SELECT CodigoSAP FROM tblClaseActivo WHERE NombreCA = @p0", "CA" & k)))
+        Assert.Equal(1, CInt(Db("SELECT idUnidadNegocio FROM tblCentroCostos WHERE NombreCC = @p0", "CC" & k)))
+        Assert.Equal(0, CInt(Db("SELECT COUNT(*) FROM tblCentroCostos WHERE NombreCC = @p0", "CX" & k)))
+        Assert.Equal("ANA@X", Db("SELECT fun_mail FROM tblFuncionarios WHERE funNo_Empleado = @p0 AND funNombre_Usuario = 'ANA'", "F" & k))
     End Sub
 
     <Fact>
@@ -183,7 +161,7 @@ Public Class ImportarTests
                        "tblModelos_ref m JOIN tblMarcas_ref r ON m.idmarca_ref = r.idmarcas_ref WHERE nombre_modelo_ref = 'MD{0}' AND nombre_marca_ref = 'MR{0}'",
                        "tblPosiciones p JOIN tblPasillos a ON p.idpasillo = a.idpasillos WHERE nombre IN ('PO{0}', 'PP{0}') AND nombre_pasillo IN ('PA{0}', 'PB{0}')",
                        "tblrelacion WHERE clave = 'K{0}' AND modelo = 'MS{0}' AND llevaserie = '1'", "tblbmc WHERE clavecom = 'B{0}' AND subcomponente = 'SUB'"}
-            Assert.True(CInt(Sql("SELECT COUNT(*) FROM " & String.Format(t, k))) > 0, t)
+            Assert.True(CInt(Db("SELECT COUNT(*) FROM " & String.Format(t, k))) > 0, t)
         Next
     End Sub
 
@@ -191,7 +169,7 @@ Public Class ImportarTests
     Public Sub ActualizacionMasivaCambiaLosBienesDeLosTagsDelLibro()
         Dim k = Nuevo()
         For Each t In {"A", "B", "C"}
-            Sql("INSERT INTO tblBien (bieF_Tag, bieF_Marca, bieF_Observ) VALUES (@p0, '1', '')", k & t)
+            Db("INSERT INTO tblBien (bieF_Tag, bieF_Marca, bieF_Observ) VALUES (@p0, '1', '')", k & t)
         Next
         Dim marca = Fila("tblMarca", "NombreMarca", "MA" & k)
         Dim ruta = Libro("TAGS", {New Object() {"TAG"}, New Object() {k & "A"}, New Object() {k & "B"}})
@@ -206,15 +184,15 @@ Public Class ImportarTests
             Assert.Equal({"Actualizados con éxito Total de Registros: 2"}, ui.Messages)
             Cerrar()
         End Using
-        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag LIKE @p0 AND bieF_Marca = @p1 AND bieF_Observ = 'REVISADO'", k & "%", marca.ToString)))
-        Assert.Equal("1", Sql("SELECT bieF_Marca FROM tblBien WHERE bieF_Tag = @p0", k & "C"))
-        Assert.True(CInt(Sql("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Actualizar Masivo'")) > 0)
+        Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag LIKE @p0 AND bieF_Marca = @p1 AND bieF_Observ = 'REVISADO'", k & "%", marca.ToString)))
+        Assert.Equal("1", Db("SELECT bieF_Marca FROM tblBien WHERE bieF_Tag = @p0", k & "C"))
+        Assert.True(CInt(Db("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Actualizar Masivo'")) > 0)
     End Sub
 
     <Fact>
     Public Sub ActualizarSerieCambiaLasSeriesDelLibroYRechazaOtroFormato()
         Dim k = Nuevo()
-        Sql("INSERT INTO tblBien (bieF_Tag, bieC_Serie) VALUES (@p0, 'VIEJA'), (@p1, 'OTRA')", k & "A", k & "B")
+        Db("INSERT INTO tblBien (bieF_Tag, bieC_Serie) VALUES (@p0, 'VIEJA'), (@p1, 'OTRA')", k & "A", k & "B")
         Dim ruta = Libro("TAGS", {New Object() {"TAG", "SERIE"}, New Object() {k & "A", "NUEVA1"}})
         Dim sinHoja = Libro("SERIES", {New Object() {"TAG", "SERIE"}, New Object() {k & "B", "NUEVA2"}})
         Using ui As New Ui
@@ -226,8 +204,8 @@ Public Class ImportarTests
             Assert.Equal({"Series actualizadas: 1", "El archivo no está disponible", "act masiva 1"}, ui.Messages)
             Cerrar()
         End Using
-        Assert.Equal("NUEVA1", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "A"))
-        Assert.Equal("OTRA", Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
+        Assert.Equal("NUEVA1", Db("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "A"))
+        Assert.Equal("OTRA", Db("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
     End Sub
 
     <Fact>
@@ -246,7 +224,7 @@ Public Class ImportarTests
             Assert.Contains(b.dgrdBienes.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("TAG").Value) = k & "A")
             Cerrar()
         End Using
-        Assert.Equal(ids("piso"), CInt(Sql("SELECT bieF_Piso FROM tblBien WHERE bieF_Tag = @p0", k & "A")))
+        Assert.Equal(ids("piso"), CInt(Db("SELECT bieF_Piso FROM tblBien WHERE bieF_Tag = @p0", k & "A")))
     End Sub
 
     <Fact>
@@ -267,16 +245,16 @@ Public Class ImportarTests
             Assert.Equal({"Se han detectado 2 registros en el documento. ¿Desea continuar con la importación?", "El proceso ha terminado exitosamente.", "El proceso ha terminado exitosamente."}, ui.Messages)
             Cerrar()
         End Using
-        Assert.Equal("S2" & k, Sql("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
+        Assert.Equal("S2" & k, Db("SELECT bieC_Serie FROM tblBien WHERE bieF_Tag = @p0", k & "B"))
     End Sub
 
     <Fact>
     Public Sub FoliosDeProveedorDibujaSusFigurasYUnClicFiltraPorSuColor()
-        Dim folio = CInt(Sql("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES"))
+        Dim folio = CInt(Db("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES"))
         Dim ts = Fila("tblTipoSalida", "TipoSalida, Proveedor", "PROV" & Nuevo(), 1)
         ' red (open, permit past), blue (open, permit ahead), green (closed before the permit date), yellow (closed after it)
         For Each e In {(0, -2, 0), (0, 2, 0), (1, 1, -1), (1, -1, 1)}
-            Sql("INSERT INTO tblES (Folio, idBien, iscompleto, idTipoSalida, feReg, fePermisoProv, feCompleto) VALUES (@p0, 0, @p1, @p2, GETDATE(), @p3, @p4)",
+            Db("INSERT INTO tblES (Folio, idBien, iscompleto, idTipoSalida, feReg, fePermisoProv, feCompleto) VALUES (@p0, 0, @p1, @p2, GETDATE(), @p3, @p4)",
                 folio, e.Item1 = 1, ts, Date.Now.AddDays(e.Item2), Date.Now.AddDays(e.Item2 + e.Item3))
         Next
         Using ui As New Ui

@@ -11,16 +11,6 @@ Public Class MovimientosTests
         Environment.CurrentDirectory = Environment.GetEnvironmentVariable("ACTIVOS_DATA")
     End Sub
 
-    Private Shared Function Db(sql As String, ParamArray p() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
-            For i = 0 To p.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, p(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Ins(sql As String, ParamArray p() As Object) As Integer
         Return CInt(Db(sql & "; SELECT CAST(SCOPE_IDENTITY() AS int)", p))
     End Function

@@ -16,13 +16,6 @@ Public Class RefaccionesAdminTests
         Return f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(f)
     End Function
 
-    Private Shared Function Dato(sql As String) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Nuevo() As String
         Return "T" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
     End Function
@@ -59,23 +52,10 @@ Public Class RefaccionesAdminTests
         Return New Excel.Application().Workbooks.Open(ruta).Worksheets(1).Cells.Find(texto) IsNot Nothing
     End Function
 
-    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
-    Private Shared Sub Archivo(ui As Ui, ruta As String)
-        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
-        ui.Then_(Function()
-                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                     If f Is Nothing Then Return False
-                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
-                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
-                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
-                     Return True
-                 End Function)
-    End Sub
-
     ''' <summary>Adds, renames, finds and deletes an entry of a one-name catalog, checking table and grid.</summary>
     Private Shared Sub Catalogo(Of T As Form)(item As String, tabla As String, columna As String, Optional combo As String = Nothing, Optional valor As Object = Nothing, Optional vivos As String = "", Optional idArea As String = Nothing)
         Dim nombre = Nuevo(), otro = Nuevo()
-        Dim cuenta = Function(n As String) CInt(Dato($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = '{n}' {vivos}"))
+        Dim cuenta = Function(n As String) CInt(Db($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = '{n}' {vivos}"))
         Using ui As New Ui
             Dim f = Abrir(Of T)(item)
             Dim grid = DirectCast(C(f, "Grid"), DataGridView)
@@ -94,7 +74,7 @@ Public Class RefaccionesAdminTests
             Assert.Equal({otro}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells(columna).Value)))
             Fila(grid, columna, otro)
             ' these screens refuse to delete an id that some asset holds as its area (bieF_Area), as the code checks
-            Dim usado = idArea IsNot Nothing AndAlso CInt(Dato($"SELECT COUNT(*) FROM tblBien WHERE bieF_Area IN (SELECT {idArea} FROM {tabla} WHERE {columna} = '{otro}')")) > 0
+            Dim usado = idArea IsNot Nothing AndAlso CInt(Db($"SELECT COUNT(*) FROM tblBien WHERE bieF_Area IN (SELECT {idArea} FROM {tabla} WHERE {columna} = '{otro}')")) > 0
             C(f, "tsbEliminar").PerformClick()
             Assert.Equal(If(usado, 1, 0), cuenta(otro))
             f.Close()
@@ -118,7 +98,7 @@ Public Class RefaccionesAdminTests
 
     <Fact>
     Public Sub Modelos()
-        Dim marca = CInt(Dato($"INSERT INTO tblMarcas_Ref (nombre_marca_ref) OUTPUT inserted.idmarcas_ref VALUES ('{Nuevo()}')"))
+        Dim marca = CInt(Db($"INSERT INTO tblMarcas_Ref (nombre_marca_ref) OUTPUT inserted.idmarcas_ref VALUES ('{Nuevo()}')"))
         Catalogo(Of frmModelosRef)("btn188", "tblmodelos_Ref", "nombre_modelo_ref", "txtmarca", marca)
     End Sub
 
@@ -149,7 +129,7 @@ Public Class RefaccionesAdminTests
 
     <Fact>
     Public Sub Posiciones()
-        Dim pasillo = CInt(Dato($"INSERT INTO tblPasillos (nombre_pasillo) OUTPUT inserted.idpasillos VALUES ('{Nuevo()}')"))
+        Dim pasillo = CInt(Db($"INSERT INTO tblPasillos (nombre_pasillo) OUTPUT inserted.idpasillos VALUES ('{Nuevo()}')"))
         Catalogo(Of frmPosiciones)("btn199", "tblPosiciones", "nombre", "txtmarca", pasillo, idArea:="idposiciones")
     End Sub
 
@@ -161,13 +141,13 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub OrigenesImportaCorreoYZona()
         Dim origen = Nuevo()
-        Dato($"INSERT INTO tblOrigenes (nombre_origen, correo, zona) VALUES ('{origen}', 'viejo@x', 'A')")
+        Db($"INSERT INTO tblOrigenes (nombre_origen, correo, zona) VALUES ('{origen}', 'viejo@x', 'A')")
         Dim ruta = Libro("ORIGENES", {"ORIGENES", "CORREO", "ZONA"}, {origen.ToLower, "nuevo@sala.mx", "norte"})
         Using ui As New Ui
             Dim f = Abrir(Of frmOrigenes)("btn305")
             Archivo(ui, ruta)
             C(f, "ToolStripButton3").PerformClick()
-            Assert.Equal("NUEVO@SALA.MX|NORTE", Dato($"SELECT correo + '|' + zona FROM tblOrigenes WHERE nombre_origen = '{origen}'"))
+            Assert.Equal("NUEVO@SALA.MX|NORTE", Db($"SELECT correo + '|' + zona FROM tblOrigenes WHERE nombre_origen = '{origen}'"))
             Assert.Contains("Actualizado con éxito", ui.Messages)
             f.Close()
         End Using
@@ -176,9 +156,9 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub Relaciones()
         Dim k = Nuevo()
-        Dato($"INSERT INTO tblLineas (nombre_linea) VALUES ('L{k}'); INSERT INTO tblDescripcion_Ref (NombreDescripcion) VALUES ('D{k}');" &
+        Db($"INSERT INTO tblLineas (nombre_linea) VALUES ('L{k}'); INSERT INTO tblDescripcion_Ref (NombreDescripcion) VALUES ('D{k}');" &
              $"INSERT INTO tblMarcas_Ref (nombre_marca_ref) VALUES ('M{k}'); INSERT INTO tblmodelos_Ref (nombre_modelo_ref) VALUES ('O{k}')")
-        Dim campo = Function(col As String) Dato($"SELECT {col} FROM tblrelacion WHERE clave = '{k}'")
+        Dim campo = Function(col As String) Db($"SELECT {col} FROM tblrelacion WHERE clave = '{k}'")
         Using ui As New Ui
             Dim f = Abrir(Of frmrelaciones)("btn302")
             Dim grid = DirectCast(C(f, "Grid"), DataGridView)
@@ -191,7 +171,7 @@ Public Class RefaccionesAdminTests
             C(f, "txtModeloTerminal").Text = "T1"
             C(f, "tsbGuardar").PerformClick()
             Assert.Equal($"L{k}|D{k}|M{k}|O{k}|T1", campo("linea + '|' + descripcion + '|' + marca + '|' + modelo + '|' + modelo_terminal"))
-            Assert.Equal($"D{k}", Dato($"SELECT componente FROM tblbmc WHERE clavecom = '{k}'"))
+            Assert.Equal($"D{k}", Db($"SELECT componente FROM tblbmc WHERE clavecom = '{k}'"))
             Fila(grid, "clave", k)
             C(f, "tsbModificar").PerformClick()
             C(f, "txtModeloTerminal").Text = "T2"
@@ -211,7 +191,7 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub RelacionesImportaYExporta()
         Dim k = Nuevo()
-        Dato($"INSERT INTO tblrelacion (clave, linea, descripcion, modelo_terminal) VALUES ('{k}', 'L', 'D', 'T');" &
+        Db($"INSERT INTO tblrelacion (clave, linea, descripcion, modelo_terminal) VALUES ('{k}', 'L', 'D', 'T');" &
              $"INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, '{k}', 'x', 1, 2001 FROM tblUsuarios")
         Dim ruta = Libro("Relaciones", {"CLAVE", "LINEA", "MODELO_TERMINAL", "DESCRIPCION"}, {k, "L", "NT", "ND"})
         Dim principal = Sesion.Entrar()
@@ -222,7 +202,7 @@ Public Class RefaccionesAdminTests
             principal.user = usuario
             Archivo(ui, ruta)
             C(f, "tsbImportar").PerformClick()
-            Assert.Equal("ND|NT", Dato($"SELECT descripcion + '|' + modelo_terminal FROM tblrelacion WHERE clave = '{k}'"))
+            Assert.Equal("ND|NT", Db($"SELECT descripcion + '|' + modelo_terminal FROM tblrelacion WHERE clave = '{k}'"))
             C(f, "ToolStripButton2").PerformClick()
             C(f, "tsbExportar").PerformClick()
             Assert.True(Contiene("C:\ControlActivos\RELACIONES.xlsx", k))
@@ -234,7 +214,7 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub ReenviarUsaElCorreoConfigurado()
         Dim k = Nuevo(), para = k.ToLower & "@sala.mx"
-        Dato("INSERT INTO tblcorreos (asunto, paras, saludo, mensaje, de, nombre, puesto, tabla, comentarios, fecha) " &
+        Db("INSERT INTO tblcorreos (asunto, paras, saludo, mensaje, de, nombre, puesto, tabla, comentarios, fecha) " &
              $"VALUES ('Salida {k}', '{para}', 'Hola', 'Salida', 'almacen@x.mx', 'Almacén', 'Jefe', '<table></table>', 'ok', GETDATE())")
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
@@ -286,13 +266,13 @@ Public Class RefaccionesAdminTests
 
     ''' <summary>A lot of five pieces without serie (condition 2) at position P&lt;k&gt;, a secondary warehouse S&lt;k&gt;; returns S's id.</summary>
     Private Shared Function Lote(k As String) As Integer
-        Dim p = Dato($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('P{k}')")
-        Dim rel = Dato($"INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L', 'D', 'M', 'O', 0)")
-        Dato("IF NOT EXISTS (SELECT * FROM tblCondiciones WHERE idcondiciones = 2) INSERT INTO tblCondiciones (idcondiciones, nombre_condicion) VALUES (2, 'USADA')")
+        Dim p = Db($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('P{k}')")
+        Dim rel = Db($"INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L', 'D', 'M', 'O', 0)")
+        Db("IF NOT EXISTS (SELECT * FROM tblCondiciones WHERE idcondiciones = 2) INSERT INTO tblCondiciones (idcondiciones, nombre_condicion) VALUES (2, 'USADA')")
         For i = 1 To 5
-            Dato($"INSERT INTO tblRefacciones (clave, idrel, idalmacen, idcondicion, disponible, estado_ref, serie, no_inventario, llevaSerie) VALUES ('{k}', {rel}, {p}, 2, 1, 0, '', '', 0)")
+            Db($"INSERT INTO tblRefacciones (clave, idrel, idalmacen, idcondicion, disponible, estado_ref, serie, no_inventario, llevaSerie) VALUES ('{k}', {rel}, {p}, 2, 1, 0, '', '', 0)")
         Next
-        Return CInt(Dato($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('S{k}')"))
+        Return CInt(Db($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('S{k}')"))
     End Function
 
     ''' <summary>The grid's rows of the lot: "cantidad" of each.</summary>
@@ -343,7 +323,7 @@ Public Class RefaccionesAdminTests
             wb.SaveAs(llenado)
             Archivo(ui, llenado)
             C(f, "ToolStripButton7").PerformClick()
-            Assert.Equal(5, CInt(Dato($"SELECT COUNT(*) FROM tblRefacciones WHERE clave = '{k}' AND serie LIKE 'S{k}-%' AND llevaSerie = 1")))
+            Assert.Equal(5, CInt(Db($"SELECT COUNT(*) FROM tblRefacciones WHERE clave = '{k}' AND serie LIKE 'S{k}-%' AND llevaSerie = 1")))
             C(f, "ToolStripButton4").PerformClick()
             Assert.True(Contiene(libro, k))
             f.Close()
@@ -352,10 +332,10 @@ Public Class RefaccionesAdminTests
 
     ''' <summary>A part of a new relation at a new position; returns its id.</summary>
     Private Shared Function Pieza(k As String, Optional rel As Object = Nothing) As Integer
-        Dato("IF NOT EXISTS (SELECT * FROM tblCondiciones WHERE idcondiciones = 2) INSERT INTO tblCondiciones (idcondiciones, nombre_condicion) VALUES (2, 'USADA')")
-        rel = If(rel, Dato($"INSERT INTO tblrelacion (clave, linea, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L', 1)"))
-        Dim p = Dato($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('P{k}')")
-        Return CInt(Dato($"INSERT INTO tblRefacciones (clave, idrel, idalmacen, idcondicion, disponible, estado_ref, serie, no_inventario, cantidad) OUTPUT inserted.idrefacciones VALUES ('{k}', {rel}, {p}, 2, 1, 0, 'ANTES', '{k}', 1)"))
+        Db("IF NOT EXISTS (SELECT * FROM tblCondiciones WHERE idcondiciones = 2) INSERT INTO tblCondiciones (idcondiciones, nombre_condicion) VALUES (2, 'USADA')")
+        rel = If(rel, Db($"INSERT INTO tblrelacion (clave, linea, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L', 1)"))
+        Dim p = Db($"INSERT INTO tblPosiciones (nombre) OUTPUT inserted.idposiciones VALUES ('P{k}')")
+        Return CInt(Db($"INSERT INTO tblRefacciones (clave, idrel, idalmacen, idcondicion, disponible, estado_ref, serie, no_inventario, cantidad) OUTPUT inserted.idrefacciones VALUES ('{k}', {rel}, {p}, 2, 1, 0, 'ANTES', '{k}', 1)"))
     End Function
 
     ''' <summary>Ticks the first column of the grid's row whose column holds the value.</summary>
@@ -367,8 +347,8 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub CambiosDeRefaccionAplicadosYOmitidos()
         Dim k = Nuevo(), a = Pieza(k & "A"), b = Pieza(k & "B")
-        Dim logA = Dato($"INSERT INTO tblLogRefacciones (idrefaccion, fecha, cambio, campo, valor, aplicada) OUTPUT inserted.idlogrefacciones VALUES ({a}, GETDATE(), 'SERIE', 'serie', 'NUEVA', 0)")
-        Dim logB = Dato($"INSERT INTO tblLogRefacciones (idrefaccion, fecha, cambio, campo, valor, aplicada) OUTPUT inserted.idlogrefacciones VALUES ({b}, GETDATE(), 'SERIE', 'serie', 'NUEVA', 0)")
+        Dim logA = Db($"INSERT INTO tblLogRefacciones (idrefaccion, fecha, cambio, campo, valor, aplicada) OUTPUT inserted.idlogrefacciones VALUES ({a}, GETDATE(), 'SERIE', 'serie', 'NUEVA', 0)")
+        Dim logB = Db($"INSERT INTO tblLogRefacciones (idrefaccion, fecha, cambio, campo, valor, aplicada) OUTPUT inserted.idlogrefacciones VALUES ({b}, GETDATE(), 'SERIE', 'serie', 'NUEVA', 0)")
         Using ui As New Ui
             Dim f = Abrir(Of frmcambiosrefacciones)("CambioRefaccionesToolStripMenuItem")
             Dim grid = DirectCast(C(f, "Grid"), DataGridView)
@@ -378,7 +358,7 @@ Public Class RefaccionesAdminTests
             C(f, "btnAplicar").PerformClick()
             Marcar(grid, 1, logB)
             C(f, "btnOmitir").PerformClick()
-            Assert.Equal({"NUEVA|1", "ANTES|-1"}, {a, b}.Select(Function(id) Dato($"SELECT serie + '|' + CONVERT(varchar, aplicada) FROM tblRefacciones INNER JOIN tblLogRefacciones ON idrefaccion = idrefacciones WHERE idrefacciones = {id}")))
+            Assert.Equal({"NUEVA|1", "ANTES|-1"}, {a, b}.Select(Function(id) Db($"SELECT serie + '|' + CONVERT(varchar, aplicada) FROM tblRefacciones INNER JOIN tblLogRefacciones ON idrefaccion = idrefacciones WHERE idrefacciones = {id}")))
             Assert.Empty(grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) {logA, logB}.Contains(x.Cells(1).Value)))
             C(f, "rbatendida").Checked = True
             C(f, "btnConsultar").PerformClick()
@@ -390,9 +370,9 @@ Public Class RefaccionesAdminTests
     ''' <summary>Pending maintenance-relation changes: the applied one moves the part to the new relation, the omitted one leaves it.</summary>
     <Fact>
     Public Sub CambiosDeRelacionAplicadosYOmitidos()
-        Dim k = Nuevo(), nueva = Dato($"INSERT INTO tblrelacion (clave, linea) OUTPUT inserted.idrelacion VALUES ('N{k}', 'L')")
+        Dim k = Nuevo(), nueva = Db($"INSERT INTO tblrelacion (clave, linea) OUTPUT inserted.idrelacion VALUES ('N{k}', 'L')")
         Dim a = Pieza(k & "A"), b = Pieza(k & "B")
-        Dim conversion = Function(id As Integer) Dato($"INSERT INTO tblconversion (idref, idrel, idrelant, fecha, estado) OUTPUT inserted.idconversion SELECT {id}, {nueva}, idrel, GETDATE(), 0 FROM tblRefacciones WHERE idrefacciones = {id}")
+        Dim conversion = Function(id As Integer) Db($"INSERT INTO tblconversion (idref, idrel, idrelant, fecha, estado) OUTPUT inserted.idconversion SELECT {id}, {nueva}, idrel, GETDATE(), 0 FROM tblRefacciones WHERE idrefacciones = {id}")
         Dim convA = conversion(a), convB = conversion(b)
         Using ui As New Ui
             Dim f = Abrir(Of frmcambiosrefacciones)("CambioRelaciónManttoToolStripMenuItem")
@@ -404,8 +384,8 @@ Public Class RefaccionesAdminTests
             Marcar(grid, 12, convB)
             C(f, "btnOmitir").PerformClick()
             Assert.Equal({$"{nueva}|1", "-1"}, {$"SELECT CONVERT(varchar, r.idrel) + '|' + CONVERT(varchar, tblconversion.estado) FROM tblRefacciones r INNER JOIN tblconversion ON idref = idrefacciones WHERE idrefacciones = {a}",
-                                                $"SELECT CONVERT(varchar, estado) FROM tblconversion WHERE idconversion = {convB}"}.Select(Function(q) Dato(q)))
-            Assert.NotEqual(nueva, Dato($"SELECT idrel FROM tblRefacciones WHERE idrefacciones = {b}"))
+                                                $"SELECT CONVERT(varchar, estado) FROM tblconversion WHERE idconversion = {convB}"}.Select(Function(q) Db(q)))
+            Assert.NotEqual(nueva, Db($"SELECT idrel FROM tblRefacciones WHERE idrefacciones = {b}"))
             f.Close()
         End Using
     End Sub
@@ -414,11 +394,11 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub LiberarRefaccion()
         Dim k = Nuevo()
-        While CInt(Dato("SELECT COUNT(*) FROM tblRefacciones")) < 10 ' the screen takes a one-digit id for none
+        While CInt(Db("SELECT COUNT(*) FROM tblRefacciones")) < 10 ' the screen takes a one-digit id for none
             Pieza(Nuevo())
         End While
         Dim libre = Pieza(k & "A"), pedida = Pieza(k & "B")
-        Dato($"UPDATE tblRefacciones SET estado_ref = 11 WHERE idrefacciones IN ({libre}, {pedida}); INSERT INTO tblSolicitudes_Ref (idRef_recomendada, estado) VALUES ({pedida}, 0)")
+        Db($"UPDATE tblRefacciones SET estado_ref = 11 WHERE idrefacciones IN ({libre}, {pedida}); INSERT INTO tblSolicitudes_Ref (idRef_recomendada, estado) VALUES ({pedida}, 0)")
         Using ui As New Ui
             Dim f = Abrir(Of frmLiberar)("ToolStripMenuItem28")
             For Each inventario In {k & "A", k & "B"}
@@ -427,7 +407,7 @@ Public Class RefaccionesAdminTests
                 Assert.Equal(inventario, CStr(DirectCast(C(f, "Grid"), DataGridView).Rows(0).Cells("no_inventario").Value))
                 C(f, "tsbNuevo").PerformClick()
             Next
-            Assert.Equal({"0", "11"}, {libre, pedida}.Select(Function(id) CStr(Dato($"SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = {id}"))))
+            Assert.Equal({"0", "11"}, {libre, pedida}.Select(Function(id) CStr(Db($"SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = {id}"))))
             Assert.Equal({"Liberada con éxito: 1", "No se puede liberar esta refacción existe relación con una solicitud"}, ui.Messages)
             f.Close()
         End Using
@@ -438,7 +418,7 @@ Public Class RefaccionesAdminTests
     Public Sub RefaccionesDeshabilitadas()
         Dim k = Nuevo(), baja = Pieza(k & "A")
         Pieza(k & "B")
-        Dato($"UPDATE tblRefacciones SET estado_ref = 10 WHERE idrefacciones = {baja}")
+        Db($"UPDATE tblRefacciones SET estado_ref = 10 WHERE idrefacciones = {baja}")
         Using ui As New Ui
             Dim f = Abrir(Of frmRefaccionesDes)("RefaccionesToolStripMenuItem")
             Dim grid = DirectCast(C(f, "Grid"), DataGridView)
@@ -456,11 +436,11 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub OrdenOcultaIngresa()
         Dim k = Nuevo(), orden = "ORD" & k
-        Dato($"INSERT INTO tblDescripcion (NombreDescripcion) VALUES ('D{k}'); INSERT INTO tblMarcas_Ref (nombre_marca_ref) VALUES ('M{k}');" &
+        Db($"INSERT INTO tblDescripcion (NombreDescripcion) VALUES ('D{k}'); INSERT INTO tblMarcas_Ref (nombre_marca_ref) VALUES ('M{k}');" &
              $"INSERT INTO tblmodelos_Ref (nombre_modelo_ref, idmarca_ref) SELECT 'O{k}', MAX(idmarcas_ref) FROM tblMarcas_Ref")
-        Dim rel = Dato($"INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L{k}', 'D{k}', 'M{k}', 'O{k}', 1)")
-        Dim entrada = Dato($"INSERT INTO tblnuevaentrada (guia, fecha) OUTPUT inserted.idnuevaentrada VALUES ('G{k}', GETDATE())")
-        Dato("INSERT INTO tblProvisionalog (idprovisional, clave, linea, inventario, cantidad, descripcion, marca, modelo, serie, condicion, observaciones, idlinea, iddescripcion, idmarca, idmodelo, " &
+        Dim rel = Db($"INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L{k}', 'D{k}', 'M{k}', 'O{k}', 1)")
+        Dim entrada = Db($"INSERT INTO tblnuevaentrada (guia, fecha) OUTPUT inserted.idnuevaentrada VALUES ('G{k}', GETDATE())")
+        Db("INSERT INTO tblProvisionalog (idprovisional, clave, linea, inventario, cantidad, descripcion, marca, modelo, serie, condicion, observaciones, idlinea, iddescripcion, idmarca, idmodelo, " &
              "idcondicion, idposicion, motivo, esnueva, llevaserie, idrelacion, actualiza, cerrado, aviso, guia) " &
              $"VALUES ({entrada}, '{k}', 'L{k}', 'I{k}', '1', 'D{k}', 'M{k}', 'O{k}', 'S{k}', 'USADA', 'ok', 1, 'D{k}', 'M{k}', 'O{k}', 2, 1, '{orden}', '1', '1', {rel}, '0', '0', '', 'G{k}')")
         Using ui As New Ui
@@ -471,7 +451,7 @@ Public Class RefaccionesAdminTests
             Assert.Equal({k}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("Clave").Value)))
             grid.Rows(0).Selected = True
             C(f, "tsbNuevo").PerformClick()
-            Assert.Equal($"S{k}|G{k}", Dato("SELECT serie + '|' + guia FROM tblRefacciones INNER JOIN tbldetalles_guia ON idref = idrefacciones " &
+            Assert.Equal($"S{k}|G{k}", Db("SELECT serie + '|' + guia FROM tblRefacciones INNER JOIN tbldetalles_guia ON idref = idrefacciones " &
                                             $"WHERE no_inventario = 'I{k}' AND motivo_entrada = '{orden}' AND identrada = {entrada}"))
             f.Close()
         End Using
@@ -480,7 +460,7 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub RelacionBMCExporta()
         Dim k = Nuevo()
-        Dato($"INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', 'L');" &
+        Db($"INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', 'L');" &
              $"INSERT INTO tblbmc (clavecom, componente, clavesub, subcomponente, clave1, clave2) VALUES ('9', 'C{k}', '1', 'N/A', '{k}', '')")
         Using ui As New Ui
             Dim f = Abrir(Of frmBMC)("btn303")

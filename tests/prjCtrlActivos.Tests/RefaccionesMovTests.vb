@@ -17,20 +17,10 @@ Public Class RefaccionesMovTests
                      End Function, 10)
     End Sub
 
-    Private Shared Function Sql(texto As String, ParamArray valores() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(texto, cn)
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>Adds a row and returns its identity (named as the code names it).</summary>
     Private Shared Function Fila(tabla As String, id As String, columnas As String, ParamArray valores() As Object) As Integer
         Dim ps = String.Join(",", valores.Select(Function(v, i) "@p" & i))
-        Return CInt(Sql($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.{id} VALUES ({ps})", valores))
+        Return CInt(Db($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.{id} VALUES ({ps})", valores))
     End Function
 
     ''' <summary>A unique key for this test's names; numeric so the guide checks that read it as a number apply.</summary>
@@ -104,7 +94,7 @@ Public Class RefaccionesMovTests
                 Assert.Equal({"Datos insertados correctamente!"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
                 Assert.Equal("", f.txtguia.Text)
             End Using
-            Assert.Equal(CLng(0), CLng(Sql("SELECT finalizado FROM tblnuevaentrada WHERE guia = @p0 AND idorigen = @p1 AND idempresa = @p2", guia, c.idOrigen, c.idEmpresa)))
+            Assert.Equal(CLng(0), CLng(Db("SELECT finalizado FROM tblnuevaentrada WHERE guia = @p0 AND idorigen = @p1 AND idempresa = @p2", guia, c.idOrigen, c.idEmpresa)))
         Finally
             Cerrar()
         End Try
@@ -119,7 +109,7 @@ Public Class RefaccionesMovTests
     Public Sub RegistroDeGuiaRechazaLaAbiertaYReabreLaCerrada()
         Dim c As New Cat, guia = "5" & c.k
         Dim mudanza = Fila("tblEmpresas_entrega", "idEmpresas_entrega", "nombre_empresa_entrega", "MUDANZAS " & c.k)
-        Dim filas = Function() CInt(Sql("SELECT count(*) FROM tblnuevaentrada WHERE guia = @p0", guia))
+        Dim filas = Function() CInt(Db("SELECT count(*) FROM tblnuevaentrada WHERE guia = @p0", guia))
         Try
             Using ui As New Ui
                 Dim f = Atajo(Of frmNueva)(Keys.G)
@@ -128,14 +118,14 @@ Public Class RefaccionesMovTests
                 Assert.Equal({"La guía se encuentra abierta"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
                 Assert.Equal(1, filas())
                 Assert.Equal({"Datos insertados correctamente!"}, Registrar(f, c.origen, mudanza, guia, ui))
-                Sql("UPDATE tblnuevaentrada SET finalizado = 1 WHERE guia = @p0", guia)
+                Db("UPDATE tblnuevaentrada SET finalizado = 1 WHERE guia = @p0", guia)
                 ui.Answer = DialogResult.No
                 Assert.Equal({"Esta guia ya se ha registrado, desea volver a habilitar la guía?", "Proceso cancelado"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
                 Assert.Equal(2, filas())
                 ui.Answer = DialogResult.Yes
                 Assert.Equal({"Esta guia ya se ha registrado, desea volver a habilitar la guía?", "Datos insertados correctamente!"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
             End Using
-            Assert.Equal(1, CInt(Sql("SELECT count(*) FROM tblnuevaentrada WHERE guia = @p0 AND finalizado = 0", guia)))
+            Assert.Equal(1, CInt(Db("SELECT count(*) FROM tblnuevaentrada WHERE guia = @p0 AND finalizado = 0", guia)))
         Finally
             Cerrar()
         End Try
@@ -179,7 +169,7 @@ Public Class RefaccionesMovTests
                 Assert.Equal(c.origen, f.lblorigen.Text)
                 Agregar(f, c, c.clave, "2", "", "", "OR" & c.k)
                 Agregar(f, c, "S" & c.clave, "", "T" & c.k, "SER" & c.k, "OS" & c.k)
-                Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
+                Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
                 f.ToolStripButton1.PerformClick()
                 Assert.True(Pdf("entradas.pdf"))
                 f.tsbNuevo.PerformClick()
@@ -187,11 +177,11 @@ Public Class RefaccionesMovTests
                 Assert.Contains("Correo enviado", ui.Messages)
                 Assert.DoesNotContain(f.txtOrigen.Items.Cast(Of DataRowView), Function(r) CStr(r("dato")) = guia)
             End Using
-            Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tblRefacciones WHERE idrel = @p0 AND cantidad = 1 AND motivo = @p1 AND estado_ref = 0", c.idRel, "OR" & c.k)))
-            Assert.Equal("SER" & c.k, Sql("SELECT serie FROM tblRefacciones WHERE idrel = @p0 AND no_inventario = @p1 AND idalmacen = @p2", c.idRelSerie, "T" & c.k, c.idPos))
-            Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tbldetalles_guia WHERE identrada = @p0 AND guia = @p1", idEntrada, guia)))
-            Assert.Equal(1, CInt(Sql("SELECT finalizado FROM tblnuevaentrada WHERE idnuevaentrada = @p0", idEntrada)))
-            Assert.Equal(0, CInt(Sql("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
+            Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblRefacciones WHERE idrel = @p0 AND cantidad = 1 AND motivo = @p1 AND estado_ref = 0", c.idRel, "OR" & c.k)))
+            Assert.Equal("SER" & c.k, Db("SELECT serie FROM tblRefacciones WHERE idrel = @p0 AND no_inventario = @p1 AND idalmacen = @p2", c.idRelSerie, "T" & c.k, c.idPos))
+            Assert.Equal(2, CInt(Db("SELECT count(*) FROM tbldetalles_guia WHERE identrada = @p0 AND guia = @p1", idEntrada, guia)))
+            Assert.Equal(1, CInt(Db("SELECT finalizado FROM tblnuevaentrada WHERE idnuevaentrada = @p0", idEntrada)))
+            Assert.Equal(0, CInt(Db("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
             Dim m = Correo($"Entrada: {c.origen} {c.empresa} {guia}", "SER" & c.k)
             Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", m)
             Assert.Contains($"<td>T{c.k}</td> <td>1</td> <td>DESC{c.k}</td> <td>MAR{c.k}</td> <td>MODS{c.k}</td> <td>SER{c.k}</td>", m)
@@ -204,7 +194,7 @@ Public Class RefaccionesMovTests
     Public Sub EntradaCierraSoloLaElegidaQuitaOtraYEliminaLaGuia()
         Dim c As New Cat, guia = "4" & c.k
         Dim idEntrada = Fila("tblnuevaentrada", "idnuevaentrada", "guia, idempresa, idorigen, fecha, fecha_apertura, finalizado", guia, c.idEmpresa, c.idOrigen, Now, Now, 0)
-        Dim estados = Function() String.Join(",", {"T" & c.k, "OR" & c.k}.Select(Function(m) Sql("SELECT status FROM tblProvisional WHERE guia = @p0 AND (inventario = @p1 OR motivo = @p1)", idEntrada.ToString, m)))
+        Dim estados = Function() String.Join(",", {"T" & c.k, "OR" & c.k}.Select(Function(m) Db("SELECT status FROM tblProvisional WHERE guia = @p0 AND (inventario = @p1 OR motivo = @p1)", idEntrada.ToString, m)))
         Try
             Using ui As New Ui
                 Dim f = Abrir(Of frmEntradasRef)(Function(p) p.btn310)
@@ -224,9 +214,9 @@ Public Class RefaccionesMovTests
                 Assert.Equal({"Está seguro de eliminar esta guía?", "Guía eliminada"}, ui.Messages)
                 Assert.DoesNotContain(f.txtOrigen.Items.Cast(Of DataRowView), Function(r) CStr(r("dato")) = guia)
             End Using
-            Assert.Equal("SER" & c.k, Sql("SELECT serie FROM tblRefacciones WHERE no_inventario = @p0 AND idrel = @p1", "T" & c.k, c.idRelSerie))
-            Assert.Equal(0, CInt(Sql("SELECT count(*) FROM tblRefacciones WHERE motivo = @p0", "OR" & c.k)))
-            Assert.Equal(-1, CInt(Sql("SELECT estado FROM tblnuevaentrada WHERE idnuevaentrada = @p0", idEntrada)))
+            Assert.Equal("SER" & c.k, Db("SELECT serie FROM tblRefacciones WHERE no_inventario = @p0 AND idrel = @p1", "T" & c.k, c.idRelSerie))
+            Assert.Equal(0, CInt(Db("SELECT count(*) FROM tblRefacciones WHERE motivo = @p0", "OR" & c.k)))
+            Assert.Equal(-1, CInt(Db("SELECT estado FROM tblnuevaentrada WHERE idnuevaentrada = @p0", idEntrada)))
         Finally
             Cerrar()
         End Try
@@ -246,7 +236,7 @@ Public Class RefaccionesMovTests
                 Agregar(f, c, "S" & c.clave, "", "E" & c.k, "SEY" & c.k, "OU" & c.k)
                 Assert.Equal({$"Ese número de inventario (T{c.k}) ha sido registrado en la guía: {guia}", $"Ese número de inventario (E{c.k}) ha sido asignado a otra refacción, asigne uno nuevo"}, ui.Messages)
             End Using
-            Assert.Equal(1, CInt(Sql("SELECT count(*) FROM tblProvisional WHERE guia = @p0", idEntrada.ToString)))
+            Assert.Equal(1, CInt(Db("SELECT count(*) FROM tblProvisional WHERE guia = @p0", idEntrada.ToString)))
         Finally
             Cerrar()
         End Try
@@ -281,7 +271,7 @@ Public Class RefaccionesMovTests
                 ce.tsbNuevo.PerformClick()
                 Assert.Equal({"Consulta realizada con éxito", "Entrada cerrada correctamente!"}, ui.Messages)
             End Using
-            Assert.Equal("CERRADA OH" & c.k, Sql("SELECT cerrado FROM tbldetalles_guia WHERE iddetalles_guia = @p0", idDet))
+            Assert.Equal("CERRADA OH" & c.k, Db("SELECT cerrado FROM tbldetalles_guia WHERE iddetalles_guia = @p0", idDet))
         Finally
             Cerrar()
         End Try
@@ -323,10 +313,10 @@ Public Class RefaccionesMovTests
                 Assert.Contains(ui.Messages, Function(t) t.StartsWith("Archivo generado:"))
                 Assert.DoesNotContain(f.Grid.Rows.Cast(Of DataGridViewRow), Function(r) Not r.IsNewRow AndAlso CInt(r.Cells("idSolicitudes_Ref").Value) = idSol)
             End Using
-            Dim folio = CInt(Sql("SELECT folio FROM tblSalidas_salas WHERE idrefa = @p0 AND guia = @p1 AND iddestino = @p2 AND idsolicitud = @p3", idRef, guia, c.idOrigen, idSol))
-            Assert.Equal(6, CInt(Sql("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idRef)))
-            Assert.Equal(3, CInt(Sql("SELECT estado FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)))
-            Assert.Equal(3, CInt(Sql("SELECT Cantidad FROM tblnoinv WHERE Folio_n = @p0 AND inventario = @p1", folio, "NI" & c.k)))
+            Dim folio = CInt(Db("SELECT folio FROM tblSalidas_salas WHERE idrefa = @p0 AND guia = @p1 AND iddestino = @p2 AND idsolicitud = @p3", idRef, guia, c.idOrigen, idSol))
+            Assert.Equal(6, CInt(Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idRef)))
+            Assert.Equal(3, CInt(Db("SELECT estado FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)))
+            Assert.Equal(3, CInt(Db("SELECT Cantidad FROM tblnoinv WHERE Folio_n = @p0 AND inventario = @p1", folio, "NI" & c.k)))
             Dim llamadas = My.Computer.FileSystem.ReadAllText(registro).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
             Assert.Contains($"""INVENTARIO"": ""R{c.k}""", llamadas(0))
             Assert.Contains("/salas.php", llamadas(0))
@@ -353,7 +343,7 @@ Public Class RefaccionesMovTests
         Dim mudanza = Fila("tblEmpresas_entrega", "idEmpresas_entrega", "nombre_empresa_entrega", "MUDANZAS " & c.k)
         Dim sol = Function(tag As String, destino As Integer) Fila("tblSolicitudes_Ref", "idSolicitudes_Ref", "idRef_asignada, cant, motivo, estado, idDestino, Fecha_Registro, fecha_Asignacion", Refaccion(c, c.idNueva, tag, 5), 1, "O" & tag, 2, destino, Now, Now)
         Dim s1 = sol("Q1" & c.k, c.idOrigen), s2 = sol("Q2" & c.k, sala2), s3 = sol("Q3" & c.k, c.idOrigen)
-        Dim estado = Function(idSol As Integer) $"{Sql("SELECT estado FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)}/{Sql("SELECT Correos_Enviados FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)}"
+        Dim estado = Function(idSol As Integer) $"{Db("SELECT estado FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)}/{Db("SELECT Correos_Enviados FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)}"
         Try
             Using ui As New Ui
                 Dim f = Abrir(Of frmMovimientoSalas)(Function(p) p.btn196)
@@ -373,8 +363,8 @@ Public Class RefaccionesMovTests
                 Ui.Find(Of frmmail_refacciones)().tsbEnviar.PerformClick()
                 Assert.Contains("Correo enviado", ui.Messages)
             End Using
-            Dim folio = CInt(Sql("SELECT folio FROM tblSalidas_salas WHERE guia = @p0 AND idsolicitud = @p1", "GX" & c.k, s2))
-            Assert.Equal(2, CInt(Sql("SELECT count(*) FROM tblSalidas_salas WHERE folio = @p0", folio)))
+            Dim folio = CInt(Db("SELECT folio FROM tblSalidas_salas WHERE guia = @p0 AND idsolicitud = @p1", "GX" & c.k, s2))
+            Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblSalidas_salas WHERE folio = @p0", folio)))
             Assert.True(Pdf($"Folios-SALA-SALA-{folio}_0.pdf"))
             Assert.Equal({"3/", "3/", "3/1"}, {estado(s1), estado(s2), estado(s3)})
             Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", Correo("Recordatorio", $"<td>Q3{c.k}</td>"))
@@ -400,7 +390,7 @@ Public Class RefaccionesMovTests
     End Sub
 
     Private Shared Function Dato(columna As String, idRef As Integer) As Object
-        Return Sql($"SELECT {columna} FROM tblRefacciones WHERE idrefacciones = @p0", idRef)
+        Return Db($"SELECT {columna} FROM tblRefacciones WHERE idrefacciones = @p0", idRef)
     End Function
 
     <Fact>
@@ -431,8 +421,8 @@ Public Class RefaccionesMovTests
                 Assert.Contains("Correo enviado", ui.Messages)
             End Using
             Assert.Equal({0, c.idReparada, c.idPos}, {CInt(Dato("estado_ref", idRef)), CInt(Dato("idcondicion", idRef)), CInt(Dato("idalmacen", idRef))})
-            Assert.Equal("RECIBE " & c.k, Sql("SELECT recibe FROM tblsalidas_manto_ref WHERE idref = @p0 AND iddestino = @p1 AND estado = 2 AND comentarios = @p2 AND comentarios_recepcion = @p3", idRef, c.idProveedor, "NO ENCIENDE " & c.k, "CAMBIO DE FUENTE " & c.k))
-            Dim folio = CStr(Sql("SELECT folio FROM tblsalidas_manto_ref WHERE idref = @p0", idRef))
+            Assert.Equal("RECIBE " & c.k, Db("SELECT recibe FROM tblsalidas_manto_ref WHERE idref = @p0 AND iddestino = @p1 AND estado = 2 AND comentarios = @p2 AND comentarios_recepcion = @p3", idRef, c.idProveedor, "NO ENCIENDE " & c.k, "CAMBIO DE FUENTE " & c.k))
+            Dim folio = CStr(Db("SELECT folio FROM tblsalidas_manto_ref WHERE idref = @p0", idRef))
             Assert.True(Pdf($"Folios-MANTO-{folio}_0.pdf"))
             Dim m = Correo($"Envio a PROVEEDOR {c.k} MANTO-{folio}", tag)
             Assert.Contains($"To: taller{c.k}@example.com", m)
@@ -466,7 +456,7 @@ Public Class RefaccionesMovTests
                 x.tsbNuevo.PerformClick()
             End Using
             Assert.Equal(0, CInt(Dato("estado_ref", idRef)))
-            Assert.Equal(-1, CInt(Sql("SELECT estado FROM tblsalidas_manto_ref WHERE idref = @p0 AND folio_registro = @p1 AND motivo_cancelacion = @p2", idRef, usado + 1, "SIN PRESUPUESTO " & c.k)))
+            Assert.Equal(-1, CInt(Db("SELECT estado FROM tblsalidas_manto_ref WHERE idref = @p0 AND folio_registro = @p1 AND motivo_cancelacion = @p2", idRef, usado + 1, "SIN PRESUPUESTO " & c.k)))
         Finally
             Cerrar()
         End Try
@@ -496,8 +486,8 @@ Public Class RefaccionesMovTests
                 Assert.DoesNotContain(f.Grid.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells("no_inventario").Value) = tag)
             End Using
             Assert.Equal({"10", "ACTA " & c.k}, {CStr(Dato("estado_ref", idRef)), CStr(Dato("acta_baja", idRef))})
-            Dim folio = CInt(Sql("SELECT folio FROM tblSalidas_salas WHERE idrefa = @p0 AND isbaja = 1", idRef))
-            Assert.Equal(2, CInt(Sql("SELECT Cantidad FROM tblnoinvref WHERE Folio_n = @p0 AND inventario = @p1", folio, "NB" & c.k)))
+            Dim folio = CInt(Db("SELECT folio FROM tblSalidas_salas WHERE idrefa = @p0 AND isbaja = 1", idRef))
+            Assert.Equal(2, CInt(Db("SELECT Cantidad FROM tblnoinvref WHERE Folio_n = @p0 AND inventario = @p1", folio, "NB" & c.k)))
             Assert.True(Pdf($"Folios-BAJA-BAJA-{folio}_0.pdf"))
             Dim mail = Correo("Registro de baja", tag)
             Assert.Contains($"<td>{tag}</td> <td>1</td> <td>DESC{c.k}</td>", mail)
@@ -543,7 +533,7 @@ Public Class RefaccionesMovTests
                 Ui.Find(Of frmagregaRefaccion)().tsbExportarListado.PerformClick()
                 Assert.Equal({"/4/OX" & c.k, "X" & c.k & "/1/PENDIENTE"}, f.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells("Inventario").Value}/{r.Cells("Cantidad").Value}/{r.Cells("Cerrado").Value}"))
             End Using
-            Assert.Equal("SX" & c.k, Sql("SELECT serie FROM tblProvisional WHERE guia = @p0 AND inventario = @p1 AND cerrado = 'PENDIENTE' AND llevaserie = '1'", idEntrada.ToString, "X" & c.k))
+            Assert.Equal("SX" & c.k, Db("SELECT serie FROM tblProvisional WHERE guia = @p0 AND inventario = @p1 AND cerrado = 'PENDIENTE' AND llevaserie = '1'", idEntrada.ToString, "X" & c.k))
         Finally
             Cerrar()
         End Try

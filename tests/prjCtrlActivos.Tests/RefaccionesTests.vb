@@ -8,16 +8,6 @@ Public Class RefaccionesTests
     Implements IDisposable
     Private ReadOnly u As String = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
 
-    Private Shared Function Db(sql As String, ParamArray prm() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
-            For i = 0 To prm.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, prm(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>A part of key K{u}{n} in line L{u}, tag T{u}{n}, in stock; returns its id.</summary>
     Private Function Parte(n As String, Optional serie As String = "1") As Integer
         Dim idpos = Db("INSERT INTO tblPasillos (nombre_pasillo) VALUES (@p0); INSERT INTO tblPosiciones (nombre, idpasillo) OUTPUT inserted.idposiciones VALUES (@p0, SCOPE_IDENTITY())", "P" & u)
@@ -91,19 +81,6 @@ Public Class RefaccionesTests
         wb.SaveAs(ruta)
         Return ruta
     End Function
-
-    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
-    Private Shared Sub Archivo(ui As Ui, ruta As String)
-        Const bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        ui.Then_(Function()
-                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                     If f Is Nothing Then Return False
-                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
-                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
-                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
-                     Return True
-                 End Function)
-    End Sub
 
     Private Shared Sub Fila(g As DataGridView, col As String, valor As String)
         g.CurrentCell = g.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(col).Value.ToString()) = valor).Cells(col)

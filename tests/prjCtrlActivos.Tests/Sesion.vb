@@ -48,4 +48,28 @@ Friend Module Sesion
         End Using
         Return Forms.frmPrincipalEx
     End Function
+
+    ''' <summary>The first field of a query on the program's database; values go in as @p0, @p1...</summary>
+    Public Function Db(sql As String, ParamArray valores() As Object) As Object
+        Using cn As New SqlClient.SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlClient.SqlCommand(sql, cn)
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Answers the next open/save file dialog (Mono's) with the path.</summary>
+    Public Sub Archivo(ui As Ui, ruta As String)
+        Const bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        ui.Then_(Function()
+                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                     If f Is Nothing Then Return False
+                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
+                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
+                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
+                     Return True
+                 End Function)
+    End Sub
 End Module
