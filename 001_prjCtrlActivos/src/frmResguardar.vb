@@ -426,7 +426,7 @@ Public Class frmResguardar
                 J1 += 1
             Next
             Try
-                ExcelWorkBook.Worksheets(k + 1).Delete()
+                ExcelWorkBook.Worksheets(k + 2).Delete()
             Catch ex As Exception
             End Try
 
@@ -609,7 +609,7 @@ sale:
                 J1 += 1
             Next
             Try
-                ExcelWorkBook.Worksheets(k + 1).Delete()
+                ExcelWorkBook.Worksheets(k + 2).Delete()
             Catch ex As Exception
             End Try
 
@@ -884,7 +884,7 @@ sale:
     End Function
     Function EncodeFile(ByVal srcFile As String)
         Dim fsSource As New FileStream(srcFile, FileMode.Open)
-        Dim byData() As Byte = New Byte(fsSource.Length) {}
+        Dim byData() As Byte = New Byte(fsSource.Length - 1) {}
         fsSource.Read(byData, 0, fsSource.Length)
         fsSource.Close()
         Return byData

@@ -1,0 +1,112 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+''' <summary>
+''' Resguardos: assets given into an employee's custody, reassigned and released (frmResguardosEx,
+''' frmResguardar), IT-equipment custody with its letter and signed copy (frmResguardosSistemas) and
+''' its employees (frmEmpleadosSist), each opened from the main window.
+''' </summary>
+Public Class ResguardosTests
+    Implements IDisposable
+    Private ReadOnly u As String = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
+
+    Private Shared Function Db(sql As String, ParamArray prm() As Object) As Object
+        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
+            For i = 0 To prm.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, prm(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>Adds a row to tblX and returns its idX.</summary>
+    Private Shared Function Id(tabla As String, columnas As String, ParamArray v() As Object) As Integer
+        Return CInt(Db($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.id{tabla.Substring(3)} VALUES ({String.Join(",", v.Select(Function(x, i) "@p" & i))})", v))
+    End Function
+
+    ''' <summary>An asset tagged T{u}{n} in the seeded business unit, with every catalogue it joins; returns its id.</summary>
+    Private Function Bien(n As String, Optional forzar As Integer = 0) As Integer
+        Dim k = u & n
+        Dim piso = Id("tblPiso", "NombrePiso, idEdificio", "P" & k, Id("tblEdificio", "NombreEdificio, idUN, idUbicacion", "E" & k, 1, Id("tblUbicacion", "NombreUbicacion, idRegion", "U" & k, Id("tblRegion", "NombreRegion", "R" & k))))
+        Dim ta = Id("tblTipoActivo", "NombreTA, ForzarResguardo, idClaseActivo", "TA" & k, forzar, Id("tblClaseActivo", "NombreCA", "C" & k))
+        Return CInt(Db("INSERT INTO tblBien (bieF_Tag, bieC_Serie, bieF_Piso, bieF_Tipo_Activo, bieF_Area, bieF_Centro_Costos, bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Marca, bieF_Tipo_Propiedad, bieF_No_Folio_Resguardo, bieF_Nombre_Usuario) OUTPUT inserted.bieIdBien VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, '', '')",
+            "T" & k, "S" & k, piso, ta, Id("tblArea", "NombreArea", "A" & k), Id("tblCentroCostos", "NombreCC, idUnidadNegocio", "CC" & k, 1), Id("tblEstacion", "NombreEstacion", "ES" & k),
+            Id("tblDescripcion", "NombreDescripcion", "D" & k), Id("tblModelo", "NombreModelo", "MO" & k), Id("tblMarca", "NombreMarca", "MA" & k), Id("tblTipoPropiedad", "NombreTP", "TP" & k)))
+    End Function
+
+    ''' <summary>An employee named F{u}{n}.</summary>
+    Private Function Empleado(n As String) As String
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, funPuesto, funExtension, funEstacion) VALUES (@p0, @p1, 'PUESTO', '12', '3')", "N" & u & n, "F" & u & n)
+        Return "F" & u & n
+    End Function
+
+    ''' <summary>Closes the windows a test left open, the main one too.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Close()
+        Next
+    End Sub
+
+    ''' <summary>The main window, signed in on first use in a test.</summary>
+    Private Shared Function Principal() As frmPrincipalEx
+        Return If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Entrar())
+    End Function
+
+    ''' <summary>Chooses the employee in the receiving-employee dialog.</summary>
+    Private Shared Sub Recibe(ui As Ui, nombre As String)
+        ui.OnForm(Of frmResguardosExFuncRecibe)(Sub(f)
+                                                    f.cboFuncionarios.SelectedIndex = f.cboFuncionarios.FindStringExact(nombre)
+                                                    f.OK_Button.PerformClick()
+                                                End Sub)
+    End Sub
+
+    ''' <summary>Looks the tag up in frmResguardar and takes the first row frmBuscar shows.</summary>
+    Private Shared Sub Agregar(ui As Ui, tag As String)
+        ui.OnForm(Of frmResguardar)(Sub(f)
+                                        f.cmbFiltro.SelectedItem = "Tag"
+                                        f.txtBuscar.Text = tag
+                                        f.BeginInvoke(New Action(AddressOf f.btnBuscar.PerformClick))
+                                    End Sub)
+        ui.OnForm(Of frmBuscar)(Sub(f) f.tsbAceptar.PerformClick())
+    End Sub
+
+    Private Shared Function Columna(g As DataGridView, col As String) As List(Of String)
+        Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(col).Value.ToString())).ToList()
+    End Function
+
+    ''' <summary>The text of a PDF (pdftotext).</summary>
+    Private Shared Function Texto(pdf As Byte()) As String
+        Dim ruta = IO.Path.GetTempFileName()
+        IO.File.WriteAllBytes(ruta, pdf)
+        Using p = Process.Start(New ProcessStartInfo("pdftotext", $"""{ruta}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return p.StandardOutput.ReadToEnd()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub AsignarDosBienesLosMuestraEnElResguardoDelEmpleado()
+        Dim a = Bien("A"), b = Bien("B")
+        Dim e1 = Empleado("1")
+        Using ui As New Ui
+            Principal().catresguardos.PerformClick()
+            Dim r = Forms.frmResguardosEx
+            Recibe(ui, e1)
+            Agregar(ui, "T" & u & "A")
+            Agregar(ui, "T" & u & "B")
+            ui.OnForm(Of frmResguardar)(Sub(f) f.BeginInvoke(New Action(AddressOf f.btnAceptar.PerformClick)))
+            r.ToolStripButton1.PerformClick()
+            Dim folio = CStr(Db("SELECT bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", a))
+            Dim t = Texto(CType(Db("SELECT Doc FROM tblResguardos WHERE id_Resguardo = @p0", folio), Byte()))
+            Assert.Equal(folio, CStr(Db("SELECT bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", b)))
+            r.cboFuncionarios.SelectedIndex = -1
+            r.cboFuncionarios.SelectedIndex = r.cboFuncionarios.FindStringExact(e1)
+            Assert.Equal(folio, r.lstResguardos.Text)
+            Assert.Equal({"S" & u & "A", "S" & u & "B"}, Columna(r.dgrdBienes, "Serie").OrderBy(Function(x) x))
+            Assert.Contains("RESGUARDO DE BIENES", t)
+            Assert.Contains(e1, t)
+            Assert.Contains("T" & u & "A", t)
+            Assert.Contains("T" & u & "B", t)
+        End Using
+    End Sub
+End Class
