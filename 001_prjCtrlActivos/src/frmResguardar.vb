@@ -112,7 +112,7 @@ Public Class frmResguardar
     End Sub
 
     Private Sub btnCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelar.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub genres(ByVal un As String, ByVal folio As Integer)
@@ -176,7 +176,7 @@ Public Class frmResguardar
                 foliocod += 1
             Next
             'Genera folio independiente por cada cc y deshabilita el anterior 
-            Me.Dispose()
+            Me.Close()
             Cursor = Cursors.Default
         End If
         Cursor = Cursors.Default
@@ -239,9 +239,10 @@ Public Class frmResguardar
         ConsultaSQL += " RTRIM(NombreDescripcion) AS 'Descripcion', "
         ConsultaSQL += " RTRIM(dbo.tblBien.bieF_Tag) AS 'Tag', "
         ConsultaSQL += " RTRIM(dbo.tblBien.bieF_Placa_Anterior) AS 'Etiq. Anterior', "
-        ConsultaSQL += " RTRIM(dbo.tblBien.bieC_Serie) AS 'Serie', "
+        ConsultaSQL += " RTRIM(NombreMarca) AS 'Marca', "
         ConsultaSQL += " RTRIM(NombreModelo) AS 'Modelo', "
         ConsultaSQL += " RTRIM(dbo.tblBien.bieF_Ubicacion) AS 'Ubicacion',  "
+        ConsultaSQL += " NombreUN,  "
         ConsultaSQL += " RTRIM(dbo.tblBien.bieF_No_Folio_Resguardo) AS 'Folio Resguardo' "
         ConsultaSQL += " FROM dbo.tblBien"
         ConsultaSQL += " INNER JOIN tblModelo on idModelo = bieF_Modelo"
@@ -265,9 +266,11 @@ Public Class frmResguardar
                                  ds.Rows(i).Item("Descripcion"),
                                  ds.Rows(i).Item("Tag"),
                                  ds.Rows(i).Item("Etiq. Anterior"),
+                                 ds.Rows(i).Item("Marca"),
                                  ds.Rows(i).Item("Modelo"),
                                  ds.Rows(i).Item("Ubicacion"),
-                                 ds.Rows(i).Item("Folio Resguardo"))
+                                 ds.Rows(i).Item("Folio Resguardo"),
+                                 ds.Rows(i).Item("NombreUN"))
         Next
     End Sub
 
@@ -1119,7 +1122,7 @@ sale:
 
                     lblEstatus.Text = "Se han registrados los datos de resguardo, Generando Documento..."
                     GenerarDocJalvofenLibera(Tabla_tblResguardos.Fecha_ini)
-                    Me.Dispose()
+                    Me.Close()
                     Cursor = Cursors.Default
                 End With
             End If

@@ -41,6 +41,21 @@ Public Class ResguardosTests
         Return "F" & u & n
     End Function
 
+    ''' <summary>The assets given to the employee under a new receipt; returns its folio.</summary>
+    Private Shared Function Resguardo(nombre As String, ParamArray bienes() As Integer) As String
+        Dim folio = CStr(Db("INSERT INTO tblResguardos (Tipo, Firmado, id_funcionario, activo, idunres) OUTPUT inserted.id_Resguardo SELECT 'Permanente', 0, funId, 1, 1 FROM tblFuncionarios WHERE funNombre_Usuario = @p0", nombre))
+        For Each b In bienes
+            Db("UPDATE tblBien SET bieF_Nombre_Usuario = @p0, bieF_No_Folio_Resguardo = @p1 WHERE bieIdBien = @p2", nombre, folio, b)
+        Next
+        Return folio
+    End Function
+
+    ''' <summary>Chooses the employee in frmResguardosEx (from no choice, so the receipts always load).</summary>
+    Private Shared Sub Elegir(r As frmResguardosEx, nombre As String)
+        r.cboFuncionarios.SelectedIndex = -1
+        r.cboFuncionarios.SelectedIndex = r.cboFuncionarios.FindStringExact(nombre)
+    End Sub
+
     ''' <summary>Closes the windows a test left open, the main one too.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
@@ -96,16 +111,64 @@ Public Class ResguardosTests
             Agregar(ui, "T" & u & "B")
             ui.OnForm(Of frmResguardar)(Sub(f) f.BeginInvoke(New Action(AddressOf f.btnAceptar.PerformClick)))
             r.ToolStripButton1.PerformClick()
+            Assert.True(r.Enabled)
             Dim folio = CStr(Db("SELECT bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", a))
             Dim t = Texto(CType(Db("SELECT Doc FROM tblResguardos WHERE id_Resguardo = @p0", folio), Byte()))
             Assert.Equal(folio, CStr(Db("SELECT bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", b)))
-            r.cboFuncionarios.SelectedIndex = -1
-            r.cboFuncionarios.SelectedIndex = r.cboFuncionarios.FindStringExact(e1)
+            Elegir(r, e1)
             Assert.Equal(folio, r.lstResguardos.Text)
             Assert.Equal({"S" & u & "A", "S" & u & "B"}, Columna(r.dgrdBienes, "Serie").OrderBy(Function(x) x))
             Assert.Contains("RESGUARDO DE BIENES", t)
             Assert.Contains(e1, t)
             Assert.Contains("T" & u & "A", t)
+            Assert.Contains("T" & u & "B", t)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReasignarPasaElResguardoAOtroEmpleadoConFolioNuevo()
+        Dim a = Bien("A"), b = Bien("B")
+        Dim e1 = Empleado("1"), e2 = Empleado("2")
+        Dim folio = Resguardo(e1, a, b)
+        Using ui As New Ui
+            Principal().catresguardos.PerformClick()
+            Dim r = Forms.frmResguardosEx
+            Elegir(r, e1)
+            Recibe(ui, e2)
+            ui.OnForm(Of frmResguardar)(Sub(f) f.BeginInvoke(New Action(AddressOf f.btnAceptar.PerformClick)))
+            r.tsbEntregaRecepcion.PerformClick()
+            Dim nuevo = CStr(Db("SELECT bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", a))
+            Assert.NotEqual(folio, nuevo)
+            Assert.Equal(e2, Db("SELECT bieF_Nombre_Usuario FROM tblBien WHERE bieIdBien = @p0 AND bieF_No_Folio_Resguardo = @p1", b, nuevo))
+            Elegir(r, e2)
+            Assert.Equal(nuevo, r.lstResguardos.Text)
+            Assert.Equal({"S" & u & "A", "S" & u & "B"}, Columna(r.dgrdBienes, "Serie").OrderBy(Function(x) x))
+            Assert.Equal(-1, r.cboFuncionarios.FindStringExact(e1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LiberarDejaLosBienesSinResguardoYEscribeLaLiberacion()
+        Dim a = Bien("A"), b = Bien("B")
+        Dim e1 = Empleado("1")
+        Resguardo(e1, a, b)
+        Using ui As New Ui
+            Principal().catresguardos.PerformClick()
+            Dim r = Forms.frmResguardosEx
+            Elegir(r, e1)
+            Recibe(ui, e1)
+            ui.OnForm(Of frmResguardar)(Sub(f)
+                                            f.CheckBox1.Checked = True
+                                            f.BeginInvoke(New Action(AddressOf f.Button3.PerformClick))
+                                        End Sub)
+            r.tsbEntregaRecepcion.PerformClick()
+            Dim folio = CStr(Db("SELECT bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", a))
+            Assert.Equal("", Db("SELECT bieF_Nombre_Usuario FROM tblBien WHERE bieIdBien = @p0 AND bieF_No_Folio_Resguardo = @p1", b, folio))
+            Assert.Equal("Liberado", Db("SELECT Tipo FROM tblResguardos WHERE id_Resguardo = @p0", folio))
+            Assert.Contains(folio, r.lstliberacion.Items.Cast(Of DataRowView)().Select(Function(x) CStr(x(0).ToString())))
+            Assert.Equal(-1, r.cboFuncionarios.FindStringExact(e1))
+            Dim t = Texto(CType(Db("SELECT Doc FROM tblResguardos WHERE id_Resguardo = @p0", folio), Byte()))
+            Assert.Contains("LIBERACION DE BIENES", t)
             Assert.Contains("T" & u & "B", t)
         End Using
     End Sub
