@@ -824,8 +824,8 @@ Public Class frmFolios
         Dim buscar As String = GetSetting("ControldeActivos", "General", "PlantillaSalidas", "")
         Dim NombreSoloPlantilla As String = System.IO.Path.GetFileNameWithoutExtension("salidas2.xlsx")
         buscar = "c:\ControlActivos\Plantillas\salidas.xlsx"
-        Dim ab = dt1.Rows(0)("iscancelado").ToString.Trim
         Try
+            Dim ab = dt1.Rows(0)("iscancelado").ToString.Trim
             If ab.Contains("1") Or ab.Contains("rue") Then
                 hoja.Cells(37, "A").value = "CANCELADA - " & dt1.Rows(0)("detalles").ToString.Trim
                 NombreSoloPlantilla = System.IO.Path.GetFileNameWithoutExtension("cancel.xlsx")

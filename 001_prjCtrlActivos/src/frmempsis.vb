@@ -25,7 +25,7 @@ Public Class frmempsis
 
         Dim x As Integer = 0
         Dim idu As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
-        Dim bs() As String = Me.ids.Split("|")
+        Dim bs() As String = Me.ids.TrimEnd("|"c).Split("|")
         For x = 0 To bs.Length - 1
             pfExecQuery("insert into tblDetalles_Res(idbien,idfolio,iscancelado,idgen)values(" & bs(x) & "," & idres & ",0," & Val(idu).ToString & ")")
         Next

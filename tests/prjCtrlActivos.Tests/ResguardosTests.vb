@@ -41,6 +41,23 @@ Public Class ResguardosTests
         Return "F" & u & n
     End Function
 
+    ''' <summary>An IT-custody employee numbered N{u}{n}, named FS{u}{n}; returns its funId.</summary>
+    Private Function EmpleadoSis(n As String) As Integer
+        Return CInt(Db("INSERT INTO tblFuncSistemas (funNo_Empleado, funNombre_Usuario, funPuesto, funExtension, fun_mail) OUTPUT inserted.funId VALUES (@p0, @p1, 'SOPORTE', '44', 'x@y')", "N" & u & n, "FS" & u & n))
+    End Function
+
+    ''' <summary>Opens Resguardos > Sistemas with the given assets selected (the first one current).</summary>
+    Private Shared Function Sistemas(ParamArray bienes() As Integer) As frmResguardosSistemas
+        Principal().catresguardos.PerformClick()
+        Forms.frmResguardosEx.tsbResguardo.PerformClick()
+        Dim s = Forms.frmResguardosSistemas
+        Dim filas = s.Grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow AndAlso bienes.Contains(CInt(r.Cells("bieIdBien").Value))).ToList()
+        s.Grid.CurrentCell = filas(0).Cells("TAG")
+        s.Grid.ClearSelection()
+        filas.ForEach(Sub(r) r.Selected = True)
+        Return s
+    End Function
+
     ''' <summary>The assets given to the employee under a new receipt; returns its folio.</summary>
     Private Shared Function Resguardo(nombre As String, ParamArray bienes() As Integer) As String
         Dim folio = CStr(Db("INSERT INTO tblResguardos (Tipo, Firmado, id_funcionario, activo, idunres) OUTPUT inserted.id_Resguardo SELECT 'Permanente', 0, funId, 1, 1 FROM tblFuncionarios WHERE funNombre_Usuario = @p0", nombre))
@@ -93,7 +110,7 @@ Public Class ResguardosTests
     ''' <summary>The text of a PDF (pdftotext).</summary>
     Private Shared Function Texto(pdf As Byte()) As String
         Dim ruta = IO.Path.GetTempFileName()
-        IO.File.WriteAllBytes(ruta, pdf)
+        My.Computer.FileSystem.WriteAllBytes(ruta, pdf, False)
         Using p = Process.Start(New ProcessStartInfo("pdftotext", $"""{ruta}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Return p.StandardOutput.ReadToEnd()
         End Using
@@ -170,6 +187,26 @@ Public Class ResguardosTests
             Dim t = Texto(CType(Db("SELECT Doc FROM tblResguardos WHERE id_Resguardo = @p0", folio), Byte()))
             Assert.Contains("LIBERACION DE BIENES", t)
             Assert.Contains("T" & u & "B", t)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SistemasAsignaElBienYEscribeLaCartaResponsiva()
+        Dim a = Bien("A", 1)
+        Dim id = EmpleadoSis("1")
+        Using ui As New Ui
+            Dim s = Sistemas(a)
+            s.tsbModificar.PerformClick()
+            Dim e = Forms.frmempsis
+            e.cboFuncionarios.SelectedValue = id
+            e.OK_Button.PerformClick()
+            Dim folio = CStr(Db("SELECT idFolio FROM tbldetalles_res WHERE idbien = @p0 AND iscancelado = 0", a))
+            Assert.Equal("FS" & u & "1" & folio, Db("SELECT bieF_Nombre_Usuario + bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", a))
+            My.Computer.FileSystem.CreateDirectory("C:/ControlActivos/Folios") ' as opening frmFolios leaves it
+            Sistemas(a).ToolStripButton1.PerformClick()
+            Dim t = Texto(My.Computer.FileSystem.ReadAllBytes("C:/ControlActivos/Folios/Folios-" & folio & "_0.pdf"))
+            Assert.Contains("T" & u & "A", t)
+            Assert.Contains("FS" & u & "1", t)
         End Using
     End Sub
 End Class
