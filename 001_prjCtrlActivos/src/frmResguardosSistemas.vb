@@ -455,13 +455,12 @@ bieF_No_Folio_Resguardo = ''
     End Sub
 
     ''' <summary>
-    ''' Reads the whole file into memory. ReDim takes an upper bound, so a 1000-byte file gives a
-    ''' 1001-byte array whose last byte stays zero and is stored as well.
+    ''' Reads the whole file into memory. ReDim takes an upper bound, hence the length less one.
     ''' </summary>
     Function EncodeFile(ByVal srcFile As String) As Object
         Dim encoded() As Byte
         Dim fs As New FileStream(srcFile, FileMode.Open)
-        ReDim encoded(fs.Length)
+        ReDim encoded(fs.Length - 1)
         fs.Read(encoded, 0, fs.Length)
         fs.Close()
         Return encoded

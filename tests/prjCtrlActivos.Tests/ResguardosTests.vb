@@ -58,6 +58,29 @@ Public Class ResguardosTests
         Return s
     End Function
 
+    ''' <summary>The assets given to the IT-custody employee under a new letter, as frmempsis does; returns its folio.</summary>
+    Private Shared Function ResguardoSis(funId As Integer, ParamArray bienes() As Integer) As String
+        Dim folio = CStr(Db("INSERT INTO tblResguardos_sis (Fecha_ini, Firmado, Activo) OUTPUT inserted.Id_Resguardo VALUES (GETDATE(), 0, 1)"))
+        For Each b In bienes
+            Db("UPDATE tblBien SET bieF_Nombre_Usuario = f.funNombre_Usuario, bieF_No_Empleado = f.funNo_Empleado, bieF_No_Folio_Resguardo = @p0 FROM tblFuncSistemas f WHERE f.funId = @p1 AND bieIdBien = @p2", folio, funId, b)
+            Db("INSERT INTO tbldetalles_res (idbien, idFolio, iscancelado, idgen) VALUES (@p0, @p1, 0, 1)", b, folio)
+        Next
+        Return folio
+    End Function
+
+    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
+    Private Shared Sub Archivo(ui As Ui, ruta As String)
+        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
+        ui.Then_(Function()
+                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
+                     If f Is Nothing Then Return False
+                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
+                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
+                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
+                     Return True
+                 End Function)
+    End Sub
+
     ''' <summary>The assets given to the employee under a new receipt; returns its folio.</summary>
     Private Shared Function Resguardo(nombre As String, ParamArray bienes() As Integer) As String
         Dim folio = CStr(Db("INSERT INTO tblResguardos (Tipo, Firmado, id_funcionario, activo, idunres) OUTPUT inserted.id_Resguardo SELECT 'Permanente', 0, funId, 1, 1 FROM tblFuncionarios WHERE funNombre_Usuario = @p0", nombre))
@@ -73,11 +96,15 @@ Public Class ResguardosTests
         r.cboFuncionarios.SelectedIndex = r.cboFuncionarios.FindStringExact(nombre)
     End Sub
 
-    ''' <summary>Closes the windows a test left open, the main one too.</summary>
+    ''' <summary>Closes the windows a test left open and the dialogs they own, the main one too.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Close()
+        Dim abiertas = Application.OpenForms.Cast(Of Form)().ToList()
+        For Each o In abiertas.SelectMany(Function(f) f.OwnedForms)
+            o.Dispose() ' before their owners: Mono's finalizer of a dialog whose owner is gone throws
         Next
+        Forms.frmResguardar.Dispose() ' closed, it still owns frmBuscar
+        abiertas.Reverse()
+        abiertas.ForEach(Sub(f) f.Close())
     End Sub
 
     ''' <summary>The main window, signed in on first use in a test.</summary>
@@ -207,6 +234,26 @@ Public Class ResguardosTests
             Dim t = Texto(My.Computer.FileSystem.ReadAllBytes("C:/ControlActivos/Folios/Folios-" & folio & "_0.pdf"))
             Assert.Contains("T" & u & "A", t)
             Assert.Contains("FS" & u & "1", t)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SistemasLaFirmaSubidaSeDescargaIgual()
+        Dim a = Bien("A", 1)
+        Dim folio = ResguardoSis(EmpleadoSis("1"), a)
+        Dim firma = IO.Path.Combine(IO.Path.GetTempPath(), "firma" & u & ".pdf")
+        Dim bytes = Text.Encoding.ASCII.GetBytes("%PDF-1.4 firma " & u)
+        My.Computer.FileSystem.WriteAllBytes(firma, bytes, False)
+        Using ui As New Ui
+            Dim s = Sistemas(a)
+            Archivo(ui, firma)
+            s.btnfirmar.PerformClick()
+            Assert.Contains("¡Acción realizada!", ui.Messages)
+            Assert.Equal(1, Db("SELECT Firmado FROM tblResguardos_sis WHERE Id_Resguardo = @p0", folio))
+            Dim antes = My.Computer.FileSystem.GetFiles(IO.Path.GetTempPath(), FileIO.SearchOption.SearchTopLevelOnly, "*.pdf")
+            Sistemas(a).ToolStripButton2.PerformClick()
+            Dim bajada = My.Computer.FileSystem.GetFiles(IO.Path.GetTempPath(), FileIO.SearchOption.SearchTopLevelOnly, "*.pdf").Except(antes).Single()
+            Assert.Equal(bytes, My.Computer.FileSystem.ReadAllBytes(bajada))
         End Using
     End Sub
 End Class
