@@ -256,4 +256,18 @@ Public Class ResguardosTests
             Assert.Equal(bytes, My.Computer.FileSystem.ReadAllBytes(bajada))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub SistemasLiberarQuitaElResguardoYCancelaElDetalle()
+        Dim a = Bien("A", 1)
+        Dim folio = ResguardoSis(EmpleadoSis("1"), a)
+        Using ui As New Ui
+            Dim s = Sistemas(a)
+            s.btnLiberar.PerformClick()
+            Assert.Contains("Liberados con éxito", ui.Messages)
+            Assert.Equal("", Db("SELECT bieF_Nombre_Usuario + bieF_No_Empleado + bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", a))
+            Assert.Equal(True, Db("SELECT iscancelado FROM tbldetalles_res WHERE idbien = @p0 AND idFolio = @p1", a, folio))
+            Assert.Equal(DBNull.Value, Sistemas(a).Grid.CurrentRow.Cells("Folio_Resguardo").Value)
+        End Using
+    End Sub
 End Class
