@@ -55,7 +55,6 @@ Public Class frmEmpleadosSist
             dgrdLista.AllowUserToResizeRows = False
 
             dgrdLista.Columns.Clear()
-            dgrdLista.DataSource = dtsGRP.Tables("Bien")
             lblTot.Text = "Total: " & dgrdLista.Rows.Count
             ' funId has to stay the first column, because lfEliminar reads Cells(0) as the row
             ' key.
@@ -78,6 +77,7 @@ Public Class frmEmpleadosSist
             dgrdLista.Columns("funImagen").DataPropertyName = "funImagen"
             dgrdLista.Columns("funTag").DataPropertyName = "funTag"
             dgrdLista.Columns("fun_mail").DataPropertyName = "fun_mail"
+            dgrdLista.DataSource = dtsGRP.Tables("Bien")
 
             dgrdLista.Columns("funId").Visible = False
             dgrdLista.Columns("funNo_Empleado").Width = 60
@@ -141,7 +141,6 @@ Public Class frmEmpleadosSist
             dgrdLista.AllowUserToResizeRows = False
 
             dgrdLista.Columns.Clear()
-            dgrdLista.DataSource = dtsGRP.Tables("Bien")
             ' funId has to stay the first column, because lfEliminar reads Cells(0) as the row
             ' key.
             dgrdLista.Columns.Add("funId", "funId")
@@ -163,6 +162,7 @@ Public Class frmEmpleadosSist
             dgrdLista.Columns("funImagen").DataPropertyName = "funImagen"
             dgrdLista.Columns("funTag").DataPropertyName = "funTag"
             dgrdLista.Columns("fun_mail").DataPropertyName = "fun_mail"
+            dgrdLista.DataSource = dtsGRP.Tables("Bien")
 
             dgrdLista.Columns("funId").Visible = False
             dgrdLista.Columns("funNo_Empleado").Width = 60

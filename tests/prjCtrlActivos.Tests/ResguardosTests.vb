@@ -58,6 +58,21 @@ Public Class ResguardosTests
         Return s
     End Function
 
+    Private Shared Sub Protegido(c As Control, metodo As String, e As EventArgs)
+        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Opens Empleados Resguardos and clicks the employee's row (Buscar by number lists it).</summary>
+    Private Function EmpleadosSist(n As String) As frmEmpleadosSist
+        Principal().EmpleadosResguardosToolStripMenuItem.PerformClick()
+        Dim f = Forms.frmEmpleadosSist
+        f.RadioButton1.Checked = True
+        f.txtBusqueda.Text = "N" & u & n
+        f.Button2.PerformClick()
+        Protegido(f.dgrdLista, "OnCellClick", New DataGridViewCellEventArgs(1, 0))
+        Return f
+    End Function
+
     ''' <summary>The assets given to the IT-custody employee under a new letter, as frmempsis does; returns its folio.</summary>
     Private Shared Function ResguardoSis(funId As Integer, ParamArray bienes() As Integer) As String
         Dim folio = CStr(Db("INSERT INTO tblResguardos_sis (Fecha_ini, Firmado, Activo) OUTPUT inserted.Id_Resguardo VALUES (GETDATE(), 0, 1)"))
@@ -268,6 +283,32 @@ Public Class ResguardosTests
             Assert.Equal("", Db("SELECT bieF_Nombre_Usuario + bieF_No_Empleado + bieF_No_Folio_Resguardo FROM tblBien WHERE bieIdBien = @p0", a))
             Assert.Equal(True, Db("SELECT iscancelado FROM tbldetalles_res WHERE idbien = @p0 AND idFolio = @p1", a, folio))
             Assert.Equal(DBNull.Value, Sistemas(a).Grid.CurrentRow.Cells("Folio_Resguardo").Value)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmpleadosSistAltaCambioYBaja()
+        Db("INSERT INTO tblPuesto (puePuesto) VALUES (@p0)", "PU" & u)
+        Using ui As New Ui
+            Principal().EmpleadosResguardosToolStripMenuItem.PerformClick()
+            Dim f = Forms.frmEmpleadosSist
+            f.tsbNuevo.PerformClick()
+            f.txtClave.Text = "N" & u & "1"
+            f.txtNombre.Text = " fs " & u.ToLower() & " "
+            f.cboPuesto.SelectedItem = "PU" & u
+            f.TxtTag.Text = "TAG" & u
+            f.txtmail.Text = "fs@x"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("PU" & u & "|TAG" & u & "|fs@x", Db("SELECT funPuesto + '|' + funTag + '|' + fun_mail FROM tblFuncSistemas WHERE funNo_Empleado = @p0 AND funNombre_Usuario = @p1", "N" & u & "1", "FS " & u))
+            f = EmpleadosSist("1")
+            Assert.Equal("FS " & u, f.txtNombre.Text)
+            f.tsbModificar.PerformClick()
+            f.txtNombre.Text = "OTRO " & u
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("OTRO " & u, Db("SELECT funNombre_Usuario FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "1"))
+            f.tsbEliminar.PerformClick()
+            Assert.Equal(0, Db("SELECT COUNT(*) FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "1"))
+            Assert.Equal(0, f.dgrdLista.Rows.Count)
         End Using
     End Sub
 End Class
