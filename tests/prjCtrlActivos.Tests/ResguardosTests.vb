@@ -58,6 +58,21 @@ Public Class ResguardosTests
         Return s
     End Function
 
+    ''' <summary>A workbook with one sheet and its rows (header first), saved by the Excel stand-in; returns its path.</summary>
+    Private Function Libro(hoja As String, ParamArray filas()() As String) As String
+        Dim wb = New Microsoft.Office.Interop.Excel.Application().Workbooks.Add()
+        Dim ws = wb.Worksheets(1)
+        ws.Name = hoja
+        For r = 0 To filas.Length - 1
+            For c = 0 To filas(r).Length - 1
+                ws.Cells(r + 1, c + 1) = filas(r)(c)
+            Next
+        Next
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), u & ".xlsx")
+        wb.SaveAs(ruta)
+        Return ruta
+    End Function
+
     Private Shared Sub Protegido(c As Control, metodo As String, e As EventArgs)
         c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
     End Sub
@@ -309,6 +324,39 @@ Public Class ResguardosTests
             f.tsbEliminar.PerformClick()
             Assert.Equal(0, Db("SELECT COUNT(*) FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "1"))
             Assert.Equal(0, f.dgrdLista.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmpleadosSistImportaAltasYCambiosPorNumero()
+        EmpleadoSis("1")
+        Dim ruta = Libro("Funcionarios", {"NUMERO", "NOMBRE", "PUESTO", "MAIL"}, {"n" & u & "1", "Uno", "Jefe", "uno@x"}, {"n" & u & "2", "Dos", "Apoyo", "dos@x"})
+        Using ui As New Ui
+            Principal().EmpleadosResguardosToolStripMenuItem.PerformClick()
+            Archivo(ui, ruta)
+            Forms.frmEmpleadosSist.tsbResguardo.PerformClick()
+            Assert.Single(ui.Messages, Function(m) m.StartsWith("Importación finalizado con éxito."))
+        End Using
+        Assert.Equal("UNO|JEFE|UNO@X|44", Db("SELECT funNombre_Usuario + '|' + funPuesto + '|' + fun_mail + '|' + funExtension FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "1"))
+        Assert.Equal("DOS|APOYO|DOS@X", Db("SELECT funNombre_Usuario + '|' + funPuesto + '|' + fun_mail FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "2"))
+    End Sub
+
+    <Fact>
+    Public Sub EmpleadosSistGuardaLaFotoElegida()
+        EmpleadoSis("1")
+        Dim foto = IO.Path.Combine(IO.Path.GetTempPath(), "foto" & u & ".jpg")
+        Using b As New Drawing.Bitmap(8, 8)
+            b.Save(foto, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Using ui As New Ui
+            Dim f = EmpleadosSist("1")
+            f.tsbModificar.PerformClick()
+            Archivo(ui, foto)
+            f.Button1.PerformClick()
+            Assert.NotNull(f.logo.BackgroundImage)
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("foto" & u & ".jpg", Db("SELECT funImagen FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "1"))
+            Assert.True(My.Computer.FileSystem.FileExists("C:/ControlActivos/tmp/images/foto" & u & ".jpg"))
         End Using
     End Sub
 End Class
