@@ -248,6 +248,23 @@ Public Class ResguardosTests
     End Sub
 
     <Fact>
+    Public Sub ImprimirPdfEscribeElDocumentoDelResguardoElegido()
+        Dim e1 = Empleado("1")
+        Dim folio = Resguardo(e1, Bien("A"))
+        Dim doc = Text.Encoding.ASCII.GetBytes("%PDF-1.4 resguardo " & u)
+        Db("UPDATE tblResguardos SET Doc = @p0 WHERE id_Resguardo = @p1", doc, folio)
+        Using ui As New Ui
+            Principal().catresguardos.PerformClick()
+            Dim r = Forms.frmResguardosEx
+            Elegir(r, e1)
+            Dim antes = My.Computer.FileSystem.GetFiles(IO.Path.GetTempPath(), FileIO.SearchOption.SearchTopLevelOnly, "*.pdf")
+            r.ToolStripButton2.PerformClick()
+            Dim escrito = My.Computer.FileSystem.GetFiles(IO.Path.GetTempPath(), FileIO.SearchOption.SearchTopLevelOnly, "*.pdf").Except(antes).Single()
+            Assert.Equal(doc, My.Computer.FileSystem.ReadAllBytes(escrito))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SistemasAsignaElBienYEscribeLaCartaResponsiva()
         Dim a = Bien("A", 1)
         Dim id = EmpleadoSis("1")
