@@ -200,6 +200,32 @@ Public Class ResguardosTests
     End Sub
 
     <Fact>
+    Public Sub BuscarNoOfreceUnBienQueYaTieneResguardo()
+        Dim e1 = Empleado("1")
+        Resguardo(e1, Bien("A"))
+        Dim filas = -1
+        Using ui As New Ui
+            Principal().catresguardos.PerformClick()
+            Recibe(ui, e1)
+            ui.OnForm(Of frmResguardar)(Sub(f)
+                                            f.cmbFiltro.SelectedItem = "Tag"
+                                            f.txtBuscar.Text = "T" & u & "A"
+                                            f.BeginInvoke(New Action(AddressOf f.btnBuscar.PerformClick))
+                                        End Sub)
+            ui.OnForm(Of frmBuscar)(Sub(f)
+                                        filas = f.dgvBienes.Rows.Count
+                                        f.tsbSalir.PerformClick()
+                                    End Sub)
+            ui.OnForm(Of frmResguardar)(Sub(f)
+                                            If f.dgv.Rows.Cast(Of DataGridViewRow).Any(Function(r) Not r.IsNewRow) Then filas = -2
+                                            f.btnCancelar.PerformClick()
+                                        End Sub)
+            Forms.frmResguardosEx.ToolStripButton1.PerformClick()
+        End Using
+        Assert.Equal(0, filas)
+    End Sub
+
+    <Fact>
     Public Sub ReasignarPasaElResguardoAOtroEmpleadoConFolioNuevo()
         Dim a = Bien("A"), b = Bien("B")
         Dim e1 = Empleado("1"), e2 = Empleado("2")
@@ -281,6 +307,17 @@ Public Class ResguardosTests
             Dim t = Texto(My.Computer.FileSystem.ReadAllBytes("C:/ControlActivos/Folios/Folios-" & folio & "_0.pdf"))
             Assert.Contains("T" & u & "A", t)
             Assert.Contains("FS" & u & "1", t)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SistemasNoAsignaUnBienConFolioActivo()
+        Dim a = Bien("A", 1)
+        ResguardoSis(EmpleadoSis("1"), a)
+        Using ui As New Ui
+            Sistemas(a).tsbModificar.PerformClick()
+            Assert.Equal({"Ha seleccionado bienes que tienen folios activos, liberelos antes de continuar"}, ui.Messages)
+            Assert.Null(Ui.Find(Of frmempsis)())
         End Using
     End Sub
 
