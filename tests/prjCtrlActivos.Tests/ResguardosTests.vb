@@ -46,16 +46,23 @@ Public Class ResguardosTests
         Return CInt(Db("INSERT INTO tblFuncSistemas (funNo_Empleado, funNombre_Usuario, funPuesto, funExtension, fun_mail) OUTPUT inserted.funId VALUES (@p0, @p1, 'SOPORTE', '44', 'x@y')", "N" & u & n, "FS" & u & n))
     End Function
 
-    ''' <summary>Opens Resguardos > Sistemas with the given assets selected (the first one current).</summary>
-    Private Shared Function Sistemas(ParamArray bienes() As Integer) As frmResguardosSistemas
-        Principal().catresguardos.PerformClick()
-        Forms.frmResguardosEx.tsbResguardo.PerformClick()
-        Dim s = Forms.frmResguardosSistemas
-        Dim filas = s.Grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow AndAlso bienes.Contains(CInt(r.Cells("bieIdBien").Value))).ToList()
-        s.Grid.CurrentCell = filas(0).Cells("TAG")
-        s.Grid.ClearSelection()
-        filas.ForEach(Sub(r) r.Selected = True)
-        Return s
+    ''' <summary>The assets given to the employee under a new receipt; returns its folio.</summary>
+    Private Shared Function Resguardo(nombre As String, ParamArray bienes() As Integer) As String
+        Dim folio = CStr(Db("INSERT INTO tblResguardos (Tipo, Firmado, id_funcionario, activo, idunres) OUTPUT inserted.id_Resguardo SELECT 'Permanente', 0, funId, 1, 1 FROM tblFuncionarios WHERE funNombre_Usuario = @p0", nombre))
+        For Each b In bienes
+            Db("UPDATE tblBien SET bieF_Nombre_Usuario = @p0, bieF_No_Folio_Resguardo = @p1 WHERE bieIdBien = @p2", nombre, folio, b)
+        Next
+        Return folio
+    End Function
+
+    ''' <summary>The assets given to the IT-custody employee under a new letter, as frmempsis does; returns its folio.</summary>
+    Private Shared Function ResguardoSis(funId As Integer, ParamArray bienes() As Integer) As String
+        Dim folio = CStr(Db("INSERT INTO tblResguardos_sis (Fecha_ini, Firmado, Activo) OUTPUT inserted.Id_Resguardo VALUES (GETDATE(), 0, 1)"))
+        For Each b In bienes
+            Db("UPDATE tblBien SET bieF_Nombre_Usuario = f.funNombre_Usuario, bieF_No_Empleado = f.funNo_Empleado, bieF_No_Folio_Resguardo = @p0 FROM tblFuncSistemas f WHERE f.funId = @p1 AND bieIdBien = @p2", folio, funId, b)
+            Db("INSERT INTO tbldetalles_res (idbien, idFolio, iscancelado, idgen) VALUES (@p0, @p1, 0, 1)", b, folio)
+        Next
+        Return folio
     End Function
 
     ''' <summary>A workbook with one sheet and its rows (header first), saved by the Excel stand-in; returns its path.</summary>
@@ -73,31 +80,6 @@ Public Class ResguardosTests
         Return ruta
     End Function
 
-    Private Shared Sub Protegido(c As Control, metodo As String, e As EventArgs)
-        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
-    End Sub
-
-    ''' <summary>Opens Empleados Resguardos and clicks the employee's row (Buscar by number lists it).</summary>
-    Private Function EmpleadosSist(n As String) As frmEmpleadosSist
-        Principal().EmpleadosResguardosToolStripMenuItem.PerformClick()
-        Dim f = Forms.frmEmpleadosSist
-        f.RadioButton1.Checked = True
-        f.txtBusqueda.Text = "N" & u & n
-        f.Button2.PerformClick()
-        Protegido(f.dgrdLista, "OnCellClick", New DataGridViewCellEventArgs(1, 0))
-        Return f
-    End Function
-
-    ''' <summary>The assets given to the IT-custody employee under a new letter, as frmempsis does; returns its folio.</summary>
-    Private Shared Function ResguardoSis(funId As Integer, ParamArray bienes() As Integer) As String
-        Dim folio = CStr(Db("INSERT INTO tblResguardos_sis (Fecha_ini, Firmado, Activo) OUTPUT inserted.Id_Resguardo VALUES (GETDATE(), 0, 1)"))
-        For Each b In bienes
-            Db("UPDATE tblBien SET bieF_Nombre_Usuario = f.funNombre_Usuario, bieF_No_Empleado = f.funNo_Empleado, bieF_No_Folio_Resguardo = @p0 FROM tblFuncSistemas f WHERE f.funId = @p1 AND bieIdBien = @p2", folio, funId, b)
-            Db("INSERT INTO tbldetalles_res (idbien, idFolio, iscancelado, idgen) VALUES (@p0, @p1, 0, 1)", b, folio)
-        Next
-        Return folio
-    End Function
-
     ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
     Private Shared Sub Archivo(ui As Ui, ruta As String)
         Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -111,19 +93,21 @@ Public Class ResguardosTests
                  End Function)
     End Sub
 
-    ''' <summary>The assets given to the employee under a new receipt; returns its folio.</summary>
-    Private Shared Function Resguardo(nombre As String, ParamArray bienes() As Integer) As String
-        Dim folio = CStr(Db("INSERT INTO tblResguardos (Tipo, Firmado, id_funcionario, activo, idunres) OUTPUT inserted.id_Resguardo SELECT 'Permanente', 0, funId, 1, 1 FROM tblFuncionarios WHERE funNombre_Usuario = @p0", nombre))
-        For Each b In bienes
-            Db("UPDATE tblBien SET bieF_Nombre_Usuario = @p0, bieF_No_Folio_Resguardo = @p1 WHERE bieIdBien = @p2", nombre, folio, b)
-        Next
-        Return folio
+    ''' <summary>The text of a PDF (pdftotext).</summary>
+    Private Shared Function Texto(pdf As Byte()) As String
+        Dim ruta = IO.Path.GetTempFileName()
+        My.Computer.FileSystem.WriteAllBytes(ruta, pdf, False)
+        Using p = Process.Start(New ProcessStartInfo("pdftotext", $"""{ruta}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return p.StandardOutput.ReadToEnd()
+        End Using
     End Function
 
-    ''' <summary>Chooses the employee in frmResguardosEx (from no choice, so the receipts always load).</summary>
-    Private Shared Sub Elegir(r As frmResguardosEx, nombre As String)
-        r.cboFuncionarios.SelectedIndex = -1
-        r.cboFuncionarios.SelectedIndex = r.cboFuncionarios.FindStringExact(nombre)
+    Private Shared Function Columna(g As DataGridView, col As String) As List(Of String)
+        Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(col).Value.ToString())).ToList()
+    End Function
+
+    Private Shared Sub Protegido(c As Control, metodo As String, e As EventArgs)
+        c.GetType().GetMethod(metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
     ''' <summary>Closes the windows a test left open and the dialogs they own, the main one too.</summary>
@@ -141,6 +125,12 @@ Public Class ResguardosTests
     Private Shared Function Principal() As frmPrincipalEx
         Return If(Forms.frmPrincipalEx.Visible, Forms.frmPrincipalEx, Entrar())
     End Function
+
+    ''' <summary>Chooses the employee in frmResguardosEx (from no choice, so the receipts always load).</summary>
+    Private Shared Sub Elegir(r As frmResguardosEx, nombre As String)
+        r.cboFuncionarios.SelectedIndex = -1
+        r.cboFuncionarios.SelectedIndex = r.cboFuncionarios.FindStringExact(nombre)
+    End Sub
 
     ''' <summary>Chooses the employee in the receiving-employee dialog.</summary>
     Private Shared Sub Recibe(ui As Ui, nombre As String)
@@ -160,17 +150,27 @@ Public Class ResguardosTests
         ui.OnForm(Of frmBuscar)(Sub(f) f.tsbAceptar.PerformClick())
     End Sub
 
-    Private Shared Function Columna(g As DataGridView, col As String) As List(Of String)
-        Return g.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(col).Value.ToString())).ToList()
+    ''' <summary>Opens Resguardos > Sistemas with the given assets selected (the first one current).</summary>
+    Private Shared Function Sistemas(ParamArray bienes() As Integer) As frmResguardosSistemas
+        Principal().catresguardos.PerformClick()
+        Forms.frmResguardosEx.tsbResguardo.PerformClick()
+        Dim s = Forms.frmResguardosSistemas
+        Dim filas = s.Grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow AndAlso bienes.Contains(CInt(r.Cells("bieIdBien").Value))).ToList()
+        s.Grid.CurrentCell = filas(0).Cells("TAG")
+        s.Grid.ClearSelection()
+        filas.ForEach(Sub(r) r.Selected = True)
+        Return s
     End Function
 
-    ''' <summary>The text of a PDF (pdftotext).</summary>
-    Private Shared Function Texto(pdf As Byte()) As String
-        Dim ruta = IO.Path.GetTempFileName()
-        My.Computer.FileSystem.WriteAllBytes(ruta, pdf, False)
-        Using p = Process.Start(New ProcessStartInfo("pdftotext", $"""{ruta}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Return p.StandardOutput.ReadToEnd()
-        End Using
+    ''' <summary>Opens Empleados Resguardos and clicks the employee's row (Buscar by number lists it).</summary>
+    Private Function EmpleadosSist(n As String) As frmEmpleadosSist
+        Principal().EmpleadosResguardosToolStripMenuItem.PerformClick()
+        Dim f = Forms.frmEmpleadosSist
+        f.RadioButton1.Checked = True
+        f.txtBusqueda.Text = "N" & u & n
+        f.Button2.PerformClick()
+        Protegido(f.dgrdLista, "OnCellClick", New DataGridViewCellEventArgs(1, 0))
+        Return f
     End Function
 
     <Fact>
