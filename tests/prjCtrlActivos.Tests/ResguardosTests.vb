@@ -10,16 +10,6 @@ Public Class ResguardosTests
     Implements IDisposable
     Private ReadOnly u As String = Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper()
 
-    Private Shared Function Db(sql As String, ParamArray prm() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
-            For i = 0 To prm.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, prm(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>Adds a row to tblX and returns its idX.</summary>
     Private Shared Function Id(tabla As String, columnas As String, ParamArray v() As Object) As Integer
         Return CInt(Db($"INSERT INTO {tabla} ({columnas}) OUTPUT inserted.id{tabla.Substring(3)} VALUES ({String.Join(",", v.Select(Function(x, i) "@p" & i))})", v))
@@ -79,19 +69,6 @@ Public Class ResguardosTests
         wb.SaveAs(ruta)
         Return ruta
     End Function
-
-    ''' <summary>Answers the next open-file dialog with the path (Mono's FileDialog keeps the name in a combo box).</summary>
-    Private Shared Sub Archivo(ui As Ui, ruta As String)
-        Const bf = BindingFlags.NonPublic Or BindingFlags.Instance
-        ui.Then_(Function()
-                     Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType().Name = "DialogForm" AndAlso x.Visible)
-                     If f Is Nothing Then Return False
-                     Dim d = f.GetType().GetField("owner", bf).GetValue(f)
-                     CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(d), ComboBox).Text = ruta
-                     GetType(FileDialog).GetMethod("OnClickOpenSaveButton", bf).Invoke(d, {Nothing, EventArgs.Empty})
-                     Return True
-                 End Function)
-    End Sub
 
     ''' <summary>The text of a PDF (pdftotext).</summary>
     Private Shared Function Texto(pdf As Byte()) As String
