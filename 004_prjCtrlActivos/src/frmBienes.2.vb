@@ -36,7 +36,7 @@ Partial Class frmBienes
         Me.txtDescripcion.Text = l2ObjCBien.BienDesc
         Me.txtModelo.Text = l2ObjCBien.Modelo
         Me.txtNoSerie.Text = l2ObjCBien.NumSerie
-        Me.dtFecha.Text = l2ObjCBien.FechaIngreso
+        Me.dtFecha.Value = l2ObjCBien.FechaIngreso
         Me.txtClave.Text = l2ObjCBien.Clave
         Me.txtCodBarGob.Text = l2ObjCBien.CBGobierno
         Me.cboGarantia.Text = l2ObjCBien.CBDependencia
@@ -123,7 +123,7 @@ Partial Class frmBienes
         Me.cboColor.Text = ""
         Me.cboMaterial.Text = ""
         Me.txtNoSerie.Text = ""
-        Me.dtFecha.Text = CStr(Date.Today)
+        Me.dtFecha.Value = Date.Today
         Me.txtClave.Text = ""
         Me.txtCodBarGob.Text = ""
         Me.cboGarantia.Text = "No"

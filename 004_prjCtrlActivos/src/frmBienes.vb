@@ -184,9 +184,9 @@ Partial Friend Class frmBienes
         ' One highlighted row goes through a single delete with its own confirmation. A range goes
         ' through the bulk path below.
         If grdGrid.Row = grdGrid.RowSel Then
-            ' Column 6 holds the availability mark. Chr(168) blocks deletion here and blocks
+            ' Column 7 holds the availability mark. Chr(168) blocks deletion here and blocks
             ' custodian assignment in tsbResguardo_Click.
-            If grdGrid.get_TextMatrix(grdGrid.Row, 6) = Chr(168) Then
+            If grdGrid.get_TextMatrix(grdGrid.Row, 7) = Chr(168) Then
                 MsgBox("El bien no se puede eliminar por que no esta disponible.", MsgBoxStyle.Exclamation, "Bienes")
             Else
                 If MsgBox("Esta seguro de que desea eliminar el registro: " & vbCrLf & vbCrLf & "Descripcion: " & vbTab & grdGrid.get_TextMatrix(grdGrid.Row, 1) & vbCrLf & "Marca:       " & vbTab & grdGrid.get_TextMatrix(grdGrid.Row, 2) & vbCrLf & "Modelo:      " & vbTab & grdGrid.get_TextMatrix(grdGrid.Row, 3), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Bienes") = MsgBoxResult.No Then Exit Sub
@@ -221,10 +221,10 @@ Partial Friend Class frmBienes
             End If
 
             For lint = lintdesde To lintHasta
-                ' Only rows whose column 6 holds Chr(254) are collected. Rows marked Chr(168), or
+                ' Only rows whose column 7 holds Chr(254) are collected. Rows marked Chr(168), or
                 ' with any other value, are left out, so the count shown afterwards is the number
                 ' actually sent for deletion.
-                If grdGrid.get_TextMatrix(lint, 6) = Chr(254) Then
+                If grdGrid.get_TextMatrix(lint, 7) = Chr(254) Then
                     lintID = grdGrid.get_TextMatrix(lint, 0)
                     lCol.Add(lintID)
                 End If
@@ -255,7 +255,7 @@ Partial Friend Class frmBienes
         lfrmFuncionarioResguardo = New frmFuncionarioResguardo
 
         If grdGrid.Rows <= 1 Then Exit Sub
-        If grdGrid.get_TextMatrix(grdGrid.Row, 6) = Chr(168) Then
+        If grdGrid.get_TextMatrix(grdGrid.Row, 7) = Chr(168) Then
             MsgBox("El bien no se puede agregar a un resguardo por que no esta disponible.", MsgBoxStyle.Exclamation, "Bienes")
             Exit Sub
         End If

@@ -6,8 +6,16 @@ Imports AxMSFlexGridLib
 Public Class Sistema004Tests
     Implements IDisposable
 
+    ' 004 reads and writes dates as the Mexican machines it was written for do (CDate("31/12/2099"), CStr(Today) into a date picker)
+    Private ReadOnly cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+
+    Public Sub New()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Sesion.CerrarTodo()
+        Threading.Thread.CurrentThread.CurrentCulture = cultura
     End Sub
 
     Private Shared Function C(f As Form, nombre As String) As Object
@@ -60,11 +68,10 @@ Public Class Sistema004Tests
     End Sub
 
     ''' <summary>Adds, renames and deletes an entry of a one-text catalog kept in the flex grid's column 1.</summary>
-    Private Shared Sub Catalogo(Of T As Form)(item As Func(Of frmPrincipal, ToolStripItem), tabla As String, columna As String)
+    Private Shared Sub Catalogo(f As Form, tabla As String, columna As String)
         Dim nombre = Nuevo(), otro = Nuevo()
         Dim cuenta = Function(n As String) CInt(Dato($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = @p0", n))
         Using ui As New Ui
-            Dim f = Abrir(Of T)(item)
             Dim grid = CType(C(f, "grdGrid"), AxMSFlexGrid)
             Dialogo(ui, nombre)
             C(f, "tsbNuevo").PerformClick()
@@ -83,26 +90,174 @@ Public Class Sistema004Tests
 
     <Fact>
     Public Sub Colores()
-        Catalogo(Of frmColores)(Function(p) p.tsmiBienesColores, "Colores", "colColor")
+        Catalogo(Abrir(Of frmColores)(Function(p) p.tsmiBienesColores), "Colores", "colColor")
     End Sub
 
     <Fact>
     Public Sub Materiales()
-        Catalogo(Of frmMateriales)(Function(p) p.tsmiBienesMateriales, "Materiales", "matMaterial")
+        Catalogo(Abrir(Of frmMateriales)(Function(p) p.tsmiBienesMateriales), "Materiales", "matMaterial")
     End Sub
 
     <Fact>
     Public Sub Equipos()
-        Catalogo(Of frmEquipos)(Function(p) p.tsmiBienesDescBienes, "Equipos", "equEquipo")
+        Catalogo(Abrir(Of frmEquipos)(Function(p) p.tsmiBienesDescBienes), "Equipos", "equEquipo")
     End Sub
 
     <Fact>
     Public Sub Puestos()
-        Catalogo(Of frmPuestos)(Function(p) p.PuestosToolStripMenuItem, "Puestos", "pstPuesto")
+        Catalogo(Abrir(Of frmPuestos)(Function(p) p.PuestosToolStripMenuItem), "Puestos", "pstPuesto")
     End Sub
 
     <Fact>
     Public Sub CategoriasDeBienes()
-        Catalogo(Of frmcategoriadebienes)(Function(p) p.tsmiBienesCategoBienes, "CategoBienes", "catCatDesc")
+        Catalogo(Abrir(Of frmcategoriadebienes)(Function(p) p.tsmiBienesCategoBienes), "CategoBienes", "catCatDesc")
+    End Sub
+
+    <Fact>
+    Public Sub MotivosDeCambioDeEstado()
+        ' no item of the main window is wired to it: its own handler tsbCatEstBienes_Click opens it
+        GetType(frmPrincipal).GetMethod("tsbCatEstBienes_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Principal(), {Nothing, EventArgs.Empty})
+        Catalogo(Forms.frmMotivosCambioEstado, "MotivosCambioEstado", "motDescMotCambio")
+    End Sub
+
+    ''' <summary>A new area in the program's catalogue tblArea, which 004 reads as its areas; returns its id.</summary>
+    Private Shared Function Area() As Integer
+        Return CInt(Dato("INSERT INTO tblArea (NombreArea) OUTPUT inserted.idArea VALUES (@p0)", Nuevo()))
+    End Function
+
+    Private Shared Function Depto(idArea As Integer, Optional nombre As String = Nothing) As Integer
+        Return CInt(Dato("INSERT INTO Departamentos (depDescDepto, depIdArea, depActivo) OUTPUT inserted.depIdDepto VALUES (@p0, @p1, 1)", If(nombre, Nuevo()), idArea))
+    End Function
+
+    Private Shared Function Funcionario(idDepto As Integer, Optional nombre As String = Nothing) As Integer
+        Return CInt(Dato("INSERT INTO Funcionarios (funNombre, funApePat, funApeMat, funIdDepto, funActivo) OUTPUT inserted.funIdFuncionario VALUES (@p0, 'PAT', 'MAT', @p1, 1)", If(nombre, Nuevo()), idDepto))
+    End Function
+
+    ''' <summary>Selects the combo's item that ends with the id (004's combos carry it after 300 spaces).</summary>
+    Private Shared Sub Elegir(cbo As ComboBox, id As Integer)
+        cbo.SelectedItem = cbo.Items.Cast(Of Object).First(Function(x) Val(Strings.Right(CStr(x), 5)) = id)
+    End Sub
+
+    <Fact>
+    Public Sub EstadosDeBienesDesdeBienes()
+        Dim nombre = Nuevo(), otro = Nuevo(), cuenta = Function(n As String) CInt(Dato("SELECT COUNT(*) FROM EstadoBien WHERE estDescEstado = @p0 AND estInactivaBien = 1", n))
+        Dim vistos As New List(Of Integer)
+        Using ui As New Ui
+            Dim b = Abrir(Of frmBienes)(Function(p) p.tsbCatBienes)
+            ui.OnForm(Of frmEstadodeBienes)(Sub(f)
+                                                f.txtDescripcion.Text = nombre
+                                                f.chkInactivaBien.Checked = True
+                                                f.cmdAgregar.PerformClick()
+                                                vistos.Add(cuenta(nombre))
+                                                f.grdEstados.CurrentCell = f.grdEstados.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = nombre).Cells(1)
+                                                f.txtDescripcion.Text = otro
+                                                f.cmdModificar.PerformClick()
+                                                vistos.Add(cuenta(nombre) + 10 * cuenta(otro))
+                                                f.grdEstados.CurrentCell = f.grdEstados.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = otro).Cells(1)
+                                                f.BeginInvoke(Sub() f.cmdEliminar.PerformClick())
+                                            End Sub)
+            ui.Then_(Function()
+                         If cuenta(otro) > 0 Then Return False
+                         Ui.Find(Of frmEstadodeBienes).Close()
+                         Return True
+                     End Function)
+            b.tsbNuevo.PerformClick()
+            b.cmdCatEstado.PerformClick()
+            b.tsbCancelar.PerformClick()
+            b.Close()
+        End Using
+        Assert.Equal({1, 10}, vistos)
+    End Sub
+
+    <Fact>
+    Public Sub Departamentos()
+        Dim idArea = Area(), jefe = Funcionario(Depto(idArea)), nombre = Nuevo(), otro = Nuevo()
+        Dim guardado = Function(n As String) Dato("SELECT CAST(depIdArea AS varchar(10)) + '/' + CAST(depIdFuncionario AS varchar(10)) FROM Departamentos WHERE depDescDepto = @p0", n)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmdepartamentos)(Function(p) p.tsbCatDeptos)
+            Elegir(f.cboAreaFiltro, idArea)
+            f.tsbNuevo.PerformClick()
+            f.txtDescripcion.Text = nombre
+            Elegir(f.cboFuncionario, jefe)
+            f.tsbGuardar.PerformClick()
+            Assert.Equal(idArea & "/" & jefe, guardado(nombre))
+            Fila(f.grdGrid, 1, nombre)
+            Assert.StartsWith(Dato("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", jefe) & " PAT MAT", f.grdGrid.get_TextMatrix(f.grdGrid.Row, 2))
+            f.tsbModificar.PerformClick()
+            f.txtDescripcion.Text = otro
+            f.tsbGuardar.PerformClick()
+            Assert.Equal({Nothing, idArea & "/" & jefe}, {guardado(nombre), guardado(otro)})
+            Fila(f.grdGrid, 1, otro)
+            f.tsbEliminar.PerformClick()
+            Assert.Null(guardado(otro))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Empleados()
+        Dim idArea = Area(), idDepto = Depto(idArea), nombre = Nuevo(), otro = Nuevo()
+        Dim guardado = Function(n As String) Dato("SELECT funApePat + '/' + funPuesto + '/' + CAST(funIdDepto AS varchar(10)) FROM Funcionarios WHERE funNombre = @p0", n)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmFuncionarios)(Function(p) p.tsbCatFuncionarios)
+            Elegir(f.cboFiltroArea, idArea)
+            Elegir(f.cboFiltroDepartamento, idDepto)
+            f.tsbNuevo.PerformClick()
+            f.txtNombre.Text = nombre
+            f.txtAPaterno.Text = "PEREZ"
+            f.txtPuesto.Text = "JEFE"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("PEREZ/JEFE/" & idDepto, guardado(nombre))
+            Fila(f.grdGrid, 3, nombre)
+            f.tsbModificar.PerformClick()
+            f.txtNombre.Text = otro
+            f.tsbGuardar.PerformClick()
+            Assert.Equal({Nothing, "PEREZ/JEFE/" & idDepto}, {guardado(nombre), guardado(otro)})
+            Fila(f.grdGrid, 3, otro)
+            f.tsbEliminar.PerformClick()
+            Assert.Null(guardado(otro))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A category, a brand (tblMarca, listed under every category) and a state; returns their ids.</summary>
+    Private Shared Function Catalogos() As Integer()
+        Return {CInt(Dato("INSERT INTO CategoBienes (catCatDesc) OUTPUT inserted.catIdCat VALUES (@p0)", Nuevo())),
+                CInt(Dato("INSERT INTO tblMarca (NombreMarca) OUTPUT inserted.idMarca VALUES (@p0)", Nuevo())),
+                CInt(Dato("INSERT INTO EstadoBien (estDescEstado, estInactivaBien) OUTPUT inserted.estIdEstado VALUES (@p0, 0)", Nuevo()))}
+    End Function
+
+    ''' <summary>Fills frmBienes' required fields for a new asset of the given description.</summary>
+    Private Shared Sub NuevoBien(b As frmBienes, desc As String, ids As Integer())
+        b.tsbNuevo.PerformClick()
+        Elegir(b.cboCategoria, ids(0))
+        Elegir(b.cboMarca, ids(1))
+        Elegir(b.cboEstado, ids(2))
+        b.txtDescripcion.Text = desc
+        b.txtModelo.Text = "M1"
+        b.cboStatusActivo.SelectedIndex = 0 ' Alta
+        b.txtClave.Text = "9" & desc.Substring(1)
+    End Sub
+
+    <Fact>
+    Public Sub Bienes()
+        Dim ids = Catalogos(), desc = Nuevo()
+        Dim guardado = Function() Dato("SELECT bieModelo + '/' + CAST(bieIdCat AS varchar(10)) + '/' + CAST(bieIdMarca AS varchar(10)) + '/' + bieClave FROM Bienes WHERE bieBienDesc = @p0", desc)
+        Using ui As New Ui
+            Dim b = Abrir(Of frmBienes)(Function(p) p.tsbCatBienes)
+            NuevoBien(b, desc, ids)
+            b.tsbGuardar.PerformClick()
+            Assert.Equal($"M1/{ids(0)}/{ids(1)}/9{desc.Substring(1)}", guardado())
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM Equipos WHERE equEquipo = @p0", desc)))  ' a new description joins the equipment list
+            Fila(b.grdGrid, 2, desc)
+            b.tsbModificar.PerformClick()
+            b.txtModelo.Text = "M2"
+            b.tsbGuardar.PerformClick()
+            Assert.Equal($"M2/{ids(0)}/{ids(1)}/9{desc.Substring(1)}", guardado())
+            Fila(b.grdGrid, 2, desc)
+            b.tsbEliminar.PerformClick()
+            Assert.Null(guardado())
+            b.Close()
+        End Using
     End Sub
 End Class
