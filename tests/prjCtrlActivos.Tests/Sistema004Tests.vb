@@ -260,4 +260,27 @@ Public Class Sistema004Tests
             b.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub Organizacion()
+        Dim idArea = Area(), idDepto = Depto(idArea), director = Funcionario(idDepto), nombre = Nuevo(), otro = Nuevo()
+        Dim guardado = Function(n As String) Dato("SELECT CAST(orgIdFuncionario AS varchar(10)) + '/' + orgDireccion FROM Organizacion WHERE orgDescOrg = @p0", n)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmOrganizacion)(Function(p) p.tsbCatOrganizacion)
+            If f.lblId.Text <> "" Then f.tsbModificar.PerformClick() ' the one organisation is edited once it exists
+            f.txtOrganizacion.Text = nombre
+            f.txtDireccion.Text = "CALLE 1"
+            Elegir(f.cboArea, idArea)
+            Elegir(f.cboDepartamento, idDepto)
+            Elegir(f.cboFuncionario, director)
+            f.tsbGuardar.PerformClick()
+            Assert.Equal(director & "/CALLE 1", guardado(nombre))
+            Assert.Equal({nombre, CStr(director)}, {f.txtOrganizacion.Text, Trim(Strings.Right(CStr(f.cboFuncionario.SelectedItem), 5))})
+            f.tsbModificar.PerformClick()
+            f.txtOrganizacion.Text = otro
+            f.tsbGuardar.PerformClick()
+            Assert.Equal({Nothing, director & "/CALLE 1"}, {guardado(nombre), guardado(otro)})
+            f.Close()
+        End Using
+    End Sub
 End Class
