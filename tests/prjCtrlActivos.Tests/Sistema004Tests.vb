@@ -283,4 +283,85 @@ Public Class Sistema004Tests
             f.Close()
         End Using
     End Sub
+
+    ''' <summary>An employee in a new area and department, and an available asset of a new category in a new state; returns {area, department, employee, asset, category, state}.</summary>
+    Private Shared Function Resguardante() As Integer()
+        Dim idArea = Area(), idDepto = Depto(idArea), idFun = Funcionario(idDepto), ids = Catalogos()
+        Dim idBien = CInt(Dato("INSERT INTO Bienes (bieIdCat, bieIdMarca, bieIdEstado, bieBienDesc, bieModelo, bieClave, bieDisponible, bieActivo, bieUbicacion) OUTPUT inserted.bieIdBien VALUES (@p0, @p1, @p2, @p3, 'M1', 'K1', 1, 1, 0)", ids(0), ids(1), ids(2), Nuevo()))
+        Return {idArea, idDepto, idFun, idBien, ids(0), ids(2)}
+    End Function
+
+    ''' <summary>A receipt of the employee holding the asset, delivered in the state; returns its id.</summary>
+    Private Shared Function Resguardo(d As Integer()) As Integer
+        Dim id = CInt(Dato("INSERT INTO Resguardos (resIdFuncionario, resDescripcion, resEstado, resFechaEnt, resImpreso) OUTPUT inserted.resIdResguardo VALUES (@p0, 'Resguardo - 1', 0, GETDATE(), 0)", d(2)))
+        Dato("INSERT INTO ResguardosDetalle (dtrIdResguardo, dtrIdBien, dtrIdEstadoEnt, dtrIdEstadoRec, dtrAlterado, dtrPorAsignar) VALUES (@p0, @p1, @p2, 0, 0, 0)", id, d(3), d(5))
+        Return id
+    End Function
+
+    Private Shared Sub ElegirFuncionario(f As frmResguardos, d As Integer())
+        Elegir(f.cboAreas, d(0))
+        Elegir(f.cboDepartamento, d(1))
+        Elegir(f.cboFuncionario, d(2))
+    End Sub
+
+    <Fact>
+    Public Sub ResguardoNuevoYPorRecibir()
+        Dim d = Resguardante()
+        Using ui As New Ui
+            Dim f = Abrir(Of frmResguardos)(Function(p) p.tsbProResguardos)
+            ElegirFuncionario(f, d)
+            ui.OnForm(Of frmAgregarResguardo)(Sub(a)
+                                                  Elegir(a.cboCategoria, d(4))
+                                                  Fila(a.grdBusqueda, 0, CStr(d(3)))
+                                                  a.cmdAgregar.PerformClick()
+                                                  a.BeginInvoke(Sub() a.tsbGuardar.PerformClick())
+                                              End Sub)
+            f.cmdNuevo.PerformClick()
+            Assert.Equal("Resguardo - 1", Dato("SELECT resDescripcion FROM Resguardos WHERE resIdFuncionario = @p0 AND resEstado = 0", d(2)))
+            Assert.Equal(d(5), Dato("SELECT dtrIdEstadoEnt FROM ResguardosDetalle t JOIN Resguardos r ON r.resIdResguardo = t.dtrIdResguardo WHERE r.resIdFuncionario = @p0 AND t.dtrIdBien = @p1", d(2), d(3)))
+            Assert.Equal("Resguardo - 1", f.grdResguardos.Rows(0).Cells(1).Value)
+            f.Close()
+            ' the receipts to receive list it under its employee's area and department
+            Dim r = Abrir(Of frmResguardosPorRecibir)(Function(p) p.tsbProResguardosXRecibir)
+            Dim i0 = Enumerable.Range(1, r.grdGrid.Rows - 1).Single(Function(i) r.grdGrid.get_TextMatrix(i, 4) = CStr(d(2)))
+            Assert.Equal({CStr(d(0)), CStr(d(1)), "Resguardo - 1"}, {r.grdGrid.get_TextMatrix(i0, 0), r.grdGrid.get_TextMatrix(i0, 2), r.grdGrid.get_TextMatrix(i0, 7)})
+            r.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RecepcionAuditadaYExportada()
+        Dim d = Resguardante(), idRes = Resguardo(d)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmResguardos)(Function(p) p.tsbProResguardos)
+            ElegirFuncionario(f, d)
+            ui.OnForm(Of frmRecepcionDeResguardo)(Sub(r)
+                                                      ' the asset is found in the state it was delivered in
+                                                      r.grdGrid.Row = 1
+                                                      Elegir(r.cboEstado, d(5))
+                                                      r.BeginInvoke(Sub() r.tsbSolventar.PerformClick())
+                                                  End Sub)
+            f.cmdRecepcion.PerformClick()
+            Assert.Equal(2, CInt(Dato("SELECT resEstado FROM Resguardos WHERE resIdResguardo = @p0", idRes)))
+            Dim idAud = CInt(Dato("SELECT audIdAuditoria FROM Auditorias WHERE audIdResguardo = @p0 AND audTipo = 1 AND audEstado = 3", idRes))
+            Assert.Equal("AC/NA", Dato("SELECT dtanObservacion + '/' + dtanSolucion FROM AuditoriasDetalle WHERE dtanIdAuditoria = @p0 AND dtanIdBien = @p1", idAud, d(3)))
+            Assert.Equal("Recibido", f.grdResguardos.Rows(0).Cells(3).Value)
+            f.Close()
+            ' the audits of today list it, and it is exported to a workbook Excel shows
+            Dim a = Abrir(Of frmauditorias)(Function(p) p.tsbProAuditoria)
+            a.cmdBuscar.PerformClick()
+            Fila(a.grdGrid, 0, CStr(idAud))
+            Dim antes = Libros()
+            a.tsbImprimir.PerformClick()
+            Dim libro = Libros().Except(antes).Single()
+            Assert.NotNull(New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(libro).Worksheets(1).Cells.Find(Dato("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", d(3))))
+            a.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The files Excel and Word have shown (the stand-ins write them in the user's documents).</summary>
+    Private Shared Function Libros() As String()
+        Dim dir = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        Return If(My.Computer.FileSystem.DirectoryExists(dir), My.Computer.FileSystem.GetFiles(dir).ToArray(), {})
+    End Function
 End Class
