@@ -115,10 +115,11 @@ Partial Friend Class frmResguardos
             .lblEstadoAuditoria.Text = "Pendiente"
             .lblRecibe.Text = ""
             .lblRecibe.Tag = 0
+            ' (a control of a form not yet shown reads Visible as False, so the type is tested itself)
             .Label1.Visible = (pTipo = pEnumTipoAuditoria.taEntregaRecepcion)
-            .lblRecibe.Visible = .Label1.Visible
-            .cboFunRecibe.Visible = .Label1.Visible
-            If .Label1.Visible Then pfCargarComboCat(.cboFunRecibe, eCatalogo.eiFuncionariosEx, "")
+            .lblRecibe.Visible = (pTipo = pEnumTipoAuditoria.taEntregaRecepcion)
+            .cboFunRecibe.Visible = (pTipo = pEnumTipoAuditoria.taEntregaRecepcion)
+            If pTipo = pEnumTipoAuditoria.taEntregaRecepcion Then pfCargarComboCat(.cboFunRecibe, eCatalogo.eiFuncionariosEx, "")
             .plDimensionarGrid()
             .plCargarDatosResguardo(lfIdResguardo())
             .plHabilitarEdicion(True)

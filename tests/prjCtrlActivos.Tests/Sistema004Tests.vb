@@ -364,4 +364,64 @@ Public Class Sistema004Tests
         Dim dir = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         Return If(My.Computer.FileSystem.DirectoryExists(dir), My.Computer.FileSystem.GetFiles(dir).ToArray(), {})
     End Function
+
+    ''' <summary>The text of a Word document (the stand-in writes .docx).</summary>
+    Private Shared Function Texto(ruta As String) As String
+        Using s = New IO.FileInfo(ruta).OpenRead()
+            Return String.Join(vbLf, New NPOI.XWPF.UserModel.XWPFDocument(s).Paragraphs.Select(Function(p) p.Text))
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub EntregaRecepcionPasaLosBienesYGeneraElActa()
+        Dim d = Resguardante(), idRes = Resguardo(d), recibe = Funcionario(d(1)), folio = Nuevo()
+        Using ui As New Ui
+            Dim f = Abrir(Of frmResguardos)(Function(p) p.tsbProResguardos)
+            ElegirFuncionario(f, d)
+            ui.OnForm(Of frmRecepcionDeResguardo)(Sub(r)
+                                                      r.cboFunRecibe.SelectedIndex = Enumerable.Range(0, r.cboFunRecibe.Items.Count).First(Function(i) Microsoft.VisualBasic.Compatibility.VB6.GetItemData(r.cboFunRecibe, i) = recibe)
+                                                      r.grdGrid.Row = 1
+                                                      Elegir(r.cboEstado, d(5))
+                                                      r.BeginInvoke(Sub() r.tsbSolventar.PerformClick())
+                                                  End Sub)
+            ' the saved audit offers to edit the hand-over acta it generated (the Ui answers Yes)
+            ui.OnForm(Of frmActasDatos)(Sub(a)
+                                            a.txtFolio.Text = folio
+                                            a.BeginInvoke(Sub() a.tsbGuardar.PerformClick())
+                                        End Sub)
+            ui.Then_(Function()
+                         If CStr(Dato("SELECT actFolio FROM Actas WHERE actIdResguardo = @p0", idRes)) <> folio Then Return False
+                         Ui.Find(Of frmActasDatos).Close()
+                         Return True
+                     End Function)
+            f.cmdEntregaRecepcion.PerformClick()
+            f.Close()
+        End Using
+        Assert.Equal(folio, Dato("SELECT actFolio FROM Actas WHERE actIdResguardo = @p0 AND actTipo = 0 AND actIdFunc = @p1 AND actIdFuncRecibe = @p2", idRes, d(2), recibe))
+        Assert.Equal(2, CInt(Dato("SELECT resEstado FROM Resguardos WHERE resIdResguardo = @p0", idRes)))
+        Assert.Equal(recibe & "/0", Dato("SELECT CAST(bieUbicacion AS varchar(10)) + '/' + CAST(bieDisponible AS varchar(10)) FROM Bienes WHERE bieIdBien = @p0", d(3)))
+        Assert.Equal("Resguardo - 1", Dato("SELECT r.resDescripcion FROM Resguardos r JOIN ResguardosDetalle t ON t.dtrIdResguardo = r.resIdResguardo WHERE r.resIdFuncionario = @p0 AND t.dtrIdBien = @p1", recibe, d(3)))
+    End Sub
+
+    <Fact>
+    Public Sub ActaLlenadaDesdeSuPlantilla()
+        Dim d = Resguardante(), idRes = Resguardo(d), recibe = Funcionario(d(1), "RECEPTOR"), folio = Nuevo()
+        Dato("INSERT INTO Actas (actIdAuditoria, actIdResguardo, actIdFunc, actIdFuncRecibe, actCargo1, actFecha, actHora1, actHora2, actFolio, actTipo) VALUES (0, @p0, @p1, @p2, 'JEFE', GETDATE(), GETDATE(), GETDATE(), @p3, 0)", idRes, d(2), recibe, folio)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmactasporfuncionario)(Function(p) p.tsbProActas)
+            Elegir(f.cboAreas, d(0))
+            Elegir(f.cboDepartamentos, d(1))
+            Elegir(f.cboFuncionarios, d(2))
+            Fila(f.grdGrid, 2, folio)
+            Assert.Equal({"Resguardo - 1", "Acta de Entrega-Recepcion"}, {f.grdGrid.get_TextMatrix(f.grdGrid.Row, 1), f.grdGrid.get_TextMatrix(f.grdGrid.Row, 3)})
+            Dim antes = Libros()
+            f.tsbImprimir.PerformClick()
+            Dim acta = Texto(Libros().Except(antes).Single())
+            Assert.Contains(folio, acta)
+            Assert.Contains(Dato("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", d(2)) & " PAT MAT", acta)
+            Assert.Contains("RECEPTOR PAT MAT", acta)
+            Assert.DoesNotContain("<<", acta)
+            f.Close()
+        End Using
+    End Sub
 End Class
