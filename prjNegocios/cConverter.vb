@@ -3,26 +3,20 @@ Imports System.IO
 Namespace prjPDBxCSVConverter
     ''' <summary>
     ''' Writes a Palm database (.pdb): the 78-byte header, the record list and the records, all
-    ''' numbers big-endian. Each line of the CSV text becomes one record, its fields stored as
-    ''' NUL-terminated strings in the Palm character set (Windows-1252).
+    ''' numbers big-endian. The data holds the records one after another, each its fields closed by
+    ''' a NUL and one more NUL after the last field; a record keeps its fields' NULs, in the Palm
+    ''' character set (Windows-1252).
     ''' </summary>
     Public Class cConverter
         Public Property DBName As String = ""
         Public Property CreatorID As String = ""
         Public Property FileType As String = ""
 
-        Public Function pfGuardarPDB(ByVal pstrArchivo As String, Optional ByVal pstrCSV As String = "") As Boolean
+        Public Function pfGuardarPDB(ByVal pstrArchivo As String, Optional ByVal pstrDatos As String = "") As Boolean
             Dim enc As Text.Encoding = Text.Encoding.GetEncoding(1252)
             Dim registros As New List(Of Byte())
-            For Each strLinea As String In Split(Replace(pstrCSV, vbCrLf, vbLf), vbLf)
-                If strLinea = "" Then Continue For
-                Dim ms As New MemoryStream
-                For Each strCampo As String In lfCampos(strLinea)
-                    Dim b() As Byte = enc.GetBytes(strCampo)
-                    ms.Write(b, 0, b.Length)
-                    ms.WriteByte(0)
-                Next
-                registros.Add(ms.ToArray())
+            For Each strRegistro As String In Split(pstrDatos, vbNullChar & vbNullChar)
+                If strRegistro <> "" Then registros.Add(enc.GetBytes(strRegistro & vbNullChar))
             Next
 
             Dim lngFecha As UInteger = CUInt((Now - New Date(1904, 1, 1)).TotalSeconds)
@@ -54,27 +48,6 @@ Namespace prjPDBxCSVConverter
                 Next
             End Using
             Return True
-        End Function
-
-        ''' <summary>The fields of one CSV line; a field in double quotes may hold commas and doubled quotes.</summary>
-        Private Shared Function lfCampos(ByVal pstrLinea As String) As List(Of String)
-            Dim campos As New List(Of String), sb As New Text.StringBuilder, blnComillas As Boolean
-            For i As Integer = 0 To pstrLinea.Length - 1
-                Dim c As Char = pstrLinea(i)
-                If c = """"c AndAlso blnComillas AndAlso i + 1 < pstrLinea.Length AndAlso pstrLinea(i + 1) = """"c Then
-                    sb.Append(c)
-                    i += 1
-                ElseIf c = """"c Then
-                    blnComillas = Not blnComillas
-                ElseIf c = ","c AndAlso Not blnComillas Then
-                    campos.Add(sb.ToString())
-                    sb.Clear()
-                Else
-                    sb.Append(c)
-                End If
-            Next
-            campos.Add(sb.ToString())
-            Return campos
         End Function
 
         ''' <summary>pstrTexto in exactly pintLargo bytes, cut or padded with NULs (a name keeps its closing NUL).</summary>

@@ -118,7 +118,7 @@ Public Class frmGenerarAuditoriaMovil
                                     objNDB.DBName = "BIENES"
                                     ' The file name is the staff member's full name, so two people
                                     ' with the same name map to one path.
-                                    objNDB.pfGuardarPDB("C:\" & TNode2.Text & ".pdb") ' aqui se definira el nombre del archivo a guardar
+                                    objNDB.pfGuardarPDB("C:\" & TNode2.Text & ".pdb", strDatos) ' aqui se definira el nombre del archivo a guardar
                                 End If
                             End If
                         End If

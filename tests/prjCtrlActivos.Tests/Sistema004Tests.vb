@@ -424,4 +424,24 @@ Public Class Sistema004Tests
             f.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AuditoriaParaElMovilConLosBienesDelEmpleado()
+        Dim d = Resguardante(), nombre = Nuevo(), idFun = Funcionario(d(1), nombre)
+        Dato("UPDATE Bienes SET bieUbicacion = @p0 WHERE bieIdBien = @p1", idFun, d(3))
+        Dato("INSERT INTO Bienes (bieBienDesc, bieClave, bieUbicacion, bieDisponible) VALUES ('SILLA', 'K2', @p0, 0)", idFun)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmGenerarAuditoriaMovil)(Function(p) p.tsbProProgramacionAuditorias)
+            f.trvArbol.Nodes.Find("F" & idFun, True).Single().Checked = True
+            f.cmdGenerar.PerformClick()
+            f.Close()
+        End Using
+        Dim pdb = My.Computer.FileSystem.ReadAllBytes(IO.Path.Combine(Environment.CurrentDirectory, "C:", nombre & " PAT MAT.pdb"))
+        Dim ansi = Text.Encoding.GetEncoding(1252)
+        Assert.Equal({"BIENES", "DATAINVE"}, {ansi.GetString(pdb, 0, 6), ansi.GetString(pdb, 60, 8)})
+        Assert.Equal(2, pdb(76) * 256 + pdb(77))
+        ' the records, after the list and its two padding bytes: key and description, each closed by a NUL
+        Dim registros = ansi.GetString(pdb, 78 + 8 * 2 + 2, pdb.Length - 96).Split(ChrW(0))
+        Assert.Equal({"K2", "SILLA", "K1", CStr(Dato("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", d(3))), ""}, registros) ' in the order of the descriptions
+    End Sub
 End Class
