@@ -444,4 +444,24 @@ Public Class Sistema004Tests
         Dim registros = ansi.GetString(pdb, 78 + 8 * 2 + 2, pdb.Length - 96).Split(ChrW(0))
         Assert.Equal({"K2", "SILLA", "K1", CStr(Dato("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", d(3))), ""}, registros) ' in the order of the descriptions
     End Sub
+
+    <Fact>
+    Public Sub ResguardosDeUnAreaExportadosAExcel()
+        Dim d = Resguardante(), otra = Resguardante()
+        Resguardo(d)
+        Resguardo(otra)
+        Dim desc = Function(x As Integer()) Dato("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", x(3))
+        Using ui As New Ui
+            Dim f = Abrir(Of frmExportarResguardosAExcel)(Function(p) p.tsbProExportarResguardosExcel)
+            Elegir(f.cboAreas, d(0))
+            Dim antes = Libros()
+            f.cmdAceptar.PerformClick()
+            Dim hoja = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(Libros().Except(antes).Single()).Worksheets(1)
+            Dim textos = (From r In Enumerable.Range(1, 40) From c In Enumerable.Range(1, 13) Select CStr(hoja.Cells(r, c).Value)).ToList()
+            Assert.Contains(desc(d), textos)
+            Assert.Contains(Dato("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", d(2)) & " PAT MAT", textos)
+            Assert.DoesNotContain(desc(otra), textos)
+            f.Close()
+        End Using
+    End Sub
 End Class
