@@ -295,7 +295,6 @@ Partial Friend Class frmBienes
         Winsock1.Close()
         Winsock1.RemoteHost = lLector.IP
         Winsock1.RemotePort = lLector.Puerto
-        Winsock1.SendData(" ")
         Winsock1.Connect()
     End Sub
 

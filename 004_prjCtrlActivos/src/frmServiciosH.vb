@@ -459,7 +459,7 @@ Public Class frmServiciosH
         End If
         ' The reader is matched by the remote host the socket was given. A lecIP stored in another
         ' form will not match, and the data is then dropped.
-        rsLector.Filter = "lecIP = " + pctrControl.RemoteHost + ""
+        rsLector.Filter = "lecIP = '" + pctrControl.RemoteHost + "'"
 
         If rsLector.EOF Then
             Exit Sub

@@ -36,9 +36,9 @@ Public Class Sistema004Tests
         Return "T" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
     End Function
 
-    ''' <summary>Signs in, opens 004's main window from frmPrincipalEx and returns it.</summary>
+    ''' <summary>Signs in and opens 004's main window from frmPrincipalEx, unless it is open; returns it.</summary>
     Private Shared Function Principal() As frmPrincipal
-        Sesion.Entrar().tsbSistemaAnterior.PerformClick()
+        If Not Forms.frmPrincipal.Visible Then Sesion.Entrar().tsbSistemaAnterior.PerformClick()
         Return Forms.frmPrincipal
     End Function
 
@@ -462,6 +462,99 @@ Public Class Sistema004Tests
             Assert.Contains(Dato("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", d(2)) & " PAT MAT", textos)
             Assert.DoesNotContain(desc(otra), textos)
             f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A card reader on this machine (004's hotel readers, reached over TCP): to each connection it sends a
+    ''' lone STX, then the card and three closing characters (CR, LF, ETX), which the screens strip.
+    ''' </summary>
+    Private Class Lector
+        Implements IDisposable
+        Private ReadOnly srv As Net.Sockets.TcpListener
+        Public ReadOnly Id As Integer
+
+        Public Sub New(ip As String, tarjeta As String, Optional sistema As Boolean = False)
+            srv = New Net.Sockets.TcpListener(Net.IPAddress.Parse(ip), 0)
+            srv.Start()
+            Id = CInt(Dato("INSERT INTO Lectores (lecDescripcion, lecIP, lecPuerto, lecNivel, lecActivo) OUTPUT inserted.lecId VALUES (@p0, @p1, @p2, 0, @p3)", Nuevo(), ip, CType(srv.LocalEndpoint, Net.IPEndPoint).Port, sistema))
+            Dim t As New Threading.Thread(Sub()
+                                              Try
+                                                  Do
+                                                      Dim s = srv.AcceptTcpClient().GetStream()
+                                                      s.WriteByte(2)
+                                                      Threading.Thread.Sleep(200)
+                                                      Dim b = Text.Encoding.ASCII.GetBytes(tarjeta & vbCrLf & Chr(3))
+                                                      s.Write(b, 0, b.Length)
+                                                  Loop
+                                              Catch ex As Exception ' stopped
+                                              End Try
+                                          End Sub) With {.IsBackground = True}
+            t.Start()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            srv.Stop()
+            Dato("DELETE FROM Lectores WHERE lecId = @p0", Id)
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub LectoresYHabitaciones()
+        Dim lector = Nuevo(), cuarto = Nuevo()
+        Using ui As New Ui
+            Dim l = Abrir(Of frmLectores)(Function(p) p.tsbHotLectores)
+            l.tsbNuevo.PerformClick()
+            l.txtDescripcion.Text = lector
+            l.txtIP.Text = "127.0.0.1"
+            l.txtPuerto.Text = "10001"
+            l.tsbGuardar.PerformClick()
+            Dim idLector = CInt(Dato("SELECT lecId FROM Lectores WHERE lecDescripcion = @p0 AND lecIP = '127.0.0.1' AND lecPuerto = 10001", lector))
+            Dim h = Abrir(Of frmHabitacion)(Function(p) p.tsbHotHabitaciones)
+            h.tsbNuevo.PerformClick()
+            h.txtHabitacion.Text = cuarto
+            Elegir(h.cboLectores, idLector)
+            h.tsbGuardar.PerformClick()
+            Assert.Equal(idLector, CInt(Dato("SELECT habIdLector FROM Habitaciones WHERE habHabitacion = @p0", cuarto)))
+            Fila(h.grdGrid, 1, cuarto)
+            Assert.Equal(lector, h.grdGrid.get_TextMatrix(h.grdGrid.Row, 2))
+            h.tsbEliminar.PerformClick()
+            Fila(l.grdGrid, 1, lector)
+            l.tsbEliminar.PerformClick()
+            Assert.Equal(0, CInt(Dato("SELECT COUNT(*) FROM Habitaciones WHERE habHabitacion = @p0", cuarto)) + CInt(Dato("SELECT COUNT(*) FROM Lectores WHERE lecId = @p0", idLector)))
+            h.Close()
+            l.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ServicioTerminadoPorLaTarjetaLeidaEnLaHabitacion()
+        Dim idArea = Area(), idDepto = Depto(idArea), idFun = Funcionario(idDepto), tarjeta = "N" & Nuevo()
+        Dato("UPDATE Funcionarios SET funClaveNomina = @p0 WHERE funIdFuncionario = @p1", tarjeta, idFun)
+        ' a loopback address of its own: the screen tells its readers apart by address
+        Using lector As New Lector("127.0.0." & (idFun Mod 200 + 20), tarjeta), ui As New Ui
+            Dim idHab = CInt(Dato("INSERT INTO Habitaciones (habHabitacion, habIdLector, habOcupada) OUTPUT inserted.habId VALUES (@p0, @p1, 1)", Nuevo(), lector.Id))
+            Dim idSrv = CInt(Dato("INSERT INTO ServiciosH (srhIdHabitacion, srhIdDepartamento, srhFechaAlta, srhStatus) OUTPUT inserted.srhId VALUES (@p0, @p1, GETDATE(), 0)", idHab, idDepto))
+            Dim f = Abrir(Of frmServiciosH)(Function(p) p.tsbHotServicios)
+            Assert.True(Ui.WaitUntil(Function() CInt(Dato("SELECT srhStatus FROM ServiciosH WHERE srhId = @p0", idSrv)) = 1))
+            Assert.Equal(idFun & "/" & tarjeta, Dato("SELECT CAST(srhIdFuncionario AS varchar(10)) + '/' + srhClaveRFID FROM ServiciosH WHERE srhId = @p0", idSrv))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClavesLeidasDelLectorDelSistema()
+        Using lector As New Lector("127.0.0.1", "123456", sistema:=True), ui As New Ui
+            Dim d = Abrir(Of frmdepartamentos)(Function(p) p.tsbCatDeptos)
+            d.tsbNuevo.PerformClick()
+            d.cmdLeer.PerformClick()
+            Assert.True(Ui.WaitUntil(Function() d.txtRFID.Text = "123456"))
+            d.Close()
+            Dim b = Abrir(Of frmBienes)(Function(p) p.tsbCatBienes)
+            b.tsbNuevo.PerformClick()
+            b.cmdLeer.PerformClick()
+            Assert.True(Ui.WaitUntil(Function() b.txtClave.Text = "123456"))
+            b.Close()
         End Using
     End Sub
 End Class
