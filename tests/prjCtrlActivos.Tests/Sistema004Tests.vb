@@ -257,6 +257,14 @@ Public Class Sistema004Tests
             Fila(b.grdGrid, 2, desc)
             b.tsbEliminar.PerformClick()
             Assert.Null(guardado())
+            ' an asset that is not available (held in a custody receipt) is not deleted
+            Dim d = Resguardante()
+            Dato("UPDATE Bienes SET bieDisponible = 0 WHERE bieIdBien = @p0", d(3))
+            b.plCargarGrid()
+            Fila(b.grdGrid, 0, CStr(d(3)))
+            b.tsbEliminar.PerformClick()
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM Bienes WHERE bieIdBien = @p0", d(3))))
+            Assert.Contains("El bien no se puede eliminar por que no esta disponible.", ui.Messages)
             b.Close()
         End Using
     End Sub
@@ -355,6 +363,13 @@ Public Class Sistema004Tests
             a.tsbImprimir.PerformClick()
             Dim libro = Libros().Except(antes).Single()
             Assert.NotNull(New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(libro).Worksheets(1).Cells.Find(Dato("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", d(3))))
+            ' an observation written on the listed audit is kept with it
+            ui.OnForm(Of frmObservaciones)(Sub(o)
+                                               o.txtObservaciones.Text = "FALTA ETIQUETA"
+                                               o.cmdAceptar.PerformClick()
+                                           End Sub)
+            a.tsbObservacion.PerformClick()
+            Assert.Equal("FALTA ETIQUETA", Dato("SELECT o.obsDetalleObs FROM Auditorias a JOIN Observaciones o ON o.obsIdObser = a.audIdObser WHERE a.audIdAuditoria = @p0", idAud))
             a.Close()
         End Using
     End Sub
