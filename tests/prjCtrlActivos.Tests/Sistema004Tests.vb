@@ -22,16 +22,6 @@ Public Class Sistema004Tests
         Return f.GetType().GetProperty(nombre, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(f)
     End Function
 
-    Private Shared Function Dato(sql As String, ParamArray valores() As Object) As Object
-        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
-            For i = 0 To valores.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, valores(i))
-            Next
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Nuevo() As String
         Return "T" & Guid.NewGuid.ToString("N").Substring(0, 8).ToUpper
     End Function
@@ -70,7 +60,7 @@ Public Class Sistema004Tests
     ''' <summary>Adds, renames and deletes an entry of a one-text catalog kept in the flex grid's column 1.</summary>
     Private Shared Sub Catalogo(f As Form, tabla As String, columna As String)
         Dim nombre = Nuevo(), otro = Nuevo()
-        Dim cuenta = Function(n As String) CInt(Dato($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = @p0", n))
+        Dim cuenta = Function(n As String) CInt(Db($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = @p0", n))
         Using ui As New Ui
             Dim grid = CType(C(f, "grdGrid"), AxMSFlexGrid)
             Dialogo(ui, nombre)
@@ -122,15 +112,15 @@ Public Class Sistema004Tests
 
     ''' <summary>A new area in the program's catalogue tblArea, which 004 reads as its areas; returns its id.</summary>
     Private Shared Function Area() As Integer
-        Return CInt(Dato("INSERT INTO tblArea (NombreArea) OUTPUT inserted.idArea VALUES (@p0)", Nuevo()))
+        Return CInt(Db("INSERT INTO tblArea (NombreArea) OUTPUT inserted.idArea VALUES (@p0)", Nuevo()))
     End Function
 
     Private Shared Function Depto(idArea As Integer, Optional nombre As String = Nothing) As Integer
-        Return CInt(Dato("INSERT INTO Departamentos (depDescDepto, depIdArea, depActivo) OUTPUT inserted.depIdDepto VALUES (@p0, @p1, 1)", If(nombre, Nuevo()), idArea))
+        Return CInt(Db("INSERT INTO Departamentos (depDescDepto, depIdArea, depActivo) OUTPUT inserted.depIdDepto VALUES (@p0, @p1, 1)", If(nombre, Nuevo()), idArea))
     End Function
 
     Private Shared Function Funcionario(idDepto As Integer, Optional nombre As String = Nothing) As Integer
-        Return CInt(Dato("INSERT INTO Funcionarios (funNombre, funApePat, funApeMat, funIdDepto, funActivo) OUTPUT inserted.funIdFuncionario VALUES (@p0, 'PAT', 'MAT', @p1, 1)", If(nombre, Nuevo()), idDepto))
+        Return CInt(Db("INSERT INTO Funcionarios (funNombre, funApePat, funApeMat, funIdDepto, funActivo) OUTPUT inserted.funIdFuncionario VALUES (@p0, 'PAT', 'MAT', @p1, 1)", If(nombre, Nuevo()), idDepto))
     End Function
 
     ''' <summary>Selects the combo's item that ends with the id (004's combos carry it after 300 spaces).</summary>
@@ -140,7 +130,7 @@ Public Class Sistema004Tests
 
     <Fact>
     Public Sub EstadosDeBienesDesdeBienes()
-        Dim nombre = Nuevo(), otro = Nuevo(), cuenta = Function(n As String) CInt(Dato("SELECT COUNT(*) FROM EstadoBien WHERE estDescEstado = @p0 AND estInactivaBien = 1", n))
+        Dim nombre = Nuevo(), otro = Nuevo(), cuenta = Function(n As String) CInt(Db("SELECT COUNT(*) FROM EstadoBien WHERE estDescEstado = @p0 AND estInactivaBien = 1", n))
         Dim vistos As New List(Of Integer)
         Using ui As New Ui
             Dim b = Abrir(Of frmBienes)(Function(p) p.tsbCatBienes)
@@ -172,7 +162,7 @@ Public Class Sistema004Tests
     <Fact>
     Public Sub Departamentos()
         Dim idArea = Area(), jefe = Funcionario(Depto(idArea)), nombre = Nuevo(), otro = Nuevo()
-        Dim guardado = Function(n As String) Dato("SELECT CAST(depIdArea AS varchar(10)) + '/' + CAST(depIdFuncionario AS varchar(10)) FROM Departamentos WHERE depDescDepto = @p0", n)
+        Dim guardado = Function(n As String) Db("SELECT CAST(depIdArea AS varchar(10)) + '/' + CAST(depIdFuncionario AS varchar(10)) FROM Departamentos WHERE depDescDepto = @p0", n)
         Using ui As New Ui
             Dim f = Abrir(Of frmdepartamentos)(Function(p) p.tsbCatDeptos)
             Elegir(f.cboAreaFiltro, idArea)
@@ -182,7 +172,7 @@ Public Class Sistema004Tests
             f.tsbGuardar.PerformClick()
             Assert.Equal(idArea & "/" & jefe, guardado(nombre))
             Fila(f.grdGrid, 1, nombre)
-            Assert.StartsWith(Dato("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", jefe) & " PAT MAT", f.grdGrid.get_TextMatrix(f.grdGrid.Row, 2))
+            Assert.StartsWith(Db("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", jefe) & " PAT MAT", f.grdGrid.get_TextMatrix(f.grdGrid.Row, 2))
             f.tsbModificar.PerformClick()
             f.txtDescripcion.Text = otro
             f.tsbGuardar.PerformClick()
@@ -197,7 +187,7 @@ Public Class Sistema004Tests
     <Fact>
     Public Sub Empleados()
         Dim idArea = Area(), idDepto = Depto(idArea), nombre = Nuevo(), otro = Nuevo()
-        Dim guardado = Function(n As String) Dato("SELECT funApePat + '/' + funPuesto + '/' + CAST(funIdDepto AS varchar(10)) FROM Funcionarios WHERE funNombre = @p0", n)
+        Dim guardado = Function(n As String) Db("SELECT funApePat + '/' + funPuesto + '/' + CAST(funIdDepto AS varchar(10)) FROM Funcionarios WHERE funNombre = @p0", n)
         Using ui As New Ui
             Dim f = Abrir(Of frmFuncionarios)(Function(p) p.tsbCatFuncionarios)
             Elegir(f.cboFiltroArea, idArea)
@@ -222,9 +212,9 @@ Public Class Sistema004Tests
 
     ''' <summary>A category, a brand (tblMarca, listed under every category) and a state; returns their ids.</summary>
     Private Shared Function Catalogos() As Integer()
-        Return {CInt(Dato("INSERT INTO CategoBienes (catCatDesc) OUTPUT inserted.catIdCat VALUES (@p0)", Nuevo())),
-                CInt(Dato("INSERT INTO tblMarca (NombreMarca) OUTPUT inserted.idMarca VALUES (@p0)", Nuevo())),
-                CInt(Dato("INSERT INTO EstadoBien (estDescEstado, estInactivaBien) OUTPUT inserted.estIdEstado VALUES (@p0, 0)", Nuevo()))}
+        Return {CInt(Db("INSERT INTO CategoBienes (catCatDesc) OUTPUT inserted.catIdCat VALUES (@p0)", Nuevo())),
+                CInt(Db("INSERT INTO tblMarca (NombreMarca) OUTPUT inserted.idMarca VALUES (@p0)", Nuevo())),
+                CInt(Db("INSERT INTO EstadoBien (estDescEstado, estInactivaBien) OUTPUT inserted.estIdEstado VALUES (@p0, 0)", Nuevo()))}
     End Function
 
     ''' <summary>Fills frmBienes' required fields for a new asset of the given description.</summary>
@@ -242,13 +232,13 @@ Public Class Sistema004Tests
     <Fact>
     Public Sub Bienes()
         Dim ids = Catalogos(), desc = Nuevo()
-        Dim guardado = Function() Dato("SELECT bieModelo + '/' + CAST(bieIdCat AS varchar(10)) + '/' + CAST(bieIdMarca AS varchar(10)) + '/' + bieClave FROM Bienes WHERE bieBienDesc = @p0", desc)
+        Dim guardado = Function() Db("SELECT bieModelo + '/' + CAST(bieIdCat AS varchar(10)) + '/' + CAST(bieIdMarca AS varchar(10)) + '/' + bieClave FROM Bienes WHERE bieBienDesc = @p0", desc)
         Using ui As New Ui
             Dim b = Abrir(Of frmBienes)(Function(p) p.tsbCatBienes)
             NuevoBien(b, desc, ids)
             b.tsbGuardar.PerformClick()
             Assert.Equal($"M1/{ids(0)}/{ids(1)}/9{desc.Substring(1)}", guardado())
-            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM Equipos WHERE equEquipo = @p0", desc)))  ' a new description joins the equipment list
+            Assert.Equal(1, CInt(Db("SELECT COUNT(*) FROM Equipos WHERE equEquipo = @p0", desc)))  ' a new description joins the equipment list
             Fila(b.grdGrid, 2, desc)
             b.tsbModificar.PerformClick()
             b.txtModelo.Text = "M2"
@@ -259,11 +249,11 @@ Public Class Sistema004Tests
             Assert.Null(guardado())
             ' an asset that is not available (held in a custody receipt) is not deleted
             Dim d = Resguardante()
-            Dato("UPDATE Bienes SET bieDisponible = 0 WHERE bieIdBien = @p0", d(3))
+            Db("UPDATE Bienes SET bieDisponible = 0 WHERE bieIdBien = @p0", d(3))
             b.plCargarGrid()
             Fila(b.grdGrid, 0, CStr(d(3)))
             b.tsbEliminar.PerformClick()
-            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM Bienes WHERE bieIdBien = @p0", d(3))))
+            Assert.Equal(1, CInt(Db("SELECT COUNT(*) FROM Bienes WHERE bieIdBien = @p0", d(3))))
             Assert.Contains("El bien no se puede eliminar por que no esta disponible.", ui.Messages)
             b.Close()
         End Using
@@ -272,7 +262,7 @@ Public Class Sistema004Tests
     <Fact>
     Public Sub Organizacion()
         Dim idArea = Area(), idDepto = Depto(idArea), director = Funcionario(idDepto), nombre = Nuevo(), otro = Nuevo()
-        Dim guardado = Function(n As String) Dato("SELECT CAST(orgIdFuncionario AS varchar(10)) + '/' + orgDireccion FROM Organizacion WHERE orgDescOrg = @p0", n)
+        Dim guardado = Function(n As String) Db("SELECT CAST(orgIdFuncionario AS varchar(10)) + '/' + orgDireccion FROM Organizacion WHERE orgDescOrg = @p0", n)
         Using ui As New Ui
             Dim f = Abrir(Of frmOrganizacion)(Function(p) p.tsbCatOrganizacion)
             If f.lblId.Text <> "" Then f.tsbModificar.PerformClick() ' the one organisation is edited once it exists
@@ -295,14 +285,14 @@ Public Class Sistema004Tests
     ''' <summary>An employee in a new area and department, and an available asset of a new category in a new state; returns {area, department, employee, asset, category, state}.</summary>
     Private Shared Function Resguardante() As Integer()
         Dim idArea = Area(), idDepto = Depto(idArea), idFun = Funcionario(idDepto), ids = Catalogos()
-        Dim idBien = CInt(Dato("INSERT INTO Bienes (bieIdCat, bieIdMarca, bieIdEstado, bieBienDesc, bieModelo, bieClave, bieDisponible, bieActivo, bieUbicacion) OUTPUT inserted.bieIdBien VALUES (@p0, @p1, @p2, @p3, 'M1', 'K1', 1, 1, 0)", ids(0), ids(1), ids(2), Nuevo()))
+        Dim idBien = CInt(Db("INSERT INTO Bienes (bieIdCat, bieIdMarca, bieIdEstado, bieBienDesc, bieModelo, bieClave, bieDisponible, bieActivo, bieUbicacion) OUTPUT inserted.bieIdBien VALUES (@p0, @p1, @p2, @p3, 'M1', 'K1', 1, 1, 0)", ids(0), ids(1), ids(2), Nuevo()))
         Return {idArea, idDepto, idFun, idBien, ids(0), ids(2)}
     End Function
 
     ''' <summary>A receipt of the employee holding the asset, delivered in the state; returns its id.</summary>
     Private Shared Function Resguardo(d As Integer()) As Integer
-        Dim id = CInt(Dato("INSERT INTO Resguardos (resIdFuncionario, resDescripcion, resEstado, resFechaEnt, resImpreso) OUTPUT inserted.resIdResguardo VALUES (@p0, 'Resguardo - 1', 0, GETDATE(), 0)", d(2)))
-        Dato("INSERT INTO ResguardosDetalle (dtrIdResguardo, dtrIdBien, dtrIdEstadoEnt, dtrIdEstadoRec, dtrAlterado, dtrPorAsignar) VALUES (@p0, @p1, @p2, 0, 0, 0)", id, d(3), d(5))
+        Dim id = CInt(Db("INSERT INTO Resguardos (resIdFuncionario, resDescripcion, resEstado, resFechaEnt, resImpreso) OUTPUT inserted.resIdResguardo VALUES (@p0, 'Resguardo - 1', 0, GETDATE(), 0)", d(2)))
+        Db("INSERT INTO ResguardosDetalle (dtrIdResguardo, dtrIdBien, dtrIdEstadoEnt, dtrIdEstadoRec, dtrAlterado, dtrPorAsignar) VALUES (@p0, @p1, @p2, 0, 0, 0)", id, d(3), d(5))
         Return id
     End Function
 
@@ -325,8 +315,8 @@ Public Class Sistema004Tests
                                                   a.BeginInvoke(Sub() a.tsbGuardar.PerformClick())
                                               End Sub)
             f.cmdNuevo.PerformClick()
-            Assert.Equal("Resguardo - 1", Dato("SELECT resDescripcion FROM Resguardos WHERE resIdFuncionario = @p0 AND resEstado = 0", d(2)))
-            Assert.Equal(d(5), Dato("SELECT dtrIdEstadoEnt FROM ResguardosDetalle t JOIN Resguardos r ON r.resIdResguardo = t.dtrIdResguardo WHERE r.resIdFuncionario = @p0 AND t.dtrIdBien = @p1", d(2), d(3)))
+            Assert.Equal("Resguardo - 1", Db("SELECT resDescripcion FROM Resguardos WHERE resIdFuncionario = @p0 AND resEstado = 0", d(2)))
+            Assert.Equal(d(5), Db("SELECT dtrIdEstadoEnt FROM ResguardosDetalle t JOIN Resguardos r ON r.resIdResguardo = t.dtrIdResguardo WHERE r.resIdFuncionario = @p0 AND t.dtrIdBien = @p1", d(2), d(3)))
             Assert.Equal("Resguardo - 1", f.grdResguardos.Rows(0).Cells(1).Value)
             f.Close()
             ' the receipts to receive list it under its employee's area and department
@@ -350,9 +340,9 @@ Public Class Sistema004Tests
                                                       r.BeginInvoke(Sub() r.tsbSolventar.PerformClick())
                                                   End Sub)
             f.cmdRecepcion.PerformClick()
-            Assert.Equal(2, CInt(Dato("SELECT resEstado FROM Resguardos WHERE resIdResguardo = @p0", idRes)))
-            Dim idAud = CInt(Dato("SELECT audIdAuditoria FROM Auditorias WHERE audIdResguardo = @p0 AND audTipo = 1 AND audEstado = 3", idRes))
-            Assert.Equal("AC/NA", Dato("SELECT dtanObservacion + '/' + dtanSolucion FROM AuditoriasDetalle WHERE dtanIdAuditoria = @p0 AND dtanIdBien = @p1", idAud, d(3)))
+            Assert.Equal(2, CInt(Db("SELECT resEstado FROM Resguardos WHERE resIdResguardo = @p0", idRes)))
+            Dim idAud = CInt(Db("SELECT audIdAuditoria FROM Auditorias WHERE audIdResguardo = @p0 AND audTipo = 1 AND audEstado = 3", idRes))
+            Assert.Equal("AC/NA", Db("SELECT dtanObservacion + '/' + dtanSolucion FROM AuditoriasDetalle WHERE dtanIdAuditoria = @p0 AND dtanIdBien = @p1", idAud, d(3)))
             Assert.Equal("Recibido", f.grdResguardos.Rows(0).Cells(3).Value)
             f.Close()
             ' the audits of today list it, and it is exported to a workbook Excel shows
@@ -362,14 +352,14 @@ Public Class Sistema004Tests
             Dim antes = Libros()
             a.tsbImprimir.PerformClick()
             Dim libro = Libros().Except(antes).Single()
-            Assert.NotNull(New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(libro).Worksheets(1).Cells.Find(Dato("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", d(3))))
+            Assert.NotNull(New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(libro).Worksheets(1).Cells.Find(Db("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", d(3))))
             ' an observation written on the listed audit is kept with it
             ui.OnForm(Of frmObservaciones)(Sub(o)
                                                o.txtObservaciones.Text = "FALTA ETIQUETA"
                                                o.cmdAceptar.PerformClick()
                                            End Sub)
             a.tsbObservacion.PerformClick()
-            Assert.Equal("FALTA ETIQUETA", Dato("SELECT o.obsDetalleObs FROM Auditorias a JOIN Observaciones o ON o.obsIdObser = a.audIdObser WHERE a.audIdAuditoria = @p0", idAud))
+            Assert.Equal("FALTA ETIQUETA", Db("SELECT o.obsDetalleObs FROM Auditorias a JOIN Observaciones o ON o.obsIdObser = a.audIdObser WHERE a.audIdAuditoria = @p0", idAud))
             a.Close()
         End Using
     End Sub
@@ -405,23 +395,23 @@ Public Class Sistema004Tests
                                             a.BeginInvoke(Sub() a.tsbGuardar.PerformClick())
                                         End Sub)
             ui.Then_(Function()
-                         If CStr(Dato("SELECT actFolio FROM Actas WHERE actIdResguardo = @p0", idRes)) <> folio Then Return False
+                         If CStr(Db("SELECT actFolio FROM Actas WHERE actIdResguardo = @p0", idRes)) <> folio Then Return False
                          Ui.Find(Of frmActasDatos).Close()
                          Return True
                      End Function)
             f.cmdEntregaRecepcion.PerformClick()
             f.Close()
         End Using
-        Assert.Equal(folio, Dato("SELECT actFolio FROM Actas WHERE actIdResguardo = @p0 AND actTipo = 0 AND actIdFunc = @p1 AND actIdFuncRecibe = @p2", idRes, d(2), recibe))
-        Assert.Equal(2, CInt(Dato("SELECT resEstado FROM Resguardos WHERE resIdResguardo = @p0", idRes)))
-        Assert.Equal(recibe & "/0", Dato("SELECT CAST(bieUbicacion AS varchar(10)) + '/' + CAST(bieDisponible AS varchar(10)) FROM Bienes WHERE bieIdBien = @p0", d(3)))
-        Assert.Equal("Resguardo - 1", Dato("SELECT r.resDescripcion FROM Resguardos r JOIN ResguardosDetalle t ON t.dtrIdResguardo = r.resIdResguardo WHERE r.resIdFuncionario = @p0 AND t.dtrIdBien = @p1", recibe, d(3)))
+        Assert.Equal(folio, Db("SELECT actFolio FROM Actas WHERE actIdResguardo = @p0 AND actTipo = 0 AND actIdFunc = @p1 AND actIdFuncRecibe = @p2", idRes, d(2), recibe))
+        Assert.Equal(2, CInt(Db("SELECT resEstado FROM Resguardos WHERE resIdResguardo = @p0", idRes)))
+        Assert.Equal(recibe & "/0", Db("SELECT CAST(bieUbicacion AS varchar(10)) + '/' + CAST(bieDisponible AS varchar(10)) FROM Bienes WHERE bieIdBien = @p0", d(3)))
+        Assert.Equal("Resguardo - 1", Db("SELECT r.resDescripcion FROM Resguardos r JOIN ResguardosDetalle t ON t.dtrIdResguardo = r.resIdResguardo WHERE r.resIdFuncionario = @p0 AND t.dtrIdBien = @p1", recibe, d(3)))
     End Sub
 
     <Fact>
     Public Sub ActaLlenadaDesdeSuPlantilla()
         Dim d = Resguardante(), idRes = Resguardo(d), recibe = Funcionario(d(1), "RECEPTOR"), folio = Nuevo()
-        Dato("INSERT INTO Actas (actIdAuditoria, actIdResguardo, actIdFunc, actIdFuncRecibe, actCargo1, actFecha, actHora1, actHora2, actFolio, actTipo) VALUES (0, @p0, @p1, @p2, 'JEFE', GETDATE(), GETDATE(), GETDATE(), @p3, 0)", idRes, d(2), recibe, folio)
+        Db("INSERT INTO Actas (actIdAuditoria, actIdResguardo, actIdFunc, actIdFuncRecibe, actCargo1, actFecha, actHora1, actHora2, actFolio, actTipo) VALUES (0, @p0, @p1, @p2, 'JEFE', GETDATE(), GETDATE(), GETDATE(), @p3, 0)", idRes, d(2), recibe, folio)
         Using ui As New Ui
             Dim f = Abrir(Of frmactasporfuncionario)(Function(p) p.tsbProActas)
             Elegir(f.cboAreas, d(0))
@@ -433,7 +423,7 @@ Public Class Sistema004Tests
             f.tsbImprimir.PerformClick()
             Dim acta = Texto(Libros().Except(antes).Single())
             Assert.Contains(folio, acta)
-            Assert.Contains(Dato("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", d(2)) & " PAT MAT", acta)
+            Assert.Contains(Db("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", d(2)) & " PAT MAT", acta)
             Assert.Contains("RECEPTOR PAT MAT", acta)
             Assert.DoesNotContain("<<", acta)
             f.Close()
@@ -443,8 +433,8 @@ Public Class Sistema004Tests
     <Fact>
     Public Sub AuditoriaParaElMovilConLosBienesDelEmpleado()
         Dim d = Resguardante(), nombre = Nuevo(), idFun = Funcionario(d(1), nombre)
-        Dato("UPDATE Bienes SET bieUbicacion = @p0 WHERE bieIdBien = @p1", idFun, d(3))
-        Dato("INSERT INTO Bienes (bieBienDesc, bieClave, bieUbicacion, bieDisponible) VALUES ('SILLA', 'K2', @p0, 0)", idFun)
+        Db("UPDATE Bienes SET bieUbicacion = @p0 WHERE bieIdBien = @p1", idFun, d(3))
+        Db("INSERT INTO Bienes (bieBienDesc, bieClave, bieUbicacion, bieDisponible) VALUES ('SILLA', 'K2', @p0, 0)", idFun)
         Using ui As New Ui
             Dim f = Abrir(Of frmGenerarAuditoriaMovil)(Function(p) p.tsbProProgramacionAuditorias)
             f.trvArbol.Nodes.Find("F" & idFun, True).Single().Checked = True
@@ -457,7 +447,7 @@ Public Class Sistema004Tests
         Assert.Equal(2, pdb(76) * 256 + pdb(77))
         ' the records, after the list and its two padding bytes: key and description, each closed by a NUL
         Dim registros = ansi.GetString(pdb, 78 + 8 * 2 + 2, pdb.Length - 96).Split(ChrW(0))
-        Assert.Equal({"K2", "SILLA", "K1", CStr(Dato("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", d(3))), ""}, registros) ' in the order of the descriptions
+        Assert.Equal({"K2", "SILLA", "K1", CStr(Db("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", d(3))), ""}, registros) ' in the order of the descriptions
     End Sub
 
     <Fact>
@@ -465,7 +455,7 @@ Public Class Sistema004Tests
         Dim d = Resguardante(), otra = Resguardante()
         Resguardo(d)
         Resguardo(otra)
-        Dim desc = Function(x As Integer()) Dato("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", x(3))
+        Dim desc = Function(x As Integer()) Db("SELECT bieBienDesc FROM Bienes WHERE bieIdBien = @p0", x(3))
         Using ui As New Ui
             Dim f = Abrir(Of frmExportarResguardosAExcel)(Function(p) p.tsbProExportarResguardosExcel)
             Elegir(f.cboAreas, d(0))
@@ -474,7 +464,7 @@ Public Class Sistema004Tests
             Dim hoja = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(Libros().Except(antes).Single()).Worksheets(1)
             Dim textos = (From r In Enumerable.Range(1, 40) From c In Enumerable.Range(1, 13) Select CStr(hoja.Cells(r, c).Value)).ToList()
             Assert.Contains(desc(d), textos)
-            Assert.Contains(Dato("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", d(2)) & " PAT MAT", textos)
+            Assert.Contains(Db("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", d(2)) & " PAT MAT", textos)
             Assert.DoesNotContain(desc(otra), textos)
             f.Close()
         End Using
@@ -492,7 +482,7 @@ Public Class Sistema004Tests
         Public Sub New(ip As String, tarjeta As String, Optional sistema As Boolean = False)
             srv = New Net.Sockets.TcpListener(Net.IPAddress.Parse(ip), 0)
             srv.Start()
-            Id = CInt(Dato("INSERT INTO Lectores (lecDescripcion, lecIP, lecPuerto, lecNivel, lecActivo) OUTPUT inserted.lecId VALUES (@p0, @p1, @p2, 0, @p3)", Nuevo(), ip, CType(srv.LocalEndpoint, Net.IPEndPoint).Port, sistema))
+            Id = CInt(Db("INSERT INTO Lectores (lecDescripcion, lecIP, lecPuerto, lecNivel, lecActivo) OUTPUT inserted.lecId VALUES (@p0, @p1, @p2, 0, @p3)", Nuevo(), ip, CType(srv.LocalEndpoint, Net.IPEndPoint).Port, sistema))
             Dim t As New Threading.Thread(Sub()
                                               Try
                                                   Do
@@ -510,7 +500,7 @@ Public Class Sistema004Tests
 
         Public Sub Dispose() Implements IDisposable.Dispose
             srv.Stop()
-            Dato("DELETE FROM Lectores WHERE lecId = @p0", Id)
+            Db("DELETE FROM Lectores WHERE lecId = @p0", Id)
         End Sub
     End Class
 
@@ -524,19 +514,19 @@ Public Class Sistema004Tests
             l.txtIP.Text = "127.0.0.1"
             l.txtPuerto.Text = "10001"
             l.tsbGuardar.PerformClick()
-            Dim idLector = CInt(Dato("SELECT lecId FROM Lectores WHERE lecDescripcion = @p0 AND lecIP = '127.0.0.1' AND lecPuerto = 10001", lector))
+            Dim idLector = CInt(Db("SELECT lecId FROM Lectores WHERE lecDescripcion = @p0 AND lecIP = '127.0.0.1' AND lecPuerto = 10001", lector))
             Dim h = Abrir(Of frmHabitacion)(Function(p) p.tsbHotHabitaciones)
             h.tsbNuevo.PerformClick()
             h.txtHabitacion.Text = cuarto
             Elegir(h.cboLectores, idLector)
             h.tsbGuardar.PerformClick()
-            Assert.Equal(idLector, CInt(Dato("SELECT habIdLector FROM Habitaciones WHERE habHabitacion = @p0", cuarto)))
+            Assert.Equal(idLector, CInt(Db("SELECT habIdLector FROM Habitaciones WHERE habHabitacion = @p0", cuarto)))
             Fila(h.grdGrid, 1, cuarto)
             Assert.Equal(lector, h.grdGrid.get_TextMatrix(h.grdGrid.Row, 2))
             h.tsbEliminar.PerformClick()
             Fila(l.grdGrid, 1, lector)
             l.tsbEliminar.PerformClick()
-            Assert.Equal(0, CInt(Dato("SELECT COUNT(*) FROM Habitaciones WHERE habHabitacion = @p0", cuarto)) + CInt(Dato("SELECT COUNT(*) FROM Lectores WHERE lecId = @p0", idLector)))
+            Assert.Equal(0, CInt(Db("SELECT COUNT(*) FROM Habitaciones WHERE habHabitacion = @p0", cuarto)) + CInt(Db("SELECT COUNT(*) FROM Lectores WHERE lecId = @p0", idLector)))
             h.Close()
             l.Close()
         End Using
@@ -545,14 +535,14 @@ Public Class Sistema004Tests
     <Fact>
     Public Sub ServicioTerminadoPorLaTarjetaLeidaEnLaHabitacion()
         Dim idArea = Area(), idDepto = Depto(idArea), idFun = Funcionario(idDepto), tarjeta = "N" & Nuevo()
-        Dato("UPDATE Funcionarios SET funClaveNomina = @p0 WHERE funIdFuncionario = @p1", tarjeta, idFun)
+        Db("UPDATE Funcionarios SET funClaveNomina = @p0 WHERE funIdFuncionario = @p1", tarjeta, idFun)
         ' a loopback address of its own: the screen tells its readers apart by address
         Using lector As New Lector("127.0.0." & (idFun Mod 200 + 20), tarjeta), ui As New Ui
-            Dim idHab = CInt(Dato("INSERT INTO Habitaciones (habHabitacion, habIdLector, habOcupada) OUTPUT inserted.habId VALUES (@p0, @p1, 1)", Nuevo(), lector.Id))
-            Dim idSrv = CInt(Dato("INSERT INTO ServiciosH (srhIdHabitacion, srhIdDepartamento, srhFechaAlta, srhStatus) OUTPUT inserted.srhId VALUES (@p0, @p1, GETDATE(), 0)", idHab, idDepto))
+            Dim idHab = CInt(Db("INSERT INTO Habitaciones (habHabitacion, habIdLector, habOcupada) OUTPUT inserted.habId VALUES (@p0, @p1, 1)", Nuevo(), lector.Id))
+            Dim idSrv = CInt(Db("INSERT INTO ServiciosH (srhIdHabitacion, srhIdDepartamento, srhFechaAlta, srhStatus) OUTPUT inserted.srhId VALUES (@p0, @p1, GETDATE(), 0)", idHab, idDepto))
             Dim f = Abrir(Of frmServiciosH)(Function(p) p.tsbHotServicios)
-            Assert.True(Ui.WaitUntil(Function() CInt(Dato("SELECT srhStatus FROM ServiciosH WHERE srhId = @p0", idSrv)) = 1))
-            Assert.Equal(idFun & "/" & tarjeta, Dato("SELECT CAST(srhIdFuncionario AS varchar(10)) + '/' + srhClaveRFID FROM ServiciosH WHERE srhId = @p0", idSrv))
+            Assert.True(Ui.WaitUntil(Function() CInt(Db("SELECT srhStatus FROM ServiciosH WHERE srhId = @p0", idSrv)) = 1))
+            Assert.Equal(idFun & "/" & tarjeta, Db("SELECT CAST(srhIdFuncionario AS varchar(10)) + '/' + srhClaveRFID FROM ServiciosH WHERE srhId = @p0", idSrv))
             f.Close()
         End Using
     End Sub
