@@ -184,6 +184,13 @@ Partial Public Class frmInventarios
         End If
     End Sub
 
+    ''' <summary>Todos: ticks or clears every business unit of the report.</summary>
+    Private Sub CheckBox1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox1.CheckedChanged
+        For i = 0 To DataGridView1.Rows.Count - 1
+            DataGridView1(0, i).Value = CheckBox1.Checked
+        Next
+    End Sub
+
     Private Sub Label2_Click(sender As System.Object, e As System.EventArgs) Handles Label2.Click
 
     End Sub

@@ -1,0 +1,64 @@
+Imports System.Data.SqlClient
+
+''' <summary>Procesos de inventario: Inventarios, Sincronizar and the RFID screens, on the device stand-ins.</summary>
+Public Class InventarioTests
+    ''' <summary>pfAbrirConexionEx reads Password, which a machine set up through frmConfigDB holds next to Pass.</summary>
+    Shared Sub New()
+        SaveSetting("ControldeActivos", "General", "Password", GetSetting("ControldeActivos", "General", "Pass"))
+    End Sub
+
+    Private Shared Function Dato(sql As String, ParamArray v() As Object) As Object
+        Using cn As New SqlConnection(New TortebexInfoSystem.AccesoBD().Cadena), cmd As New SqlCommand(sql, cn)
+            For i = 0 To v.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, v(i))
+            Next
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Nuevo() As String
+        Return "T" & Guid.NewGuid.ToString("N").Substring(0, 10).ToUpper
+    End Function
+
+    ''' <summary>An asset of the signed-in unit with its own catalog rows; returns its id.</summary>
+    Private Shared Function Bien(tag As String, Optional inventario As Object = Nothing, Optional restringido As Boolean = False) As Integer
+        Dim ins = Function(tabla As String, col As String, id As String) CInt(Dato($"INSERT INTO {tabla} ({col}) OUTPUT inserted.{id} VALUES (@p0)", tag))
+        Dim ubi = CInt(Dato("INSERT INTO tblUbicacion (NombreUbicacion, idRegion) OUTPUT inserted.idUbicacion VALUES (@p0, @p1)", tag, ins("tblRegion", "NombreRegion", "idRegion")))
+        Dim edif = CInt(Dato("INSERT INTO tblEdificio (NombreEdificio, idUbicacion, idUN) OUTPUT inserted.idEdificio VALUES (@p0, @p1, 1)", tag, ubi))
+        Dim piso = CInt(Dato("INSERT INTO tblPiso (NombrePiso, idEdificio) OUTPUT inserted.idPiso VALUES (@p0, @p1)", tag, edif))
+        Dim tipo = CInt(Dato("INSERT INTO tblTipoActivo (NombreTA, idClaseActivo) OUTPUT inserted.idTipoActivo VALUES (@p0, @p1)", tag, ins("tblClaseActivo", "NombreCA", "idClaseActivo")))
+        Return CInt(Dato("INSERT INTO tblBien (bieF_Tag, bieC_Serie, bieF_Nombre_Usuario, bieF_Fecha_Inventario, bieF_Restringido, bieF_Tipo_Activo, bieF_Area, bieF_Piso, bieF_Centro_Costos, " &
+                         "bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Marca, bieF_Tipo_Propiedad) OUTPUT inserted.bieIdBien VALUES (@p0, @p0, @p0, @p1, @p2, @p3, @p4, @p5, 1, @p6, @p7, @p8, @p9, @p10)",
+                         tag, If(inventario, DBNull.Value), restringido, tipo, ins("tblArea", "NombreArea", "idArea"), piso, ins("tblEstacion", "NombreEstacion", "idEstacion"),
+                         ins("tblDescripcion", "NombreDescripcion", "idDescripcion"), ins("tblModelo", "NombreModelo", "idModelo"), ins("tblMarca", "NombreMarca", "idMarca"), ins("tblTipoPropiedad", "NombreTP", "idTipoPropiedad")))
+    End Function
+
+    ''' <summary>Opens the screen from the main window's Procesos de inventario item and returns it.</summary>
+    Private Shared Function Abrir(Of T As Form)(item As ToolStripItem) As T
+        item.PerformClick()
+        Ui.WaitUntil(Function() Ui.Find(Of T)() IsNot Nothing AndAlso Ui.Find(Of T)().Visible)
+        Return Ui.Find(Of T)()
+    End Function
+
+    <Fact>
+    Public Sub InventariosListaEncontradosYNoEncontrados()
+        Dim hallado = Nuevo(), perdido = Nuevo()
+        Bien(hallado, Date.Today)
+        Bien(perdido, Date.Today.AddYears(-1))
+        Using ui As New Ui
+            Dim f = Abrir(Of frmInventarios)(Sesion.Entrar().catinventarios)
+            f.CheckBox1.Checked = True
+            f.ChkEncontrados.Checked = True
+            f.btnConsultar.PerformClick()
+            Dim tags = Function() f.dgvReporte2.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("TAG").Value)).ToList()
+            Assert.Contains(hallado, tags())
+            Assert.DoesNotContain(perdido, tags())
+            f.ChkNoEncontrados.Checked = True
+            f.btnConsultar.PerformClick()
+            Assert.Contains(perdido, tags())
+            Assert.DoesNotContain(hallado, tags())
+            f.Close()
+        End Using
+    End Sub
+End Class
