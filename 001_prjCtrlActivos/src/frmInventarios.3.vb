@@ -471,7 +471,7 @@ Partial Public Class frmInventarios
         Dim missingValue2 As Object = Type.Missing
 
         Try
-
+            xlBook.ExportAsFixedFormat(Microsoft.Office.Interop.Excel.XlFixedFormatType.xlTypePDF, fileName)
         Finally
             ' Close the Workbook and Application objects
             If (Not (xlBook Is Nothing)) Then

@@ -258,5 +258,46 @@ Partial Public Class frmInventarios
         Cursor = Cursors.Default
     End Sub
 
+    ''' <summary>
+    ''' Consultar (Entradas y Salidas): the folios registered between dtiES and dtfES in the state chosen
+    ''' in the combo beside the ticked option, in the order the combos list them.
+    ''' </summary>
+    Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click
+        Dim estados() As String = {"ispendiente = 1 and istransito = 0", "istransito = 1 and iscompleto = 0", "ispendiente = 1 and istransito = 1 and iscompleto = 0",
+                                   "iscompleto = 1", "iscambiofolio = 1", "iscancelado = 1"}
+        Dim estado As Integer = If(radTipoSalida.Checked, ComboBox3, ComboBox2).SelectedIndex
+        If estado < 0 Then
+            MessageBox.Show("Seleccione el tipo de consulta")
+            Exit Sub
+        End If
+        Dim qry As String = "select Folio, bieF_Tag as TAG, NombreDescripcion as Descripcion, UNS.NombreUN as UN_Origen, UNE.NombreUN as UN_Destino, feReg as Fecha" &
+            " from tblES inner join tblBien on tblBien.bieIdBien = tblES.idBien inner join tblDescripcion on tblBien.bieF_Descripcion = tblDescripcion.idDescripcion" &
+            " inner join tblUnidadNegocio UNS on tblES.idUNS = UNS.idUnidadNegocio inner join tblUnidadNegocio UNE on tblES.idUNE = UNE.idUnidadNegocio" &
+            " where CONVERT(DATE, feReg) >= @ini and CONVERT(DATE, feReg) <= @fin and " & estados(estado) & (If(estado = 5, "", " and iscancelado = 0")) & " order by Folio"
+        Using da As New SqlDataAdapter(qry, AccesoSQL.Cadena)
+            da.SelectCommand.Parameters.AddWithValue("@ini", dtiES.Value.Date)
+            da.SelectCommand.Parameters.AddWithValue("@fin", dtfES.Value.Date)
+            Dim dt As New DataTable
+            da.Fill(dt)
+            DataGridView2.DataSource = dt
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Exportar (Entradas y Salidas): the listed folios as a workbook, or as a PDF when Pdf is ticked.
+    ''' </summary>
+    Private Sub Button7_Click(sender As System.Object, e As System.EventArgs) Handles Button7.Click
+        FlNm = "C:\ControlActivos\ENTRADAS Y SALIDAS.xls"
+        ExportToExcel(DataGridView2)
+        If RadioButton1.Checked Then
+            Pdf(New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(FlNm))
+        Else
+            Try
+                Process.Start(FlNm)
+            Catch ex As Exception
+            End Try
+        End If
+    End Sub
+
 
 End Class

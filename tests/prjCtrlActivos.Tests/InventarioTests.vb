@@ -58,6 +58,55 @@ Public Class InventarioTests
             f.btnConsultar.PerformClick()
             Assert.Contains(perdido, tags())
             Assert.DoesNotContain(hallado, tags())
+            IO.Directory.CreateDirectory("C:/ControlActivos/INVENTARIOS")
+            f.btnExportar.PerformClick()
+            Dim libro = IO.File.ReadAllText($"C:\ControlActivos\INVENTARIOS\INVENTARIO {Now.Day}-{Now.Month}-{Now.Year}.xls")
+            Assert.Matches(hallado & "<(.|\n)*?>ENCONTRADO<", libro)
+            Assert.Matches(perdido & "<(.|\n)*?>NO ENCONTRADO<", libro)
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Avance por mes: assets of the unit verified up to each month of the chosen year, and its export.</summary>
+    <Fact>
+    Public Sub InventariosAvancePorMes()
+        Bien(Nuevo(), New Date(2018, 3, 15))
+        Using ui As New Ui
+            Dim f = Abrir(Of frmInventarios)(Sesion.Entrar().catinventarios)
+            f.TabControl1.SelectedTab = f.TabPage5
+            f.comboano.Text = "2018"
+            f.Button8.PerformClick()
+            Dim mes = Function(m As Integer) f.DGV.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("idm").Value) = m)
+            Assert.Equal(0, CInt(mes(2).Cells("Verificados").Value))
+            Assert.True(CInt(mes(3).Cells("Verificados").Value) >= 1)
+            Assert.EndsWith("%", CStr(mes(3).Cells("Avance").Value))
+            f.Button9.PerformClick()
+            Assert.Contains(">March<", IO.File.ReadAllText("C:\ControlActivos\CONSULTA.xls"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Entradas y Salidas: the folios in the chosen state, exported as a workbook and as a PDF.</summary>
+    <Fact>
+    Public Sub InventariosEntradasYSalidas()
+        Dim transito = Nuevo(), completo = Nuevo()
+        Dim folio = New Random().Next(100000, 999999)
+        Dato("INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, iscambiofolio, iscancelado, idUNS, idUNE, feReg) VALUES (@p0, @p1, 1, 1, 0, 0, 0, 1, 1, GETDATE())", folio, Bien(transito))
+        Dato("INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, iscambiofolio, iscancelado, idUNS, idUNE, feReg) VALUES (@p0, @p1, 1, 1, 1, 0, 0, 1, 1, GETDATE())", folio + 1, Bien(completo))
+        Using ui As New Ui
+            Dim f = Abrir(Of frmInventarios)(Sesion.Entrar().catinventarios)
+            f.TabControl1.SelectedTab = f.TabPage4
+            f.radTipoConsulta.Checked = True
+            f.ComboBox2.SelectedIndex = 1
+            f.Button5.PerformClick()
+            Dim tags = f.DataGridView2.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("TAG").Value)).ToList()
+            Assert.Contains(transito, tags)
+            Assert.DoesNotContain(completo, tags)
+            f.Button7.PerformClick()
+            Assert.Contains(transito, IO.File.ReadAllText("C:\ControlActivos\ENTRADAS Y SALIDAS.xls"))
+            f.RadioButton1.Checked = True
+            f.Button7.PerformClick()
+            Assert.StartsWith("%PDF", IO.File.ReadAllText($"C:\ControlActivos\Inventarios-{Now.Year}-{Now.Month}-{Now.Day}.pdf"))
             f.Close()
         End Using
     End Sub
