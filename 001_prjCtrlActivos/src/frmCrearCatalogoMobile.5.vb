@@ -543,7 +543,7 @@ Partial Public Class frmCrearCatalogoMobile
     End Function
     Private Function genTXTBien(archivo As String) As String
         Try
-            Dim rutadestino As String = Application.StartupPath & "\" & archivo & ".TXT "
+            Dim rutadestino As String = Application.StartupPath & "\" & archivo & ".TXT"
 
             Dim sqlstring As String = "TIPOPROPIEDAD,TIPOACTIVO,CENTROCOSTOS,ESTACION,DESCRIPCION,MODELO,AREA,NOSERIE,TAG_ANTERIOR,DETALLES,TAG,LEIDO,FECHA,PISO, INCIDENCIA, DETINCI, MARCA"
             Dim sw As StreamWriter = New StreamWriter(rutadestino)

@@ -18,7 +18,7 @@ Partial Public Class frmCrearCatalogoMobile
         Dim campos(2) As String
         Dim filaT As Integer = 0
         Try
-            Dim rutaT As String = Application.StartupPath + "\" + archivo + ".TXT "
+            Dim rutaT As String = Application.StartupPath + "\" + archivo + ".TXT"
             Dim fila As String = ""
 
             fila = encabeza
@@ -151,7 +151,7 @@ Partial Public Class frmCrearCatalogoMobile
     Private Function PC_A_Handheld() As String
 
         Try
-            Dim rutaT As String = Application.StartupPath + "\TORTEBEX.TXT "
+            Dim rutaT As String = Application.StartupPath + "\TORTEBEX.TXT"
             Dim fila As String = ""
 
             fila = ("ID,TAG,USUARIO,AREA,ENCONTRADO,DESC,MARCA,SERIE,OBSERVACION,EDIFICIO,PISO,ESTACION")
@@ -321,7 +321,7 @@ Partial Public Class frmCrearCatalogoMobile
     Private Sub PC_A_Handheld2()
 
         Try
-            Dim rutaT As String = Application.StartupPath + "\TORTEBEX.TXT "
+            Dim rutaT As String = Application.StartupPath + "\TORTEBEX.TXT"
             Dim fila As String = ""
 
             fila = ("ID,TAG,USUARIO,AREA,ENCONTRADO,DESC,MARCA,SERIE")
@@ -476,7 +476,7 @@ Partial Public Class frmCrearCatalogoMobile
     Private Sub PC_A_Handheld3()
 
         Try
-            Dim rutaT As String = Application.StartupPath + "\TORTEBEX.TXT "
+            Dim rutaT As String = Application.StartupPath + "\TORTEBEX.TXT"
             Dim fila As String = ""
 
             fila = ("ID,TAG,USUARIO,AREA,ENCONTRADO,DESC,MARCA,SERIE")
@@ -607,7 +607,7 @@ Partial Public Class frmCrearCatalogoMobile
         Dim campos(2) As String
         Dim filaT As Integer = 0
         Try
-            Dim rutaT As String = Application.StartupPath + "\" + archivo + ".TXT "
+            Dim rutaT As String = Application.StartupPath + "\" + archivo + ".TXT"
             Dim fila As String = ""
 
             fila = encabeza

@@ -17,7 +17,7 @@ Partial Public Class frmCrearCatalogoMobile
     Private Function genTXT2(ByVal consulta As String, ByVal total As Integer, ByVal encabeza As String, ByVal archivo As String) As String
         Dim conteo As Integer = 0
         Try
-            Dim Ruta As String = Application.StartupPath & "\" & archivo & ".TXT "
+            Dim Ruta As String = Application.StartupPath & "\" & archivo & ".TXT"
             Dim Cadena As String = ""
             Cadena = encabeza
             Dim objWriter As New System.IO.StreamWriter(Ruta)

@@ -410,7 +410,6 @@ inner join tblcentrocostos on idCentroCostos = bieF_Centro_Costos inner join tbl
 INNER JOIN tblArea on tblBien.bieF_Area = tblArea.idArea  where tblUnidadNegocio.idunidadnegocio = " & CLng(Val(GetSetting("ControldeActivos", "General", "idUnidadNegocio", ""))).ToString()
 
 
-            TxtRutaDatos.Text = ins
 
 
             ' Both branches export the same four queries and headers. Only the writer (genTXT2 or

@@ -110,4 +110,59 @@ Public Class InventarioTests
             f.Close()
         End Using
     End Sub
+
+    ''' <summary>A fresh folder playing the device, its path ending in a separator as a drive root's does.</summary>
+    Private Shared Function Carpeta() As String
+        Return IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Nuevo())).FullName & "/"
+    End Function
+
+    ''' <summary>Sincronizar through the Ruta1 folder: Enviar bienes writes the asset list, Recibir inventario applies the readings.</summary>
+    <Fact>
+    Public Sub SincronizarCarpetaEnviaBienesYRecibeInventario()
+        Dim tag = Nuevo(), dev = Carpeta()
+        Bien(tag)
+        SaveSetting("ControldeActivos", "General", "Ruta1", dev)
+        SaveSetting("ControldeActivos", "General", "av2", "NO")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmCrearCatalogoMobile)(Sesion.Entrar().catsincronizar)
+            f.CheckBox4.Checked = True
+            f.Button10.PerformClick()
+            Dim linea = IO.File.ReadAllLines(dev & "NBIENES.Txt").Single(Function(l) l.Contains(tag)).Split("|"c)
+            Assert.Equal("0", linea(4))
+            linea(4) = "1"
+            IO.File.WriteAllLines(dev & "BIENES.txt", {"ID,TAG", String.Join("|", linea)})
+            f.Button11.PerformClick()
+            Assert.Equal(Date.Today, CDate(Dato("SELECT bieF_Fecha_Inventario FROM tblBien WHERE bieF_Tag = @p0", tag)).Date)
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblInv WHERE Tag = @p0", tag)))
+            Assert.Equal(dev, GetSetting("ControldeActivos", "General", "Ruta1"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Sincronizar with the Android handheld: Enviar catálogos pushes them, Cargar lecturas applies the tags it read.</summary>
+    <Fact>
+    Public Sub SincronizarAndroidEnviaCatalogosYCargaLecturas()
+        Dim tag = Nuevo(), dev = Carpeta()
+        Bien(tag)
+        Environment.SetEnvironmentVariable("ANDROID_DEVICE_DIR", dev)
+        SaveSetting("ControldeActivos", "General", "Ruta1", dev)
+        SaveSetting("ControldeActivos", "General", "av2", "SI")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmCrearCatalogoMobile)(Sesion.Entrar().catsincronizar)
+            Assert.True(f.CheckBox1.Checked)
+            f.Button3.PerformClick()
+            Dim sd = dev & "sdcard/"
+            Assert.Contains(tag, IO.File.ReadAllText(sd & "MARCA.Txt"))
+            Dim bienes = IO.File.ReadAllLines(sd & "xBIENES.Txt")
+            Dim linea = bienes.Single(Function(l) l.Contains(tag)).Split(","c)
+            linea(11) = "1"
+            linea(12) = "2018-05-04 10:00:00"
+            IO.File.WriteAllLines(sd & "xBIENES.txt", {bienes(0), String.Join(",", linea)})
+            IO.File.WriteAllLines(sd & "UNIDADNEGOCIO.txt", IO.File.ReadAllLines(sd & "UNIDADNEGOCIO.Txt"))
+            IO.File.WriteAllLines(sd & "NEWCAT.Txt", {"ID,DATO,CATALOGO"})
+            f.Button4.PerformClick()
+            Assert.Equal(New Date(2018, 5, 4, 10, 0, 0), CDate(Dato("SELECT bieF_Fecha_Inventario FROM tblBien WHERE bieF_Tag = @p0", tag)))
+            f.Close()
+        End Using
+    End Sub
 End Class
