@@ -29,7 +29,8 @@ Public Class InventarioTests
         Dim piso = CInt(Dato("INSERT INTO tblPiso (NombrePiso, idEdificio) OUTPUT inserted.idPiso VALUES (@p0, @p1)", tag, edif))
         Dim tipo = CInt(Dato("INSERT INTO tblTipoActivo (NombreTA, idClaseActivo) OUTPUT inserted.idTipoActivo VALUES (@p0, @p1)", tag, ins("tblClaseActivo", "NombreCA", "idClaseActivo")))
         Return CInt(Dato("INSERT INTO tblBien (bieF_Tag, bieC_Serie, bieF_Nombre_Usuario, bieF_Fecha_Inventario, bieF_Restringido, bieF_Tipo_Activo, bieF_Area, bieF_Piso, bieF_Centro_Costos, " &
-                         "bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Marca, bieF_Tipo_Propiedad) OUTPUT inserted.bieIdBien VALUES (@p0, @p0, @p0, @p1, @p2, @p3, @p4, @p5, 1, @p6, @p7, @p8, @p9, @p10)",
+                         "bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Marca, bieF_Tipo_Propiedad, bieF_Ubicacion, bieF_No_Edificio, bieC_Codigo_Equipo, bieF_Placa_Anterior, bieC_Fecha_Adquisicion, bienImagen) " &
+                         "OUTPUT inserted.bieIdBien VALUES (@p0, @p0, @p0, @p1, @p2, @p3, @p4, @p5, 1, @p6, @p7, @p8, @p9, @p10, @p0, @p0, @p0, @p0, GETDATE(), '')",
                          tag, If(inventario, DBNull.Value), restringido, tipo, ins("tblArea", "NombreArea", "idArea"), piso, ins("tblEstacion", "NombreEstacion", "idEstacion"),
                          ins("tblDescripcion", "NombreDescripcion", "idDescripcion"), ins("tblModelo", "NombreModelo", "idModelo"), ins("tblMarca", "NombreMarca", "idMarca"), ins("tblTipoPropiedad", "NombreTP", "idTipoPropiedad")))
     End Function
@@ -164,5 +165,67 @@ Public Class InventarioTests
             Assert.Equal(New Date(2018, 5, 4, 10, 0, 0), CDate(Dato("SELECT bieF_Fecha_Inventario FROM tblBien WHERE bieF_Tag = @p0", tag)))
             f.Close()
         End Using
+    End Sub
+
+    ''' <summary>Starts a device stand-in of stubs/Devices and waits for its first line (listening or linked).</summary>
+    Private Shared Function Dispositivo(script As String, argumentos As String) As Process
+        Dim raiz = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(InventarioTests).Assembly.Location), "..", "..", "..", "..", ".."))
+        Dim p = Process.Start(New ProcessStartInfo("python3", $"""{IO.Path.Combine(raiz, "stubs", "Devices", script)}"" --lifetime 120 {argumentos}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        p.StandardOutput.ReadLine()
+        Return p
+    End Function
+
+    ''' <summary>
+    ''' Lets the program's message loop run, as a modal pause, until cond holds or the time is up. DoEvents
+    ''' would not return while the reader screens poll every 20 ms.
+    ''' </summary>
+    Private Shared Function Esperar(cond As Func(Of Boolean), Optional segundos As Integer = 20) As Boolean
+        Dim limite = Date.Now.AddSeconds(segundos)
+        Using pausa As New Form With {.ShowInTaskbar = False, .StartPosition = FormStartPosition.Manual, .Location = New Drawing.Point(-200, -200), .Size = New Drawing.Size(10, 10)}, reloj As New Timer With {.Interval = 100}
+            AddHandler reloj.Tick, Sub() If cond() OrElse Date.Now > limite Then pausa.Close()
+            reloj.Start()
+            pausa.ShowDialog()
+        End Using
+        Return cond()
+    End Function
+
+    Private Shared Sub Parar(p As Process)
+        If Not p.HasExited Then p.Kill()
+    End Sub
+
+    Private Shared Sub Ajustes(ParamArray pares() As String)
+        For i = 0 To pares.Length - 1 Step 2
+            SaveSetting("ControldeActivos", "General", pares(i), pares(i + 1))
+        Next
+    End Sub
+
+    Private Shared Function Registros(tag As String) As String
+        Dim r = Dato("SELECT MAX(regStatus) FROM tblregistro WHERE regTag = @p0", tag)
+        Return If(IsDBNull(r), Nothing, CStr(r))
+    End Function
+
+    ''' <summary>Demostración over TCP: the reader's two tags are shown, looked up and logged; the unknown one as not found.</summary>
+    <Fact>
+    Public Sub DemostracionLeePorRed()
+        Dim tag = Nuevo(), otro = Nuevo()
+        Bien(tag)
+        Ajustes("RFIDIP", "127.0.11.1", "10001", "15111", "TipoLectura", "True", "Relevador", "False")
+        Dim lector = Dispositivo("rfid_tortebex.py", $"--tcp 127.0.11.1:15111 --interval 0.3 {tag} {otro}")
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmEjemplo)(Sesion.Entrar().tsbDemostracion)
+                f.btnConectar.PerformClick()
+                f.btnleer.PerformClick()
+                Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso Registros(otro) IsNot Nothing))
+                Assert.Equal("Autorizado", Registros(tag))
+                Assert.Equal("¡Item No Encontrado: ", Registros(otro))
+                Assert.Equal(otro & "!", f.lblObservaciones2.Text)
+                f.btnDetener.PerformClick()
+                f.btnDesconectar.PerformClick()
+                f.Close()
+            End Using
+        Finally
+            Parar(lector)
+        End Try
     End Sub
 End Class
