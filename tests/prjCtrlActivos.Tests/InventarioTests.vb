@@ -228,4 +228,72 @@ Public Class InventarioTests
             Parar(lector)
         End Try
     End Sub
+
+    ''' <summary>Demostración on the serial reader: a restricted asset is denied and an SMS goes out through the GSM modem.</summary>
+    <Fact>
+    Public Sub DemostracionLeePorSerieYAvisaPorSms()
+        Dim tag = Nuevo(), pty = "/tmp/" & tag, sms = IO.Path.GetTempFileName()
+        Bien(tag, restringido:=True)
+        Ajustes("TipoLectura", "False", "RFIDPort", pty & ".rfid", "Relevador", "False", "SMSMail", "True", "WebMail", "False", "Compañia", "Tel", "COM2", pty & ".gsm", "4770000000", "4771234567")
+        Dim lector = Dispositivo("rfid_tortebex.py", $"--pty {pty}.rfid --interval 0.3 {tag}")
+        Dim modem = Dispositivo("gsm_modem.py", $"--pty {pty}.gsm --record {sms}")
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmEjemplo)(Sesion.Entrar().tsbDemostracion)
+                f.btnConectar.PerformClick()
+                f.btnleer.PerformClick()
+                Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso IO.File.ReadAllText(sms).Contains(tag)))
+                Assert.Equal("Acceso denegado!!!!!!!", Registros(tag))
+                Assert.Contains("""number"": ""4771234567""", IO.File.ReadAllText(sms))
+                f.btnDetener.PerformClick()
+                f.btnDesconectar.PerformClick()
+                f.Close()
+            End Using
+        Finally
+            Parar(lector)
+            Parar(modem)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A data folder (setting RutaDatos) whose tmp\images holds the fallback No.jpg, both as the program's path
+    ''' names it and as libgdiplus opens it (it does not map the backslashes, MONO_IOMAP does).
+    ''' </summary>
+    Private Shared Function Datos() As String
+        Dim dir = Carpeta().TrimEnd("/"c)
+        Dim png = Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAIAAACQd1PeAAAADElEQVR4nGP4z8AAAAMBAQDJ/pLvAAAAAElFTkSuQmCC")
+        IO.Directory.CreateDirectory(dir & "/tmp/images")
+        IO.File.WriteAllBytes(dir & "/tmp/images/No.jpg", png)
+        Process.Start(New ProcessStartInfo("cp", $"{dir}/tmp/images/No.jpg ""{dir}\tmp\images\No.jpg""") With {.UseShellExecute = False}).WaitForExit()
+        SaveSetting("ControldeActivos", "General", "RutaDatos", dir)
+        Return dir
+    End Function
+
+    ''' <summary>Entradas y Salidas RFID: the reader's restricted asset is shown, logged and reported by SMS; an unknown tag is only shown.</summary>
+    <Fact>
+    Public Sub EntradasYSalidasLeeEtiquetasYAvisaRestringidos()
+        Dim tag = Nuevo(), otro = Nuevo(), pty = "/tmp/" & tag, sms = IO.Path.GetTempFileName()
+        Bien(tag, restringido:=True)
+        Datos()
+        Ajustes("RFIDIP", "127.0.11.1", "COM2", pty & ".gsm", "4770000000", "4771234567")
+        Dim lector = Dispositivo("rfid_clientez.py", $"--listen 127.0.11.1:7086 --interval 0.5 {tag} {otro}")
+        Dim modem = Dispositivo("gsm_modem.py", $"--pty {pty}.gsm --record {sms}")
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmEntradasSalidas)(Sesion.Entrar().tsbEjemplos)
+                f.btnConectar.PerformClick()
+                Assert.True(Esperar(Function() f.LblNoTag.Text = otro))
+                Assert.Equal("1", Registros(tag))
+                Assert.Null(Registros(otro))
+                Assert.Equal(tag, f.ImgBn1.Tag)
+                Assert.True(Esperar(Function() IO.File.ReadAllText(sms).Contains("NO AUTORIZADO")))
+                Assert.Contains("""number"": ""4771234567""", IO.File.ReadAllText(sms))
+                f.btnDesconectar.PerformClick()
+                f.Close()
+            End Using
+        Finally
+            Parar(lector)
+            Parar(modem)
+        End Try
+    End Sub
 End Class
