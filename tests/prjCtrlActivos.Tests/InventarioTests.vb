@@ -296,4 +296,34 @@ Public Class InventarioTests
             Parar(modem)
         End Try
     End Sub
+
+    ''' <summary>Realizar Resguardo: the serial reader's tags are listed once each and saved as the cubicle's workbook.</summary>
+    <Fact>
+    Public Sub ResguardoListaEtiquetasYLasGuarda()
+        Dim tag = Nuevo(), otro = Nuevo(), pty = "/tmp/" & tag, dir = Datos()
+        IO.Directory.CreateDirectory(dir & "/Resguardos")
+        Ajustes("TipoLectura", "False", "RFIDPort", pty)
+        Dim lector = Dispositivo("rfid_tortebex.py", $"--pty {pty} --interval 0.2 --rounds 2 {tag} {otro}")
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmNuevoResguardo)(Sesion.Entrar().tsbRealizarResguardo)
+                f.btnConectar.PerformClick()
+                f.btnLeer.PerformClick()
+                Dim tags = Function() f.dgvResguardos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Tag").Value)).ToList()
+                Assert.True(Esperar(Function() tags().Count = 2))
+                Esperar(Function() False, 1)
+                Assert.Equal({tag, otro}, tags())
+                f.btnDetener.PerformClick()
+                f.txtCubiculo.Text = tag
+                f.btnGuardarDirecto.PerformClick()
+                Dim libro = Process.Start(New ProcessStartInfo("unzip", $"-p {dir}/Resguardos/{tag}.xlsx") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+                Assert.Contains(otro, libro)
+                Assert.Contains("TOTAL DE ACTIVOS : 2", libro)
+                f.btnDesconectar.PerformClick()
+                f.Close()
+            End Using
+        Finally
+            Parar(lector)
+        End Try
+    End Sub
 End Class
