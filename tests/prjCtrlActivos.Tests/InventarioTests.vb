@@ -326,4 +326,27 @@ Public Class InventarioTests
             Parar(lector)
         End Try
     End Sub
+
+    ''' <summary>Registro RFID: the day's reads by verdict and their summary (its export button is hidden).</summary>
+    <Fact>
+    Public Sub RegistroConsultaLecturasDelDia()
+        Dim bien = Nuevo(), negado = Nuevo()
+        For Each r In {(bien, "0"), (negado, "1")}
+            Dato("INSERT INTO tblregistro (regTag, regDetalle, regStatus, regDate, regTime, regResting) VALUES (@p0, @p0, 'Autorizado', @p1, '10:00', @p2)", r.Item1, Format(Now, "yyyy/MM/dd"), r.Item2)
+        Next
+        Using ui As New Ui
+            Dim f = Abrir(Of frmRegistrooEx)(Sesion.Entrar().tsbREgistro)
+            Dim tags = Function() f.dgvReporte.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("No. Tag").Value)).ToList()
+            f.chktodo.Checked = False
+            f.chkCorrectos.Checked = True
+            f.btnConsultar.PerformClick()
+            Assert.Contains(bien, tags())
+            Assert.DoesNotContain(negado, tags())
+            f.chktodo.Checked = True
+            f.btnConsultar.PerformClick()
+            Assert.Contains(negado, tags())
+            Assert.True(CInt(f.lbldesconocidos.Text) >= 1)
+            f.Close()
+        End Using
+    End Sub
 End Class
