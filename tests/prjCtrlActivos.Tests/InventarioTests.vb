@@ -35,6 +35,12 @@ Public Class InventarioTests
                          ins("tblDescripcion", "NombreDescripcion", "idDescripcion"), ins("tblModelo", "NombreModelo", "idModelo"), ins("tblMarca", "NombreMarca", "idMarca"), ins("tblTipoPropiedad", "NombreTP", "idTipoPropiedad")))
     End Function
 
+    ''' <summary>The signed-in main window: the one already up, or a new sign-in.</summary>
+    Private Shared Function Principal() As frmPrincipalEx
+        Dim f = Ui.Find(Of frmPrincipalEx)()
+        Return If(f IsNot Nothing AndAlso f.Visible, f, Sesion.Entrar())
+    End Function
+
     ''' <summary>Opens the screen from the main window's Procesos de inventario item and returns it.</summary>
     Private Shared Function Abrir(Of T As Form)(item As ToolStripItem) As T
         item.PerformClick()
@@ -48,7 +54,7 @@ Public Class InventarioTests
         Bien(hallado, Date.Today)
         Bien(perdido, Date.Today.AddYears(-1))
         Using ui As New Ui
-            Dim f = Abrir(Of frmInventarios)(Sesion.Entrar().catinventarios)
+            Dim f = Abrir(Of frmInventarios)(Principal().catinventarios)
             f.CheckBox1.Checked = True
             f.ChkEncontrados.Checked = True
             f.btnConsultar.PerformClick()
@@ -73,7 +79,7 @@ Public Class InventarioTests
     Public Sub InventariosAvancePorMes()
         Bien(Nuevo(), New Date(2018, 3, 15))
         Using ui As New Ui
-            Dim f = Abrir(Of frmInventarios)(Sesion.Entrar().catinventarios)
+            Dim f = Abrir(Of frmInventarios)(Principal().catinventarios)
             f.TabControl1.SelectedTab = f.TabPage5
             f.comboano.Text = "2018"
             f.Button8.PerformClick()
@@ -95,7 +101,7 @@ Public Class InventarioTests
         Dato("INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, iscambiofolio, iscancelado, idUNS, idUNE, feReg) VALUES (@p0, @p1, 1, 1, 0, 0, 0, 1, 1, GETDATE())", folio, Bien(transito))
         Dato("INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, iscambiofolio, iscancelado, idUNS, idUNE, feReg) VALUES (@p0, @p1, 1, 1, 1, 0, 0, 1, 1, GETDATE())", folio + 1, Bien(completo))
         Using ui As New Ui
-            Dim f = Abrir(Of frmInventarios)(Sesion.Entrar().catinventarios)
+            Dim f = Abrir(Of frmInventarios)(Principal().catinventarios)
             f.TabControl1.SelectedTab = f.TabPage4
             f.radTipoConsulta.Checked = True
             f.ComboBox2.SelectedIndex = 1
@@ -125,7 +131,7 @@ Public Class InventarioTests
         SaveSetting("ControldeActivos", "General", "Ruta1", dev)
         SaveSetting("ControldeActivos", "General", "av2", "NO")
         Using ui As New Ui
-            Dim f = Abrir(Of frmCrearCatalogoMobile)(Sesion.Entrar().catsincronizar)
+            Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
             f.CheckBox4.Checked = True
             f.Button10.PerformClick()
             Dim linea = IO.File.ReadAllLines(dev & "NBIENES.Txt").Single(Function(l) l.Contains(tag)).Split("|"c)
@@ -149,7 +155,7 @@ Public Class InventarioTests
         SaveSetting("ControldeActivos", "General", "Ruta1", dev)
         SaveSetting("ControldeActivos", "General", "av2", "SI")
         Using ui As New Ui
-            Dim f = Abrir(Of frmCrearCatalogoMobile)(Sesion.Entrar().catsincronizar)
+            Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
             Assert.True(f.CheckBox1.Checked)
             f.Button3.PerformClick()
             Dim sd = dev & "sdcard/"
@@ -213,7 +219,7 @@ Public Class InventarioTests
         Dim lector = Dispositivo("rfid_tortebex.py", $"--tcp 127.0.11.1:15111 --interval 0.3 {tag} {otro}")
         Try
             Using ui As New Ui
-                Dim f = Abrir(Of frmEjemplo)(Sesion.Entrar().tsbDemostracion)
+                Dim f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
                 f.btnConectar.PerformClick()
                 f.btnleer.PerformClick()
                 Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso Registros(otro) IsNot Nothing))
@@ -239,7 +245,7 @@ Public Class InventarioTests
         Dim modem = Dispositivo("gsm_modem.py", $"--pty {pty}.gsm --record {sms}")
         Try
             Using ui As New Ui
-                Dim f = Abrir(Of frmEjemplo)(Sesion.Entrar().tsbDemostracion)
+                Dim f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
                 f.btnConectar.PerformClick()
                 f.btnleer.PerformClick()
                 Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso IO.File.ReadAllText(sms).Contains(tag)))
@@ -280,7 +286,7 @@ Public Class InventarioTests
         Dim modem = Dispositivo("gsm_modem.py", $"--pty {pty}.gsm --record {sms}")
         Try
             Using ui As New Ui
-                Dim f = Abrir(Of frmEntradasSalidas)(Sesion.Entrar().tsbEjemplos)
+                Dim f = Abrir(Of frmEntradasSalidas)(Principal().tsbEjemplos)
                 f.btnConectar.PerformClick()
                 Assert.True(Esperar(Function() f.LblNoTag.Text = otro))
                 Assert.Equal("1", Registros(tag))
@@ -306,7 +312,7 @@ Public Class InventarioTests
         Dim lector = Dispositivo("rfid_tortebex.py", $"--pty {pty} --interval 0.2 --rounds 2 {tag} {otro}")
         Try
             Using ui As New Ui
-                Dim f = Abrir(Of frmNuevoResguardo)(Sesion.Entrar().tsbRealizarResguardo)
+                Dim f = Abrir(Of frmNuevoResguardo)(Principal().tsbRealizarResguardo)
                 f.btnConectar.PerformClick()
                 f.btnLeer.PerformClick()
                 Dim tags = Function() f.dgvResguardos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Tag").Value)).ToList()
@@ -335,7 +341,7 @@ Public Class InventarioTests
             Dato("INSERT INTO tblregistro (regTag, regDetalle, regStatus, regDate, regTime, regResting) VALUES (@p0, @p0, 'Autorizado', @p1, '10:00', @p2)", r.Item1, Format(Now, "yyyy/MM/dd"), r.Item2)
         Next
         Using ui As New Ui
-            Dim f = Abrir(Of frmRegistrooEx)(Sesion.Entrar().tsbREgistro)
+            Dim f = Abrir(Of frmRegistrooEx)(Principal().tsbREgistro)
             Dim tags = Function() f.dgvReporte.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("No. Tag").Value)).ToList()
             f.chktodo.Checked = False
             f.chkCorrectos.Checked = True
