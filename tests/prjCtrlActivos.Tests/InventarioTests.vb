@@ -355,4 +355,34 @@ Public Class InventarioTests
             f.Close()
         End Using
     End Sub
+
+    ''' <summary>Preparar inventario with a Windows CE handheld: the assets chosen in the filter go to the device, its inventories come back.</summary>
+    <Fact>
+    Public Sub SincronizarWindowsCeFiltraBienesYTraeInventarios()
+        Dim tag = Nuevo(), otro = Nuevo(), dev = Carpeta(), dir = Datos()
+        Bien(tag)
+        Bien(otro)
+        Dato("UPDATE tblUbicacion SET ubiUbicacion = NombreUbicacion WHERE NombreUbicacion = @p0", tag)
+        IO.Directory.CreateDirectory(dev & "Activos/Datos")
+        IO.Directory.CreateDirectory(dev & "Activos/Inventarios")
+        IO.File.WriteAllText(dev & "Activos/Inventarios/" & tag & ".txt", tag)
+        Environment.SetEnvironmentVariable("RAPI_DEVICE_DIR", dev)
+        Ajustes("CarpetaHandHeld", "\Activos\Datos\")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
+            ui.OnForm(Of frmBienesSelec)(Sub(d)
+                                             d.cboFUbicacion.SelectedItem = tag
+                                             d.cmdAceptar.PerformClick()
+                                         End Sub)
+            f.cmdCrearCatalogo.PerformClick()
+            Assert.True(Esperar(Function() Ui.Find(Of Inventario)() IsNot Nothing))
+            Dim bienes = IO.File.ReadAllText(dev & "Activos/Datos/cBienes.txt")
+            Assert.Contains(tag, bienes)
+            Assert.DoesNotContain(otro, bienes)
+            Assert.True(IO.File.Exists(dir & "/tmp/" & tag & ".txt"))
+            Assert.False(IO.File.Exists(dev & "Activos/Inventarios/" & tag & ".txt"))
+            Ui.Find(Of Inventario)().Close()
+            f.Close()
+        End Using
+    End Sub
 End Class
