@@ -65,9 +65,9 @@ Public Class InventarioTests
             f.btnConsultar.PerformClick()
             Assert.Contains(perdido, tags())
             Assert.DoesNotContain(hallado, tags())
-            IO.Directory.CreateDirectory("C:/ControlActivos/INVENTARIOS")
+            My.Computer.FileSystem.CreateDirectory("C:/ControlActivos/INVENTARIOS")
             f.btnExportar.PerformClick()
-            Dim libro = IO.File.ReadAllText($"C:\ControlActivos\INVENTARIOS\INVENTARIO {Now.Day}-{Now.Month}-{Now.Year}.xls")
+            Dim libro = My.Computer.FileSystem.ReadAllText($"C:/ControlActivos/INVENTARIOS/INVENTARIO {Now.Day}-{Now.Month}-{Now.Year}.xls")
             Assert.Matches(hallado & "<(.|\n)*?>ENCONTRADO<", libro)
             Assert.Matches(perdido & "<(.|\n)*?>NO ENCONTRADO<", libro)
             f.Close()
@@ -88,7 +88,7 @@ Public Class InventarioTests
             Assert.True(CInt(mes(3).Cells("Verificados").Value) >= 1)
             Assert.EndsWith("%", CStr(mes(3).Cells("Avance").Value))
             f.Button9.PerformClick()
-            Assert.Contains(">March<", IO.File.ReadAllText("C:\ControlActivos\CONSULTA.xls"))
+            Assert.Contains(">March<", My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
             f.Close()
         End Using
     End Sub
@@ -110,17 +110,27 @@ Public Class InventarioTests
             Assert.Contains(transito, tags)
             Assert.DoesNotContain(completo, tags)
             f.Button7.PerformClick()
-            Assert.Contains(transito, IO.File.ReadAllText("C:\ControlActivos\ENTRADAS Y SALIDAS.xls"))
+            Assert.Contains(transito, My.Computer.FileSystem.ReadAllText("C:/ControlActivos/ENTRADAS Y SALIDAS.xls"))
             f.RadioButton1.Checked = True
             f.Button7.PerformClick()
-            Assert.StartsWith("%PDF", IO.File.ReadAllText($"C:\ControlActivos\Inventarios-{Now.Year}-{Now.Month}-{Now.Day}.pdf"))
+            Assert.StartsWith("%PDF", My.Computer.FileSystem.ReadAllText($"C:/ControlActivos/Inventarios-{Now.Year}-{Now.Month}-{Now.Day}.pdf"))
             f.Close()
         End Using
     End Sub
 
+    Private Shared Function Lineas(archivo As String) As String()
+        Return My.Computer.FileSystem.ReadAllText(archivo).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    Private Shared Sub Escribir(archivo As String, lineas As String())
+        My.Computer.FileSystem.WriteAllText(archivo, String.Join(vbCrLf, lineas) & vbCrLf, False)
+    End Sub
+
     ''' <summary>A fresh folder playing the device, its path ending in a separator as a drive root's does.</summary>
     Private Shared Function Carpeta() As String
-        Return IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Nuevo())).FullName & "/"
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Nuevo())
+        My.Computer.FileSystem.CreateDirectory(dir)
+        Return dir & "/"
     End Function
 
     ''' <summary>Sincronizar through the Ruta1 folder: Enviar bienes writes the asset list, Recibir inventario applies the readings.</summary>
@@ -134,10 +144,10 @@ Public Class InventarioTests
             Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
             f.CheckBox4.Checked = True
             f.Button10.PerformClick()
-            Dim linea = IO.File.ReadAllLines(dev & "NBIENES.Txt").Single(Function(l) l.Contains(tag)).Split("|"c)
+            Dim linea = Lineas(dev & "NBIENES.Txt").Single(Function(l) l.Contains(tag)).Split("|"c)
             Assert.Equal("0", linea(4))
             linea(4) = "1"
-            IO.File.WriteAllLines(dev & "BIENES.txt", {"ID,TAG", String.Join("|", linea)})
+            Escribir(dev & "BIENES.txt", {"ID,TAG", String.Join("|", linea)})
             f.Button11.PerformClick()
             Assert.Equal(Date.Today, CDate(Dato("SELECT bieF_Fecha_Inventario FROM tblBien WHERE bieF_Tag = @p0", tag)).Date)
             Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblInv WHERE Tag = @p0", tag)))
@@ -159,14 +169,14 @@ Public Class InventarioTests
             Assert.True(f.CheckBox1.Checked)
             f.Button3.PerformClick()
             Dim sd = dev & "sdcard/"
-            Assert.Contains(tag, IO.File.ReadAllText(sd & "MARCA.Txt"))
-            Dim bienes = IO.File.ReadAllLines(sd & "xBIENES.Txt")
+            Assert.Contains(tag, My.Computer.FileSystem.ReadAllText(sd & "MARCA.Txt"))
+            Dim bienes = Lineas(sd & "xBIENES.Txt")
             Dim linea = bienes.Single(Function(l) l.Contains(tag)).Split(","c)
             linea(11) = "1"
             linea(12) = "2018-05-04 10:00:00"
-            IO.File.WriteAllLines(sd & "xBIENES.txt", {bienes(0), String.Join(",", linea)})
-            IO.File.WriteAllLines(sd & "UNIDADNEGOCIO.txt", IO.File.ReadAllLines(sd & "UNIDADNEGOCIO.Txt"))
-            IO.File.WriteAllLines(sd & "NEWCAT.Txt", {"ID,DATO,CATALOGO"})
+            Escribir(sd & "xBIENES.txt", {bienes(0), String.Join(",", linea)})
+            Escribir(sd & "UNIDADNEGOCIO.txt", Lineas(sd & "UNIDADNEGOCIO.Txt"))
+            Escribir(sd & "NEWCAT.Txt", {"ID,DATO,CATALOGO"})
             f.Button4.PerformClick()
             Assert.Equal(New Date(2018, 5, 4, 10, 0, 0), CDate(Dato("SELECT bieF_Fecha_Inventario FROM tblBien WHERE bieF_Tag = @p0", tag)))
             f.Close()
@@ -248,9 +258,9 @@ Public Class InventarioTests
                 Dim f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
                 f.btnConectar.PerformClick()
                 f.btnleer.PerformClick()
-                Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso IO.File.ReadAllText(sms).Contains(tag)))
+                Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso My.Computer.FileSystem.ReadAllText(sms).Contains(tag)))
                 Assert.Equal("Acceso denegado!!!!!!!", Registros(tag))
-                Assert.Contains("""number"": ""4771234567""", IO.File.ReadAllText(sms))
+                Assert.Contains("""number"": ""4771234567""", My.Computer.FileSystem.ReadAllText(sms))
                 f.btnDetener.PerformClick()
                 f.btnDesconectar.PerformClick()
                 f.Close()
@@ -268,8 +278,8 @@ Public Class InventarioTests
     Private Shared Function Datos() As String
         Dim dir = Carpeta().TrimEnd("/"c)
         Dim png = Convert.FromBase64String("iVBORw0KGgoAAAANSUhEUgAAAAEAAAABCAIAAACQd1PeAAAADElEQVR4nGP4z8AAAAMBAQDJ/pLvAAAAAElFTkSuQmCC")
-        IO.Directory.CreateDirectory(dir & "/tmp/images")
-        IO.File.WriteAllBytes(dir & "/tmp/images/No.jpg", png)
+        My.Computer.FileSystem.CreateDirectory(dir & "/tmp/images")
+        My.Computer.FileSystem.WriteAllBytes(dir & "/tmp/images/No.jpg", png, False)
         Process.Start(New ProcessStartInfo("cp", $"{dir}/tmp/images/No.jpg ""{dir}\tmp\images\No.jpg""") With {.UseShellExecute = False}).WaitForExit()
         SaveSetting("ControldeActivos", "General", "RutaDatos", dir)
         Return dir
@@ -292,8 +302,8 @@ Public Class InventarioTests
                 Assert.Equal("1", Registros(tag))
                 Assert.Null(Registros(otro))
                 Assert.Equal(tag, f.ImgBn1.Tag)
-                Assert.True(Esperar(Function() IO.File.ReadAllText(sms).Contains("NO AUTORIZADO")))
-                Assert.Contains("""number"": ""4771234567""", IO.File.ReadAllText(sms))
+                Assert.True(Esperar(Function() My.Computer.FileSystem.ReadAllText(sms).Contains("NO AUTORIZADO")))
+                Assert.Contains("""number"": ""4771234567""", My.Computer.FileSystem.ReadAllText(sms))
                 f.btnDesconectar.PerformClick()
                 f.Close()
             End Using
@@ -307,7 +317,7 @@ Public Class InventarioTests
     <Fact>
     Public Sub ResguardoListaEtiquetasYLasGuarda()
         Dim tag = Nuevo(), otro = Nuevo(), pty = "/tmp/" & tag, dir = Datos()
-        IO.Directory.CreateDirectory(dir & "/Resguardos")
+        My.Computer.FileSystem.CreateDirectory(dir & "/Resguardos")
         Ajustes("TipoLectura", "False", "RFIDPort", pty)
         Dim lector = Dispositivo("rfid_tortebex.py", $"--pty {pty} --interval 0.2 --rounds 2 {tag} {otro}")
         Try
@@ -363,9 +373,9 @@ Public Class InventarioTests
         Bien(tag)
         Bien(otro)
         Dato("UPDATE tblUbicacion SET ubiUbicacion = NombreUbicacion WHERE NombreUbicacion = @p0", tag)
-        IO.Directory.CreateDirectory(dev & "Activos/Datos")
-        IO.Directory.CreateDirectory(dev & "Activos/Inventarios")
-        IO.File.WriteAllText(dev & "Activos/Inventarios/" & tag & ".txt", tag)
+        My.Computer.FileSystem.CreateDirectory(dev & "Activos/Datos")
+        My.Computer.FileSystem.CreateDirectory(dev & "Activos/Inventarios")
+        My.Computer.FileSystem.WriteAllText(dev & "Activos/Inventarios/" & tag & ".txt", tag, False)
         Environment.SetEnvironmentVariable("RAPI_DEVICE_DIR", dev)
         Ajustes("CarpetaHandHeld", "\Activos\Datos\")
         Using ui As New Ui
@@ -376,11 +386,11 @@ Public Class InventarioTests
                                          End Sub)
             f.cmdCrearCatalogo.PerformClick()
             Assert.True(Esperar(Function() Ui.Find(Of Inventario)() IsNot Nothing))
-            Dim bienes = IO.File.ReadAllText(dev & "Activos/Datos/cBienes.txt")
+            Dim bienes = My.Computer.FileSystem.ReadAllText(dev & "Activos/Datos/cBienes.txt")
             Assert.Contains(tag, bienes)
             Assert.DoesNotContain(otro, bienes)
-            Assert.True(IO.File.Exists(dir & "/tmp/" & tag & ".txt"))
-            Assert.False(IO.File.Exists(dev & "Activos/Inventarios/" & tag & ".txt"))
+            Assert.True(My.Computer.FileSystem.FileExists(dir & "/tmp/" & tag & ".txt"))
+            Assert.False(My.Computer.FileSystem.FileExists(dev & "Activos/Inventarios/" & tag & ".txt"))
             Ui.Find(Of Inventario)().Close()
             f.Close()
         End Using
