@@ -188,6 +188,7 @@ Public Class InventarioTests
         Dim raiz = IO.Path.GetFullPath(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(InventarioTests).Assembly.Location), "..", "..", "..", "..", ".."))
         Dim p = Process.Start(New ProcessStartInfo("python3", $"""{IO.Path.Combine(raiz, "stubs", "Devices", script)}"" --lifetime 120 {argumentos}") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         p.StandardOutput.ReadLine()
+        Threading.Tasks.Task.Run(Function() p.StandardOutput.ReadToEnd())
         Return p
     End Function
 
@@ -227,9 +228,10 @@ Public Class InventarioTests
         Bien(tag)
         Ajustes("RFIDIP", "127.0.11.1", "10001", "15111", "TipoLectura", "True", "Relevador", "False")
         Dim lector = Dispositivo("rfid_tortebex.py", $"--tcp 127.0.11.1:15111 --interval 0.3 {tag} {otro}")
+        Dim f As frmEjemplo = Nothing
         Try
             Using ui As New Ui
-                Dim f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
+                f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
                 f.btnConectar.PerformClick()
                 f.btnleer.PerformClick()
                 Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso Registros(otro) IsNot Nothing))
@@ -237,10 +239,10 @@ Public Class InventarioTests
                 Assert.Equal("¡Item No Encontrado: ", Registros(otro))
                 Assert.Equal(otro & "!", f.lblObservaciones2.Text)
                 f.btnDetener.PerformClick()
-                f.btnDesconectar.PerformClick()
-                f.Close()
             End Using
         Finally
+            f?.btnDesconectar.PerformClick()
+            f?.Close()
             Parar(lector)
         End Try
     End Sub
@@ -253,19 +255,20 @@ Public Class InventarioTests
         Ajustes("TipoLectura", "False", "RFIDPort", pty & ".rfid", "Relevador", "False", "SMSMail", "True", "WebMail", "False", "Compañia", "Tel", "COM2", pty & ".gsm", "4770000000", "4771234567")
         Dim lector = Dispositivo("rfid_tortebex.py", $"--pty {pty}.rfid --interval 0.3 {tag}")
         Dim modem = Dispositivo("gsm_modem.py", $"--pty {pty}.gsm --record {sms}")
+        Dim f As frmEjemplo = Nothing
         Try
             Using ui As New Ui
-                Dim f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
+                f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
                 f.btnConectar.PerformClick()
                 f.btnleer.PerformClick()
-                Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso My.Computer.FileSystem.ReadAllText(sms).Contains(tag)))
+                Assert.True(Esperar(Function() Registros(tag) IsNot Nothing AndAlso My.Computer.FileSystem.ReadAllText(sms).Contains(tag)), $"{Registros(tag)} {f.lblObservaciones.Text} {My.Computer.FileSystem.ReadAllText(sms)}")
                 Assert.Equal("Acceso denegado!!!!!!!", Registros(tag))
                 Assert.Contains("""number"": ""4771234567""", My.Computer.FileSystem.ReadAllText(sms))
                 f.btnDetener.PerformClick()
-                f.btnDesconectar.PerformClick()
-                f.Close()
             End Using
         Finally
+            f?.btnDesconectar.PerformClick()
+            f?.Close()
             Parar(lector)
             Parar(modem)
         End Try
@@ -294,9 +297,10 @@ Public Class InventarioTests
         Ajustes("RFIDIP", "127.0.11.1", "COM2", pty & ".gsm", "4770000000", "4771234567")
         Dim lector = Dispositivo("rfid_clientez.py", $"--listen 127.0.11.1:7086 --interval 0.5 {tag} {otro}")
         Dim modem = Dispositivo("gsm_modem.py", $"--pty {pty}.gsm --record {sms}")
+        Dim f As frmEntradasSalidas = Nothing
         Try
             Using ui As New Ui
-                Dim f = Abrir(Of frmEntradasSalidas)(Principal().tsbEjemplos)
+                f = Abrir(Of frmEntradasSalidas)(Principal().tsbEjemplos)
                 f.btnConectar.PerformClick()
                 Assert.True(Esperar(Function() f.LblNoTag.Text = otro))
                 Assert.Equal("1", Registros(tag))
@@ -304,10 +308,10 @@ Public Class InventarioTests
                 Assert.Equal(tag, f.ImgBn1.Tag)
                 Assert.True(Esperar(Function() My.Computer.FileSystem.ReadAllText(sms).Contains("NO AUTORIZADO")))
                 Assert.Contains("""number"": ""4771234567""", My.Computer.FileSystem.ReadAllText(sms))
-                f.btnDesconectar.PerformClick()
-                f.Close()
             End Using
         Finally
+            f?.btnDesconectar.PerformClick()
+            f?.Close()
             Parar(lector)
             Parar(modem)
         End Try
@@ -320,9 +324,10 @@ Public Class InventarioTests
         My.Computer.FileSystem.CreateDirectory(dir & "/Resguardos")
         Ajustes("TipoLectura", "False", "RFIDPort", pty)
         Dim lector = Dispositivo("rfid_tortebex.py", $"--pty {pty} --interval 0.2 --rounds 2 {tag} {otro}")
+        Dim f As frmNuevoResguardo = Nothing
         Try
             Using ui As New Ui
-                Dim f = Abrir(Of frmNuevoResguardo)(Principal().tsbRealizarResguardo)
+                f = Abrir(Of frmNuevoResguardo)(Principal().tsbRealizarResguardo)
                 f.btnConectar.PerformClick()
                 f.btnLeer.PerformClick()
                 Dim tags = Function() f.dgvResguardos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Tag").Value)).ToList()
@@ -335,10 +340,10 @@ Public Class InventarioTests
                 Dim libro = Process.Start(New ProcessStartInfo("unzip", $"-p {dir}/Resguardos/{tag}.xlsx") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
                 Assert.Contains(otro, libro)
                 Assert.Contains("TOTAL DE ACTIVOS : 2", libro)
-                f.btnDesconectar.PerformClick()
-                f.Close()
             End Using
         Finally
+            f?.btnDesconectar.PerformClick()
+            f?.Close()
             Parar(lector)
         End Try
     End Sub
