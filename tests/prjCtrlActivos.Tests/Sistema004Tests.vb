@@ -562,4 +562,13 @@ Public Class Sistema004Tests
             b.Close()
         End Using
     End Sub
+    ''' <summary>The users item of 004's main window opens the users screen, which lists the users.</summary>
+    <Fact>
+    Public Sub UsuariosDesdeLaVentanaAnterior()
+        Using ui As New Ui
+            Dim f = Abrir(Of frmUsuariosEx)(Function(p) p.tsbCatUsuarios)
+            Assert.True(Ui.WaitUntil(Function() f.dgrdLista.Rows.Cast(Of DataGridViewRow).Any(Function(r) r.Cells.Cast(Of DataGridViewCell).Any(Function(c) Convert.ToString(c.Value).Trim = "admin"))))
+            f.Close()
+        End Using
+    End Sub
 End Class
