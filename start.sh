@@ -21,7 +21,7 @@ if [ ! -f "$settings/values.xml" ]; then
   {
     echo "<values>"
     for kv in "ServerP=10.15.254.153" "Server=127.0.0.1,$port" "DB=JalvofenBD" "Usuario=sa" "Pass=Activos2024" "Password=Activos2024" "Security=False" \
-      "SmtpServidor=127.0.0.1" "SmtpPuerto=$smtp"; do
+      "SmtpServidor=127.0.0.1" "SmtpPuerto=$smtp" "LectorIP1=127.0.0.1" "LectorIP2=127.0.0.2"; do
       echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"
     done
     # the template settings that have no default in the code name the templates installed above; the data folder

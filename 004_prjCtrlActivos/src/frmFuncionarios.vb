@@ -512,7 +512,7 @@ Friend Class frmFuncionarios
         ' Close first so a repeated click starts from a closed socket, the only state the control
         ' connects from.
         Call Winsock1.Close()
-        Winsock1.RemoteHost = "192.168.1.200"
+        Winsock1.RemoteHost = GetSetting("ControldeActivos", "General", "LectorIP1", "192.168.1.200")
         Winsock1.RemotePort = CInt("10001")
         Call Winsock1.Connect()
 

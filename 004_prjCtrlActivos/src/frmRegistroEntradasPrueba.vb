@@ -1,8 +1,8 @@
 Public Class frmRegistroEntradasPrueba
 
     Private Sub frmRegistroEntradasPrueba_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        cboIP.Items.Add("192.168.1.200")
-        cboIP.Items.Add("192.168.1.201")
+        cboIP.Items.Add(GetSetting("ControldeActivos", "General", "LectorIP1", "192.168.1.200"))
+        cboIP.Items.Add(GetSetting("ControldeActivos", "General", "LectorIP2", "192.168.1.201"))
 
     End Sub
 

@@ -478,9 +478,11 @@ Public Class Sistema004Tests
         Implements IDisposable
         Private ReadOnly srv As Net.Sockets.TcpListener
         Public ReadOnly Id As Integer
+        ''' <summary>The first byte the screen answered with (65 accepts the card, 66 refuses it); -1 until one comes.</summary>
+        Public Respuesta As Integer = -1
 
-        Public Sub New(ip As String, tarjeta As String, Optional sistema As Boolean = False)
-            srv = New Net.Sockets.TcpListener(Net.IPAddress.Parse(ip), 0)
+        Public Sub New(ip As String, tarjeta As String, Optional sistema As Boolean = False, Optional puerto As Integer = 0)
+            srv = New Net.Sockets.TcpListener(Net.IPAddress.Parse(ip), puerto)
             srv.Start()
             Id = CInt(Db("INSERT INTO Lectores (lecDescripcion, lecIP, lecPuerto, lecNivel, lecActivo) OUTPUT inserted.lecId VALUES (@p0, @p1, @p2, 0, @p3)", Nuevo(), ip, CType(srv.LocalEndpoint, Net.IPEndPoint).Port, sistema))
             Dim t As New Threading.Thread(Sub()
@@ -491,6 +493,7 @@ Public Class Sistema004Tests
                                                       Threading.Thread.Sleep(200)
                                                       Dim b = Text.Encoding.ASCII.GetBytes(tarjeta & vbCrLf & Chr(3))
                                                       s.Write(b, 0, b.Length)
+                                                      Threading.Tasks.Task.Run(Sub() Respuesta = Math.Max(Respuesta, s.ReadByte()))
                                                   Loop
                                               Catch ex As Exception ' stopped
                                               End Try
@@ -562,6 +565,48 @@ Public Class Sistema004Tests
             b.Close()
         End Using
     End Sub
+    ''' <summary>A guest's card read at the first reader of the guest entries (its address is setting LectorIP1) is accepted.</summary>
+    <Fact>
+    Public Sub EntradaDeHuesped()
+        SaveSetting("ControldeActivos", "General", "LectorIP1", "127.0.0.2")
+        Using lector As New Lector("127.0.0.2", "N123", puerto:=10001), ui As New Ui
+            Dim f = Abrir(Of frmRegistroEntradasPrueba)(Function(p) p.tsbHotHuespedes)
+            f.cboIP.SelectedIndex = 0
+            f.cmdConectar.PerformClick()
+            Assert.True(Ui.WaitUntil(Function() lector.Respuesta = 65))
+            f.cmdConectar.PerformClick()
+            Assert.Equal("Conectar", f.cmdConectar.Text)
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Leer in the employees screen puts the card read at the reader (setting LectorIP1) in the payroll key.</summary>
+    <Fact>
+    Public Sub ClaveNominaLeidaDelLector()
+        SaveSetting("ControldeActivos", "General", "LectorIP1", "127.0.0.3")
+        Using lector As New Lector("127.0.0.3", "N555", puerto:=10001), ui As New Ui
+            Dim f = Abrir(Of frmFuncionarios)(Function(p) p.tsbCatFuncionarios)
+            f.tsbNuevo.PerformClick()
+            f.cmdLeer.PerformClick()
+            Assert.True(Ui.WaitUntil(Function() f.txtClaveNomina.Text = "N555"))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The receipts to print list the receipts not printed yet, and only those.</summary>
+    <Fact>
+    Public Sub ResguardosPorImprimir()
+        Dim d = Resguardante(), porImprimir = Resguardo(d), impreso = Resguardo(d)
+        Db("UPDATE Resguardos SET resImpreso = 1 WHERE resIdResguardo = @p0", impreso)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmresguardosPorImprimir)(Function(p) p.tsbProResguardosXImprimir)
+            Dim ids = f.grdResguardos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CInt(r.Cells(0).Value)).ToList
+            Assert.Contains(porImprimir, ids)
+            Assert.DoesNotContain(impreso, ids)
+            f.Close()
+        End Using
+    End Sub
+
     ''' <summary>The users item of 004's main window opens the users screen, which lists the users.</summary>
     <Fact>
     Public Sub UsuariosDesdeLaVentanaAnterior()
