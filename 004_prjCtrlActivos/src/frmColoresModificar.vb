@@ -1,5 +1,10 @@
 Partial Public Class frmColoresModificar
-    Inherits System.Windows.Forms.Form
+    Inherits frmDescripcionDialogo
+
+    Public Sub New()
+        Text = "Modificar Color"
+        Frame1.Text = "Descripción del Color"
+    End Sub
 
     ''' <summary>The Id comes from txtDescripcion.Tag, filled by frmColores before showing this dialog.</summary>
     Public Sub plModificar()

@@ -1,7 +1,12 @@
 Imports prjNegocios
 
 Partial Public Class frmEquiposModificar
-    Inherits System.Windows.Forms.Form
+    Inherits frmDescripcionDialogo
+
+    Public Sub New()
+        Text = "Modificar Equipo"
+        Frame1.Text = "Descripción del Equipo"
+    End Sub
 
     ''' <summary>The Id comes from txtDescripcion.Tag, filled by frmEquipos before showing this dialog.</summary>
     Public Sub plModificar()

@@ -1,5 +1,10 @@
 Partial Public Class frmMaterialesModificar
-    Inherits System.Windows.Forms.Form
+    Inherits frmDescripcionDialogo
+
+    Public Sub New()
+        Text = "Modificar Material"
+        Frame1.Text = "Descripción del Material"
+    End Sub
 
     ''' <summary>The Id comes from txtDescripcion.Tag, filled by frmMateriales before showing this dialog.</summary>
     Public Sub plModificar()

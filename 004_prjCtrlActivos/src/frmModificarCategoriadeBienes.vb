@@ -1,7 +1,12 @@
 Imports prjNegocios
 
 Partial Friend Class frmModificarCategoriadeBienes
-    Inherits System.Windows.Forms.Form
+    Inherits frmDescripcionDialogo
+
+    Public Sub New()
+        Text = "Modificar Categoría"
+        Frame1.Text = "Descripción de la Categoría"
+    End Sub
 
     ''' <summary>The Id comes from txtDescripcion.Tag; frmcategoriadebienes reloads its grid when this dialog closes.</summary>
     Public Sub plModificar()

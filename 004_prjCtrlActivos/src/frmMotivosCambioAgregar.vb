@@ -1,5 +1,10 @@
 Partial Friend Class frmMotivosCambioAgregar
-    Inherits System.Windows.Forms.Form
+    Inherits frmDescripcionDialogo
+
+    Public Sub New()
+        Text = "Agregar Motivo de Cambio"
+        Frame1.Text = "Descripción del Motivo"
+    End Sub
 
     ''' <summary>A new reason is active; frmMotivosCambioEstado reloads its grid when this dialog closes.</summary>
     Public Sub plGuardar()

@@ -1,5 +1,10 @@
 Partial Public Class frmPuestosModificar
-    Inherits System.Windows.Forms.Form
+    Inherits frmDescripcionDialogo
+
+    Public Sub New()
+        Text = "Modificar Puesto"
+        Frame1.Text = "Descripción del Puesto"
+    End Sub
 
     ''' <summary>The Id comes from txtDescripcion.Tag, filled by frmPuestos before showing this dialog.</summary>
     Public Sub plModificar()

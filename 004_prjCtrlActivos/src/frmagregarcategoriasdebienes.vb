@@ -1,7 +1,12 @@
 Imports prjNegocios
 
 Partial Friend Class frmagregarcategoriasdebienes
-    Inherits System.Windows.Forms.Form
+    Inherits frmDescripcionDialogo
+
+    Public Sub New()
+        Text = "Agregar Categoría"
+        Frame1.Text = "Descripción de la Categoría"
+    End Sub
 
     ''' <summary>A zero Id from pcfGuardar counts as a failure and keeps the dialog open.</summary>
     Public Sub plGuardar()

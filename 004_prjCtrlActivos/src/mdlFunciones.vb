@@ -709,13 +709,7 @@ Module mdlFunciones
     ''' query fails, which callers test for.
     ''' </summary>
     Public Function getdato(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
-        Try
-            Dim oTabla As DataTable = lfTabla(pstrSQL)
-            If oTabla.Rows.Count = 0 Then Return "-1"
-            Return oTabla.Rows(0)(pstrCampo).ToString
-        Catch ex As Exception
-            Return "-1"
-        End Try
+        Return lfPrimerDato(pstrSQL, pstrCampo, "-1")
     End Function
 
     Public Function getdato2(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
@@ -727,12 +721,17 @@ Module mdlFunciones
     ''' fails (as getdatos and lfGetColumn).
     ''' </summary>
     Public Function lfGetDato(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
+        Return lfPrimerDato(pstrSQL, pstrCampo, "")
+    End Function
+
+    ''' <summary>The named field of the first row (a null reads ""); pstrSinDato when there is no row or the query fails.</summary>
+    Private Function lfPrimerDato(ByVal pstrSQL As String, ByVal pstrCampo As String, ByVal pstrSinDato As String) As String
         Try
             Dim oTabla As DataTable = lfTabla(pstrSQL)
-            If oTabla.Rows.Count = 0 Then Return ""
+            If oTabla.Rows.Count = 0 Then Return pstrSinDato
             Return oTabla.Rows(0)(pstrCampo).ToString
         Catch ex As Exception
-            Return ""
+            Return pstrSinDato
         End Try
     End Function
 

@@ -1,5 +1,7 @@
+' The one-text dialog (a description and Aceptar/Cancelar) that the add and modify dialogs of 004's one-text
+' catalogs inherit; each sets its own caption and frame text.
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmColoresModificar
+Partial Public Class frmDescripcionDialogo
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerNonUserCode()> Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -40,7 +42,6 @@ Partial Class frmColoresModificar
         Me.Frame1.Size = New System.Drawing.Size(380, 63)
         Me.Frame1.TabIndex = 0
         Me.Frame1.TabStop = False
-        Me.Frame1.Text = "Descripción del Color"
         Me.txtDescripcion.Location = New System.Drawing.Point(13, 28)
         Me.txtDescripcion.Name = "txtDescripcion"
         Me.txtDescripcion.Size = New System.Drawing.Size(354, 20)
@@ -56,9 +57,8 @@ Partial Class frmColoresModificar
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
-        Me.Name = "frmColoresModificar"
+        Me.Name = "frmDescripcionDialogo"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "Modificar Color"
         Me.Frame1.ResumeLayout(False)
         Me.Frame1.PerformLayout()
         Me.ResumeLayout(False)
