@@ -436,7 +436,7 @@ Public Class BienesInactivos
         ' This processing instruction lets the shell hand the .xls file to Excel even though its
         ' content is XML.
         swOut.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        swOut.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        swOut.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         ''estilos del documento
         swOut.WriteLine("    <Styles>")

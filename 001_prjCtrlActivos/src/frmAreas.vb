@@ -243,7 +243,7 @@ Public Class frmAreas
         Dim fs As New System.IO.StreamWriter(Flnm, False)
         fs.WriteLine("<?xml version=""1.0""?>")
         fs.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        fs.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        fs.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         fs.WriteLine("    <Styles>")
         fs.WriteLine("        <Style ss:ID=""hdr"">")
         fs.WriteLine("            <Alignment ss:Horizontal=""Center""/>")

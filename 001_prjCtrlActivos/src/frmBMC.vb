@@ -578,7 +578,7 @@ Public Class frmBMC
     writer.WriteLine("<?xml version=""1.0""?>")
 
     writer.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-    writer.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+    writer.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
     writer.WriteLine("    <Styles>")
 

@@ -34,7 +34,7 @@ Public Class frmBajaRefacciones
         'Construct the header of Excel xml
         strWrite.WriteLine("<?xml version=""1.0""?>")
         strWrite.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        strWrite.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        strWrite.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         strWrite.WriteLine("    <Styles>")
         strWrite.WriteLine("        <Style ss:ID=""hdr"">")

@@ -196,7 +196,7 @@ Partial Public Class frmConfigDB
         'Write the XML Strings
         Sw.WriteLine("<?xml version=""1.0""?>")
         Sw.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        Sw.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        Sw.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         Sw.WriteLine("    <Styles>")
         '  
         ' encabezado style  

@@ -293,7 +293,7 @@ Public Class frmControlXLote
         Dim LineaPpal As New System.IO.StreamWriter(Flnm, True)
         LineaPpal.WriteLine("<?xml version=""1.0""?>")
         LineaPpal.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        LineaPpal.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        LineaPpal.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         LineaPpal.WriteLine("    <Styles>")
         LineaPpal.WriteLine("        <Style ss:ID=""hdr"">")
         LineaPpal.WriteLine("            <Alignment ss:Horizontal=""Center""/>")

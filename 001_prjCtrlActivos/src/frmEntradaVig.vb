@@ -540,7 +540,7 @@ Public Class frmEntradaVig
 
         sw.WriteLine("<?xml version=""1.0""?>")
         sw.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        sw.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        sw.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         'Estilo para la primera fila
         sw.WriteLine("    <Styles>")

@@ -1639,7 +1639,7 @@ a1:
 
         wr.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
 
-        wr.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        wr.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         wr.WriteLine("    <Styles>")
         wr.WriteLine("        <Style ss:ID=""hdr"">")
         wr.WriteLine("            <Alignment ss:Horizontal=""Center""/>")

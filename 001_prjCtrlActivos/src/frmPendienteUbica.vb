@@ -275,7 +275,7 @@ Public Class frmPendienteUbica
         StrAns.WriteLine("<?xml version=""1.0""?>")
         StrAns.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
 
-        StrAns.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        StrAns.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         'Style Definitions Begin
         StrAns.WriteLine("    <Styles>")
         'Define style for the header cells

@@ -396,7 +396,7 @@ count(*) as cantidad,
 
         FileWriter.WriteLine("<?xml version=""1.0""?>")
         FileWriter.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        FileWriter.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        FileWriter.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         FileWriter.WriteLine("    <Styles>")
         FileWriter.WriteLine("        <Style ss:ID=""hdr"">")

@@ -417,7 +417,7 @@ Public Class frmrelaciones
         'Encabezado XML
         WorksheetXML.WriteLine("<?xml version=""1.0""?>")
         WorksheetXML.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        WorksheetXML.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        WorksheetXML.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         WorksheetXML.WriteLine("    <Styles>")
         WorksheetXML.WriteLine("        <Style ss:ID=""hdr"">")
         WorksheetXML.WriteLine("            <Alignment ss:Horizontal=""Center""/>")

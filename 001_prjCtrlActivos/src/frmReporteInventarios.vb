@@ -57,7 +57,7 @@ Public Class frmReporteInventarios
 
         strm.WriteLine("<?xml version=""1.0""?>")
         strm.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        strm.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        strm.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         strm.WriteLine("    <Styles>")
         strm.WriteLine("        <Style ss:ID=""hdr"">")

@@ -163,7 +163,7 @@ Public Class frmReportePendientesubicacion
         'Writing header
         sw.WriteLine("<?xml version=""1.0""?>")
         sw.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        sw.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        sw.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         sw.WriteLine("    <Styles>")
 

@@ -1198,7 +1198,7 @@ Public Class frmSolicitar
         With sw
             .WriteLine("<?xml version=""1.0""?>")
             .WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-            .WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+            .WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
             .WriteLine("    <Styles>")
 
             .WriteLine("        <Style ss:ID=""hdr"">")

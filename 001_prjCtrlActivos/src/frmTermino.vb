@@ -262,7 +262,7 @@ Public Class frmTermino
 
         objWriter.WriteLine("<?xml version=""1.0""?>")
         objWriter.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        objWriter.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        objWriter.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         objWriter.WriteLine("    <Styles>")
 

@@ -656,7 +656,7 @@ Public Class frmUNPendientes
 
         writer.WriteLine("<?xml version=""1.0""?>")
         writer.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        writer.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        writer.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         writer.WriteLine("    <Styles>")
         writer.WriteLine("        <Style ss:ID=""hdr"">")
         writer.WriteLine("            <Alignment ss:Horizontal=""Center""/>")

@@ -502,7 +502,7 @@ Public Class frmcambiosrefacciones
         strFile = New System.IO.StreamWriter(Flnm, False)
         strFile.WriteLine("<?xml version=""1.0""?>")
         strFile.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        strFile.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        strFile.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         strFile.WriteLine("    <Styles>")
         strFile.WriteLine("        <Style ss:ID=""hdr"">")
         strFile.WriteLine("            <Alignment ss:Horizontal=""Center""/>")

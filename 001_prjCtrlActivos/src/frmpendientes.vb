@@ -686,7 +686,7 @@ Public Class frmpendientes
         'Inicio de Documento
         Lector.WriteLine("<?xml version=""1.0""?>")
         Lector.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        Lector.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        Lector.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         'Creacion de Estilos
         Lector.WriteLine("    <Styles>")

@@ -176,7 +176,7 @@ Public Class frmperfilesUN
 
         wr.WriteLine("<?xml version=""1.0""?>")
         wr.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        wr.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        wr.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         wr.WriteLine("    <Styles>")
         'Aqui inicia estilo Hdr
         wr.WriteLine("        <Style ss:ID=""hdr"">")

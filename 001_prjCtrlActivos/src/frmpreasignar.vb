@@ -145,7 +145,7 @@ Public Class frmpreasignar
         Dim sw As New StreamWriter(Flnm, False)
         sw.WriteLine("<?xml version=""1.0""?>")
         sw.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        sw.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        sw.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
         sw.WriteLine("    <Styles>")
         sw.WriteLine("        <Style ss:ID=""hdr"">")
         sw.WriteLine("            <Alignment ss:Horizontal=""Center""/>")

@@ -43,7 +43,7 @@ Public Class frmreportesRefaHist
 
         Writer.WriteLine("<?xml version=""1.0""?>")
         Writer.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
-        Writer.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"">")
+        Writer.WriteLine("<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">")
 
         ' Write Styles
         Writer.WriteLine("    <Styles>")

@@ -143,17 +143,12 @@ namespace Microsoft.Office.Interop.Excel
                 return i < bytes.Length && bytes[i] == '<' ? FromSpreadsheetMl(s) : WorkbookFactory.Create(s);
         }
 
-        // The XML Spreadsheet 2003 files the program writes itself (their ss: prefix is not always declared).
+        // The XML Spreadsheet 2003 files the program writes itself, read as strictly as a spreadsheet program does.
         static IWorkbook FromSpreadsheetMl(Stream s)
         {
             const string ns = "urn:schemas-microsoft-com:office:spreadsheet";
             XName X(string n) => XName.Get(n, ns);
-            var nt = new NameTable();
-            var nsm = new XmlNamespaceManager(nt);
-            nsm.AddNamespace("ss", ns);
-            nsm.AddNamespace("x", "urn:schemas-microsoft-com:office:excel");
-            nsm.AddNamespace("o", "urn:schemas-microsoft-com:office:office");
-            var doc = XDocument.Load(XmlReader.Create(s, new XmlReaderSettings { DtdProcessing = DtdProcessing.Ignore }, new XmlParserContext(nt, nsm, null, XmlSpace.None)));
+            var doc = XDocument.Load(XmlReader.Create(s, new XmlReaderSettings { DtdProcessing = DtdProcessing.Ignore }));
             var wb = new XSSFWorkbook();
             foreach (var ws in doc.Descendants(X("Worksheet")))
             {

@@ -162,7 +162,7 @@ Public Class BienesTests
             f.dgrdBienes.CurrentCell = f.dgrdBienes.Rows(Columna(f.dgrdBienes, "TAG").IndexOf(tag)).Cells("TAG")
             Assert.Equal("Imprimir Folio: " & folio, f.btnimprimir.Text)
             f.tsbExportarListado.PerformClick()
-            Assert.Contains(tag, My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
+            Assert.Contains(tag, Celdas("C:/ControlActivos/CONSULTA.xls"))
             Cerrar()
         End Using
     End Sub
@@ -211,7 +211,7 @@ Public Class BienesTests
             f.btnConsultar.PerformClick()
             My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
             f.tsbExportarListado.PerformClick()
-            Dim hoja = My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls")
+            Dim hoja = Celdas("C:/ControlActivos/CONSULTA.xls")
             Assert.True(hoja.Contains("bieC_Serie") AndAlso hoja.Contains("bieF_Placa_Anterior"))
             Dim fila = Function(c As String) f.Grid.Rows.Cast(Of DataGridViewRow).First(Function(r) Not r.IsNewRow AndAlso CStr(r.Cells("TAG").Value) = tag AndAlso CStr(r.Cells("COLUMNA").Value) = c)
             fila("bieC_Serie").Cells(0).Value = True

@@ -185,8 +185,7 @@ Public Class MovimientosTests
                 c.Button8.PerformClick()
                 Assert.Equal(2, c.Grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) d.Tags.Contains(CStr(r.Cells("TAG").Value))))
                 c.tsbExportarListado.PerformClick()
-                Dim hoja = My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls")
-                Assert.Contains("<Data ss:Type=""String"">" & d.Tags(1) & "</Data>", hoja)
+                Assert.Contains(d.Tags(1), Celdas("C:/ControlActivos/CONSULTA.xls"))
                 c.Close()
             Finally
                 Console.WriteLine(String.Join(" | ", ui.Messages))

@@ -407,7 +407,7 @@ Public Class RefaccionesTests
             r.ToolStripButton1.PerformClick()
             Assert.Contains("ENTRADA GENERAL", Columna(Forms.frmhistrefa.DataGridView1, "TIPO"))
             r.tsbExportarListado.PerformClick()
-            Assert.Contains("T" & u & "H", My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
+            Assert.Contains("T" & u & "H", Celdas("C:/ControlActivos/CONSULTA.xls"))
             Assert.Empty(ui.Messages)
         End Using
     End Sub

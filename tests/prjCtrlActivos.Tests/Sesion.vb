@@ -72,4 +72,11 @@ Friend Module Sesion
                      Return True
                  End Function)
     End Sub
+
+    ''' <summary>The cells of an exported workbook, one row a line, read back through the Excel stand-in, which refuses
+    ''' a file a spreadsheet program can't open.</summary>
+    Public Function Celdas(ruta As String) As String
+        Dim ws = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(ruta).ActiveSheet
+        Return String.Join(vbLf, Enumerable.Range(1, 300).Select(Function(r) String.Join(",", Enumerable.Range(1, 20).Select(Function(c) Convert.ToString(ws.Cells(r, c).Value)))))
+    End Function
 End Module
