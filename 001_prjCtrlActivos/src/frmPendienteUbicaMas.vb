@@ -273,6 +273,7 @@ Public Class frmPendienteUbicaMas
             ' Moving the current cell through every row ends any pending checkbox edit, so a box
             ' just ticked is committed before column 0 is read below.
             For i = 0 To Grid.Rows.Count - 1 'Se usa el número de filas del grid
+                If Grid.Rows(i).IsNewRow Then Continue For
 
                 Grid.ClearSelection()
                 Grid.CurrentCell = Grid.Rows(i).Cells(0)

@@ -236,7 +236,7 @@ Public Class AccesoTests
             f.ToolStripMenuItem37.PerformClick()
             Dim s = Forms.frmSQLMan
             s.Panel2.Enabled = True ' as the administrator's key leaves it
-            s.txtconsulta.Text = "SELECT usuNombre FROM tblUsuarios WHERE usuNombre = 'ADMIN'"
+            s.txtconsulta.Text = "SELECT usuNombre, usuIdFunc FROM tblUsuarios WHERE usuNombre = 'ADMIN'"
             s.Button1.PerformClick()
             Assert.Equal("Total: 1", s.lbltot.Text)
             Assert.Equal("admin", s.DataGridView1.Rows(0).Cells(0).Value)

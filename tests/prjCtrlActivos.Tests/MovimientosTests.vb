@@ -161,6 +161,7 @@ Public Class MovimientosTests
                 u.txtArea.SelectedValue = d.Area
                 u.CheckBox1.Checked = True
                 u.tsbModificar.PerformClick()
+                u.Grid.DrawToBitmap(New Drawing.Bitmap(u.Grid.Width, u.Grid.Height), u.Grid.ClientRectangle) ' the reloaded list is painted
                 u.Close()
                 Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Centro_Costos = @p0 AND bieF_Piso = @p1", d.Cc, d.Piso)))
                 Assert.Equal(0, Pendientes(p))
@@ -306,6 +307,7 @@ Public Class MovimientosTests
                 u.txtArea.SelectedValue = d.Area
                 u.CheckBox1.Checked = True
                 u.tsbModificar.PerformClick()
+                u.Grid.DrawToBitmap(New Drawing.Bitmap(u.Grid.Width, u.Grid.Height), u.Grid.ClientRectangle) ' the reloaded list is painted
                 u.Close()
                 Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Centro_Costos = @p0", d.Cc)))
 
