@@ -30,6 +30,8 @@ Public Class frmFolios
         Try
             For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
+                ' Mono adds a blank row when the new row is made current: the last tick is committed with EndEdit instead.
+                If DataGridView1.Rows(contador).IsNewRow Then DataGridView1.EndEdit() : Continue For
                 DataGridView1.ClearSelection()
                 DataGridView1.CurrentCell = DataGridView1.Rows(contador).Cells(0)
                 DataGridView1.Rows(contador).Selected = True
@@ -364,6 +366,7 @@ Public Class frmFolios
         Try
             For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
+                If DataGridView1.Rows(contador).IsNewRow Then DataGridView1.EndEdit() : Continue For
                 DataGridView1.ClearSelection()
                 DataGridView1.CurrentCell = DataGridView1.Rows(contador).Cells(0)
                 DataGridView1.Rows(contador).Selected = True
@@ -669,6 +672,7 @@ Public Class frmFolios
         Try
             For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
+                If DataGridView1.Rows(contador2).IsNewRow Then DataGridView1.EndEdit() : Continue For
                 DataGridView1.ClearSelection()
                 DataGridView1.CurrentCell = DataGridView1.Rows(contador2).Cells(0)
                 DataGridView1.Rows(contador2).Selected = True
@@ -1494,6 +1498,7 @@ a1:
         Try
             For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
+                If DataGridView1.Rows(contador).IsNewRow Then DataGridView1.EndEdit() : Continue For
                 DataGridView1.ClearSelection()
                 DataGridView1.CurrentCell = DataGridView1.Rows(contador).Cells(0)
                 DataGridView1.Rows(contador).Selected = True
@@ -1776,6 +1781,7 @@ a1:
         Try
             For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
+                If DataGridView1.Rows(contador).IsNewRow Then DataGridView1.EndEdit() : Continue For
                 DataGridView1.ClearSelection()
                 DataGridView1.CurrentCell = DataGridView1.Rows(contador).Cells(0)
                 DataGridView1.Rows(contador).Selected = True

@@ -157,6 +157,8 @@ Public Class frmUNPendientes
         Try
 
             For i = 0 To dgrdBienes.Rows.Count - 1
+                ' Mono adds a blank row when the new row is made current: the last tick is committed with EndEdit instead.
+                If dgrdBienes.Rows(i).IsNewRow Then dgrdBienes.EndEdit() : Continue For
                 dgrdBienes.ClearSelection()
                 dgrdBienes.CurrentCell = dgrdBienes.Rows(i).Cells(0)
                 dgrdBienes.Rows(i).Selected = True
@@ -220,6 +222,7 @@ Public Class frmUNPendientes
         Try
 
             For i = 0 To dgrdBienes.Rows.Count - 1
+                If dgrdBienes.Rows(i).IsNewRow Then dgrdBienes.EndEdit() : Continue For
                 dgrdBienes.ClearSelection()
                 dgrdBienes.CurrentCell = dgrdBienes.Rows(i).Cells(0)
                 dgrdBienes.Rows(i).Selected = True

@@ -205,8 +205,11 @@ Public Class MovimientosTests
                 Dim c = Forms.frmFolios
                 c.TextBox1.Text = f.ToString
                 c.Button8.PerformClick()
-                c.DataGridView1.Rows(0).Cells(0).Value = True
+                ' ticked as a click ticks it: the cell is left in edit mode
+                GetType(DataGridViewCheckBoxCell).GetMethod("OnContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.DataGridView1.Rows(0).Cells(0), {New DataGridViewCellEventArgs(0, 0)})
                 c.btnimprimir.PerformClick()
+                c.Button8.PerformClick()
+                Assert.Equal({f.ToString}, c.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells("Folio").Value)))
                 c.Close()
                 Using t = Process.Start(New ProcessStartInfo("pdftotext", pdf & " -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
                     Dim texto = t.StandardOutput.ReadToEnd()
@@ -309,8 +312,8 @@ Public Class MovimientosTests
                 u.Close()
                 Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Centro_Costos = @p0", d.Cc)))
 
-                ' Salidas/Entradas de Folios: the entries of a unit the administrator belongs to
-                Dim enCamino = Folio(d, "1, 1, 0")
+                ' Salidas/Entradas de Folios: the entries of a unit the administrator belongs to; the list reloads with the folio left
+                Dim enCamino = Folio(d, "1, 1, 0"), otro = Folio(d, "1, 1, 0")
                 p.EntradasDeFoliosToolStripMenuItem.PerformClick()
                 Dim e = Forms.frmUNPendientes
                 e.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) CInt(r.Cells("id").Value) = d.Une).Cells(0).Value = True
@@ -320,6 +323,7 @@ Public Class MovimientosTests
                     r.Cells(0).Value = True
                 Next
                 e.ToolStripButton2.PerformClick()
+                Assert.Equal({otro.ToString, otro.ToString}, e.dgrdBienes.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) Convert.ToString(x.Cells("Folio").Value)))
                 e.Close()
                 Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND iscompleto = 1 AND firmavige LIKE '1[_]%'", enCamino)))
             Finally
@@ -353,6 +357,9 @@ Public Class MovimientosTests
                 c.Button7.PerformClick()
                 c.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) Convert.ToString(r.Cells("Folio").Value) = otro.ToString).Cells(0).Value = True
                 c.tsbModificar.PerformClick()
+                c.txtTipoReporte.Text = "FOLIOS FACTURADOS"
+                c.Button7.PerformClick()
+                Assert.Equal(2, c.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) {uno.ToString, otro.ToString}.Contains(Convert.ToString(r.Cells("Folio").Value))))
                 c.Close()
                 Assert.Equal(4, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio IN (@p0, @p1) AND isfacturado = 1", uno, otro)))
             Finally
