@@ -169,11 +169,12 @@ Public Class BienesTests
 
     <Fact>
     Public Sub DuplicadosAplicaUnoYOmiteOtro()
-        Dim a = Nuevo(), b = Nuevo()
+        Dim a = Nuevo(), b = Nuevo(), c = Nuevo()
         Dim ida = Bien(a), idb = Bien(b)
+        Bien(c)
         Dim un = Fila("tblUnidadNegocio", "NombreUN, idEmpresa", "ZUN" & a, 1)
         Dim pendiente = Fila("tblCentroCostos", "NombreCC, idUnidadNegocio", "PENDIENTE", un)
-        For Each tag In {a, b}
+        For Each tag In {a, b, c}
             Db("INSERT INTO tblDuplicados (TAG, idUnidadNegocio, fecha, idUNRegistrado, isatendido, isaplicado) VALUES (@p0, @p1, GETDATE(), 1, 0, 0)", tag, un)
         Next
         Using ui As New Ui
@@ -184,11 +185,12 @@ Public Class BienesTests
             f.dgrdbienes.CurrentCell = fila(a).Cells("TAG")
             f.ToolStripButton1.PerformClick()
             Assert.Equal({"ZUN" & a}, Columna(Ui.Find(Of BienesDup)().dgrdBienes, "UnidadNegocioEncontrado"))
+            Ui.Find(Of BienesDup)().Close()
             fila(a).Cells(0).Value = True
             f.btnAplicar.PerformClick()
             fila(b).Cells(0).Value = True
             f.btnOmitir.PerformClick()
-            Assert.Empty(Columna(f.dgrdbienes, "TAG").Intersect({a, b}))
+            Assert.Equal({c}, Columna(f.dgrdbienes, "TAG").Intersect({a, b, c}))
             Cerrar()
         End Using
         Dim estado = Function(tag As String) CStr(Db("SELECT CONCAT(isatendido, isaplicado) FROM tblDuplicados WHERE TAG = @p0", tag))

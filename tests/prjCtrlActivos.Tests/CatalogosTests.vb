@@ -437,4 +437,21 @@ Public Class CatalogosTests
             Assert.Equal("6/7/8/9", Db("SELECT usuPermisos FROM tblUsuarios WHERE usuNombre = @p0", "U" & u))
         End Using
     End Sub
+
+    ''' <summary>Usuarios: a user ticked in the employee's list and deleted leaves the database and the list.</summary>
+    <Fact>
+    Public Sub UsuarioMarcadoSeElimina()
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, bloqueado) VALUES (@p0, @p1, 0)", "E" & u, "EMP" & u)
+        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'x', MAX(funId), '1', 1 FROM tblUsuarios, tblFuncionarios", "U" & u)
+        Using ui As New Ui
+            Principal().catusuarios.PerformClick()
+            Dim fu = Forms.frmUsuariosEx
+            fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
+            fu.dgrdLista.Rows(0).Cells(0).Value = True
+            fu.tsbEliminar.PerformClick()
+            Assert.Equal({"Permisos Eliminados con éxito"}, ui.Messages)
+            Assert.Equal(0, Cuenta("tblUsuarios", "usuNombre", "U" & u))
+            Assert.Empty(Filas(fu.dgrdLista))
+        End Using
+    End Sub
 End Class

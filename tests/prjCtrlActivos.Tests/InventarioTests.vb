@@ -55,8 +55,10 @@ Public Class InventarioTests
         Bien(perdido, Date.Today.AddYears(-1))
         Using ui As New Ui
             Dim f = Abrir(Of frmInventarios)(Principal().catinventarios)
-            f.CheckBox1.Checked = True
             f.ChkEncontrados.Checked = True
+            f.btnConsultar.PerformClick()
+            Assert.Equal({"No ha seleccionado las unidades de Consulta"}, ui.Messages)
+            f.CheckBox1.Checked = True
             f.btnConsultar.PerformClick()
             Dim tags = Function() f.dgvReporte2.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("TAG").Value)).ToList()
             Assert.Contains(hallado, tags())
