@@ -343,16 +343,14 @@ Public Class frmEntradaVig
             ' A cell with no value, such as one in the empty new-row placeholder at the bottom,
             ' throws on ToString. The empty Catch skips that row and the loop goes on.
             Try
-                ' Rows are matched by the cell at column index 2, a fixed position, so reordering
-                ' the SELECT in cargagrid or limpiagrid changes which value a scan is checked
-                ' against. Both sides are trimmed and upper-cased, so a scan of " ab12 " matches a
-                ' stored "AB12".
-                If Me.Grid.Item(2, i).Value.ToString.Trim.ToUpper = Me.txtTag.Text.ToString.Trim.ToUpper Then
+                ' Rows are matched by the TAG column. Both sides are trimmed and upper-cased, so a
+                ' scan of " ab12 " matches a stored "AB12".
+                If Me.Grid.Item("TAG", i).Value.ToString.Trim.ToUpper = Me.txtTag.Text.ToString.Trim.ToUpper Then
                     Me.Grid.Rows(i).DefaultCellStyle.BackColor = Color.Green
                     Dim total As Integer = Me.Grid.Rows.Count - 1
                     'sum gridlines to collection
-                    If Not cadena.Contains("," & Me.Grid.Item(2, i).Value.ToString.Trim.ToUpper & ",") Then
-                        cadena = cadena & "," & Me.Grid.Item(2, i).Value.ToString.Trim.ToUpper & ","
+                    If Not cadena.Contains("," & Me.Grid.Item("TAG", i).Value.ToString.Trim.ToUpper & ",") Then
+                        cadena = cadena & "," & Me.Grid.Item("TAG", i).Value.ToString.Trim.ToUpper & ","
                         contador = contador + 1
                         Me.lblLeidos.Text = contador.ToString
                     End If
@@ -407,12 +405,12 @@ Public Class frmEntradaVig
             Dim i As Integer = 0
             For i = 0 To Me.Grid.RowCount - 1
                 Try
-                    If Me.Grid.Item(2, i).Value.ToString.Trim.ToUpper = Me.txtTag.Text.ToString.Trim.ToUpper Then
+                    If Me.Grid.Item("TAG", i).Value.ToString.Trim.ToUpper = Me.txtTag.Text.ToString.Trim.ToUpper Then
                         Me.Grid.Rows(i).DefaultCellStyle.BackColor = Color.Green
                         Dim total As Integer = Me.Grid.Rows.Count - 1
                         'sum gridlines to collection
-                        If Not cadena.Contains("," & Me.Grid.Item(2, i).Value.ToString.Trim.ToUpper & ",") Then
-                            cadena = cadena & "," & Me.Grid.Item(2, i).Value.ToString.Trim.ToUpper & ","
+                        If Not cadena.Contains("," & Me.Grid.Item("TAG", i).Value.ToString.Trim.ToUpper & ",") Then
+                            cadena = cadena & "," & Me.Grid.Item("TAG", i).Value.ToString.Trim.ToUpper & ","
                             contador = contador + 1
                             Me.lblLeidos.Text = contador.ToString
                         End If

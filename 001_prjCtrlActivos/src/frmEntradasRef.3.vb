@@ -361,7 +361,7 @@ Partial Public Class frmEntradasRef
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
 
-        Dim cual As String = getdato2("select idnuevaentrada as dato from tblnuevaentrada where finalizado=0 and idnuevaentrada = " + sqlNumero(txtOrigen.SelectedValue.ToString.Trim) & "", "dato")
+        Dim cual As String = getdato("select idnuevaentrada as dato from tblnuevaentrada where finalizado=0 and idnuevaentrada = " + sqlNumero(txtOrigen.SelectedValue.ToString.Trim) & "", "dato")
 
         If MessageBox.Show("Está seguro de eliminar esta guía?", "TortebexTrack", MessageBoxButtons.YesNo) = DialogResult.Yes Then
 

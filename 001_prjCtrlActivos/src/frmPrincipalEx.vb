@@ -59,9 +59,9 @@ Partial Public Class frmPrincipalEx
     Public locLocation As Point
     ''' <summary>
     ''' Dim at class level means Private, so idioma and parpadea are visible only inside this class,
-    ''' unlike the public fields around them. idioma starts as Nothing and parpadea as False.
+    ''' unlike the public fields around them. idioma holds the idioma setting; parpadea starts as False.
     ''' </summary>
-    Dim idioma As String
+    Dim idioma As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
     Dim parpadea As Boolean
     ''' <summary>
     ''' Public, so any code holding a reference to this form can read or overwrite user and pass.

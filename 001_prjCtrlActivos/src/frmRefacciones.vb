@@ -646,8 +646,8 @@ count(*) as cantidad,
 
             If tag.Contains("SIS") Then
                 Dim ubicacionnueva As String = row("UBICACION").ToString
-                Dim idalm As String = mdlFunciones.getdato2("select idposiciones from tblposiciones where nombre ='" & sqltxt(ubicacionnueva) & "'", "idposiciones")
-                Dim idref As String = mdlFunciones.getdato2("select idrefacciones from tblrefacciones where no_inventario='" & sqltxt(tag) & "'", "idrefacciones")
+                Dim idalm As String = mdlFunciones.getdato("select idposiciones from tblposiciones where nombre ='" & sqltxt(ubicacionnueva) & "'", "idposiciones")
+                Dim idref As String = mdlFunciones.getdato("select idrefacciones from tblrefacciones where no_inventario='" & sqltxt(tag) & "'", "idrefacciones")
                 If idalm.Equals("-1") Then
                     MessageBox.Show("La posición(" & ubicacionnueva & ") del número de Inventario:" & tag & " no existe en el catálogo")
                 ElseIf idref.Equals("-1") Then

@@ -1084,14 +1084,14 @@ Public Class frmUsuariosEx
                     If xrow.Item(0).ToString().Trim().ToUpper().Length <= 0 Then
                         Exit For
                     End If
-                    Dim idunidad As String = getdato2("select idUnidadNegocio from tblUnidadNegocio where NombreUN='" & lfSqlTexto(xrow("UDN").ToString().Trim().ToUpper()) & "'", "idUnidadNegocio")
+                    Dim idunidad As String = getdato("select idUnidadNegocio from tblUnidadNegocio where NombreUN='" & lfSqlTexto(xrow("UDN").ToString().Trim().ToUpper()) & "'", "idUnidadNegocio")
                     If idunidad.Contains("-") Then
                         rowserror += 1
                         MessageBox.Show("La unidad de negocio no existe (" & xrow("UDN").ToString().Trim().ToUpper() & ")")
                         Continue For
                     End If
 
-                    Dim idfunc As String = getdato2("select funid from tblFuncionarios where funNo_Empleado='" & lfSqlTexto(xrow("EMPLEADO").ToString().Trim().ToUpper()) & "'", "funid")
+                    Dim idfunc As String = getdato("select funid from tblFuncionarios where funNo_Empleado='" & lfSqlTexto(xrow("EMPLEADO").ToString().Trim().ToUpper()) & "'", "funid")
                     If idfunc.Contains("-") Then
                         rowserror += 1
                         MessageBox.Show("El número de empleado (" & xrow("EMPLEADO").ToString().Trim().ToUpper() & ") no existe")

@@ -713,7 +713,7 @@ Module mdlFunciones
     End Function
 
     Public Function getdato2(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
-        Return getdato(pstrSQL, pstrCampo)
+        Return lfGetDato(pstrSQL, pstrCampo)
     End Function
 
     ''' <summary>

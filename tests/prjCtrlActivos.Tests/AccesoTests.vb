@@ -95,11 +95,17 @@ Public Class AccesoTests
     End Sub
 
     <Fact>
-    Public Sub CambiarUnidadDeNegocioEntraEnLaOtraUnidad()
+    Public Sub CambiarUnidadDeNegocioEntraEnLaOtraUnidadYNoEnUnaSinCuenta()
         Dim unidad = "ZZ UNIDAD " & Guid.NewGuid().ToString("N").Substring(0, 6)
         Dim id = CInt(Db("INSERT INTO tblUnidadNegocio (NombreUN, idEmpresa) OUTPUT inserted.idUnidadNegocio VALUES (@p0, 1)", unidad))
+        Dim ajena = CInt(Db("INSERT INTO tblUnidadNegocio (NombreUN, idEmpresa) OUTPUT inserted.idUnidadNegocio VALUES (@p0, 1)", unidad & " AJENA"))
         Dim f = Entrar(NuevoUsuario("1/106", id, NuevoUsuario("1/108")), "Clave")
         Try
+            Using ui As New Ui
+                f.comboun.SelectedValue = ajena
+                f.ToolStripButton4.PerformClick()
+                Assert.Equal({"El ususario indicado no es correcto"}, ui.Messages)
+            End Using
             f.comboun.SelectedValue = id
             f.ToolStripButton4.PerformClick()
             Assert.Equal("Unidad de Negocio Seleccionada: " & unidad, f.lblUnidadN.Text)

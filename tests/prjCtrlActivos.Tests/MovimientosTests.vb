@@ -173,6 +173,32 @@ Public Class MovimientosTests
     End Sub
 
     <Fact>
+    Public Sub GuardReadsEachTagOfTheFolioAndPermitsItsEntry()
+        Dim d = Preparar()
+        Dim f = Folio(d, "1, 1, 0")
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                Unidad(p, d.Une)
+                p.btnaut.PerformClick()
+                Dim v = Forms.frmEntradaVig
+                v.txtFolios.SelectedItem = f.ToString
+                For Each t In d.Tags
+                    v.txtTag.Text = t
+                    v.Button2.PerformClick()
+                Next
+                v.tsbModificar.PerformClick()
+                v.Close()
+                Assert.Equal({"El folio de Entrada esta completo, tiene autorización para entrar!", "Permiso asignado"}, ui.Messages)
+                Assert.Equal(2, CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND iscompleto = 1", f)))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FolioQueryListsAndExportsItsAssets()
         Dim d = Preparar()
         Dim f = Folio(d)

@@ -390,7 +390,7 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
-    ''' <summary>Visibilidad frees a hidden part (estado 11) found by its inventory number; one a pending request recommends stays hidden.</summary>
+    ''' <summary>Visibilidad frees a hidden part (estado 11) found by its inventory number; one a pending request recommends stays hidden, and an inventory number that doesn't exist is refused.</summary>
     <Fact>
     Public Sub LiberarRefaccion()
         Dim k = Nuevo()
@@ -407,8 +407,10 @@ Public Class RefaccionesAdminTests
                 Assert.Equal(inventario, CStr(DirectCast(C(f, "Grid"), DataGridView).Rows(0).Cells("no_inventario").Value))
                 C(f, "tsbNuevo").PerformClick()
             Next
+            C(f, "txtbus").Text = k & "C"
+            C(f, "tsbNuevo").PerformClick()
             Assert.Equal({"0", "11"}, {libre, pedida}.Select(Function(id) CStr(Db($"SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = {id}"))))
-            Assert.Equal({"Liberada con éxito: 1", "No se puede liberar esta refacción existe relación con una solicitud"}, ui.Messages)
+            Assert.Equal({"Liberada con éxito: 1", "No se puede liberar esta refacción existe relación con una solicitud", "No se puede liberar esta refacción consulte al administrador del sistema (lenght)"}, ui.Messages)
             f.Close()
         End Using
     End Sub
