@@ -101,6 +101,7 @@ Namespace prjNegocios
         End Sub
 
         Public Sub pcfEliminar()
+            If fEjecutar("SELECT COUNT(*) FROM Funcionarios WHERE funIdDepto = @p0", Id) > 0 Then Err.Raise(-2147217873, , "Hay funcionarios en el departamento.")
             fEjecutar("DELETE FROM Departamentos WHERE depIdDepto = @p0", Id)
         End Sub
     End Class

@@ -243,6 +243,7 @@ Partial Public Class frmCrearCatalogoMobile
     Public Sub catalogoArea()
 
         ' Area adds 33 and Employee adds 33, and then catalogos sets the bar to 100 on each call.
+        pgbProgreso.Maximum = 100
         pgbProgreso.Value = pgbProgreso.Value + 33
         Dim strDato As String = ""
         Dim strQuery As String = "" 'select

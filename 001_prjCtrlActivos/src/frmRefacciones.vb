@@ -99,9 +99,9 @@ count(*) as cantidad,
             Else
                 str = str & " where (estado_ref=0 OR estado_ref=1 OR estado_ref=2)  and tblrelacion.llevaserie=0 and linea = '" & sqltxt(_linea) & "'"
             End If
-        End If
-        str = str + "   group by idrel,idalmacen,idcondicion,tblrelacion.clave,linea,tblrelacion.modelo_terminal,
+            str = str + "   group by idrel,idalmacen,idcondicion,tblrelacion.clave,linea,tblrelacion.modelo_terminal,
   No_inventario,descripcion,marca,modelo,serie,nombre_condicion,nombre,estado_ref"
+        End If
         Consultar(str)
 
         Try

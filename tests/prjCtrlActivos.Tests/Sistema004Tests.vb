@@ -161,7 +161,7 @@ Public Class Sistema004Tests
 
     <Fact>
     Public Sub Departamentos()
-        Dim idArea = Area(), jefe = Funcionario(Depto(idArea)), nombre = Nuevo(), otro = Nuevo()
+        Dim idArea = Area(), ocupado = Nuevo(), idDepto = Depto(idArea, ocupado), jefe = Funcionario(idDepto), nombre = Nuevo(), otro = Nuevo()
         Dim guardado = Function(n As String) Db("SELECT CAST(depIdArea AS varchar(10)) + '/' + CAST(depIdFuncionario AS varchar(10)) FROM Departamentos WHERE depDescDepto = @p0", n)
         Using ui As New Ui
             Dim f = Abrir(Of frmdepartamentos)(Function(p) p.tsbCatDeptos)
@@ -180,6 +180,11 @@ Public Class Sistema004Tests
             Fila(f.grdGrid, 1, otro)
             f.tsbEliminar.PerformClick()
             Assert.Null(guardado(otro))
+            ' a department its employees still belong to is not deleted: it stays, and they stay in it
+            Fila(f.grdGrid, 1, ocupado)
+            f.tsbEliminar.PerformClick()
+            Assert.StartsWith("No se puede eliminar", ui.Messages.Last())
+            Assert.Equal(jefe, CInt(Db("SELECT funIdFuncionario FROM Funcionarios JOIN Departamentos ON depIdDepto = funIdDepto WHERE depIdDepto = @p0", idDepto)))
             f.Close()
         End Using
     End Sub
