@@ -513,10 +513,11 @@ Public Class BienesDuplicados
         Try
             ' Walking the current cell through every row ends any pending cell edit, so a checkbox
             ' just ticked is committed to Value before the rows are read. It also fires RowEnter,
-            ' which leaves idselec on the last row's tag. The new-row line is skipped: on Mono,
-            ' making its cell current adds a blank row, which the reload's painting throws on.
+            ' which leaves idselec on the last row's tag. The new-row line is skipped and the edit
+            ' ended with EndEdit: on Mono, making its cell current adds a blank row, which the
+            ' reload's painting throws on.
             For ie = 0 To dgrdbienes.Rows.Count - 1
-                If dgrdbienes.Rows(ie).IsNewRow Then Continue For
+                If dgrdbienes.Rows(ie).IsNewRow Then dgrdbienes.EndEdit() : Continue For
 
                 dgrdbienes.ClearSelection()
                 dgrdbienes.CurrentCell = dgrdbienes.Rows.Item(ie).Cells(0)
@@ -574,7 +575,7 @@ Public Class BienesDuplicados
 
         Try
             For ie = 0 To dgrdbienes.Rows.Count - 1
-                If dgrdbienes.Rows(ie).IsNewRow Then Continue For
+                If dgrdbienes.Rows(ie).IsNewRow Then dgrdbienes.EndEdit() : Continue For
 
                 dgrdbienes.ClearSelection()
                 dgrdbienes.CurrentCell = dgrdbienes.Rows.Item(ie).Cells(0)

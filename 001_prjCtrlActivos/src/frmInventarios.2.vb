@@ -229,9 +229,10 @@ Partial Public Class frmInventarios
         Try
             ' Moving the current cell through every row ends any pending checkbox edit, so the
             ' loop below reads the latest ticks. The last row is left selected. The new-row line is
-            ' skipped: on Mono, making its cell current adds a blank row that Todos would tick.
+            ' skipped and the edit ended with EndEdit: on Mono, making its cell current adds a blank
+            ' row that Todos would tick.
             For i = 0 To DataGridView1.Rows.Count - 1
-                If DataGridView1.Rows(i).IsNewRow Then Continue For
+                If DataGridView1.Rows(i).IsNewRow Then DataGridView1.EndEdit() : Continue For
                 DataGridView1.ClearSelection()
                 DataGridView1.CurrentCell = DataGridView1.Rows(i).Cells(0)
                 DataGridView1.Rows(i).Selected = True

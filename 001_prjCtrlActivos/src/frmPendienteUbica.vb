@@ -175,7 +175,7 @@ Public Class frmPendienteUbica
         Try
             Dim j = Grid.Rows.Count - 1
             For intRow = 0 To j
-                If Grid.Rows(intRow).IsNewRow Then Continue For
+                If Grid.Rows(intRow).IsNewRow Then Grid.EndEdit() : Continue For
                 Grid.ClearSelection()
                 Grid.CurrentCell = Grid.Rows(intRow).Cells(0)
                 Grid.Rows(intRow).Selected = True

@@ -271,9 +271,10 @@ Public Class frmPendienteUbicaMas
         'seleccionar todos los elementos del grid
         Try
             ' Moving the current cell through every row ends any pending checkbox edit, so a box
-            ' just ticked is committed before column 0 is read below.
+            ' just ticked is committed before column 0 is read below. On the new-row line (Mono adds a
+            ' blank row when it is made current) the edit is ended with EndEdit instead.
             For i = 0 To Grid.Rows.Count - 1 'Se usa el número de filas del grid
-                If Grid.Rows(i).IsNewRow Then Continue For
+                If Grid.Rows(i).IsNewRow Then Grid.EndEdit() : Continue For
 
                 Grid.ClearSelection()
                 Grid.CurrentCell = Grid.Rows(i).Cells(0)

@@ -718,7 +718,7 @@ Public Class frmUsuariosEx
 
         Try
             For c = 0 To dgrdLista.Rows.Count - 1
-                If dgrdLista.Rows(c).IsNewRow Then Continue For
+                If dgrdLista.Rows(c).IsNewRow Then dgrdLista.EndEdit() : Continue For
                 dgrdLista.ClearSelection()
                 dgrdLista.CurrentCell = dgrdLista.Rows.Item(c).Cells(0)
                 dgrdLista.Rows(c).Selected = True

@@ -447,7 +447,8 @@ Public Class CatalogosTests
             Principal().catusuarios.PerformClick()
             Dim fu = Forms.frmUsuariosEx
             fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
-            fu.dgrdLista.Rows(0).Cells(0).Value = True
+            ' ticked as a click ticks it: the cell is left in edit mode
+            GetType(DataGridViewCheckBoxCell).GetMethod("OnContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fu.dgrdLista.Rows(0).Cells(0), {New DataGridViewCellEventArgs(0, 0)})
             fu.tsbEliminar.PerformClick()
             Assert.Equal({"Permisos Eliminados con éxito"}, ui.Messages)
             Assert.Equal(0, Cuenta("tblUsuarios", "usuNombre", "U" & u))
