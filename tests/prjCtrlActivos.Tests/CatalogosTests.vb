@@ -411,18 +411,24 @@ Public Class CatalogosTests
         Assert.Contains("Empresa - Crear", nombres)
     End Sub
 
+    ''' <summary>Usuarios, opened from the main window, on a new employee with one user ("U" & u).</summary>
+    Private Function UsuarioNuevo() As frmUsuariosEx
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, bloqueado) VALUES (@p0, @p1, 0)", "E" & u, "EMP" & u)
+        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'x', MAX(funId), '1', 1 FROM tblUsuarios, tblFuncionarios", "U" & u)
+        Principal().catusuarios.PerformClick()
+        Dim fu = Forms.frmUsuariosEx
+        fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
+        Return fu
+    End Function
+
     ''' <summary>
     ''' Usuarios: the permissions ticked for a user (checking a section checks its items) are stored in
     ''' the units ticked when the user is saved.
     ''' </summary>
     <Fact>
     Public Sub PermisosMarcadosSeGuardanEnElUsuario()
-        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, bloqueado) VALUES (@p0, @p1, 0)", "E" & u, "EMP" & u)
-        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'x', MAX(funId), '1', 1 FROM tblUsuarios, tblFuncionarios", "U" & u)
         Using ui As New Ui
-            Principal().catusuarios.PerformClick()
-            Dim fu = Forms.frmUsuariosEx
-            fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
+            Dim fu = UsuarioNuevo()
             Elegir(fu.dgrdLista, "UNIDAD PRINCIPAL")
             fu.tsbModificar.PerformClick()
             ui.OnForm(Of frmPermisosEx)(Sub(f)
@@ -441,14 +447,9 @@ Public Class CatalogosTests
     ''' <summary>Usuarios: a user ticked in the employee's list and deleted leaves the database and the list.</summary>
     <Fact>
     Public Sub UsuarioMarcadoSeElimina()
-        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, bloqueado) VALUES (@p0, @p1, 0)", "E" & u, "EMP" & u)
-        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio) SELECT MAX(usuId) + 1, @p0, 'x', MAX(funId), '1', 1 FROM tblUsuarios, tblFuncionarios", "U" & u)
         Using ui As New Ui
-            Principal().catusuarios.PerformClick()
-            Dim fu = Forms.frmUsuariosEx
-            fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
-            ' ticked as a click ticks it: the cell is left in edit mode
-            GetType(DataGridViewCheckBoxCell).GetMethod("OnContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fu.dgrdLista.Rows(0).Cells(0), {New DataGridViewCellEventArgs(0, 0)})
+            Dim fu = UsuarioNuevo()
+            MarcarConClic(fu.dgrdLista.Rows(0).Cells(0))
             fu.tsbEliminar.PerformClick()
             Assert.Equal({"Permisos Eliminados con éxito"}, ui.Messages)
             Assert.Equal(0, Cuenta("tblUsuarios", "usuNombre", "U" & u))

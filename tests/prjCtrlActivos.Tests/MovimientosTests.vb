@@ -232,8 +232,7 @@ Public Class MovimientosTests
                 Dim c = Forms.frmFolios
                 c.TextBox1.Text = f.ToString
                 c.Button8.PerformClick()
-                ' ticked as a click ticks it: the cell is left in edit mode
-                GetType(DataGridViewCheckBoxCell).GetMethod("OnContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c.DataGridView1.Rows(0).Cells(0), {New DataGridViewCellEventArgs(0, 0)})
+                MarcarConClic(c.DataGridView1.Rows(0).Cells(0))
                 c.btnimprimir.PerformClick()
                 c.Button8.PerformClick()
                 Assert.Equal({f.ToString}, c.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells("Folio").Value)))

@@ -73,6 +73,11 @@ Friend Module Sesion
                  End Function)
     End Sub
 
+    ''' <summary>Ticks a check box cell as a click ticks it: the cell is left in edit mode.</summary>
+    Public Sub MarcarConClic(celda As DataGridViewCell)
+        GetType(DataGridViewCheckBoxCell).GetMethod("OnContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(celda, {New DataGridViewCellEventArgs(celda.ColumnIndex, celda.RowIndex)})
+    End Sub
+
     ''' <summary>The cells of an exported workbook, one row a line, read back through the Excel stand-in, which refuses
     ''' a file a spreadsheet program can't open.</summary>
     Public Function Celdas(ruta As String) As String
