@@ -14,6 +14,7 @@ Public Class BienesDuplicados
     ''' Tag of the row last entered in the grid, read by ToolStripButton1_Click.
     ''' </summary>
     Dim idselec As String = ""
+    Dim movFallido As Boolean = False
     Private Sub BienesInactivos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
@@ -152,7 +153,9 @@ Public Class BienesDuplicados
         'agregar la columna check para marca dencualquier cosa
         Dim chek_ As New DataGridViewCheckBoxColumn()
 
-        dgrdbienes.Columns.Add(chek_)
+        If dgrdbienes.Columns.Count = 0 Then
+            dgrdbienes.Columns.Add(chek_)
+        End If
 
         lfCargarGrid(stringSql)
     End Sub
@@ -219,7 +222,7 @@ Public Class BienesDuplicados
             strselCol = "NombreCC"
         End If
         If cboFiltroColumna.Text.Contains("UnidadNegocio") Then
-            strselCol = "NombreUN"
+            strselCol = "tblUnidadNegocio.NombreUN"
         End If
         If cboFiltroColumna.Text.Contains("TagAnterior") Then
             strselCol = "bieF_Placa_Anterior"
@@ -230,11 +233,48 @@ Public Class BienesDuplicados
         If cboFiltroColumna.Text.Contains("TipoPropiedad") Then
             strselCol = "NombreTP"
         End If
+        If cboFiltroColumna.Text.Contains("Descripcion") Then
+            strselCol = "NombreDescripcion"
+        End If
+        If cboFiltroColumna.Text.Contains("Marca") Then
+            strselCol = "NombreMarca"
+        End If
+        If cboFiltroColumna.Text.Contains("Modelo") Then
+            strselCol = "NombreModelo"
+        End If
+        If cboFiltroColumna.Text.Contains("Area") Then
+            strselCol = "NombreArea"
+        End If
+        If cboFiltroColumna.Text.Contains("Region") Then
+            strselCol = "NombreRegion"
+        End If
+        If cboFiltroColumna.Text.Contains("Edificio") Then
+            strselCol = "NombreEdificio"
+        End If
+        If cboFiltroColumna.Text.Contains("Piso") Then
+            strselCol = "NombrePiso"
+        End If
+        If cboFiltroColumna.Text.Contains("Empresa") Then
+            strselCol = "NombreEmpresa"
+        End If
+        If cboFiltroColumna.Text.Contains("Ubicacion") Then
+            strselCol = "NombreUbicacion"
+        End If
+        If cboFiltroColumna.Text.Contains("Estacion") Then
+            strselCol = "NombreEstacion"
+        End If
+        If cboFiltroColumna.Text.Contains("FechaInventario") Then
+            strselCol = "bieF_Fecha_Inventario"
+        End If
+        If cboFiltroColumna.Text.Contains("OrdenCompra") Then
+            strselCol = "bieF_OrdenCompra"
+        End If
         If cboFiltroColumna.Text.Contains("TAG") Then
             strselCol = "bieF_Tag"
         End If
         strFiltroSQL &= " SELECT "
         strFiltroSQL &= " tblDuplicados.[idUnidadNegocio]"
+        strFiltroSQL &= " ,IDUNE.NombreUN AS UnidadNegocioEncontrado"
         strFiltroSQL &= " ,[bieF_Tag] as TAG"
         strFiltroSQL &= " ,[bieF_Placa_Anterior] as TagAnterior"
         strFiltroSQL &= " ,[NombreDescripcion]"
@@ -243,7 +283,7 @@ Public Class BienesDuplicados
         strFiltroSQL &= " ,[NombreModelo]"
         strFiltroSQL &= " ,[bieF_Observ] as Observacion"
         strFiltroSQL &= " ,NombreEmpresa"
-        strFiltroSQL &= " ,NombreUN as UnidadNegocio"
+        strFiltroSQL &= " ,tblUnidadNegocio.NombreUN as UnidadNegocio"
         strFiltroSQL &= " ,[NombreEdificio]"
         strFiltroSQL &= " ,[NombrePiso]"
         strFiltroSQL &= " ,[NombreArea]"
@@ -255,6 +295,7 @@ Public Class BienesDuplicados
         strFiltroSQL &= " ,[NombreUbicacion]"
         strFiltroSQL &= " ,[NombreRegion]"
         strFiltroSQL &= " ,[NombreEstacion]"
+        strFiltroSQL &= " ,idDuplicados"
         strFiltroSQL &= " FROM [tblDuplicados]"
         strFiltroSQL &= " INNER JOIN tblBien"
         strFiltroSQL &= " on tblBien.bieF_Tag = tblDuplicados.TAG"
@@ -304,12 +345,20 @@ Public Class BienesDuplicados
         strFiltroSQL &= " INNER JOIN tblTipoPropiedad"
         strFiltroSQL &= " on tblBien.bieF_Tipo_Propiedad = tblTipoPropiedad.idTipoPropiedad"
 
+        strFiltroSQL &= " INNER JOIN tblUnidadNegocio as IDUNE"
+        strFiltroSQL &= " on tblDuplicados.idUnidadNegocio = IDUNE.idUnidadNegocio"
+
         ' Exact mode compares with =; otherwise the text may match anywhere in the column. The
         ' search text is always sent as a parameter.
         If checkexacto.Checked Then
             strFiltroSQL &= " WHERE " + strselCol + "=@busqueda "
         Else
             strFiltroSQL &= " WHERE " + strselCol + " " & "LIKE '%' + @busqueda + '%' "
+        End If
+        If rbatendida.Checked Then
+            strFiltroSQL &= " AND isatendido = 1"
+        Else
+            strFiltroSQL &= " AND isatendido = 0"
         End If
 
         Dim conn As SqlClient.SqlConnection
@@ -319,9 +368,11 @@ Public Class BienesDuplicados
             cmd.Parameters.AddWithValue("@busqueda", txtBusqueda.Text)
             Using da As New SqlClient.SqlDataAdapter(cmd)
                 cmd.Connection.Open()
-
-                da.Fill(Tabla)
-                cmd.Connection.Close()
+                Try
+                    da.Fill(Tabla)
+                Finally
+                    cmd.Connection.Close()
+                End Try
             End Using
         End Using
         dgrdbienes.DataSource = Tabla
@@ -388,7 +439,12 @@ Public Class BienesDuplicados
 
                 ' No movement is recorded when the asset already belongs to the found unit.
                 If impx <> idune Then
-                    sSQL_ = pfExecQuery(setmov(idb, idune, impx, datuto), Nothing)
+                    sSQL_ = setmov(idb, idune, impx, datuto)
+                    If sSQL_ = "Error" Then
+                        movFallido = True
+                        Exit Sub
+                    End If
+                    sSQL_ = pfExecQuery(sSQL_, Nothing)
                     If sSQL_.Contains("0") Then
                     End If
                 End If
@@ -422,7 +478,12 @@ Public Class BienesDuplicados
                     ' The new transfer goes from the latest folio's exit unit (idUNS) to the found
                     ' unit. The local named entrada is passed as setmov's salida.
                     If CInt(lfGetDato("select top 1 Folio, idUNE as conteo  from tblES where idBien = " & idb & " order by Folio desc ", "conteo")) <> idune Then
-                        sSQL_ = pfExecQuery(setmov(idb, CStr(idune), CStr(entrada), datuto), Nothing)
+                        sSQL_ = setmov(idb, CStr(idune), CStr(entrada), datuto)
+                        If sSQL_ = "Error" Then
+                            movFallido = True
+                            Exit Sub
+                        End If
+                        sSQL_ = pfExecQuery(sSQL_, Nothing)
                         If sSQL_.Contains("0") Then
 
                         End If
@@ -439,7 +500,8 @@ Public Class BienesDuplicados
             MessageBox.Show("es nuevo")
         End If
 
-        ' This update runs on every path, including a new tag and a completed or cancelled folio.
+        ' This update runs on every path except a movement that could not be built, including a
+        ' new tag and a completed or cancelled folio.
         sSQL_ = ""
         sSQL_ = ""
 
@@ -551,7 +613,9 @@ Public Class BienesDuplicados
                 End If
 
                 'aqui realizar la reubicación del tag
+                movFallido = False
                 reubica(Tag.Trim, icecoene.Trim, UNE.Trim)
+                If movFallido Then Continue For
 
                 Dim identificador = dgrdbienes.Rows(ie).Cells("idDuplicados").Value.ToString.Trim
 
