@@ -25,6 +25,7 @@ Public Class cliente
         If vData = "" Then
             DescError = mvarDescError
         Else
+            mvarDescError = vData
             DescError = vData
         End If
 
@@ -100,7 +101,7 @@ Public Class cliente
         ' This is set even if opening or connecting failed, and it decides which channel
         ' lfEnviarComando uses.
         mvarbolSerial = pbolSerial
-        DescError("")
+        mvarDescError = ""
         If Err.Number <> 0 Then DescError(Err.Number & " - " & Err.Description)
 
     End Sub
@@ -109,23 +110,24 @@ Public Class cliente
     Public Sub pfDesconectar()
         On Error Resume Next
         If bolSerial Then
+            SerialPort2.Close()
         Else
             Setcerrar(False)
         End If
-        DescError("")
+        mvarDescError = ""
         If Err.Number <> 0 Then DescError(Err.Number & " - " & Err.Description)
     End Sub
     Public Sub lfEnviarComando(ByVal pstrComando As String)
         On Error Resume Next
         If mvarbolSerial Then
             ' In serial mode the command is decoded from hex first, so "0102" sends two bytes.
-            frmEntradasSalidas.SerialPort1.Write(lfConvertirHexATxt(pstrComando))
+            SerialPort2.Write(lfConvertirHexATxt(pstrComando))
         Else
             ' In TCP mode the string is sent as ASCII text, so "0102" sends four bytes. Non-ASCII
             ' characters become "?".
             EnviarDatos(pstrComando)
         End If
-        DescError("")
+        mvarDescError = ""
         If Err.Number <> 0 Then DescError(Err.Number & " - " & Err.Description)
     End Sub
 
@@ -175,7 +177,7 @@ Public Class cliente
 
     Private Sub SerialPort2_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort2.DataReceived
         Try
-            LeerSocket()
+            LeerSocket1()
         Catch
         End Try
     End Sub
@@ -255,6 +257,7 @@ Public Class cliente
 
     Public Sub Conectar()
         Try
+            Setcerrar(False)
             tcpClnt = New System.Net.Sockets.TcpClient
             tcpClnt.Connect(IPDelHost, PuertoDelHost)
 
@@ -264,8 +267,10 @@ Public Class cliente
             Dim A As New Threading.Thread(AddressOf LeerSocket)
             A.Start()
         Catch ex As Exception
-            ' Failures show a message and never reach the caller, so pfConectar sees no error.
+            ' Failures show a message and are then passed on to the caller, so pfConectar records the error.
             MsgBox("No se puede Conectar")
+            tcpClnt.Close()
+            Throw
         End Try
     End Sub
 
@@ -291,19 +296,19 @@ Public Class cliente
 
         Dim lista(100) As Byte
         Try
-            ' This first block is read and never raised as an event.
-            Stm.Read(lista, 0, lista.Length)
+            ' This first block is raised as an event like the blocks read in the loop.
+            If Stm.Read(lista, 0, lista.Length) > 0 Then RaiseEvent DatosRecibidos(System.Text.Encoding.ASCII.GetString(lista))
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
 
 
-        ' The loop ends only when mcerrar is False. Setcerrar(False) closes the client, and the
+        ' The loop ends when mcerrar is False or the remote host closes the connection. Setcerrar(False) closes the client, and the
         ' blocked Read then throws. Other read errors are swallowed and the loop repeats.
         Do While (mcerrar = True)
             Try
                 lista = New Byte(100) {}
-                Stm.Read(lista, 0, lista.Length)
+                If Stm.Read(lista, 0, lista.Length) = 0 Then Exit Do
                 Dim msg As String = mdByteArray2ASCII(lista)
                 ' The whole 101-byte buffer is decoded, so the text is always 101 characters.
                 ' Positions past the bytes received are NUL.
@@ -424,7 +429,7 @@ Public Class ClienteSerial
                 End If
                 Dim ByteDatos(0) As Byte
                 ' One byte per read, and each byte raises both BytesRecibidos and DatosRecibidos.
-                Stm.Read(ByteDatos, 0, ByteDatos.Length)
+                If Stm.Read(ByteDatos, 0, ByteDatos.Length) = 0 Then Exit While
                 RaiseEvent BytesRecibidos(ByteDatos(0))
                 RaiseEvent DatosRecibidos(System.Text.Encoding.ASCII.GetString(ByteDatos))
             Catch ex As Exception
