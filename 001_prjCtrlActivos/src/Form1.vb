@@ -46,12 +46,11 @@ Public Class Form1
                         ' the device.
                         nombreArchivo = My.Computer.FileSystem.GetFileInfo(nombreArchivo).Name
 
-                        If rapi.DeviceFileExists(driveDispositivo & nombreArchivo) Then
+                        If rapiLocal.DeviceFileExists(driveDispositivo & nombreArchivo) Then
                             strMensaje = strMensaje & "- El archivo ya se encuentra instalado en la PDA." & vbNewLine
                         Else
                             If strMensaje = "" Then
-                                rapi.CopyFileToDevice(archivoCargaInicial, driveDispositivo & nombreArchivo, True)
-                                rapi.Dispose()
+                                rapiLocal.CopyFileToDevice(archivoCargaInicial, driveDispositivo & nombreArchivo, True)
                                 msgInstall = msgInstall & " Archivo sincronizado correctamente." & vbNewLine
                             End If
                         End If
@@ -73,6 +72,9 @@ Public Class Form1
         Catch exrapi As OpenNETCF.Desktop.Communication.RAPIException
             Cursor.Current = Cursors.Default
             MsgBox(exrapi.Message)
+        Finally
+            rapiLocal.Dispose()
+            rapi.Dispose()
         End Try
 
         ' Resets the cursor on every path, including after a caught RAPI error.
