@@ -152,7 +152,7 @@ Partial Public Class frmImportarDB2
             lsql = ""
             lsql &= "Select idTipoActivo, NombreTA from tblTipoActivo "
             lsql &= "INNER JOIN tblClaseActivo on tblTipoActivo.idClaseActivo = tblClaseActivo.idClaseActivo"
-            lsql = lsql & " where NombreCA = '" & row.Item("ClaseActivo").ToString.Trim.ToUpper.Replace("'", "''") & "' and NombreTA = ''"
+            lsql = lsql & " where NombreCA = '" & row.Item("ClaseActivo").ToString.Trim.ToUpper.Replace("'", "''") & "' and NombreTA = '" & row.Item("TipoActivo").ToString.Trim.ToUpper.Replace("'", "''") & "'"
             Dim TipoActivo_pmp As String = lfGetDato(lsql, "idTipoACtivo")
             Dim aux0 As String = row.Item("ClaseActivo").ToString.Trim.ToUpper
             TipoPropiedad = row.Item("TipoPropiedad").ToString.Trim.ToUpper
@@ -263,7 +263,7 @@ Partial Public Class frmImportarDB2
                         elfolio = lfGetDato("select top 1 Folio, idUNS as conteo  from tblES where idBien = " & idbien_pmp & " order by Folio desc ", "conteo")
                         unidadne_actual = lfGetDato("select top 1 Folio, idUNE as conteo  from tblES where idBien = " & idbien_pmp & " order by Folio desc ", "conteo")
                         If unidadne_actual <> unidadne_excel Then
-                            querys = pfExecQuery(setmov(idbien_pmp, unidadne_excel, elfolio, folio), Nothing)
+                            querys = pfExecQuery(setmov(idbien_pmp, unidadne_excel, unidadne_actual, folio), Nothing)
                         End If
 
                     End If
@@ -424,7 +424,7 @@ Partial Public Class frmImportarDB2
                 paso = True
             Else
                 MessageBox.Show("Ingresó una unidad de negocio donde no está logueado(" & UnidadNegocio & "), el proceso se cancelará")
-                Exit Function
+                Return 1
             End If
             If paso = True Then
                 Dim resp As String = getdato2("Select bieidbien as dato from tblbien " & _
