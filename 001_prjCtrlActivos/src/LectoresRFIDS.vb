@@ -32,6 +32,7 @@ Public Class LectoresRFIDS
         If vData = "" Then
             DescError = mvarDescError
         Else
+            mvarDescError = vData
             DescError = vData
         End If
     End Function
@@ -119,6 +120,7 @@ Public Class LectoresRFIDS
                                 Optional Antena As Integer = 3)
 
         On Error Resume Next
+        mvarbolSerial = pbolSerial
         If (pbolSerial) Then
             ' DataReceived is raised on a thread-pool thread, and peRespuesta handlers run there.
             ' This turns off the cross-thread control check for the whole application.
@@ -152,7 +154,7 @@ Public Class LectoresRFIDS
             End Select
         End If
         mvarbolSerial = pbolSerial
-        DescError("")
+        mvarDescError = ""
         ' Err is checked only here. Under Resume Next a failing step does not stop the steps after
         ' it.
         If Err.Number Then DescError(Err.Number & " - " & Err.Description)
@@ -178,7 +180,7 @@ Public Class LectoresRFIDS
             RFID.Setcerrar(False)
         End If
 
-        DescError("")
+        mvarDescError = ""
         If Err.Number Then DescError(Err.Number & " - " & Err.Description)
     End Sub
 
@@ -207,7 +209,7 @@ Public Class LectoresRFIDS
                     lfEnviarComando("55070104910001032CA0")
             End Select
         End If
-        DescError("")
+        mvarDescError = ""
         If Err.Number Then DescError(Err.Number & " - " & Err.Description)
     End Sub
 
@@ -232,7 +234,7 @@ Public Class LectoresRFIDS
 
 
         End If
-        DescError("")
+        mvarDescError = ""
         If Err.Number Then DescError(Err.Number & " - " & Err.Description)
     End Sub
 
@@ -245,7 +247,7 @@ Public Class LectoresRFIDS
         Else
             RFID.EnviarDatos(pstrComando)
         End If
-        DescError("")
+        mvarDescError = ""
         If Err.Number Then DescError(Err.Number & " - " & Err.Description)
     End Sub
 
@@ -714,7 +716,7 @@ opVPos5D:
 
     ''' <summary>
     ''' Passes on the bytes between a "23" marker and the next "3A", excluding both. The buffer is
-    ''' kept from the "3A" onwards.
+    ''' kept from just after the "3A".
     ''' </summary>
     Public Sub mdDatosLectorChina(cad As String)
         cadenota &= cad
@@ -731,7 +733,7 @@ opVPos5D:
                 Try
                     cadenita = cadenota.Substring(inicio + 2, fin - inicio - 2)
                     RaiseEvent peRespuesta(lfConvertirHexATxt(cadenita))
-                    cadenota = cadenota.Substring(fin)
+                    cadenota = cadenota.Substring(fin + 2)
                 Catch ex As Exception
 
                     Exit Sub
