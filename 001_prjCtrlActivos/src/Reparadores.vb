@@ -167,7 +167,7 @@ Public Class Reparadores
     Private Sub txtbus_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtbus.KeyPress
         If e.KeyChar = Chr(13) Then
             Try
-                Consultar("Select idreparador, nombre as nombre from tblreparadores where nombre like '%" + Me.txtbus.Text.Trim.ToUpper.Replace("'", "''") + "%'")
+                Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null and nombre like '%" + Me.txtbus.Text.Trim.ToUpper.Replace("'", "''") + "%'")
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try
@@ -176,7 +176,7 @@ Public Class Reparadores
 
     Private Sub cmdBusquedaNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBusquedaNext.Click
         Try
-            Consultar("Select idreparador, nombre as nombre from tblreparadores where nombre like '%" + Me.txtbus.Text.Trim.ToUpper.Replace("'", "''") + "%'")
+            Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null and nombre like '%" + Me.txtbus.Text.Trim.ToUpper.Replace("'", "''") + "%'")
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         End Try
