@@ -267,7 +267,8 @@ Public Class Tortebex3000
             ' Encoding.Default is the ANSI code page. Strings built with Chr are therefore written
             ' one byte per character, and ReadExisting decodes replies the same way.
             Sport2.Encoding = System.Text.Encoding.Default
-            Sport2.PortName = pintPuerto
+            Sport2.PortName = "COM" & pintPuerto
+            Sport2.BaudRate = CInt(pstrBaudrate)
             Sport2.Open()
         Else
             Winsock1.Connect(pstrIP, psrtPuerto)
@@ -385,9 +386,15 @@ Public Class Tortebex3000
                     lng170000 = InStr(1, mstatic_pstrData, lfConvertirHexATxt("170000"), vbTextCompare)
                     pstrDato = mstatic_pstrData
                     ' The firmware reply length is fixed at 17 hex (23 bytes) instead of being
-                    ' read from the frame. On a CRC failure the sub returns and keeps the buffer.
+                    ' read from the frame. On a CRC failure the sub returns while the frame is
+                    ' incomplete; otherwise one character is dropped from the front of the buffer
+                    ' and the buffer is scanned again.
                     strCadena = Mid(mstatic_pstrData, lng170000, CInt("&H17"))
-                    If CRC_16(lfConvertirTxtAHex(strCadena)) <> "FFFF" Then Exit Sub
+                    If CRC_16(lfConvertirTxtAHex(strCadena)) <> "FFFF" Then
+                        If Len(strCadena) < CInt("&H17") Then Exit Sub
+                        mstatic_pstrData = Mid(mstatic_pstrData, 2)
+                        Continue Do
+                    End If
                     ' Drops the 3-byte header and the 2-byte CRC, leaving 18 characters of version
                     ' text. The whole buffer is cleared afterwards.
                     strCadena = Strings.Right(strCadena, Len(strCadena) - 3)
@@ -590,7 +597,7 @@ prVerificacion_06FF5F:
             strCadena = strCadena
             strCadena = Strings.Right(strCadena, Len(strCadena) - 3)
             strCadena = Strings.Left(strCadena, Len(strCadena) - 2)
-            RaiseEvent peRespuesta(eTipoRespuesta.eeUnlockMemory, strCadena)
+            RaiseEvent peRespuesta(eTipoRespuesta.eeLockMemory, strCadena)
             Continue Do
 
 prUnlockMemory:
@@ -605,7 +612,7 @@ prUnlockMemory:
             strCadena = strCadena
             strCadena = Strings.Right(strCadena, Len(strCadena) - 3)
             strCadena = Strings.Left(strCadena, Len(strCadena) - 2)
-            RaiseEvent peRespuesta(eTipoRespuesta.eeLockMemory, strCadena)
+            RaiseEvent peRespuesta(eTipoRespuesta.eeUnlockMemory, strCadena)
             Continue Do
 
 prVerificacion_06FF25:
@@ -732,6 +739,7 @@ prVerificacion_06FF03:
                 strBankID = "03"
         End Select
 
+        mvarRBDMemoryBankID = pMemoryBankID
         RBDMemoryBankID(pMemoryBankID)
         ' 06 = 4 bytes including the bank, plus 2 CRC bytes.
         strCrc16 = CRC_16("06200D" & strBankID)
@@ -766,6 +774,7 @@ prVerificacion_06FF03:
                 strBankID = "03"
         End Select
 
+        mvarRBDMemoryBankID = pMemoryBankID
         RBDMemoryBankID(pMemoryBankID)
         ' Chr followed by hex gives exactly two digits, so address and count must be 0 to 255.
         ' Address 2 and count 6 are sent as 02 06.
@@ -832,6 +841,7 @@ prVerificacion_06FF03:
             Case 3
                 strBankID = "03"
         End Select
+        mvarRBDMemoryBankID = pMemoryBankID
         RBDMemoryBankID(pMemoryBankID)
         ' An odd length gets a trailing Chr(0) so the word count Len/2 is a whole number.
         If Len(pstrUserData) Mod 2 <> 0 Then pstrUserData = pstrUserData + Chr(0)
@@ -952,7 +962,7 @@ prVerificacion_06FF03:
     ''' up.
     ''' </summary>
     Public Sub lfObtenerTagsCom(ByVal psCadena As String)
-        MsgBox("if obtener tags-------" & psCadena)
+        System.Diagnostics.Debug.WriteLine("if obtener tags-------" & psCadena)
         On Error Resume Next
         Dim pstrData As String
         Dim i As Integer
