@@ -108,6 +108,7 @@ Public Class clienteZ
             ' CheckForIllegalCrossThreadCalls is shared, so this turns the check off for every
             ' control in the process, not only for this link. It is set only on the serial path.
             Control.CheckForIllegalCrossThreadCalls = False
+            If SerialPort2 IsNot Nothing AndAlso SerialPort2.IsOpen Then SerialPort2.Close()
             SerialPort2 = New System.IO.Ports.SerialPort()
             SerialPort2.DtrEnable = True
             ' ReadExisting decodes incoming bytes with this encoding, the system ANSI code page,
@@ -127,8 +128,8 @@ Public Class clienteZ
         ' reads it to choose which link to close.
         mvarbolSerial = pbolSerial
 
-        DescError("")
-        If Err.Number <> 0 Then DescError(Err.Number & " - " & Err.Description)
+        mvarDescError = ""
+        If Err.Number <> 0 Then mvarDescError = Err.Number & " - " & Err.Description
     End Sub
 
     ''' <summary>
@@ -492,8 +493,8 @@ Public Class clienteZ
 
     End Sub
     ''' <summary>
-    ''' Reader loops run while this is True. Each reader sets it True when it starts, and Setcerrar
-    ''' sets it to its Value.
+    ''' Reader loops run while this is True. Conectar sets it True before starting LeerSocket1,
+    ''' LeerSocket sets it True when it starts, and Setcerrar sets it to its Value.
     ''' </summary>
     Private mcerrar As Boolean
 
@@ -555,11 +556,12 @@ Public Class clienteZ
             End If
         Next
 
-        ' A failure in Connect or GetStream is caught below. It never reaches pfConectar's error
+        ' A failure in Connect or GetStream is caught below and thrown on to pfConectar's error
         ' check, and no reader thread is started.
         Try
             'instanciamos un nuevo TcpClient
             Dim fun As Integer = 0
+            If tcpClnt1 IsNot Nothing Then tcpClnt1.Close()
             tcpClnt1 = New TcpClient()
             'Nos conectamos
             tcpClnt1.Connect(IPDelHost, PuertoDelHost)
@@ -569,11 +571,12 @@ Public Class clienteZ
             ' The reader is a foreground thread. While it is blocked in Read the process cannot
             ' exit until Setcerrar closes the client.
             Dim T As New System.Threading.Thread(AddressOf LeerSocket1)
+            mcerrar = True
             T.Start()
             fun = 1
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -706,8 +709,8 @@ Public Class clienteZ
     End Sub
     Private Sub LeerSocket1()
         Dim bb(250) As Byte
-        ' Set on the reader thread itself, so the loop below starts in the running state.
-        mcerrar = True
+        ' The stream is taken once, so a later Conectar does not move this reader to a new client.
+        Dim lStm As Stream = Stm1
         Dim cadena As String = 0
         Dim i As String = 0
         Dim bytes(100) As Byte
@@ -720,10 +723,9 @@ Public Class clienteZ
 
         End Try
 
-        ' Runs until Setcerrar stores False. Read's return count is not used: all 101 bytes of the
-        ' buffer are converted every time, so each peRespuesta1 carries 202 hex digits, with 00
-        ' pairs after the bytes that actually arrived. Errors are swallowed and the loop reads
-        ' again.
+        ' Runs until Setcerrar stores False, the remote end closes, or the stream fails. Only the
+        ' bytes that Read returned are converted, so each peRespuesta1 carries two hex digits per
+        ' byte received. Other errors are swallowed and the loop reads again.
         While mcerrar = True
             Try
                 'declaramos el objeto bytes, para contener los datos que se
@@ -731,13 +733,18 @@ Public Class clienteZ
                 bytes = New Byte(100) {}
 
                 'Leemos del flujo, los datos recibidos
-                Stm1.Read(bytes, 0, bytes.Length)
-
+                Dim lintLeidos As Integer = lStm.Read(bytes, 0, bytes.Length)
+                If lintLeidos = 0 Then Exit While
+                ReDim Preserve bytes(lintLeidos - 1)
 
                 cadena = mdByteArray2ASCII1(bytes)
                 cadena = gfASCII2Hex1(cadena)
                 RaiseEvent peRespuesta1(cadena)
 
+            Catch ex As IOException
+                Exit While
+            Catch ex As ObjectDisposedException
+                Exit While
             Catch ex As Exception
 
             End Try
