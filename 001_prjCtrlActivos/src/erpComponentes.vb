@@ -59,7 +59,7 @@ Public Class erpComponentes
                 consulta = ""
                 consulta = consulta & " UPDATE tbl_componentes SET cantidad= " & Val(txtcantidad.Text) & " where idcomponentes = " & idselec
             Else
-                If Val(lfGetDato("SELECT count(idcomponentes) as conteo FROM tbl_componentes WHERE idmercancia_comp = " & "" & txtcomponente.SelectedValue.ToString.Trim.ToUpper & "", "conteo")) > 0 Then
+                If Val(lfGetDato("SELECT count(idcomponentes) as conteo FROM tbl_componentes WHERE idmercancia_comp = " & "" & txtcomponente.SelectedValue.ToString.Trim.ToUpper & " and idmercancia_master=" & idmcia & "", "conteo")) > 0 Then
                     MessageBox.Show("Este componente ya se asignó a la mercancía", "TortebexTrack")
                     Exit Sub
                 End If
@@ -129,7 +129,7 @@ Public Class erpComponentes
         carga()
     End Sub
     Private Sub txtcomponente_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles txtcomponente.SelectedValueChanged
-        If txtcomponente.SelectedValue.ToString.Contains(".") = False Then
+        If txtcomponente.SelectedValue IsNot Nothing AndAlso txtcomponente.SelectedValue.ToString.Contains(".") = False Then
             Try
                 Dim valorEmbarque() As String
                 valorEmbarque = getdatos("select descripcion,marca,modelo from tbl_mercancias where idmercancias=" & txtcomponente.SelectedValue.ToString(), 3).Split("@")
