@@ -45,6 +45,7 @@ Public Class erpContactos
             idselec = Grid.Rows(pintRowIndex).Cells("idcontactos").Value
             txtnombre.Text = Grid.Rows(pintRowIndex).Cells("Nombre_Contacto").Value
             txtcelular.Text = Grid.Rows(pintRowIndex).Cells("Celular").Value
+            txtcorreo.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Correo").Value)
             txttelefono.Text = Grid.Rows(pintRowIndex).Cells("Telefono_Contacto").Value
             txtextension.Text = Grid.Rows(pintRowIndex).Cells("Extension").Value
             txtempresa.Text = Grid.Rows(pintRowIndex).Cells("Empresa").Value
@@ -164,7 +165,7 @@ Public Class erpContactos
             End Try
             Try
 
-                Consultar("select * from tbl_contactos inner join tbl_clientes on idclientes= idcliente")
+                cargar()
             Catch ex As Exception
 
             End Try
@@ -204,6 +205,7 @@ Public Class erpContactos
     End Sub
 
     Private Sub tsbCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
+        ismod = False
         lfHabilitarControles(False)
     End Sub
 End Class
