@@ -112,6 +112,10 @@ Public Class erpCotizacion
             MessageBox.Show("No ha seleccionado el tipo de cambio")
             Exit Sub
         End If
+        If txtproyectos.SelectedValue Is Nothing Then
+            MessageBox.Show("No ha seleccionado el proyecto")
+            Exit Sub
+        End If
 
         For c = 0 To Grid.RowCount - 2
             Dim moneda As String = Grid.Rows(c).Cells("Moneda").Value.ToString
@@ -188,6 +192,8 @@ Public Class erpCotizacion
             dtsDatos = pfExecQuerySelect(strQuery, conexion)
             dtbData = dtsDatos.Tables(0)
         End With
+        sqlDataCmd.Dispose()
+        conexion.Dispose()
 
         Dim strFolio As String = ""
 
@@ -209,7 +215,7 @@ Public Class erpCotizacion
 
         residuo = (((dtbData.Rows.Count - 1) / 11))
         For ciclo = 0 To 100
-            If residuo >= ciclo And residuo <= (ciclo + 1) Then
+            If residuo >= ciclo And residuo < (ciclo + 1) Then
                 hojacabecera = ciclo
                 Exit For
             End If
@@ -238,6 +244,7 @@ Public Class erpCotizacion
             Excelwb = ExcelApp.Workbooks.Add(rutaArchivo)
         Catch ex As Exception
             MessageBox.Show("Error archivo Excel: " & ex.Message.ToString)
+            Exit Sub
         End Try
 
         For c = 0 To hojacabecera
@@ -292,6 +299,7 @@ Public Class erpCotizacion
 
                     total = total + total2
 
+                    If i >= (c * 10) + c AndAlso i <= ((c * 10) + 10) + c Then
                     Try
                         ExcelSheet.Cells(i + 19 - (c * 10) - c, "B").value = dtbData.Rows(i).Item("Cantidad").ToString.Trim
                         ExcelSheet.Cells(i + 19 - (c * 10) - c, "C").value = dtbData.Rows(i).Item("Nombre").ToString.Trim
@@ -302,6 +310,7 @@ Public Class erpCotizacion
                     Catch ex As Exception
 
                     End Try
+                    End If
 
                 Next
 
