@@ -112,7 +112,7 @@ Public Class erpDirecciones
             Dim Sql As String = ""
             If ismod = True Then
                 If ant <> txtdescripcion.Text Then
-                    If Val(lfGetDato("SELECT count(iddirecciones) as conteo FROM tbl_Direcciones WHERE Descripcion = '" + lfSql(txtdescripcion.Text.Trim.ToUpper) + "' or Direccion = '" + lfSql(txtdireccion.Text.Trim.ToUpper) + "'", "conteo")) > 0 Then
+                    If Val(lfGetDato("SELECT count(iddirecciones) as conteo FROM tbl_Direcciones WHERE (Descripcion = '" + lfSql(txtdescripcion.Text.Trim.ToUpper) + "' or Direccion = '" + lfSql(txtdireccion.Text.Trim.ToUpper) + "') AND iddirecciones <> " + idselec, "conteo")) > 0 Then
                         MessageBox.Show("Este dato existe en la tabla", "TortebexTrack")
                         Return
                     End If
@@ -219,6 +219,7 @@ Public Class erpDirecciones
     End Sub
 
     Private Sub tsbCancelar_Click(sender As Object, e As EventArgs) Handles tsbCancelar.Click
+        ismod = False
         lfHabilitarControles(False)
     End Sub
 
