@@ -42,7 +42,7 @@ Public Class erpEventos
         Try
             ' idselec is the key used by both update and delete. If reading the cell throws, the
             ' previous id stays selected.
-            idselec = Grid.Rows(pintRowIndex).Cells("ideventos").Value
+            idselec = Convert.ToString(Grid.Rows(pintRowIndex).Cells("ideventos").Value)
             txtresultado.Text = Grid.Rows(pintRowIndex).Cells("Evento").Value
         Catch ex As Exception
 
@@ -106,6 +106,7 @@ Public Class erpEventos
     ''' </summary>
     Private Sub tsbEliminar_Click(sender As Object, e As EventArgs) Handles tsbCancelar.Click
         lfHabilitarControles(False)
+        ismod = False
         txtresultado.Text = ""
     End Sub
 
@@ -178,13 +179,13 @@ Public Class erpEventos
 
                 ' The contact id is stored even when the box is unchecked. The history query shows
                 ' 'NA' whenever the flag is 0.
-                SSQL += " Fecha_Realizado=" & act & ",iscontacto=" & intContacto & ",idcontacto=" & Val(txtcontactos.SelectedValue.ToString)
+                SSQL += " Fecha_Realizado=" & act & ",iscontacto=" & intContacto & ",idcontacto=" & Val(Convert.ToString(txtcontactos.SelectedValue))
 
                 ' Quotes are doubled, and the text is trimmed and uppercased. For example,
                 ' "o'brien " becomes 'O''BRIEN'.
                 SSQL += " ,Evento='" & txtresultado.Text.ToUpper.Trim.Replace("'", "''") & "'"
 
-                SSQL += " ,isproyecto=" & intProyecto & ",idproyecto=" & Val(txtproyectos.SelectedValue.ToString)
+                SSQL += " ,isproyecto=" & intProyecto & ",idproyecto=" & Val(Convert.ToString(txtproyectos.SelectedValue))
 
                 SSQL += " ,iduser=" & Val(idusuario).ToString & ",idcliente=" & Val(txtclientes.SelectedValue.ToString)
 
@@ -202,15 +203,17 @@ Public Class erpEventos
                     intProyecto = 1
                 End If
                 Dim act As String = FechaSQL(Now)
-                SSQL += "insert into tbl_eventos(Fecha_Realizado,iscontacto,idcontacto,Evento,isproyecto,idproyecto,iduser,idcliente,medio)values("
+                SSQL += "insert into tbl_eventos(Fecha_Realizado,iscontacto,idcontacto,Evento,isproyecto,idproyecto,iduser,idasigna,idcliente,medio)values("
 
-                SSQL += act & "," & intContacto & "," & Val(txtcontactos.SelectedValue.ToString)
+                SSQL += act & "," & intContacto & "," & Val(Convert.ToString(txtcontactos.SelectedValue))
 
                 SSQL += ",'" & txtresultado.Text.ToUpper.Trim.Replace("'", "''") & "'"
 
-                SSQL += "," & intProyecto & "," & Val(txtproyectos.SelectedValue.ToString)
+                SSQL += "," & intProyecto & "," & Val(Convert.ToString(txtproyectos.SelectedValue))
 
                 SSQL += "," & Val(idusuario) & ""
+
+                SSQL += "," & Val(idusuario)
 
                 SSQL += "," & Val(txtclientes.SelectedValue.ToString)
 
