@@ -35,7 +35,7 @@ Public Class erpHistEventos
 
 
         Try
-            Grid.Columns("idgiros").Visible = False
+            Grid.Columns("ideventos").Visible = False
             ' Minus one for the blank new-row line the grid adds.
             lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
         Catch ex As Exception
