@@ -37,20 +37,20 @@ Public Class erpMercancias
         Try
 
             ' Productos
-            txtNombre.Text = Grid.Rows(pintRowIndex).Cells("Nombre").Value
-            txtdescripcion.Text = Grid.Rows(pintRowIndex).Cells("Descripcion").Value
-            txtmarca.Text = Grid.Rows(pintRowIndex).Cells("Marca").Value
-            txtmodelo.Text = Grid.Rows(pintRowIndex).Cells("Modelo").Value
-            txtserie.Text = Grid.Rows(pintRowIndex).Cells("Serie").Value
-            txtcantidad.Text = Grid.Rows(pintRowIndex).Cells("Cantidad").Value
-            txtalmacen.Text = Grid.Rows(pintRowIndex).Cells("Almacen").Value
-            txtposicion.Text = Grid.Rows(pintRowIndex).Cells("Posicion").Value
-            txtubicacion.Text = Grid.Rows(pintRowIndex).Cells("Ubicacion").Value
-            txttipo.Text = Grid.Rows(pintRowIndex).Cells("Tipo").Value
-            txtminstock.Text = Grid.Rows(pintRowIndex).Cells("min_stock").Value
-            txtpreciocompra.Text = Grid.Rows(pintRowIndex).Cells("Precio_Compra").Value
-            txtprecioventa.Text = Grid.Rows(pintRowIndex).Cells("Precio_Venta").Value
             idselec = Grid.Rows(pintRowIndex).Cells("idmercancias").Value
+            txtNombre.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Nombre").Value)
+            txtdescripcion.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Descripcion").Value)
+            txtmarca.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Marca").Value)
+            txtmodelo.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Modelo").Value)
+            txtserie.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Serie").Value)
+            txtcantidad.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Cantidad").Value)
+            txtalmacen.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Almacen").Value)
+            txtposicion.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Posicion").Value)
+            txtubicacion.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Ubicacion").Value)
+            txttipo.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Tipo").Value)
+            txtminstock.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("min_stock").Value)
+            txtpreciocompra.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Precio_Compra").Value)
+            txtprecioventa.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Precio_Venta").Value)
             ismp.Checked = Grid.Rows(pintRowIndex).Cells("ismp").Value
             If ismp.Checked = True Then
                 ToolStripButton1.Enabled = False
@@ -165,6 +165,10 @@ Public Class erpMercancias
             Exit Sub
         End If
         If txtNombre.Text.Length > 0 And txtpreciocompra.Text.Length > 0 And txtprecioventa.Text.Length > 0 Then
+            If txttipo.SelectedValue Is Nothing Then
+                MessageBox.Show("Seleccione el tipo de mercancia")
+                Exit Sub
+            End If
             If Not getdato2("select islote as dato from tbl_tiposmcia where idtiposmcia=" & txttipo.SelectedValue.ToString, "dato").Contains("rue") Then
                 If Val(txtcantidad.Text) <> 1 Then
                     MessageBox.Show("No puede ingresar cantidad mayor a 1 en este tipo de mercancia")
@@ -194,7 +198,7 @@ Public Class erpMercancias
             End If
             Dim Sql As String = ""
             If ismod Then
-                Dim nconsul As String = "SELECT count(Nombre_Comercial) as conteo FROM tbl_contactos WHERE Giro = '" & lfSqlTexto(txtNombre.Text.Trim.ToUpper) & "'"
+                Dim nconsul As String = "SELECT count(Nombre) as conteo FROM tbl_mercancias WHERE Nombre = '" & lfSqlTexto(txtNombre.Text.Trim.ToUpper) & "' AND idmercancias <> " & idselec
                 If Val(lfGetDato(nconsul, "conteo")) > 0 Then
                     MessageBox.Show("Este dato existe en la tabla", "TortebexTrack")
                     Exit Sub
