@@ -54,7 +54,7 @@ Public Class erpRepositorio
             MessageBox.Show(ex.Message)
         End Try
         Try
-            Grid.Columns("idgiros").Visible = False
+            If Grid.Columns.Contains("idgiros") Then Grid.Columns("idgiros").Visible = False
             lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
@@ -237,11 +237,13 @@ Public Class erpRepositorio
             MessageBox.Show("¡Error al actualizar repositorio! " & ex.Message.ToString, "Tortebex-Track", MessageBoxButtons.OK)
             Return False
 
+        Finally
+            conexion.Dispose()
         End Try
     End Function
     Public Function EncodeFile(ByVal srcFile As String) As Object
         Dim encodedFile() As Byte
-        Dim fs As New FileStream(srcFile, FileMode.Open)
+        Dim fs As New FileStream(srcFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         ReDim encodedFile(CInt(fs.Length) - 1)
         fs.Read(encodedFile, 0, CInt(fs.Length))
         fs.Close()
@@ -249,7 +251,7 @@ Public Class erpRepositorio
     End Function
 
     Private Sub cmdBusquedaNext_Click(sender As Object, e As EventArgs) Handles cmdBusquedaNext.Click
-        busca.Filter = "Giro like '%" & txtbus.Text & "%'"
+        busca.Filter = "descripcion like '%" & txtbus.Text & "%'"
         Grid.Refresh()
     End Sub
 
@@ -299,11 +301,8 @@ Public Class erpRepositorio
         Dim openFileDialog1 As New OpenFileDialog()
         If openFileDialog1.ShowDialog() = DialogResult.OK Then
             filename = openFileDialog1.FileName
-            Dim lastPointPosition As Integer = 0
-
-            lastPointPosition = filename.LastIndexOf(".")
             Try
-                extension = filename.Substring(lastPointPosition + 1)
+                extension = Path.GetExtension(filename).TrimStart("."c)
             Catch ex As Exception
                 MessageBox.Show("No se pudo obtener la extension")
             End Try
