@@ -137,9 +137,9 @@ Public Class erpSoftwares
             Dim precioSQL As String = Val(txtprecio.Text.Trim()).ToString(System.Globalization.CultureInfo.InvariantCulture)
             If ismod Then
                 StrSQL = ""
-                ' Only price and currency are written, so changes to name or description are not
-                ' saved.
-                StrSQL &= " UPDATE tbl_softwares SET precio = " & precioSQL & " , moneda = '" & lfSql(txtmoneda.Text) & "'"
+                ' Name and description are written trimmed and uppercased, the same form used on
+                ' insert.
+                StrSQL &= " UPDATE tbl_softwares SET Nombre = '" & lfSql(txtNombre.Text.Trim.ToUpper) & "', Descripcion = '" & lfSql(txtdescripcion.Text.Trim.ToUpper) & "', precio = " & precioSQL & " , moneda = '" & lfSql(txtmoneda.Text) & "'"
                 StrSQL = StrSQL & " WHERE idsoftwares = '" & lfSql(idselec) & "'"
             Else
                 ' Names and descriptions are stored trimmed and uppercased, so the comparison uses
