@@ -142,14 +142,14 @@ Public Class erpagendar
             End If
             Dim fech As String = (fecha.SelectionRange.Start.Date.ToString("yyyyMMdd") & " " & hor & ":" & min & ":00")
 
-            fech = " CONVERT(DATE,'" & fech & "',20) "
+            fech = " CONVERT(DATETIME,'" & fech & "',20) "
             sSQL += " update tbl_acuerdos set "
             sSQL = sSQL & " Fecha_Acuerdo=" & fech & ",iscontacto=" & contblae & ",idcontacto=" & txtcontactos.SelectedValue.ToString
             sSQL = sSQL & " ,Descripcion_Acuerdo='" & txttarea.Text.ToUpper.Trim.Replace("'", "''") & "'"
             sSQL = sSQL & " ,isproyecto=" & tblpro & ",idproyecto=" & txtproyectos.SelectedValue.ToString
             sSQL = sSQL & " ,isuser=" & usuro & ",iduser=" & txtuser.SelectedValue.ToString
             sSQL = sSQL & " ,idasigna=" & idusu & ",idcliente=" & txtclientes.SelectedValue.ToString
-            sSQL = sSQL = " where idacuerdos= " & idselec
+            sSQL = sSQL & " where idacuerdos= " & idselec
         Else
             Dim contblae As Integer = 0
             Dim tblpro As Integer = 0
