@@ -30,6 +30,8 @@ Public Class erpagregar
                 ListBox1.Items.Add("Moneda: " & a(5))
                 txtprecio.Text = a(4)
             Catch ex As Exception
+                txtprecio.Text = ""
+                MessageBox.Show("No se pudieron cargar los datos de la mercancia: " & ex.Message)
 
             End Try
         End If
@@ -43,6 +45,8 @@ Public Class erpagregar
                 ListBox1.Items.Add("Moneda: " & b(3))
                 txtprecio.Text = b(2)
             Catch ex As Exception
+                txtprecio.Text = ""
+                MessageBox.Show("No se pudieron cargar los datos del software: " & ex.Message)
 
             End Try
         End If
