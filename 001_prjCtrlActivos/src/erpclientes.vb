@@ -33,16 +33,16 @@ Public Class erpclientes
     Private Sub lfCargarItemDesdeGrid(ByVal pintRowIndex As Integer)
         Try
             idselec = Grid.Rows(pintRowIndex).Cells("idclientes").Value
-            txtNombreComercial.Text = Grid.Rows(pintRowIndex).Cells("Nombre_Comercial").Value
-            txtNombre.Text = Grid.Rows(pintRowIndex).Cells("Nombre").Value
-            txtrazon.Text = Grid.Rows(pintRowIndex).Cells("Razon").Value
-            txtrfc.Text = Grid.Rows(pintRowIndex).Cells("RFC").Value
-            txtpais.Text = Grid.Rows(pintRowIndex).Cells("Pais").Value
-            txtestado.Text = Grid.Rows(pintRowIndex).Cells("Estado").Value
-            txtmunicipio.Text = Grid.Rows(pintRowIndex).Cells("Municipio").Value
-            txtcp.Text = Grid.Rows(pintRowIndex).Cells("CP").Value
-            txtestadocliente.Text = Grid.Rows(pintRowIndex).Cells("Estado_cliente").Value
-            txtgiro.Text = Grid.Rows(pintRowIndex).Cells("Giro").Value
+            txtNombreComercial.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Nombre_Comercial").Value)
+            txtNombre.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Nombre").Value)
+            txtrazon.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Razon").Value)
+            txtrfc.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("RFC").Value)
+            txtpais.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Pais").Value)
+            txtestado.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Estado").Value)
+            txtmunicipio.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Municipio").Value)
+            txtcp.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("CP").Value)
+            txtestadocliente.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Estado_cliente").Value)
+            txtgiro.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("Giro").Value)
         Catch ex As Exception
         End Try
     End Sub
@@ -101,11 +101,15 @@ Public Class erpclientes
     Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbGuardar.Click
         If txtNombre.Text.Length > 0 And txtNombreComercial.Text.Length > 0 Then
             Dim miSQL As String = ""
+            If txtgiro.SelectedValue Is Nothing Then
+                MessageBox.Show("Seleccione un giro", "TortebexTrack")
+                Exit Sub
+            End If
 
             'Verificamos si se están modificando o ingresando datos
             If ismod = True Then 'Se actualiza
                 If ant <> txtNombre.Text Then
-                    If Val(lfGetDato("SELECT count(Nombre_Comercial) as conteo FROM tbl_clientes WHERE Nombre = '" & lfTextoSql(txtNombre.Text.Trim.ToUpper) & "' or Nombre_Comercial = '" & lfTextoSql(txtNombreComercial.Text.Trim.ToUpper) & "'", "conteo")) > 0 Then
+                    If Val(lfGetDato("SELECT count(Nombre_Comercial) as conteo FROM tbl_clientes WHERE (Nombre = '" & lfTextoSql(txtNombre.Text.Trim.ToUpper) & "' or Nombre_Comercial = '" & lfTextoSql(txtNombreComercial.Text.Trim.ToUpper) & "') and idclientes <> " & idselec, "conteo")) > 0 Then
                         MessageBox.Show("Este dato existe en la tabla", "TortebexTrack")
                         Exit Sub
                     End If
@@ -191,6 +195,7 @@ Public Class erpclientes
     End Sub
 
     Private Sub tsbNuevo_Click(sender As Object, e As EventArgs) Handles tsbNuevo.Click
+        ismod = False
         lfHabilitarControles(True)
         txtcp.Text = ""
         txtestado.Text = ""
