@@ -68,6 +68,7 @@ Public Class erpempresasentrega
             ' Cell read errors are ignored, and the boxes then keep their previous values.
             Me.txtNombre.Text = Me.Grid.Rows(pintRowIndex).Cells("Nombre_Empresa_Entrega").Value
             idselec = Me.Grid.Rows(pintRowIndex).Cells("idempresasentrega").Value
+            Me.txtTelefono.Text = Convert.ToString(Me.Grid.Rows(pintRowIndex).Cells("telefono").Value)
         Catch ex As Exception
 
         End Try
@@ -115,7 +116,7 @@ Public Class erpempresasentrega
     End Sub
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
-        If Me.txtNombre.Text.Length > 0 Then
+        If Me.txtNombre.Text.Trim().Length > 0 Then
             Dim strSQL As String = ""
             ' Names are saved trimmed and in upper case. The phone is saved exactly as typed.
             Dim strNombre As String = Me.txtNombre.Text.Trim().ToUpper()
@@ -217,7 +218,7 @@ Public Class erpempresasentrega
     Private Sub cmdBusquedaNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBusquedaNext.Click
         ' Single quotes are doubled for the filter expression. For example, O'Neil becomes like
         ' '%O''Neil%'.
-        busca.Filter = "Nombre_Empresa_Entrega like '%" & Me.txtbus.Text.Replace("'", "''") & "%'"
+        busca.Filter = "Nombre_Empresa_Entrega like '%" & lfEscaparLike(Me.txtbus.Text).Replace("'", "''") & "%'"
         Me.Grid.Refresh()
     End Sub
 

@@ -1187,4 +1187,17 @@ Module mdlFunciones
     End Function
 #End Region
 
+    ''' <summary>The text with [, ], * and % each put in brackets, so a LIKE filter of a DataView takes them as themselves.</summary>
+    Public Function lfEscaparLike(ByVal pstrTexto As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In pstrTexto
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
+
 End Module
