@@ -31,6 +31,10 @@ Public Class erplicencia
     Private Sub tsbNuevo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbNuevo.Click
         ' The currency list is drop-down only, so its text stays empty until MXN or USD is chosen.
         If txtmoneda.Text.Length > 0 Then
+            If txtproducto.SelectedValue Is Nothing Then
+                MessageBox.Show("Seleccione el producto")
+                Exit Sub
+            End If
 
         Dim datos As String = getdatos("select Nombre,Descripcion,Precio,Moneda from tbl_softwares where idsoftwares=" & txtproducto.SelectedValue.ToString, 4)
         Dim datoA() As String = datos.Split("@")
