@@ -45,15 +45,16 @@ Public Class erptipomercancia
 
     Private Sub lfCargarItemDesdeGrid(ByVal pintRowIndex As Integer)
         Try
-            ' If a cell is DBNull or a column is missing, the exception stops the load here.
+            ' A DBNull flag cell loads as unchecked. If another cell is DBNull or a column is
+            ' missing, the exception stops the load here.
             ' Fields set before it keep the new row's values, and the rest keep the previous row's
             ' values.
             txtNombre.Text = Grid.Rows(pintRowIndex).Cells("Tipo").Value
-            esdirecto.Checked = Grid.Rows(pintRowIndex).Cells("VentaDirecta").Value
-            eslote.Checked = Grid.Rows(pintRowIndex).Cells("islote").Value
-            esmp.Checked = Grid.Rows(pintRowIndex).Cells("ismp").Value
-            esrequierefab.Checked = Grid.Rows(pintRowIndex).Cells("Fabricacion").Value
-            estag.Checked = Grid.Rows(pintRowIndex).Cells("istag").Value
+            esdirecto.Checked = Not IsDBNull(Grid.Rows(pintRowIndex).Cells("VentaDirecta").Value) AndAlso CBool(Grid.Rows(pintRowIndex).Cells("VentaDirecta").Value)
+            eslote.Checked = Not IsDBNull(Grid.Rows(pintRowIndex).Cells("islote").Value) AndAlso CBool(Grid.Rows(pintRowIndex).Cells("islote").Value)
+            esmp.Checked = Not IsDBNull(Grid.Rows(pintRowIndex).Cells("ismp").Value) AndAlso CBool(Grid.Rows(pintRowIndex).Cells("ismp").Value)
+            esrequierefab.Checked = Not IsDBNull(Grid.Rows(pintRowIndex).Cells("Fabricacion").Value) AndAlso CBool(Grid.Rows(pintRowIndex).Cells("Fabricacion").Value)
+            estag.Checked = Not IsDBNull(Grid.Rows(pintRowIndex).Cells("istag").Value) AndAlso CBool(Grid.Rows(pintRowIndex).Cells("istag").Value)
             ' This key is used by the UPDATE and the DELETE, so it must match the row shown in the
             ' fields.
             idselec = Grid.Rows(pintRowIndex).Cells("idtiposmcia").Value
