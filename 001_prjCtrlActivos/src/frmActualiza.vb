@@ -198,6 +198,10 @@ Public Class frmActualiza
 
             If chpi.Checked = True Then
                 contador += 1
+                If txtPiso.SelectedValue Is Nothing Then
+                    MessageBox.Show("Seleccione un piso antes de continuar")
+                    Return
+                End If
                 If contador = 1 Then
                     qSQL = " SET bieF_Piso = '" & txtPiso.SelectedValue.ToString.Trim & "'"
                 Else
@@ -272,6 +276,10 @@ Public Class frmActualiza
                     MessageBox.Show("Seleccione una clase de activo antes de continuar")
                     Return
                 End If
+                If txtTA.SelectedValue Is Nothing Then
+                    MessageBox.Show("Seleccione un tipo de activo antes de continuar")
+                    Return
+                End If
                 If contador = 1 Then
                     qSQL = " SET bieF_Tipo_Activo = '" & txtTA.SelectedValue.ToString.Trim & "'"
                 Else
@@ -282,6 +290,10 @@ Public Class frmActualiza
 
             If chcc.Checked = True Then ' centro de costos
                 contador += 1
+                If txtCC.SelectedValue Is Nothing Then
+                    MessageBox.Show("Seleccione un centro de costos antes de continuar")
+                    Return
+                End If
                 If contador = 1 Then
                     qSQL = " SET bieF_Centro_Costos = '" & txtCC.SelectedValue.ToString.Trim & "'"
                 Else
