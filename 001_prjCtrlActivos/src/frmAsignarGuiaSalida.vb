@@ -185,6 +185,8 @@ Public Class frmAsignarGuiaSalida
         Catch ex As Exception
             Console.WriteLine("Error en la consulta SQL: " & ex.Message)
             Return String.Empty
+        Finally
+            con.Close()
         End Try
     End Function
 
@@ -242,7 +244,11 @@ Public Class frmAsignarGuiaSalida
         com.Connection = con
         com.CommandType = CommandType.Text
         Dim dt As DataTable
-        dt = pfExecQuerySelect(consulta, con).Tables(0)
+        Try
+            dt = pfExecQuerySelect(consulta, con).Tables(0)
+        Finally
+            con.Close()
+        End Try
 
         Dim folnombre As String = ""
         Try
@@ -494,7 +500,11 @@ Public Class frmAsignarGuiaSalida
         com.CommandType = CommandType.Text
         Dim dt As DataTable
 
-        dt = pfExecQuerySelect(consulta, con).Tables(0)
+        Try
+            dt = pfExecQuerySelect(consulta, con).Tables(0)
+        Finally
+            con.Close()
+        End Try
 
 
         Dim folnombre As String = ""
@@ -538,12 +548,12 @@ Public Class frmAsignarGuiaSalida
         Dim x As Integer = 0
         Dim j As Integer = 9
         ' Blocks hold eleven rows: 12 rows give 1.0 and 23 rows give 2.0. A whole-number ratio
-        ' matches the lower colona first, so these give hojas 0 and 1. No rows gives a negative
+        ' matches only that colona, so these give hojas 1 and 2. No rows gives a negative
         ' ratio, and hojas stays 0.
         Dim avance As Double = (dt.Rows.Count - 1) / 11
         Dim hojas As Integer = 0
         For colona = 0 To 150
-            If avance >= colona And avance <= colona + 1 Then
+            If avance >= colona And avance < colona + 1 Then
                 hojas = colona
                 Exit For
             End If
@@ -569,11 +579,11 @@ Public Class frmAsignarGuiaSalida
                         renglon = renglon & " <tr>"
                         renglon = renglon & " <td>" & dt.Rows(cont)(0).ToString.Trim & "</td>"
                         renglon = renglon & " <td>1</td>"
-                        renglon = renglon & " <td>" & dt.Rows(cont)(1).ToString.Trim & "</td>"
                         renglon = renglon & " <td>" & dt.Rows(cont)(2).ToString.Trim & "</td>"
                         renglon = renglon & " <td>" & dt.Rows(cont)(3).ToString.Trim & "</td>"
                         renglon = renglon & " <td>" & dt.Rows(cont)(4).ToString.Trim & "</td>"
                         renglon = renglon & " <td>" & dt.Rows(cont)(5).ToString.Trim & "</td>"
+                        renglon = renglon & " <td>" & dt.Rows(cont)(1).ToString.Trim & "</td>"
                         renglon = renglon & " <td>" & dt.Rows(cont)(6).ToString.Trim & "</td>"
                         renglon = renglon & " <td>" & dt.Rows(cont)(7).ToString.Trim & "</td>"
                         msgcorreo = msgcorreo & renglon
