@@ -204,6 +204,7 @@ Public Class frmAsignarguiamov
         cmd.Connection = conn
         cmd.CommandType = CommandType.Text
         Dim dt As DataTable = pfExecQuerySelect(sql, conn).Tables(0)
+        conn.Close()
         Dim folio2 As String = ""
         Try
             folio2 = folio
@@ -221,7 +222,7 @@ Public Class frmAsignarguiamov
         Dim npaginas As Double = (dt.Rows.Count - 1) / 10
         Dim paginas As Integer = 0
         For paginas = 0 To 1000
-            If npaginas >= paginas And npaginas <= paginas + 1 Then
+            If npaginas >= paginas And npaginas < paginas + 1 Then
                 n_pagina = paginas
                 Exit For
             End If
@@ -266,7 +267,7 @@ Public Class frmAsignarguiamov
 
             End Try
 
-            folio = "SALA-" & folio
+            folio = folio2
 
             Try
                 wh.Cells(1, "J").value = folio
@@ -275,7 +276,7 @@ Public Class frmAsignarguiamov
             End Try
             Try
                 wh.Cells(10, "G").value = dt.Rows(0).Item("destino").ToString.Trim
-                wh.Cells(32, "D").value = txtEmpresa.SelectedText.ToString
+                wh.Cells(32, "D").value = txtEmpresa.Text
                 wh.Cells(32, "G").value = txtguia.Text
             Catch ex As Exception
 
@@ -313,21 +314,21 @@ Public Class frmAsignarguiamov
 
 
                         Try
-                            wh.Cells(i + 19 - cantfol * 10 - cantfol, "B").value = dt.Rows(i).Item("NI").ToString.Trim
+                            wh.Cells(i + 19 - cantfol * 9 - cantfol, "B").value = dt.Rows(i).Item("NI").ToString.Trim
                         Catch ex As Exception
-                            wh.Cells(i + 19 - cantfol * 10 - cantfol, "B").value = dt.Rows(i).Item("linea").ToString.Trim
+                            wh.Cells(i + 19 - cantfol * 9 - cantfol, "B").value = dt.Rows(i).Item("linea").ToString.Trim
                         End Try
 
 
-                        wh.Cells(i + 19 - cantfol * 10 - cantfol, "C").value = dt.Rows(i).Item("no_inventario").ToString.Trim
-                        wh.Cells(i + 19 - cantfol * 10 - cantfol, "D").value = dt.Rows(i).Item("descripcion").ToString.Trim
-                        wh.Cells(i + 19 - cantfol * 10 - cantfol, "E").value = dt.Rows(i).Item("marca").ToString.Trim
-                        wh.Cells(i + 19 - cantfol * 10 - cantfol, "F").value = dt.Rows(i).Item("modelo").ToString.Trim
-                        wh.Cells(i + 19 - cantfol * 10 - cantfol, "G").value = dt.Rows(i).Item("serie").ToString.Trim
-                        wh.Cells(i + 19 - cantfol * 10 - cantfol, "H").value = "ALMACEN SISTEMAS"
-                        wh.Cells(i + 19 - cantfol * 10 - cantfol, "I").value = dt.Rows(0).Item("destino").ToString.Trim
+                        wh.Cells(i + 19 - cantfol * 9 - cantfol, "C").value = dt.Rows(i).Item("no_inventario").ToString.Trim
+                        wh.Cells(i + 19 - cantfol * 9 - cantfol, "D").value = dt.Rows(i).Item("descripcion").ToString.Trim
+                        wh.Cells(i + 19 - cantfol * 9 - cantfol, "E").value = dt.Rows(i).Item("marca").ToString.Trim
+                        wh.Cells(i + 19 - cantfol * 9 - cantfol, "F").value = dt.Rows(i).Item("modelo").ToString.Trim
+                        wh.Cells(i + 19 - cantfol * 9 - cantfol, "G").value = dt.Rows(i).Item("serie").ToString.Trim
+                        wh.Cells(i + 19 - cantfol * 9 - cantfol, "H").value = "ALMACEN SISTEMAS"
+                        wh.Cells(i + 19 - cantfol * 9 - cantfol, "I").value = dt.Rows(0).Item("destino").ToString.Trim
 
-                        wh.Cells(i + 19 - cantfol * 10 - cantfol, "J").value = dt.Rows(i).Item("orden").ToString.Trim
+                        wh.Cells(i + 19 - cantfol * 9 - cantfol, "J").value = dt.Rows(i).Item("orden").ToString.Trim
                     End If
                 Catch ex As Exception
 
@@ -337,7 +338,7 @@ Public Class frmAsignarguiamov
             wh = wb.Worksheets(cantfol + 1)
             wh.Select()
             folio = folio
-            folio = "SALA-" & folio
+            folio = folio2
             Try
                 Dim archivo As String = "C:\ControlActivos\Folios\" & folio & "_" & cantfol.ToString & ".pdf"
 
@@ -514,7 +515,7 @@ Public Class frmAsignarguiamov
                     Console.WriteLine("Respuesta del servidor: " & responseFromServer)
                     MessageBox.Show(responseFromServer)
                     ' Llama a la función para intentar la descarga.
-                    If Not responseFromServer.Contains("error") Then
+                    If Not responseFromServer.ToLower().Contains("error") Then
                         DownloadGeneratedFile()
                     End If
 
@@ -587,7 +588,7 @@ Public Class frmAsignarguiamov
                     While reader.Read()
                         Dim rowData As Dictionary(Of String, Object) = New Dictionary(Of String, Object) From {
                         {"INVENTARIO", reader("no_inventario").ToString()},
-                        {"CANT", reader("no_inventario").ToString()},
+                        {"CANT", If(reader("isnoinv").ToString().Trim().Contains("0"), "1", reader("no_inventario").ToString())},
                         {"DESCRIPCIÓN", reader("descripcion").ToString()},
                         {"MARCA", reader("marca").ToString()},
                         {"MODELO", reader("modelo").ToString()},
@@ -613,6 +614,8 @@ Public Class frmAsignarguiamov
             ' Maneja errores de consulta SQL.
             Console.WriteLine("Error en la consulta SQL: " & ex.Message)
             Return String.Empty
+        Finally
+            conng.Close()
         End Try
     End Function
     ' Función para enviar datos al WebService PHP.
