@@ -163,7 +163,7 @@ Public Class frmAtenderSolicitud
             condi2 = condi2 & "  inner join tblCondiciones on idcondiciones = idcondicion "
             ' Fallback when no part under repair exists. Any condition except BAJA or DAÑ is
             ' accepted.
-            condi2 = condi2 + "  where (nombre_condicion not like '%BAJA%' and nombre_condicion not like '%DAÑ%')  and linea= '" + TextoSQL(linea) + "' and descripcion = '" + TextoSQL(desc) + "'"
+            condi2 = condi2 + "  where (nombre_condicion not like '%BAJA%' and nombre_condicion not like '%DAÑ%') and estado_ref = 0  and linea= '" + TextoSQL(linea) + "' and descripcion = '" + TextoSQL(desc) + "'"
             condi = "select count(NO_inventario) as dato from tblRefacciones"
             condi = condi & " inner join tblrelacion on idrelacion = idrel"
             condi = condi & " inner join tblPosiciones on idposiciones = idalmacen"
@@ -178,9 +178,11 @@ Public Class frmAtenderSolicitud
             If Val(condi) > 0 Then
                 MessageBox.Show("detectados:" + condi)
             Else
-                ' Leaves DataGridView2 holding the previous candidates, because Consultar2 is not
-                ' reached.
+                ' Clears DataGridView2 and the labels, because Consultar2 is not reached to
+                ' replace the previous candidates.
                 MessageBox.Show("No tenemos refacciones para atender esta solicitud " + vbCrLf + "Linea: " + linea + " " + vbCrLf + "Descripción:" + desc)
+                DataGridView2.DataSource = Nothing
+                limpialabels()
                 Exit Sub
             End If
 
@@ -201,14 +203,14 @@ Public Class frmAtenderSolicitud
         Me.Cursor = Cursors.WaitCursor
         Try
 
-            ' A read that throws partway, for example on a DBNull cell, leaves the later fields
-            ' holding the previous row's values.
-            idselec = DataGridView1.Rows(e.RowIndex).Cells("idSolicitudes_Ref").Value
-            lin = DataGridView1.Rows(e.RowIndex).Cells("linea").Value
-            des = DataGridView1.Rows(e.RowIndex).Cells("descripcion").Value.ToString
+            ' A DBNull cell reads as empty text or zero, so every field comes from the selected
+            ' row.
+            idselec = Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells("idSolicitudes_Ref").Value)
+            lin = Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells("linea").Value)
+            des = Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells("descripcion").Value)
             ' cant is the quantity still pending, and it bounds both the browsing and the
             ' assignment.
-            cantidad = DataGridView1.Rows(e.RowIndex).Cells("cant").Value.ToString
+            cantidad = Val(Convert.ToString(DataGridView1.Rows(e.RowIndex).Cells("cant").Value))
         Catch ex As Exception
 
         End Try
@@ -244,7 +246,7 @@ Public Class frmAtenderSolicitud
         lblubicacion.Text = "Ubicación: "
         lbllinea.Text = "Linea: "
         lbldescrip.Text = "Descripción: "
-        ' Clearing idref here means an accept with nothing displayed writes an empty id into the
+        ' Clearing idref here means an accept with nothing displayed is refused before any
         ' update.
         idref = ""
     End Sub
@@ -285,8 +287,9 @@ Public Class frmAtenderSolicitud
 
     Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
         If Not actual - 1 < 0 Then
+            actual = actual - 1
             cargalabels()
-            If actual - 1 <= 0 Then
+            If actual <= 0 Then
                 actual = 0
                 Exit Sub
             End If
@@ -311,10 +314,10 @@ Public Class frmAtenderSolicitud
         Dim Texto As String
 
 
-        marca = DataGridView2.Rows(cual).Cells("marca").Value
-        modelo = DataGridView2.Rows(cual).Cells("modelo").Value
+        marca = Convert.ToString(DataGridView2.Rows(cual).Cells("marca").Value)
+        modelo = Convert.ToString(DataGridView2.Rows(cual).Cells("modelo").Value)
         pasillo = DataGridView2.Rows(cual).Cells("nombre_pasillo").Value
-        serie = DataGridView2.Rows(cual).Cells("serie").Value
+        serie = Convert.ToString(DataGridView2.Rows(cual).Cells("serie").Value)
         inventario = DataGridView2.Rows(cual).Cells("NO_inventario").Value
         ubicacion = DataGridView2.Rows(cual).Cells("posicion").Value
         linea = DataGridView2.Rows(cual).Cells("linea").Value
@@ -339,6 +342,10 @@ Public Class frmAtenderSolicitud
         Dim asunto As String = "Refacciones listas para envio"
         Dim para As String = ""
         Dim saludo As String = "Refacciones listas"
+        If idref = "" Then
+            MessageBox.Show("No hay refacción seleccionada")
+            Exit Sub
+        End If
         cuerpo = cuerpo & "<table style = " & Chr(34) & "width:100%" & Chr(34) & " >"
         cuerpo = cuerpo + " <tr>"
         cuerpo = cuerpo + " <th>Inventario</th>"
@@ -415,9 +422,9 @@ Public Class frmAtenderSolicitud
         cuerpo = cuerpo & "</table>"
         ' Default instance of the mail form, shown as an MDI child at this form's position.
         With frmmail_refacciones
-            .asunto = saludo
+            .asunto = asunto
             .para = para
-            .saludo = asunto
+            .saludo = saludo
             .mensaje = cuerpo
             .MdiParent = frmPrincipalEx
             .Location = Me.Location
