@@ -122,7 +122,7 @@ Public Class frmBienesAltasMasivas
                         ' first row shows "1 de 100".
                         lblProgreso.Text = "Importando registro " & pgbProgreso.Value - (pgbProgreso.Minimum - 1) & " de " & pgbProgreso.Maximum - (pgbProgreso.Minimum - 1) & " registros."
                         ' On the last row Value is already Maximum, so += 1 throws and is
-                        ' swallowed. Value stays at Maximum, which is what ends the Do loop.
+                        ' swallowed. Value stays at Maximum.
                         ' lngConsecutivo is incremented before that.
                         Try
                             lngConsecutivo = lngConsecutivo + 1
@@ -131,7 +131,7 @@ Public Class frmBienesAltasMasivas
 
                         End Try
                     Next
-                Loop While Not pgbProgreso.Value = lngProgresoFinal
+                Loop While dgrdBienes.RowCount < lngProgresoFinal - pgbProgreso.Minimum + 1
 
                 MsgBox("El proceso ha terminado exitosamente.", MsgBoxStyle.Information, "Alta Masiva de Bienes")
                 ' Saving is only allowed after a complete pass.
@@ -156,7 +156,17 @@ Public Class frmBienesAltasMasivas
             xlWorkBook = Nothing
             xlApplication = Nothing
         Catch ex As Exception
+            Try
+                If xlWorkBook IsNot Nothing Then xlWorkBook.Close(False)
+            Catch exCierre As Exception
 
+            End Try
+            Try
+                If xlApplication IsNot Nothing Then xlApplication.Quit()
+            Catch exCierre As Exception
+
+            End Try
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Alta Masiva de Bienes")
         End Try
     End Sub
     ''' <summary>
@@ -182,6 +192,7 @@ Public Class frmBienesAltasMasivas
         lngProgresoFinal = pgbProgreso.Maximum
         pgbProgreso.Value = lngProgresoInicio
 
+        Try
         For Each r In dgrdBienes.Rows
             ' The command is reused, so the previous row's parameters must be removed before the
             ' same names are added again.
@@ -357,6 +368,9 @@ Public Class frmBienesAltasMasivas
         Next
 
         MsgBox("El proceso ha terminado exitosamente.", MsgBoxStyle.Information, "Alta Masiva de Bienes")
+        Finally
+            cnAlta.Close()
+        End Try
         cnAlta = Nothing
     End Sub
     ''' <summary>
@@ -387,7 +401,7 @@ Public Class frmBienesAltasMasivas
             ' The first blank cell below the header ends the data, so rows after a gap are not
             ' imported. A header at B4 with data to B54 gives Inicio 5, Final 54 and "50
             ' registros".
-            rngFind = pxlSheet.Range("B" & Inicio, "B65536").Find("")
+            rngFind = pxlSheet.Range("B" & Inicio, "B65536").Find("", After:=pxlSheet.Range("B65536"))
             Final = rngFind.Row - 1
             ' Any answer other than No continues.
             If MsgBox("Se han detectado " & Final - (Inicio - 1) & " registros en el documento. ¿Desea continuar con la importación?", MsgBoxStyle.Question + vbYesNo, "Alta Masiva de Bienes") <> vbNo Then
