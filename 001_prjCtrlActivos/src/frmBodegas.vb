@@ -119,7 +119,7 @@ Public Class frmBodegas
         consulta2 = consulta2 & " on tblMarca.idMarca = tblBien.bieF_Marca"
         consulta2 = consulta2 & " INNER JOIN tblTipoPropiedad"
         consulta2 = consulta2 & " on tblBien.bieF_Tipo_Propiedad = tblTipoPropiedad.idTipoPropiedad"
-        Dim dato As String = txtbodegas.SelectedValue.ToString
+        Dim dato As String = Convert.ToString(txtbodegas.SelectedValue)
 
         ' A zero or non-numeric selection runs no query and leaves the grid and total unchanged.
         If Val(dato) > 0 Then
