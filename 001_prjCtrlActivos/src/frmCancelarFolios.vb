@@ -251,7 +251,7 @@ Public Class frmCancelarFolios
         Dim consultatraeca As String = ""
         Try
             ' Column 7 is idUNS. Only the first row's business unit picks the PENDIENTE cost
-            ' centre, and every row is moved to it. An empty grid, or one without that column,
+            ' centre, and every ticked row is moved to it. An empty grid, or one without that column,
             ' throws here and the method leaves before any update.
             consulta0 = "select idcentrocostos, idunidadnegocio, NombreCC from tblCentroCostos where NombreCC = 'PENDIENTE' AND idunidadnegocio = " & Grid.Item(7, contando).Value
         Catch ex As Exception
@@ -486,7 +486,13 @@ Public Class frmCancelarFolios
         conn.Open()
         cn.Connection = conn
         cn.CommandType = CommandType.Text
-        Dim drx As DataTable = pfExecQuerySelect(conscorreo, conn).Tables(0)
+        Dim drx As DataTable = Nothing
+        Try
+            drx = pfExecQuerySelect(conscorreo, conn).Tables(0)
+        Finally
+            cn.Dispose()
+            conn.Dispose()
+        End Try
 
         Dim mensaje As String = "NotificaciOn de movimientos  <br>"
         ' Header values come from the first row only. A folio without matching rows throws here,
