@@ -40,7 +40,7 @@ Public Class frmCatStatusBaja
         Try
             da.Fill(ds, "Bien")
             ' Set before binding so only the column added below shows. stbStatusBajaDesc stays in
-            ' the table and is read by lfCargarItemDesdeGrid.
+            ' the table but is not shown.
             dgrdLista.AutoGenerateColumns = False
 
             dgrdLista.AllowUserToAddRows = False
@@ -69,7 +69,7 @@ Public Class frmCatStatusBaja
     Private Sub frmCatGen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview on the form lets these keys arrive here before the focused control handles
         ' them.
-        If tsbGuardar.Enabled Then
+        If tsbGuardar.Visible Then
             If e.KeyCode = Keys.Enter Then
                 tsbGuardar_Click(e, New EventArgs)
             End If
@@ -202,6 +202,7 @@ Public Class frmCatStatusBaja
             MsgBox(strMensajeGeneral, MsgBoxStyle.Information, Me.Text)
             ' Updates the grid row in place instead of reloading the list.
             dgrdLista.Rows(dgrdLista.CurrentRow.Index).Cells("stbStatusBaja").Value = txtNombre.Text
+            txtNombre.Tag = txtNombre.Text
             lfHabilitarControles(False)
             dgrdLista.Focus()
         Catch ex As Exception
@@ -209,7 +210,6 @@ Public Class frmCatStatusBaja
             If idioma = "ESPANOL" Then strMensaje = "Error al modificar el elemento"
             If idioma = "INGLES" Then strMensaje = "The item hasn't been edited"
 
-            MsgBox(strMensaje, MsgBoxStyle.Information, Me.Text)
             MsgBox(strMensaje & vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Sub
@@ -228,19 +228,24 @@ Public Class frmCatStatusBaja
 
             mdlFunciones.pfExecQuery("DELETE FROM tblStatusBaja WHERE stbStatusBaja = '" & Replace(CStr(txtNombre.Tag), "'", "''") & "'", Nothing)
 
-            'Asignamos propiedad tag
-            txtNombre.Tag = dgrdLista.Rows(0).Cells(0).Value
-            'Asignamos valor
-            txtNombre.Text = dgrdLista.Rows(0).Cells(0).Value
-            dgrdLista.Rows(0).Selected = True
+            lfCargarLista()
+            If dgrdLista.Rows.Count > 0 Then
+                'Asignamos propiedad tag
+                txtNombre.Tag = dgrdLista.Rows(0).Cells(0).Value
+                'Asignamos valor
+                txtNombre.Text = dgrdLista.Rows(0).Cells(0).Value
+                dgrdLista.CurrentCell = dgrdLista.Rows(0).Cells(0)
+                dgrdLista.Rows(0).Selected = True
+            Else
+                txtNombre.Tag = ""
+                txtNombre.Text = ""
+            End If
 
             If idioma = "ESPANOL" Then strMensaje = "El elemento se ha eliminado con éxito"
             If idioma = "INGLES" Then strMensaje = "The item has been removed successfully"
 
 
             MsgBox(strMensaje, MsgBoxStyle.Information, Me.Text)
-            MsgBox(strMensaje, MsgBoxStyle.Information, Me.Text)
-            dgrdLista.Rows.Remove(dgrdLista.CurrentRow)
         Catch ex As Exception
             MsgBox("Error al eliminar el elemento." & vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
@@ -251,7 +256,8 @@ Public Class frmCatStatusBaja
         Try
 
             ' Errors here, such as an index with no row, are ignored and leave the text unchanged.
-            txtNombre.Text = pfValidaStr(dgrdLista.Rows(pintRowIndex).Cells("stbStatusBajaDesc").Value, False)
+            txtNombre.Text = pfValidaStr(dgrdLista.Rows(pintRowIndex).Cells("stbStatusBaja").Value, False)
+            txtNombre.Tag = txtNombre.Text
 
 
         Catch ex As Exception
@@ -339,19 +345,23 @@ Public Class frmCatStatusBaja
                 "WHERE stbStatusBaja = @clave"
 
         Dim cn As SqlConnection = mdlFunciones.pfAbrirConexionEx
-        cn.Open()
+        Try
+            cn.Open()
 
-        'Creamos el adaptador con la instruccion y la conexión
-        Dim da As New SqlDataAdapter(strSQL, cn)
-        ' Sent as a parameter, so the key is never concatenated into the SQL. Whether case is
-        ' ignored in the match follows the column's collation.
-        da.SelectCommand.Parameters.AddWithValue("@clave", pstrClave)
-        Dim ds As New DataSet
+            'Creamos el adaptador con la instruccion y la conexión
+            Dim da As New SqlDataAdapter(strSQL, cn)
+            ' Sent as a parameter, so the key is never concatenated into the SQL. Whether case is
+            ' ignored in the match follows the column's collation.
+            da.SelectCommand.Parameters.AddWithValue("@clave", pstrClave)
+            Dim ds As New DataSet
 
-        'LLenamos el dataset
-        da.Fill(ds, "Bien")
-        ' 0 means the key is free; any higher count means it is already in use.
-        Return ds.Tables(0).Rows.Count
+            'LLenamos el dataset
+            da.Fill(ds, "Bien")
+            ' 0 means the key is free; any higher count means it is already in use.
+            Return ds.Tables(0).Rows.Count
+        Finally
+            cn.Dispose()
+        End Try
 
     End Function
 
