@@ -54,6 +54,7 @@ Public Class frmCentroCostos
 
     Private Sub tsbCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
         lfHabilitarControles(False)
+        ismod = False
 
 
     End Sub
@@ -76,7 +77,7 @@ Public Class frmCentroCostos
         Try
             txtNombre.Text = Grid.Rows(pintRowIndex).Cells("CentroCostos").Value
             txtNombre.Tag = txtNombre.Text
-            txtcodigosap.Text = Grid.Rows(pintRowIndex).Cells("CodigoSAP").Value
+            txtcodigosap.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("CodigoSAP").Value)
             txtcodigosap.Tag = txtcodigosap.Text
             idselec = Grid.Rows(pintRowIndex).Cells("idCentroCostos").Value
         Catch ex As Exception
@@ -109,7 +110,7 @@ Public Class frmCentroCostos
             MessageBox.Show(ex.Message)
         End Try
 
-        Grid.Columns("idCentroCostos").Visible = False
+        If Grid.Columns.Contains("idCentroCostos") Then Grid.Columns("idCentroCostos").Visible = False
         lblTot.Text = "Total: " + Val(Grid.Rows.Count - 1).ToString
 
     End Sub
@@ -120,7 +121,7 @@ Public Class frmCentroCostos
 
             Dim sqlstring As String = ""
             If ismod = True Then
-                sqlstring = sqlstring + "IF (NOT EXISTS(SELECT * FROM tblCentroCostos WHERE NombreCC = '" + txtNombre.Text.Trim.ToUpper.Replace("'", "''") + "')) "
+                sqlstring = sqlstring + "IF (NOT EXISTS(SELECT * FROM tblCentroCostos WHERE NombreCC = '" + txtNombre.Text.Trim.ToUpper.Replace("'", "''") + "' and idUnidadNegocio = " + GetSetting("ControldeActivos", "General", "idUnidadNegocio", "") + ")) "
                 sqlstring = sqlstring + "  BEGIN"
                 sqlstring = sqlstring + " UPDATE tblCentroCostos SET NombreCC = '" + txtNombre.Text.Trim.ToUpper.Replace("'", "''") + "'" + ", CodigoSAPCC = '" + txtcodigosap.Text.ToUpper.Replace("'", "''") + "', LineaNegocio = '" + txtlinea.Text.ToString.Trim.ToUpper.Replace("'", "''") + "'"
                 sqlstring = sqlstring + " WHERE idCentroCostos = " + idselec
