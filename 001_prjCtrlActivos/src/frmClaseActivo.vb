@@ -45,10 +45,10 @@ Public Class frmClaseActivo
 
     Private Sub lfCargarItemDesdeGrid(ByVal pintRowIndex As Integer)
         Try
-            txtNombre.Text = Grid.Rows(pintRowIndex).Cells("ClaseActivo").Value
+            txtNombre.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("ClaseActivo").Value)
             txtNombre.Tag = txtNombre.Text
 
-            txtSociedad.Text = Grid.Rows(pintRowIndex).Cells("CodigoSAP").Value
+            txtSociedad.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("CodigoSAP").Value)
             txtSociedad.Tag = txtSociedad.Text
 
             ' Save and delete act on this id, so it always refers to the last row entered.
