@@ -32,7 +32,7 @@ Partial Public Class frmConfigDB
         Label4.Text = "Usuario"
         Label5.Text = "Contraseña"
         Label26.Text = "Ruta para guardar información del Sistema"
-        Label12.Text = "Plantilla para exportar inventarios"
+        Label12.Text = "Plantilla para exportar listado"
         Label10.Text = "Formato de Resguardos"
         Label11.Text = "Carpeta temporal de Inventarios"
         Label13.Text = "Plantilla para exportar inventarios"
