@@ -128,8 +128,8 @@ Partial Public Class frmConfigDB
         Try
             OpenFileDialog1.InitialDirectory = lfRutaInventarios() & "images\"
 
-            OpenFileDialog1.Filter = "images(*.jpg)|"
-            OpenFileDialog1.FilterIndex = 2
+            OpenFileDialog1.Filter = "images(*.jpg)|*.jpg"
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.RestoreDirectory = True
 
 
@@ -139,7 +139,9 @@ Partial Public Class frmConfigDB
                 nomImagen = OpenFileDialog1.SafeFileName
 
             End If
+            Dim imagenAnterior As System.Drawing.Image = logo.BackgroundImage
             logo.BackgroundImage = Image.FromFile(dirImagen)
+            If imagenAnterior IsNot Nothing Then imagenAnterior.Dispose()
             logo.BackgroundImageLayout = ImageLayout.Center
         Catch ex As Exception
 
@@ -160,8 +162,11 @@ Partial Public Class frmConfigDB
         SaveSetting("ControldeActivos", "General", "logo", nomImagen)
         SaveSetting("ControldeActivos", "General", "vallogo", valr)
         GuardarImagen()
+        If Not File.Exists(lfRutaInventarios() & "images\" & nomImagen) Then
+            Exit Sub
+        End If
         Try
-            frmPrincipalEx.BackgroundImage = logo.Image
+            frmPrincipalEx.BackgroundImage = New Bitmap(logo.BackgroundImage)
             frmPrincipalEx.BackgroundImageLayout = ImageLayout.Stretch
         Catch ex As Exception
             frmPrincipalEx.BackgroundImage = Nothing
@@ -199,17 +204,17 @@ Partial Public Class frmConfigDB
         If Not Directory.Exists(lfRutaInventarios() & "images") Then
             Directory.CreateDirectory(lfRutaInventarios() & "images")
         End If
-        dir2 = lfRutaInventarios() & "images\" & OpenFileDialog1.SafeFileName
+        dir2 = lfRutaInventarios() & "images\" & nomImagen
         Try
 
-            If Not File.Exists(lfRutaInventarios() & "images\" & OpenFileDialog1.SafeFileName) Then
+            If Not File.Exists(lfRutaInventarios() & "images\" & nomImagen) Then
 
                 File.Copy(dirImagen, dir2)
             End If
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
 
     End Sub
@@ -515,6 +520,7 @@ Partial Public Class frmConfigDB
 
             dlg = Nothing
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
 
 
