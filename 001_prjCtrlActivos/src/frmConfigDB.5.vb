@@ -13,6 +13,7 @@ Partial Public Class frmConfigDB
         Dim dtExistentes As DataTable
         ' This one connection, opened here, serves every export query in the routine.
         Dim cnBase As SqlConnection = pfAbrirConexionEx()
+        Try
         cnBase.Open()
 
         cmSQL.Connection = cnBase
@@ -30,17 +31,16 @@ Partial Public Class frmConfigDB
 
         Dim direc = "C:\ControlActivos\RESPALDO"
         ' This folder sits beside C:\ControlActivos\RESPALDO, not inside it, because no separator
-        ' comes before the date. Day and month are not zero-padded. Day 5 and month 3 give
-        ' RESPALDO53 followed by the four-digit year. Day 11 with month 1 and day 1 with month 11
-        ' both give RESPALDO111 plus the year, so those runs share one folder and the later run
-        ' replaces the earlier files. CreateDirectory does nothing when the folder already exists.
-        Directory.CreateDirectory(direc & Now.Day & Now.Month & Now.Year)
+        ' comes before the date. The day is not zero-padded, but the month always takes two
+        ' digits. Day 5 and month 3 give RESPALDO503 followed by the four-digit year, so no two
+        ' dates share a folder. CreateDirectory does nothing when the folder already exists.
+        Directory.CreateDirectory(direc & Now.Day & Now.Month.ToString("00") & Now.Year)
 
         ' Now is read again for every path. Each path must give the same day, month and year as
         ' the folder created above, or the file will not land in an existing folder. Every step
         ' keeps the same order: set FlNm, delete any old file, then export. ExportToExceldt is
         ' passed only the table and the headers, so FlNm has to be assigned before it is called.
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\BIENES.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\BIENES.xls"
         Try
             ' The old file is removed first so that a rerun on the same day replaces it. Deleting
             ' a file that Excel still has open throws, which is why the message asks the user to
@@ -69,7 +69,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLAREA", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\AREA.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\AREA.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -89,7 +89,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect(cadenabienbaja(), cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\BIENBAJA.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\BIENBAJA.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -109,7 +109,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLCATEGEQ", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\CATEGORIA_EQUIPOS.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\CATEGORIA_EQUIPOS.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -139,7 +139,7 @@ Partial Public Class frmConfigDB
            " INNER JOIN tblUnidadNegocio on tblCentroCostos.idUnidadNegocio = tblUnidadNegocio.idUnidadNegocio " &
            "", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\CECOS.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\CECOS.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -159,7 +159,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBlCLASEACTIVO", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\CLASEACTIVO.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\CLASEACTIVO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -178,7 +178,7 @@ Partial Public Class frmConfigDB
         ProgressBar2.Value = 6
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLCLAVEREGION", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\CLAVEREGION.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\CLAVEREGION.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -198,7 +198,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLDESCRIPCION", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\DESCRIPCION.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\DESCRIPCION.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -219,7 +219,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect(cadenaduplicados(), cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\DUPLICADOS.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\DUPLICADOS.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -243,7 +243,7 @@ Partial Public Class frmConfigDB
         ' inner joins leave out buildings whose location or business unit id has no match.
         dtExistentes = pfExecQuerySelect("SELECT [idEdificio],[NombreEdificio],NombreUbicacion ,NombreUN FROM [JalvofenBD].[dbo].[tblEdificio] INNER JOIN tblUbicacion on tblEdificio.idUbicacion = tblUbicacion.idUbicacion inner join tblUnidadNegocio on tblUnidadNegocio .idUnidadNegocio = tblEdificio.idUN ", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\EDIFICIO.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\EDIFICIO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -263,7 +263,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLEDOCONSERV", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\EDOCONSERV.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\EDOCONSERV.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -283,7 +283,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLEMPRESA", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\EMPRESA.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\EMPRESA.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -303,7 +303,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLENTSAL", cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\ENTSAL.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\ENTSAL.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -324,7 +324,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLES", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\ES.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\ES.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -345,7 +345,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLESTACION", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\ESTACION.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\ESTACION.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -367,7 +367,7 @@ Partial Public Class frmConfigDB
         ' Only these five columns are exported, in the same order as the headers.
         dtExistentes = pfExecQuerySelect("SELECT [funId], [funNo_Empleado], [funNombre_Usuario], [funPuesto], [funExtension] FROM TBLFUNCIONARIOS", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\FUNCIONARIOS.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\FUNCIONARIOS.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -401,7 +401,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect(cadenaIncidencias, cnBase).Tables(0)
 
-        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\INCIDENCIAS.xls"
+        Me.FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\INCIDENCIAS.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -422,7 +422,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLINV", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\INV.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\INV.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -443,7 +443,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLLOGS", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\LOGS.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\LOGS.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -463,7 +463,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLMARCA", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\MARCA.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\MARCA.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -483,7 +483,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLMISINV", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\MISINV.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\MISINV.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -503,7 +503,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLMODELO", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\MODELO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\MODELO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -531,7 +531,7 @@ Partial Public Class frmConfigDB
         ' The INNER JOIN leaves out floors whose building id has no match.
         dtExistentes = pfExecQuerySelect("SELECT [idPiso],[NombrePiso],NombreEdificio FROM [JalvofenBD].[dbo].[tblPiso] INNER JOIN tblEdificio on tblpiso.idEdificio = tblEdificio .idEdificio ", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\PISO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\PISO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -552,7 +552,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLPUESTO", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\PUESTO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\PUESTO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -572,7 +572,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLREGION", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\REGION.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\REGION.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -603,7 +603,7 @@ Partial Public Class frmConfigDB
         ' The INNER JOIN leaves out asset types whose class id has no match in tblClaseActivo.
         dtExistentes = pfExecQuerySelect("SELECT [idTipoActivo],[NombreTA] ,NombreCA FROM [JalvofenBD].[dbo].[tblTipoActivo] INNER JOIN tblClaseActivo on tblClaseActivo.idClaseActivo = tblTipoActivo .idClaseActivo ", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\TIPOACTIVO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\TIPOACTIVO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -624,7 +624,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLTIPOBAJA", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\TIPOBAJA.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\TIPOBAJA.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -644,7 +644,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLTIPOCONCIL", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\TIPOCONCIL.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\TIPOCONCIL.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -664,7 +664,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLTIPODEP", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\TIPODEP.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\TIPODEP.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -684,7 +684,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLTIPOEQPMTO", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\TIPOEQPMTO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\TIPOEQPMTO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -704,7 +704,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLTIPOPROPIEDAD", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\TIPOPROPIEDAD.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\TIPOPROPIEDAD.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -724,7 +724,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLTIPOSALIDA", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\TIPOSALIDA.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\TIPOSALIDA.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -745,7 +745,7 @@ Partial Public Class frmConfigDB
 
         dtExistentes = pfExecQuerySelect("SELECT * FROM TBLTIPOUSUARIO", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\TIPOUSUARIO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\TIPOUSUARIO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -767,7 +767,7 @@ Partial Public Class frmConfigDB
         ' The INNER JOIN leaves out locations whose region id has no match.
         dtExistentes = pfExecQuerySelect("SELECT [idUbicacion] ,[NombreUbicacion] ,NombreRegion  FROM [JalvofenBD].[dbo].[tblUbicacion] INNER JOIN tblRegion on tblRegion.idRegion = tblUbicacion.idRegion ", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\UBICACION.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\UBICACION.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -789,7 +789,7 @@ Partial Public Class frmConfigDB
         ' The INNER JOIN leaves out business units whose company id has no match.
         dtExistentes = pfExecQuerySelect("SELECT [idUnidadNegocio],[NombreUN],NombreEmpresa ,[CBSAP] FROM [JalvofenBD].[dbo].[tblUnidadNegocio] INNER JOIN tblEmpresa on tblEmpresa.idEmpresa = tblUnidadNegocio.idEmpresa ", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\UNIDADNEGOCIO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\UNIDADNEGOCIO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -811,7 +811,7 @@ Partial Public Class frmConfigDB
         ' Users appear only when they match both an employee and a business unit.
         dtExistentes = pfExecQuerySelect("SELECT [usuId] ,[usuNombre] ,[usuPass] ,[funNombre_Usuario] ,[funPuesto],[usuPermisos]  ,NombreUN   FROM [JalvofenBD].[dbo].[tblUsuarios] INNER JOIN tblFuncionarios ON usuIdFunc = funId INNER JOIN tblUnidadNegocio ON tblUnidadNegocio.idUnidadNegocio = tblUsuarios.idUnidadNegocio ", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\USUARIOS.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\USUARIOS.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -896,7 +896,7 @@ Partial Public Class frmConfigDB
          " on tblBien.bieF_Tipo_Propiedad = tblTipoPropiedad.idTipoPropiedad" &
          "", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\BIENFORMATO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\BIENFORMATO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -978,7 +978,7 @@ Partial Public Class frmConfigDB
          " INNER JOIN [tblUnidadNegocio] UNE ON tblES.IDunE = UNE.idUnidadNegocio " &
          "", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\MOVIMIENTOS.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\MOVIMIENTOS.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -1056,7 +1056,7 @@ Partial Public Class frmConfigDB
                                          " INNER JOIN tblTipoPropiedad" &
                                          " on tblBien.bieF_Tipo_Propiedad = tblTipoPropiedad.idTipoPropiedad where bieF_No_Folio_Resguardo > 0", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\RESGUARDOS_FORMATO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\RESGUARDOS_FORMATO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -1136,7 +1136,7 @@ Partial Public Class frmConfigDB
                                          " on tblBienBaja.bieF_Tipo_Propiedad = tblTipoPropiedad.idTipoPropiedad" &
                                          "", cnBase).Tables(0)
 
-        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\BIENBAJA_FORMATO.xls"
+        FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\BIENBAJA_FORMATO.xls"
         Try
             If IO.File.Exists(FlNm) Then
                 IO.File.Delete(FlNm)
@@ -1156,7 +1156,7 @@ Partial Public Class frmConfigDB
 
         ' Trim removes spaces around the stored name before it is bracketed.
         Dim nombredb As String = GetSetting("ControldeActivos", "General", "DB", "").Trim
-        Dim cadena = " BACKUP DATABASE " & nombredb & " TO DISK = 'C:\ControlActivos\RESPALDO" & Now.Day & Now.Month & Now.Year & "\JalvofenBackup.Bak' "
+        Dim cadena = " BACKUP DATABASE " & nombredb & " TO DISK = 'C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\JalvofenBackup.Bak' "
         ' The database name comes from the registry through GetSetting. Doubling ']' keeps a name
         ' such as Ctrl]A inside its brackets as [Ctrl]]A]. Doubling the apostrophe keeps a path
         ' such as D:\Resp'aldo\x.bak inside its quotes as 'D:\Resp''aldo\x.bak'. BACKUP DATABASE
@@ -1174,6 +1174,9 @@ Partial Public Class frmConfigDB
         ' step where the routine stopped.
         ProgressBar2.Value = 0
         MessageBox.Show("La información fué respaldada con éxito", "TortebexTrack")
+        Finally
+            cnBase.Dispose()
+        End Try
 
 
     End Sub
