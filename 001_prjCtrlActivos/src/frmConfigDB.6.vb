@@ -148,13 +148,14 @@ Partial Public Class frmConfigDB
     End Sub
 
     Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click
-        ' ALTER TABLE fails once the column exists. The empty Catch then shows no message, so
-        ' repeat clicks do nothing visible.
+        ' ALTER TABLE fails once the column exists. The Catch then shows the database error, so
+        ' repeat clicks report why nothing was added.
         Dim query As String = "ALTER TABLE tblES ADD notas varchar(250)"
         Try
             pfExecQuery(query, Nothing)
             MessageBox.Show("Ejecutado con éxito")
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
