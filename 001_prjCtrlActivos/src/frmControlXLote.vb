@@ -37,9 +37,9 @@ Public Class frmControlXLote
     Private Sub CargaNoDis()
         Dim selecRe As String = "select distinct(idrel) as idrel,tblrelacion.clave,linea,tblrelacion.modelo_terminal,"
         ' Counts rows with the same part, condition, position, secondary warehouse, serie and
-        ' No_inventario, and distinct collapses that group to one line. Under SQL =, a NULL serie
-        ' or No_inventario matches nothing, so such rows count 0.
-        selecRe += " (select count(idrel) from tblRefacciones ref where ref.idrel = tblRefacciones.idrel and ref.idcondicion = tblRefacciones.idcondicion AND ref.idalmacen=tblRefacciones.idalmacen and ref.disponible = 0 AND ref.alm_secundario=tblRefacciones.alm_secundario and ref.serie=tblRefacciones.serie and ref.No_inventario=tblRefacciones.No_inventario) as cantidad,"
+        ' No_inventario, and distinct collapses that group to one line. A NULL serie or
+        ' No_inventario is matched to another NULL, so such rows are counted too.
+        selecRe += " (select count(idrel) from tblRefacciones ref where ref.idrel = tblRefacciones.idrel and ref.idcondicion = tblRefacciones.idcondicion AND ref.idalmacen=tblRefacciones.idalmacen and ref.disponible = 0 AND ref.alm_secundario=tblRefacciones.alm_secundario and (ref.serie=tblRefacciones.serie or (ref.serie is null and tblRefacciones.serie is null)) and (ref.No_inventario=tblRefacciones.No_inventario or (ref.No_inventario is null and tblRefacciones.No_inventario is null))) as cantidad,"
         selecRe += " descripcion,marca,modelo,nombre_condicion, tblPosiciones.nombre as posicion, alm_secundario, almSecundario.nombre as Almacen_Secundario"
         selecRe += " from tblRefacciones"
         selecRe += " inner join tblrelacion on idrelacion = idrel"
@@ -53,7 +53,7 @@ Public Class frmControlXLote
     End Sub
     Private Sub CargaDis()
         Dim selecRe As String = "select distinct(idrel) as idrel,tblrelacion.clave,linea,tblrelacion.modelo_terminal,"
-        selecRe += " (select count(idrel) from tblRefacciones ref where ref.idrel = tblRefacciones.idrel and ref.idcondicion = tblRefacciones.idcondicion AND ref.idalmacen=tblRefacciones.idalmacen and ref.disponible = 1 and ref.serie=tblRefacciones.serie and ref.No_inventario=tblRefacciones.No_inventario) as cantidad,"
+        selecRe += " (select count(idrel) from tblRefacciones ref where ref.idrel = tblRefacciones.idrel and ref.idcondicion = tblRefacciones.idcondicion AND ref.idalmacen=tblRefacciones.idalmacen and ref.disponible = 1 and (ref.serie=tblRefacciones.serie or (ref.serie is null and tblRefacciones.serie is null)) and (ref.No_inventario=tblRefacciones.No_inventario or (ref.No_inventario is null and tblRefacciones.No_inventario is null))) as cantidad,"
         ' This list has no alm_secundario column, so ToolStripButton1_Click passes 0 for it.
         selecRe += " descripcion,marca,modelo,nombre_condicion, nombre as posicion"
         selecRe += " from tblRefacciones"
@@ -155,9 +155,8 @@ Public Class frmControlXLote
             ' own secondary warehouse. Available rows carry no alm_secundario, so 0 is passed and
             ' the target is chosen in the confirm form.
             If ComboBox1.Text.Contains("No disponibles") Then
-                ' My.Forms keeps one default instance of frmConfirmarCantidad. Each iteration
-                ' refills that same form, so the last selected row's values are the ones that
-                ' remain.
+                ' Each iteration opens its own frmConfirmarCantidad, so every selected row gets
+                ' its own confirmation.
                 For i = 0 To (rows - 1)
                     CambioDisp(1, DataGridView1.SelectedRows(i).Cells("clave").Value, DataGridView1.SelectedRows(i).Cells("cantidad").Value, DataGridView1.SelectedRows(i).Cells("posicion").Value, DataGridView1.SelectedRows(i).Cells("alm_secundario").Value)
                 Next
@@ -170,7 +169,7 @@ Public Class frmControlXLote
 
     End Sub
     Private Sub CambioDisp(ByVal disp As Integer, ByVal clave As String, ByVal cantidad As Integer, ByVal posicion As String, ByVal almSecundario As Integer)
-        With My.Forms.frmConfirmarCantidad
+        With New frmConfirmarCantidad
             If getrows(DataGridView1) = True Then
                 ' 0 means the lot is in the main warehouse, and the user picks the target
                 ' warehouse. Otherwise the warehouse is fixed and the combo is locked.
@@ -356,7 +355,7 @@ Public Class frmControlXLote
                             LineaPpal.WriteLine("        <Cell ss:StyleID=""isi"">")
                             ' Every value is written with type String, so numbers and dates arrive
                             ' in the sheet as text.
-                            LineaPpal.WriteLine("            <Data ss:Type=""String"">{0}</Data>", cellule.Value.ToString)
+                            LineaPpal.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(cellule.Value.ToString))
                             LineaPpal.WriteLine("        </Cell>")
 
                         Catch ex As Exception
@@ -450,22 +449,28 @@ Public Class frmControlXLote
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         busca.Filter = "clave like '%%'"
+        Try
         If (TabControl1.SelectedTab.Name.ToString.Equals("TPListado")) Then
             MessageBox.Show(cboFiltro.Text + " like '%" + TextBox2.Text + "%'")
 
             ' Column "clave" with text "AB" gives "clave like '%AB%'". The combo text is used as
             ' the column name in the filter.
+            busca.DataSource = DataGridView2.DataSource
             busca.Filter = cboFiltro.Text + " like '%" + TextBox2.Text + "%'"
             DataGridView2.Refresh()
             Label5.Text = "Total: " & Val(DataGridView2.Rows.Count).ToString
         ElseIf (TabControl1.SelectedTab.Name.ToString.Equals("TPAlmacenSec")) Then
             MessageBox.Show(cboFiltro.Text + " like '%" + TextBox2.Text + "%'")
 
+            busca.DataSource = DataGridView1.DataSource
             busca.Filter = cboFiltro.Text + " like '%" + TextBox2.Text + "%'"
             DataGridView1.Refresh()
             Label2.Text = "Total: " & Val(DataGridView1.Rows.Count).ToString
 
         End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+        End Try
 
     End Sub
 
@@ -483,9 +488,11 @@ Public Class frmControlXLote
             ' '%%' matches any clave text, which resets the search filter.
             busca.Filter = "clave like '%%'"
             If (TabControl1.SelectedTab.Name.ToString.Equals("TPListado")) Then
+                busca.DataSource = DataGridView2.DataSource
                 DataGridView2.Refresh()
                 Label5.Text = "Total: " & Val(DataGridView2.Rows.Count).ToString
             ElseIf (TabControl1.SelectedTab.Name.ToString.Equals("TPAlmacenSec")) Then
+                busca.DataSource = DataGridView1.DataSource
                 DataGridView1.Refresh()
                 Label2.Text = "Total: " & Val(DataGridView1.Rows.Count).ToString
 
@@ -649,6 +656,7 @@ Public Class frmControlXLote
 
             Catch e As Exception
                 MsgBox(e.Message)
+                Return ID
             End Try
         End Using
 
@@ -661,7 +669,6 @@ Public Class frmControlXLote
         Next
         numerorows = 0
         For Each dataRow In ds.Tables(0).Rows
-            numerorows = numerorows + 1
             Try
                 Application.DoEvents()
             Catch myException As Exception
@@ -669,6 +676,7 @@ Public Class frmControlXLote
             ' Reading stops at the first row whose first cell is blank, so rows after a gap are
             ' never applied.
             If (dataRow(0).ToString.Trim.ToUpper.Length <= 0) Then : Exit For : End If
+            numerorows = numerorows + 1
 
             ' The sheet is read by position: column 0 is idRefacciones, 6 is no_inventario and 8
             ' is serie, matching the select order in DividirLote. Setting llevaSerie to 1 takes
