@@ -29,12 +29,13 @@ Public Class frmCrearBD
 
     End Sub
     Private Function instanciasInstaladas() As String()
-        Dim localKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Microsoft SQL Server", False)
-        ' With no key or value, the list stays empty.
-        If localKey Is Nothing Then Return New String() {}
-        Dim instancias As String() = CType(localKey.GetValue("InstalledInstances"), String())
-        If instancias Is Nothing Then Return New String() {}
-        Return instancias
+        Using localKey As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Microsoft SQL Server", False)
+            ' With no key or value, the list stays empty.
+            If localKey Is Nothing Then Return New String() {}
+            Dim instancias As String() = CType(localKey.GetValue("InstalledInstances"), String())
+            If instancias Is Nothing Then Return New String() {}
+            Return instancias
+        End Using
     End Function
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
