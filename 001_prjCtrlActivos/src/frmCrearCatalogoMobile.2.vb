@@ -1,4 +1,5 @@
 Imports System.Data.OleDb
+Imports System.Collections.Generic
 Imports System.IO
 Imports RegawMOD.Android
 
@@ -25,6 +26,7 @@ Partial Public Class frmCrearCatalogoMobile
         Dim LdtFileInfo As OpenNETCF.Desktop.Communication.FileInformation
 
         Dim i As Integer
+        Dim archivos As New List(Of String)
         Try
 
             'Cargamos el path donde se encuentran las configuraciones del sistema
@@ -55,7 +57,8 @@ Partial Public Class frmCrearCatalogoMobile
                     End Try
 
                     For Each LdtFileInfo In LdtFiles
-                        rapiBaja.CopyFileFromDevice(RutaInv & LdtFileInfo.FileName, strRutahh2 & "Aso\" & "a1.a3k", True)
+                        rapiBaja.CopyFileFromDevice(RutaInv & LdtFileInfo.FileName, strRutahh2 & "Aso\" & LdtFileInfo.FileName, True)
+                        archivos.Add(RutaInv & LdtFileInfo.FileName)
                         rapiBaja.DeleteDeviceFile(strRutahh2 & "Aso\" & LdtFileInfo.FileName)
                         i = i + 1
                     Next
@@ -76,8 +79,8 @@ Partial Public Class frmCrearCatalogoMobile
                                 Catch ex1 As Exception
 
                                 End Try
-                                rapiBaja.DeleteDeviceFile(strRutahh2 & "Aso\" & LdtFileInfo.FileName)
                                 rapiBaja.CopyFileFromDevice(RutaInv & "a1.a3k", strRutahh2 & "Aso\" & LdtFileInfo.FileName, True)
+                                rapiBaja.DeleteDeviceFile(strRutahh2 & "Aso\" & LdtFileInfo.FileName)
                                 Exit For
                             End If
                         Next
@@ -100,8 +103,8 @@ Partial Public Class frmCrearCatalogoMobile
                                 Catch ex2 As Exception
 
                                 End Try
-                                rapiBaja.DeleteDeviceFile(strRutahh2 & "Aso\" & LdtFileInfo.FileName)
                                 rapiBaja.CopyFileFromDevice(RutaInv & "a1.a3k", strRutahh2 & "Aso\" & LdtFileInfo.FileName, True)
+                                rapiBaja.DeleteDeviceFile(strRutahh2 & "Aso\" & LdtFileInfo.FileName)
                                 Exit For
                             End If
                         Next
@@ -111,6 +114,7 @@ Partial Public Class frmCrearCatalogoMobile
                     rapiSubir.Dispose()
                 End Try
             Catch ex As Exception
+                Throw
             End Try
             Me.lblContador.Text = CStr(i)
             Try
@@ -123,16 +127,20 @@ Partial Public Class frmCrearCatalogoMobile
                 Dim cCapAnt As String
                 cCap = ""
                 cCapAnt = ""
-                For x = 0 To i - 1
-                    Dim ArchTexto As New StreamReader(RutaInv & "Aso\" & "a1.a3k")
+                For Each archivo As String In archivos
+                    cCapAnt = ""
+                    Dim ArchTexto As New StreamReader(archivo)
                     Dim reg As String
                     reg = ""
                     Dim LstRegLeidos As New ArrayList
                     Do
                         reg = ArchTexto.ReadLine()
                         If (Not reg Is Nothing) AndAlso (reg <> "") Then
-                            If cCapAnt = "" Then cCapAnt = reg
-                            LstRegLeidos.Add(reg)
+                            If cCapAnt = "" Then
+                                cCapAnt = reg
+                            Else
+                                LstRegLeidos.Add(reg)
+                            End If
                         End If
                     Loop While Not reg Is Nothing
                     ArchTexto.Close()
@@ -226,7 +234,8 @@ Partial Public Class frmCrearCatalogoMobile
             Try
                 LdtFiles = rapi2.EnumFiles(strRutahh2 & "*")
             Catch ex As Exception
-
+                MsgBox("No se pudo obtener la Base de Datos...Favor de Verificar ", MsgBoxStyle.Exclamation, Nothing)
+                Throw
             End Try
 
 
@@ -332,7 +341,7 @@ Partial Public Class frmCrearCatalogoMobile
         ValidaExist = False
         Try
             sSQL = "select * FROM [dbo].[" + cTabla + "] "
-            sSQL = sSQL + " WHERE rtrim(ltrim([" + cField + "])) = '" + Trim(cValField) + "'"
+            sSQL = sSQL + " WHERE rtrim(ltrim([" + cField + "])) = '" + Trim(cValField).Replace("'", "''") + "'"
 
             Dim dstTemp As DataSet = pfExecQuerySelect(sSQL, Nothing)
             If Not dstTemp Is Nothing Then
