@@ -72,11 +72,11 @@ Partial Public Class frmCrearCatalogoMobile
             nPorcentajeRef = 50 / nTotalLineas
 
             Dim sFileLectura As New StreamReader(Application.StartupPath & "\" & "TORTEBEX.TXT")
+            Dim CnxBD As SqlClient.SqlConnection = Nothing
             Try
                 ' Discards the header line.
                 Dim strLineaLeida As String = sFileLectura.ReadLine()
                 Dim bCont2 As Boolean = True
-                Dim CnxBD As SqlClient.SqlConnection
                 Dim sqlComando As New SqlClient.SqlCommand
                 ' One connection serves the whole file.
                 CnxBD = pfAbrirConexionEx()
@@ -203,7 +203,7 @@ Partial Public Class frmCrearCatalogoMobile
                                     dFilaBien = lfConsultaTabla(sqlComando, "SELECT bieF_Area, bieF_Descripcion,bieF_Nombre_Usuario,bieF_Marca,bieC_Serie,bieF_No_Edificio,bieF_Piso FROM tblBien WHERE bieF_Tag  = @TagU").Rows(0)
                                     Dim strAreaInsidencia As String = dFilaBien(0)
                                     If arrLinea(8).ToString.Contains("FUERA") Then
-                                        Dim strAreaNueva As String = arrLinea(8).ToString.Substring(arrLinea(8).IndexOf(":") + 1, arrLinea(8).IndexOf(";"))
+                                        Dim strAreaNueva As String = arrLinea(8).ToString.Substring(arrLinea(8).IndexOf(":") + 1, arrLinea(8).IndexOf(";") - arrLinea(8).IndexOf(":") - 1)
                                         ' The new area in this text is field 3 of the line. Each
                                         ' incident uses its own parameter name because they are
                                         ' all added to the same command within one line.
@@ -260,22 +260,10 @@ Partial Public Class frmCrearCatalogoMobile
                                     End If
                                 End If
                             End If
-
-                            sqlComando.CommandText = QUERYINV
-                            sqlComando.ExecuteNonQuery()
-                            sqlComando.CommandText = QUERYBIEN
-                            sqlComando.ExecuteNonQuery()
-                            sqlComando.CommandText = QueryArea
-                            sqlComando.ExecuteNonQuery()
-                            sqlComando.CommandText = QueryEdificio
-                            sqlComando.ExecuteNonQuery()
-                            sqlComando.CommandText = QueryPiso
-                            sqlComando.ExecuteNonQuery()
-                            sqlComando.CommandText = QueryFuncionario
-                            sqlComando.ExecuteNonQuery()
                         End If
                     Catch ex As Exception
                         CnxBD.Close()
+                        sFileLectura.Close()
                         Dim AC As New AccesoBD
                         AC.ErrorLog(ex.Message, "Handheld_A_PC")
                         Return ex.Message
@@ -284,6 +272,7 @@ Partial Public Class frmCrearCatalogoMobile
                 CnxBD.Close()
                 sFileLectura.Close()
             Catch ex As Exception
+                If CnxBD IsNot Nothing Then CnxBD.Close()
                 sFileLectura.Close()
                 Return ex.Message
             End Try
@@ -400,7 +389,7 @@ Partial Public Class frmCrearCatalogoMobile
                             ' Field 2 names the target table and field 1 holds the value to add.
                             Dim tabla As String = arrLinea(2).ToUpper.Trim
                             'tblmarca, tblmodelo, tblarea, tbldescripcion,tblTipopropiedad,tblempresa,tblclaseactivo,tblregion,tblestacion,tbledoconserv
-                            If Array.IndexOf("TBLMARCA,TBLMODELO,TBLAREA,TBLDESCRIPCION,TBLTIPOPROPIEDAD,TBLEMPRESA,TBLCASEACTIVO,TBLREGION,TBLESTACION,TBLEDOCONSERV".Split(","c), tabla) >= 0 Then
+                            If Array.IndexOf("TBLMARCA,TBLMODELO,TBLAREA,TBLDESCRIPCION,TBLTIPOPROPIEDAD,TBLEMPRESA,TBLCLASEACTIVO,TBLREGION,TBLESTACION,TBLEDOCONSERV".Split(","c), tabla) >= 0 Then
 
 
                                 Dim strQuery As String = ""
@@ -449,7 +438,8 @@ Partial Public Class frmCrearCatalogoMobile
                                 ' ExecuteScalar gives the first column of the first matching row,
                                 ' or Nothing when none matches. That value replaces tabla and
                                 ' fills the fifth grid cell.
-                                sqlComando.CommandText = "SELECT * FROM " & tabla & " WHERE Nombre" & tabla.Substring(3) & " = @Nombre"
+                                Dim strColumna As String = If(tabla.Contains("PROPIEDAD"), "NombreTP", If(tabla.Contains("CLASE"), "NombreCA", If(tabla.Contains("CONS"), "edoEdoConserv", "Nombre" & tabla.Substring(3))))
+                                sqlComando.CommandText = "SELECT * FROM " & tabla & " WHERE " & strColumna & " = @Nombre"
                                 Try
                                     Dim oDato As Object = sqlComando.ExecuteScalar()
                                     If oDato Is Nothing OrElse IsDBNull(oDato) Then
@@ -477,6 +467,8 @@ Partial Public Class frmCrearCatalogoMobile
                                     ' Function returns Nothing, and the rest of the file is not
                                     ' processed.
                                     MessageBox.Show("ERROR INSERTAR FILA: " & nRenglon.ToString)
+                                    CnxBD.Close()
+                                    sFileLectura.Close()
                                     Exit Function
                                 End If
 
@@ -653,7 +645,7 @@ Partial Public Class frmCrearCatalogoMobile
             sFile.Close()
         Catch ex As Exception
             sFile.Close()
-            Return ex.Message
+            Return False
         End Try
         If nTotalLineas > 0 Then
             Return True
