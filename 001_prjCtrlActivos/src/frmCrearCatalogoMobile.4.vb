@@ -58,12 +58,12 @@ Partial Public Class frmCrearCatalogoMobile
             diferencia = 50 / cont
             Dim diferencia2 As Double = 0
             inReader = New StreamReader(Application.StartupPath & "\NEWCAT.TXT")
+            Dim cn As SqlConnection = Nothing
             Try
                 Dim linea As String
                 ' Discards the header line before the data rows.
                 linea = inReader.ReadLine
                 Dim cmdreader As SqlCommand = New SqlCommand
-                Dim cn As SqlConnection
 
                 cn = pfAbrirConexionEx()
                 cn.Open()
@@ -133,6 +133,7 @@ Partial Public Class frmCrearCatalogoMobile
                         End If
                     Catch ex As Exception
                         cn.Close()
+                        inReader.Close()
                         Dim oAcceso = New AccesoBD
                         oAcceso.ErrorLog(ex.Message, "Handheld_A_PC")
                         Return (ex.Message)
@@ -142,6 +143,7 @@ Partial Public Class frmCrearCatalogoMobile
                 cn.Close()
                 inReader.Close()
             Catch ex As Exception
+                If cn IsNot Nothing Then cn.Close()
                 inReader.Close()
                 Return (ex.Message)
             End Try
@@ -214,13 +216,13 @@ Partial Public Class frmCrearCatalogoMobile
             diferencia = 50 / cont
             Dim diferencia2 As Double = 0
             inReader = New StreamReader(Application.StartupPath & archivo)
+            Dim cn As SqlConnection = Nothing
             Try
 
                 Dim linea As String
                 linea = inReader.ReadLine
 
                 Dim cmdreader As SqlCommand = New SqlCommand
-                Dim cn As SqlConnection
 
                 cn = pfAbrirConexionEx()
                 cn.Open()
@@ -253,6 +255,7 @@ Partial Public Class frmCrearCatalogoMobile
                         IDUSERHH = line(0) & "," & line(1)
                     Catch ex As Exception
                         cn.Close()
+                        inReader.Close()
                         Dim oAcceso = New AccesoBD
                         oAcceso.ErrorLog(ex.Message, "Handheld_A_PC")
                         Return (ex.Message)
@@ -263,6 +266,7 @@ Partial Public Class frmCrearCatalogoMobile
                 inReader.Close()
 
             Catch ex As Exception
+                If cn IsNot Nothing Then cn.Close()
                 inReader.Close()
                 Return (ex.Message)
             End Try
@@ -330,6 +334,7 @@ Partial Public Class frmCrearCatalogoMobile
 
             inReader = New StreamReader(Application.StartupPath & archivo)
 
+            Dim cn As SqlConnection = Nothing
             Try
 
                 Dim linea As String
@@ -337,7 +342,6 @@ Partial Public Class frmCrearCatalogoMobile
 
                 Dim line() As String
                 Dim cmdreader As SqlCommand = New SqlCommand
-                Dim cn As SqlConnection
 
                 cn = pfAbrirConexionEx()
                 cn.Open()
@@ -378,6 +382,7 @@ Partial Public Class frmCrearCatalogoMobile
                 cn.Close()
                 inReader.Close()
             Catch ex As Exception
+                If cn IsNot Nothing Then cn.Close()
                 inReader.Close()
                 Return (ex.Message)
             End Try
@@ -422,6 +427,7 @@ Partial Public Class frmCrearCatalogoMobile
                         device.PullFile(androidFileName, archivoDES, 5000)
                     Else
                         TextBox1.Text = "Error - No Devices Connected"
+                        Return TextBox1.Text
                     End If
                 Else
                     File.Copy(archivoORG, archivoDES, True)
@@ -466,6 +472,7 @@ Partial Public Class frmCrearCatalogoMobile
 
             Dim inReaderP As StreamReader
             inReaderP = New StreamReader(Application.StartupPath & archivo)
+            Dim cn As SqlConnection = Nothing
             Try
 
                 Dim linea As String
@@ -473,7 +480,6 @@ Partial Public Class frmCrearCatalogoMobile
 
                 Dim line() As String
                 Dim cmdreader As SqlCommand = New SqlCommand
-                Dim cn As SqlConnection
 
                 cn = pfAbrirConexionEx()
                 cn.Open()
@@ -525,6 +531,7 @@ Partial Public Class frmCrearCatalogoMobile
                         cmdreader.ExecuteNonQuery()
                     Catch ex As Exception
                         cn.Close()
+                        inReaderP.Close()
                         Dim oAcceso = New AccesoBD
                         oAcceso.ErrorLog(ex.Message, "Handheld_A_PC")
                         Return (ex.Message)
@@ -533,6 +540,7 @@ Partial Public Class frmCrearCatalogoMobile
                 cn.Close()
                 inReaderP.Close()
             Catch ex As Exception
+                If cn IsNot Nothing Then cn.Close()
                 inReaderP.Close()
                 Return (ex.Message)
             End Try
