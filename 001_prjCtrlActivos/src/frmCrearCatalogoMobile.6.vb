@@ -80,6 +80,7 @@ Partial Public Class frmCrearCatalogoMobile
                 Next
             Catch ex As Exception
                 genTXT = ex.Message
+                Stream.Close()
                 Exit Function
             End Try
             Stream.Close()
@@ -183,6 +184,7 @@ Partial Public Class frmCrearCatalogoMobile
                 Next
             Catch ex As Exception
                 PC_A_Handheld = ex.Message
+                Stream.Close()
                 Exit Function
 
             End Try
@@ -235,7 +237,8 @@ Partial Public Class frmCrearCatalogoMobile
                     response.Close()
                 End Using
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
             Dim stream As New StreamReader(Application.StartupPath + "\TORTEBEX.TXT")
             Dim contador As Integer = 0
@@ -262,11 +265,11 @@ Partial Public Class frmCrearCatalogoMobile
             tmp = 50 / contador
             Dim cont As Double = 0
             Dim stream3 As New StreamReader(Application.StartupPath + "\TORTEBEX.TXT")
+            Dim conexion As SqlClient.SqlConnection = Nothing
             Try
                 Dim str As String = stream3.ReadLine()
                 Dim band As Boolean = True
                 Dim sql As String = ""
-                Dim conexion As SqlClient.SqlConnection
                 Dim comando As New SqlClient.SqlCommand
                 conexion = mdlFunciones.pfAbrirConexionEx
                 conexion.Open()
@@ -303,13 +306,14 @@ Partial Public Class frmCrearCatalogoMobile
                     Catch ex As Exception
                         conexion.Close()
                         MessageBox.Show(ex.Message)
+                        conexion.Open()
                     End Try
                 End While
                 conexion.Close()
                 stream3.Close()
 
             Catch ex As Exception
-
+                If conexion IsNot Nothing Then conexion.Close()
                 stream3.Close()
             End Try
         Catch ex As Exception
@@ -352,7 +356,7 @@ Partial Public Class frmCrearCatalogoMobile
 
                     End Try
 
-                    fila = ("1," + pDataTable.Rows(i%).Item(0).ToString.Trim & "," & pDataTable.Rows(i%).Item(1).ToString.Trim & "," & pDataTable.Rows(i%).Item(2).ToString.Trim & ",0," & pDataTable.Rows(i%).Item(3).ToString.Trim & "," & pDataTable.Rows(i%).Item(4).ToString.Trim & "," & pDataTable.Rows(i%).Item(5).ToString.Trim & " """)
+                    fila = ("1," + pDataTable.Rows(i%).Item(0).ToString.Trim & "," & pDataTable.Rows(i%).Item(1).ToString.Trim & "," & pDataTable.Rows(i%).Item(2).ToString.Trim & ",0," & pDataTable.Rows(i%).Item(3).ToString.Trim & "," & pDataTable.Rows(i%).Item(4).ToString.Trim & "," & pDataTable.Rows(i%).Item(5).ToString.Trim)
                     fila = Replace(fila, ",,", ",0,")
                     Stream.WriteLine(fila)
 
@@ -378,10 +382,10 @@ Partial Public Class frmCrearCatalogoMobile
                 requestStream.Dispose()
 
             Catch ex As Exception
-
+                Throw
             End Try
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -513,7 +517,9 @@ Partial Public Class frmCrearCatalogoMobile
 
                 Next
             Catch ex As Exception
-
+                Stream.Close()
+                MessageBox.Show(ex.Message)
+                Exit Sub
             End Try
             Stream.Close()
 
@@ -640,6 +646,7 @@ Partial Public Class frmCrearCatalogoMobile
                 Next
             Catch ex As Exception
                 genTXT3 = ex.Message
+                Stream.Close()
                 Exit Function
             End Try
             Stream.Close()
