@@ -54,6 +54,7 @@ Partial Public Class frmCrearCatalogoMobile
                     objWriter.WriteLine(Cadena)
                 Next
             Catch ex As Exception
+                objWriter.Close()
                 Return (ex.Message)
             End Try
 
@@ -97,7 +98,7 @@ Partial Public Class frmCrearCatalogoMobile
         ' DataGridView3 needs at least three columns.
         Dim row As String() = New String() {"", archivo, conteo.ToString}
         DataGridView3.Rows.Add(row)
-        TextBox1.Text &= "\nTransferencia finalizada"
+        TextBox1.Text &= vbCrLf & "Transferencia finalizada"
     End Function
 #End Region
 
@@ -301,7 +302,7 @@ Partial Public Class frmCrearCatalogoMobile
     Private Sub respaldarinfo()
         '=============================================
         'Copiando archivos .txt al directorio base del equipo
-        Dim subDirectorio As String = DateTime.Now.ToString("ddMMyyyy_hhmmss", System.Globalization.CultureInfo.InvariantCulture)
+        Dim subDirectorio As String = DateTime.Now.ToString("ddMMyyyy_HHmmss", System.Globalization.CultureInfo.InvariantCulture)
         ' CreateDirectory also creates any missing parent folders and does nothing when the folder
         ' already exists. A failure here is swallowed. Every copy below then fails on the missing
         ' folder and is swallowed too, so the run ends with no backup and no message.
