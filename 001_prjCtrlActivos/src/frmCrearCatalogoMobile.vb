@@ -35,13 +35,16 @@ Partial Public Class frmCrearCatalogoMobile
             End Try
 
             Stream = IO.File.CreateText(Trim(prtRutaFolder) & Trim(prtDArch))
-            Stream.Write(prtDatoF)
-            Stream.Close()
-            ' Each file is copied to the handheld right after it is written. Any failure in
-            ' writing or copying is swallowed, so a missing file gives no message.
+            Try
+                Stream.Write(prtDatoF)
+            Finally
+                Stream.Close()
+            End Try
+            ' Each file is copied to the handheld right after it is written. A failure in
+            ' writing or copying is shown in a message.
             ArchivosPalm(Trim(prtRutaFolder), Trim(prtDArch))
         Catch ex As Exception
-
+            MsgBox("Exepcion " & ex.Message)
         End Try
     End Sub
 
@@ -147,7 +150,7 @@ Partial Public Class frmCrearCatalogoMobile
 
                     ' The device check runs only after the grid is filled. If there is no device,
                     ' the form closes and no file is written. If the query throws first, the catch
-                    ' below swallows it and the files are still written.
+                    ' below passes the error on and no file is written.
                     If oRapiH.DevicePresent = False Then
                         MsgBox("No encontró conexión con HandHeld...Favor de Verificar ", MsgBoxStyle.Exclamation)
                         oRapi.Dispose()
@@ -156,7 +159,7 @@ Partial Public Class frmCrearCatalogoMobile
                         Exit Sub
                     End If
                 Catch ex As Exception
-
+                    Throw
                 End Try
                 oRapi.Dispose()
                 oRapiH.Dispose()
@@ -214,6 +217,8 @@ Partial Public Class frmCrearCatalogoMobile
         Try
             If oRapiH.DevicePresent = False Then
                 MsgBox("No encontró conexión con HandHeld...Favor de Verificar ", MsgBoxStyle.Exclamation)
+                oRapi.Dispose()
+                oRapiH.Dispose()
                 Exit Sub
             Else
                 oRapiH.Connect()
@@ -226,7 +231,7 @@ Partial Public Class frmCrearCatalogoMobile
                 Try
                     oRapi.CopyFileToDevice(Trim(prtRutaFolder) & Trim(prtDArch), strRutahh & Trim(prtDArch))
                 Catch ex As Exception
-
+                    MsgBox("Exepcion " & ex.Message)
                 End Try
             End If
 
@@ -375,6 +380,8 @@ Partial Public Class frmCrearCatalogoMobile
             Dim nContador As Integer
             If strLocal = "@\tmp\" Then
                 MsgBox("Debe Entrar a Configurar la Ruta de Datos ", MsgBoxStyle.Exclamation)
+                oRapi.Dispose()
+                oRapiH.Dispose()
                 Exit Sub
             End If
 
@@ -436,9 +443,8 @@ Partial Public Class frmCrearCatalogoMobile
 
                         If oRapiH.DevicePresent = True Then
                             oRapiH.Connect()
-                            ' The count restarts at 0, so files moved by the earlier passes are
-                            ' not included in the total shown.
-                            nContador = 0
+                            ' The count is kept, so files moved by the earlier passes are
+                            ' included in the total shown.
                         End If
 
                         currDir = oRapiH.EnumFiles(strRutahh2 & "Inventarios\*")
