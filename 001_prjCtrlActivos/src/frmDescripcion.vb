@@ -240,7 +240,7 @@ Public Class frmDescripcion
         End Try
 
         ' Nothing is written for an empty grid.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             frmAreas.ExportToExcel(Grid, pathFile)
 
 
