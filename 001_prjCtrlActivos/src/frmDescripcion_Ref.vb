@@ -53,7 +53,7 @@ Public Class frmDescripcion_Ref
             txtNombre.Text = Grid.Rows(pintRowIndex).Cells("NombreDescripcion").Value
             ' The Tag keeps the name as loaded from the grid.
             txtNombre.Tag = txtNombre.Text
-            idselec = Grid.Rows(pintRowIndex).Cells("idDescripcion").Value
+            idselec = Convert.ToString(Grid.Rows(pintRowIndex).Cells("idDescripcion").Value)
 
         Catch ex As Exception
         End Try
@@ -122,7 +122,7 @@ Public Class frmDescripcion_Ref
         End If
 
         'validar que no este vacio
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             Dim strSQL As String = ""
             ' The name is stored trimmed and upper-cased, with single quotes doubled so it can sit
             ' inside a SQL literal. For example, " o'ring " becomes 'O''RING'. The duplicate check
