@@ -103,6 +103,10 @@ Public Class frmEdificio
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         Dim sql As String = ""
         If txtNombre.Text.Length > 0 Then
+            If txtSociedad.SelectedValue Is Nothing Then
+                MessageBox.Show("Seleccione una ubicación")
+                Exit Sub
+            End If
             If ismod Then
                 sql = sql + "IF (NOT EXISTS(SELECT * FROM tblEdificio WHERE NombreEdificio = '" & Replace(Me.txtNombre.Text.Trim.ToUpper, "'", "''") & "' and idUbicacion = " & Val(txtSociedad.SelectedValue.ToString) & " and idUN = '" & GetSetting("ControldeActivos", "General", "idUnidadNegocio", "") & "')) "
                 sql = sql + "  BEGIN"
