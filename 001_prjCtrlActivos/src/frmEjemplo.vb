@@ -110,6 +110,12 @@ Public Class frmEjemplo
         End Select
     End Sub
 
+    Private Sub lfLiberarImagen(ByVal pControl As Control)
+        Dim img As System.Drawing.Image = pControl.BackgroundImage
+        pControl.BackgroundImage = Nothing
+        If img IsNot Nothing Then img.Dispose()
+    End Sub
+
     Private Function lfSql(ByVal valor As String) As String
         Return Replace(valor, "'", "''")
     End Function
@@ -119,7 +125,7 @@ Public Class frmEjemplo
     ' </summary>
     Sub CargarDatos(ByVal cadena As String)
 
-        Dim bEstatus As Boolean = GetSetting("ControldeActivos", "General", "Relevador", "")
+        Dim bEstatus As Boolean = GetSetting("ControldeActivos", "General", "Relevador", False)
 
         Dim dsInformacion As DataSet = pfExecQuerySelect("Select LTrim(RTrim(bieF_Descripcion)) 'Descripcion', " & _
          "LTrim(RTrim(bieF_Marca)) 'Marca'," & _
@@ -140,20 +146,20 @@ Public Class frmEjemplo
         Limpiar()
         lblObservaciones.Text = ""
         lblObservaciones2.Text = ""
-        Imagen.BackgroundImage = Nothing
+        lfLiberarImagen(Imagen)
         Dim sFecha As String = Format(Now(), "yyyy/MM/dd")
         Dim sTime As String = Format(Now(), "hh:mm")
         Try
-            lblDetalles.Text = dsInformacion.Tables(0).Rows(0).Item("Descripcion")
-            lblMarca.Text = dsInformacion.Tables(0).Rows(0).Item("Marca")
-            lblModelo.Text = dsInformacion.Tables(0).Rows(0).Item("Modelo")
-            lblNoSerie.Text = dsInformacion.Tables(0).Rows(0).Item("Serie")
-            lblUsuarioAsignado.Text = dsInformacion.Tables(0).Rows(0).Item("Usuario")
-            lblArea.Text = dsInformacion.Tables(0).Rows(0).Item("Area")
-            lblUbicacion.Text = dsInformacion.Tables(0).Rows(0).Item("Ubicacion")
-            lblCodigoEquipo.Text = dsInformacion.Tables(0).Rows(0).Item("C. Equipo")
-            lblNoEdificio.Text = dsInformacion.Tables(0).Rows(0).Item("Edificio")
-            lblPiso.Text = dsInformacion.Tables(0).Rows(0).Item("Piso")
+            lblDetalles.Text = dsInformacion.Tables(0).Rows(0).Item("Descripcion").ToString()
+            lblMarca.Text = dsInformacion.Tables(0).Rows(0).Item("Marca").ToString()
+            lblModelo.Text = dsInformacion.Tables(0).Rows(0).Item("Modelo").ToString()
+            lblNoSerie.Text = dsInformacion.Tables(0).Rows(0).Item("Serie").ToString()
+            lblUsuarioAsignado.Text = dsInformacion.Tables(0).Rows(0).Item("Usuario").ToString()
+            lblArea.Text = dsInformacion.Tables(0).Rows(0).Item("Area").ToString()
+            lblUbicacion.Text = dsInformacion.Tables(0).Rows(0).Item("Ubicacion").ToString()
+            lblCodigoEquipo.Text = dsInformacion.Tables(0).Rows(0).Item("C. Equipo").ToString()
+            lblNoEdificio.Text = dsInformacion.Tables(0).Rows(0).Item("Edificio").ToString()
+            lblPiso.Text = dsInformacion.Tables(0).Rows(0).Item("Piso").ToString()
             lblFecha.Text = sFecha
             lblhora.Text = sTime
             lblFactura.Text = (" ")
@@ -239,23 +245,26 @@ Public Class frmEjemplo
             Try
                 If valor1 = 0 Then
 
-                    ' If the tag has no row for today, Rows(0) throws and the Catch returns False,
-                    ' so the read is logged.
-                    If Trim(sFecha) = Trim(dsConsulta.Tables(0).Rows(0).Item("regDate")) Then
-                        ' Minutes are taken from positions 4-5 of "hh:mm". Example: logged "10:42"
-                        ' gives 42 + 5 = 47. At "10:45" 47 > 45, so the read is a repeat. At
-                        ' "10:47" it is not.
-                        sRegMIN = Val(Mid(Trim(dsConsulta.Tables(0).Rows(0).Item("regTime")), 4, 2)) + 5
-                        sTimeMIN = Val(Mid(Trim(sTime), 4, 2))
+                    ' If the tag has no row for today, no row matches and False is returned, so the
+                    ' read is logged.
+                    For Each drReg As DataRow In dsConsulta.Tables(0).Rows
+                        If Trim(sFecha) = Trim(drReg.Item("regDate")) Then
+                            ' Times are "hh:mm" on a 12-hour clock, so both are taken as minutes
+                            ' past 12 and compared over 12 hours. Example: logged "10:42" and read
+                            ' at "10:45" are 3 minutes apart, under 5, so the read is a repeat. At
+                            ' "10:47" it is not.
+                            sRegMIN = (Val(Mid(Trim(drReg.Item("regTime")), 1, 2)) Mod 12) * 60 + Val(Mid(Trim(drReg.Item("regTime")), 4, 2))
+                            sTimeMIN = (Val(Mid(Trim(sTime), 1, 2)) Mod 12) * 60 + Val(Mid(Trim(sTime), 4, 2))
 
-                        If Val(sRegMIN) > Val(sTimeMIN) Then
+                            If (Val(sTimeMIN) - Val(sRegMIN) + 720) Mod 720 < 5 Then
 
-                            Return True
+                                Return True
 
+
+                            End If
 
                         End If
-
-                    End If
+                    Next
                 Else
                     Verificar = False
                     If Trim(sFecha) = Trim(dsConsulta.Tables(0).Rows(0).Item("regDate")) Then
@@ -286,7 +295,7 @@ Public Class frmEjemplo
     ''' </summary>
     Sub condicion(ByVal val As Boolean, ByVal valTAG As String)
         Try
-            Dim bEstatus As Boolean = GetSetting("ControldeActivos", "General", "Relevador", "")
+            Dim bEstatus As Boolean = GetSetting("ControldeActivos", "General", "Relevador", False)
             If val = True Then
                 lblObservaciones.Text = "Acceso denegado!!!!!!!"
                 lblObservaciones2.Text = ""
@@ -319,12 +328,12 @@ Public Class frmEjemplo
             ' it is the same badge, and is checked against this asset.
             lblNoTagEX.Text = ""
             ' The relay is released before lookup; condicion sets it again for a restricted item.
-            If GetSetting("ControldeActivos", "General", "Relevador", "") Then
+            If GetSetting("ControldeActivos", "General", "Relevador", False) Then
                 mprDevice.pfRelevador(False)
             End If
 
             Try
-                Imagen.BackgroundImage = Nothing
+                lfLiberarImagen(Imagen)
                 CargarDatos(lblNoTag.Text)
                 ' These literals must match the texts set in condicion and CargarDatos exactly, or
                 ' the alarm and alerts never fire.
@@ -337,10 +346,10 @@ Public Class frmEjemplo
                     If Len(Trim(lblArea.Text)) > 0 Then
                         mensaje += " Area: " & Trim(lblArea.Text) & ""
                     End If
-                    If Len(Trim(lblArea.Text)) > 0 Then
+                    If Len(Trim(lblUbicacion.Text)) > 0 Then
                         mensaje += " Ubicación: " & Trim(lblUbicacion.Text) & ""
                     End If
-                    If Len(Trim(lblArea.Text)) > 0 Then
+                    If Len(Trim(lblNoTag.Text)) > 0 Then
                         mensaje += " ID: " & Trim(lblNoTag.Text) & ""
                     End If
                     Dim pcname As String
@@ -353,7 +362,7 @@ Public Class frmEjemplo
                         If Len(Trim(lblArea.Text)) > 0 Then
                             cadena += " de Area: " & Trim(lblArea.Text) & ""
                         End If
-                        If Len(Trim(lblArea.Text)) > 0 Then
+                        If Len(Trim(lblNoTag.Text)) > 0 Then
                             cadena += " ID: " & Trim(lblNoTag.Text) & ""
                         End If
                         If GetSetting("ControldeActivos", "General", "Compañia", "Compañia") = "Tel" Then
@@ -375,7 +384,7 @@ Public Class frmEjemplo
 
                 ' The next read is requested only after this tag has been handled, so reading
                 ' continues from tag to tag as well as from Timer1.
-                If GetSetting("ControldeActivos", "General", "TipoLectura", "") = True Then
+                If GetSetting("ControldeActivos", "General", "TipoLectura", False) = True Then
                     mprDevice.pfSingleRead()
                 Else
                     Try
@@ -397,7 +406,7 @@ Public Class frmEjemplo
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If GetSetting("ControldeActivos", "General", "TipoLectura", "") = True Then
+        If GetSetting("ControldeActivos", "General", "TipoLectura", False) = True Then
 
 
             mprDevice.pfSingleRead()
@@ -700,7 +709,7 @@ Siguiente:
             lblNombreEmpleado.Text = ""
 
             Try
-                PictureBox3.BackgroundImage = Nothing
+                lfLiberarImagen(PictureBox3)
 
             Catch ex As Exception
             End Try
@@ -782,7 +791,7 @@ Siguiente:
     Sub LimpiarPersona1()
         PictureBox2.Visible = False
         Try
-            PictureBox2.BackgroundImage = Nothing
+            lfLiberarImagen(PictureBox2)
         Catch ex As Exception
 
         End Try
@@ -792,7 +801,7 @@ Siguiente:
         lblNombreEmpleado.Text = ""
         PictureBox3.Visible = False
         Try
-            PictureBox3.BackgroundImage = Nothing
+            lfLiberarImagen(PictureBox3)
         Catch ex As Exception
 
         End Try
@@ -862,7 +871,7 @@ Siguiente:
     Private Sub btnleer_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnleer.Click
         Controles(True)
 
-        If GetSetting("ControldeActivos", "General", "TipoLectura", "") = True Then
+        If GetSetting("ControldeActivos", "General", "TipoLectura", False) = True Then
             mprDevice.pfSingleRead()
             ControlesLeer()
         Else
@@ -878,7 +887,7 @@ Siguiente:
     End Sub
 
     Private Sub btnDetener_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDetener.Click
-        If GetSetting("ControldeActivos", "General", "TipoLectura", "") = True Then
+        If GetSetting("ControldeActivos", "General", "TipoLectura", False) = True Then
             ' The device path only stops reading; the form is cleared below for both paths.
             ControlesDetener()
             mprDevice.pfStop()
@@ -900,7 +909,7 @@ Siguiente:
     End Sub
 
     Private Sub btnDesconectar_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDesconectar.Click
-        If GetSetting("ControldeActivos", "General", "TipoLectura", "") = True Then
+        If GetSetting("ControldeActivos", "General", "TipoLectura", False) = True Then
             mprDevice.pfDesconectar()
             lblNoTag.Text = ""
             ControlesDesconectar()
@@ -948,7 +957,10 @@ Siguiente:
                 SerialPort2.Close()
             End If
         Catch ex As Exception
-
+            Try
+                If SerialPort2.IsOpen Then SerialPort2.Close()
+            Catch
+            End Try
         End Try
 
 
@@ -968,7 +980,10 @@ Siguiente:
                 SerialPort2.Close()
             End If
         Catch ex As Exception
-
+            Try
+                If SerialPort2.IsOpen Then SerialPort2.Close()
+            Catch
+            End Try
         End Try
 
     End Sub
@@ -1017,10 +1032,10 @@ Siguiente:
                 If Len(Trim(lblArea.Text)) > 0 Then
                     mensaje += " Area: " & Trim(lblArea.Text) & ""
                 End If
-                If Len(Trim(lblArea.Text)) > 0 Then
+                If Len(Trim(lblUbicacion.Text)) > 0 Then
                     mensaje += " Ubicación: " & Trim(lblUbicacion.Text) & ""
                 End If
-                If Len(Trim(lblArea.Text)) > 0 Then
+                If Len(Trim(lblNoTag.Text)) > 0 Then
                     mensaje += " ID: " & Trim(lblNoTag.Text) & ""
                 End If
                 Dim pcname As String
@@ -1033,7 +1048,7 @@ Siguiente:
                     If Len(Trim(lblArea.Text)) > 0 Then
                         cadena += " de Area: " & Trim(lblArea.Text) & ""
                     End If
-                    If Len(Trim(lblArea.Text)) > 0 Then
+                    If Len(Trim(lblNoTag.Text)) > 0 Then
                         cadena += " ID: " & Trim(lblNoTag.Text) & ""
                     End If
                     If GetSetting("ControldeActivos", "General", "Compañia", "Compañia") = "Tel" Then
@@ -1049,7 +1064,7 @@ Siguiente:
             End If
 
 
-            If GetSetting("ControldeActivos", "General", "TipoLectura", "") = True Then
+            If GetSetting("ControldeActivos", "General", "TipoLectura", False) = True Then
                 mprDevice.pfSingleRead()
             Else
                 Try
