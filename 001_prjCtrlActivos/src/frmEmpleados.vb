@@ -186,7 +186,7 @@ Public Class frmEmpleados
     Private Sub frmCatGen_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is set on the form, so these keys reach this handler before the focused
         ' control gets them.
-        If tsbGuardar.Enabled Then
+        If tsbGuardar.Visible Then
             If e.KeyCode = Keys.Enter Then
                 tsbGuardar_Click(e, New System.EventArgs)
             End If
@@ -360,6 +360,7 @@ Public Class frmEmpleados
     Sub lfEliminar()
         ' The row comes from the first selected cell, and Cells(0) of that row is the hidden
         ' funId. These two lines sit before the Try.
+        If dgrdLista.SelectedCells.Count = 0 Then Exit Sub
         lblId.Text = dgrdLista.SelectedCells.Item(0).RowIndex
         lblId.Text = dgrdLista.Rows.Item(Integer.Parse(lblId.Text)).Cells(0).Value()
         Try
@@ -401,10 +402,16 @@ Public Class frmEmpleados
 
     End Sub
 
+    Private Sub lfLiberarImagen()
+        Dim img As System.Drawing.Image = logo.BackgroundImage
+        logo.BackgroundImage = Nothing
+        If img IsNot Nothing Then img.Dispose()
+    End Sub
+
     Private Sub LimpImagen()
         txtImagen.Text = ""
         Try
-            logo.BackgroundImage = Nothing
+            lfLiberarImagen()
         Catch ex As Exception
 
         End Try
@@ -415,7 +422,7 @@ Public Class frmEmpleados
         Try
             txtImagen.Text = ""
             Try
-                logo.BackgroundImage = Nothing
+                lfLiberarImagen()
             Catch ex As Exception
 
             End Try
@@ -434,10 +441,10 @@ Public Class frmEmpleados
 
             End Try
 
-            txtNoExtension.Text = dgrdLista.Rows(pintRowIndex).Cells("funExtension").Value
-            txtNoEstacion.Text = dgrdLista.Rows(pintRowIndex).Cells("funEstacion").Value
-            txtImagen.Text = dgrdLista.Rows(pintRowIndex).Cells("funImagen").Value
-            TxtTag.Text = dgrdLista.Rows(pintRowIndex).Cells("funTag").Value
+            txtNoExtension.Text = dgrdLista.Rows(pintRowIndex).Cells("funExtension").Value.ToString()
+            txtNoEstacion.Text = dgrdLista.Rows(pintRowIndex).Cells("funEstacion").Value.ToString()
+            txtImagen.Text = dgrdLista.Rows(pintRowIndex).Cells("funImagen").Value.ToString()
+            TxtTag.Text = dgrdLista.Rows(pintRowIndex).Cells("funTag").Value.ToString()
             cargarImagen()
         Catch ex As Exception
         End Try
@@ -453,6 +460,7 @@ Public Class frmEmpleados
         txtNombre.Text = ""
         cboPuesto.Text = ""
         TxtTag.Text = ""
+        txtmail.Text = ""
         txtNoExtension.Text = ""
         txtNoEstacion.Text = ""
         txtImagen.Text = ""
@@ -536,8 +544,8 @@ Public Class frmEmpleados
             ' "images\" is appended directly, so lfRutaInventarios is expected to return a path
             ' ending in a separator.
             OpenFileDialog1.InitialDirectory = lfRutaInventarios() & "images\"
-            OpenFileDialog1.Filter = "images(*.jpg)|"
-            OpenFileDialog1.FilterIndex = 2
+            OpenFileDialog1.Filter = "images(*.jpg)|*.jpg"
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.RestoreDirectory = True
 
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -587,7 +595,7 @@ Public Class frmEmpleados
     '=======================================================================================================
     Sub cargarImagen()
         Try
-            logo.BackgroundImage = Nothing
+            lfLiberarImagen()
             logo.BackgroundImage = Image.FromFile(lfRutaInventarios() & "images\" & Trim(txtImagen.Text))
             logo.BackgroundImageLayout = ImageLayout.Stretch
 
@@ -705,6 +713,7 @@ Public Class frmEmpleados
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MessageBox.Show("Ha ocurrido un error al importar los datos " + ex.Message.ToString)
+            Me.Cursor = Cursors.Default
 
         End Try
     End Sub
