@@ -394,6 +394,7 @@ Public Class frmEmpleadosSist
             dgrdLista.Rows(dgrdLista.CurrentRow.Index).Cells("funEstacion").Value = txtNoEstacion.Text
             dgrdLista.Rows(dgrdLista.CurrentRow.Index).Cells("funImagen").Value = txtImagen.Text
             dgrdLista.Rows(dgrdLista.CurrentRow.Index).Cells("funTag").Value = TxtTag.Text
+            dgrdLista.Rows(dgrdLista.CurrentRow.Index).Cells("fun_mail").Value = txtmail.Text
 
             dgrdLista.Columns("funImagen").Visible = False
 
@@ -416,6 +417,9 @@ Public Class frmEmpleadosSist
         Dim strSQLCon As String
 
         ' Takes the row of the first selected cell and reads its first cell, which is funId.
+        If dgrdLista.SelectedCells.Count = 0 Then
+            Exit Sub
+        End If
         lblId.Text = (dgrdLista.SelectedCells(0).RowIndex)
         lblId.Text = (dgrdLista.Rows(Integer.Parse(lblId.Text)).Cells(0).Value)
         Try
@@ -481,7 +485,7 @@ Public Class frmEmpleadosSist
 
             txtImagen.Text = ""
             Try
-                logo.BackgroundImage = Nothing
+                lfQuitarImagen()
             Catch ex As Exception
 
             End Try
@@ -496,10 +500,10 @@ Public Class frmEmpleadosSist
             Catch ex As Exception
 
             End Try
-            txtNoExtension.Text = dgrdLista.Rows(pintRowIndex).Cells("funExtension").Value
-            txtNoEstacion.Text = dgrdLista.Rows(pintRowIndex).Cells("funEstacion").Value
-            txtImagen.Text = dgrdLista.Rows(pintRowIndex).Cells("funImagen").Value
-            TxtTag.Text = dgrdLista.Rows(pintRowIndex).Cells("funTag").Value
+            txtNoExtension.Text = dgrdLista.Rows(pintRowIndex).Cells("funExtension").Value.ToString
+            txtNoEstacion.Text = dgrdLista.Rows(pintRowIndex).Cells("funEstacion").Value.ToString
+            txtImagen.Text = dgrdLista.Rows(pintRowIndex).Cells("funImagen").Value.ToString
+            TxtTag.Text = dgrdLista.Rows(pintRowIndex).Cells("funTag").Value.ToString
             ' This must come last, because it builds the path from txtImagen set just above.
             Call cargarImagen()
 
@@ -520,6 +524,7 @@ Public Class frmEmpleadosSist
         cboPuesto.Text = ""
 
         TxtTag.Text = ""
+        txtmail.Text = ""
         txtNoExtension.Text = ""
         txtNoEstacion.Text = ""
         txtImagen.Text = ""
@@ -686,9 +691,17 @@ Public Class frmEmpleadosSist
 
     End Sub
 
+    Private Sub lfQuitarImagen()
+        Dim imgAnt As System.Drawing.Image = logo.BackgroundImage
+        logo.BackgroundImage = Nothing
+        If imgAnt IsNot Nothing Then
+            imgAnt.Dispose()
+        End If
+    End Sub
+
     Public Sub cargarImagen()
         Try
-            logo.BackgroundImage = Nothing
+            lfQuitarImagen()
 
             ' Path is the inventory folder + "images\" + the trimmed name. An empty name points at
             ' the folder itself and leaves the picture blank.
@@ -826,6 +839,7 @@ Public Class frmEmpleadosSist
 
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show("Ha ocurrido un error al importar los datos " & ex.Message.ToString)
         End Try
     End Sub
