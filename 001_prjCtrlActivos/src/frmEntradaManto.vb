@@ -10,7 +10,7 @@ Public Class frmEntradaManto
             Dim query As String = "select  distinct(linea) as dato from tblrelacion"
             lfCargarCatalogoIDConsulta(txtlinea, "dato", "dato", query)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         Try
             Dim query As String = "select  idreparador,nombre from tblreparadores where activo is null"
@@ -24,7 +24,7 @@ Public Class frmEntradaManto
             Dim query As String = "SELECT idposiciones,nombre from tblposiciones order by nombre asc"
             lfCargarCatalogoIDConsulta(txtposicion, "idposiciones", "nombre", query)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
         Try
             lfCargarCatalogoID(txtpasillo, "idpasillos", "nombre_pasillo", "tblpasillos")
@@ -64,7 +64,15 @@ Public Class frmEntradaManto
         End If
         Dim reparador As String = "0"
         If checkreparador.Checked Then
+            If txtrepara.SelectedValue Is Nothing Then
+                MessageBox.Show("seleccione el reparador")
+                Exit Sub
+            End If
             reparador = txtrepara.SelectedValue.ToString
+        End If
+        If txtestado.SelectedValue Is Nothing Then
+            MessageBox.Show("seleccione el estado")
+            Exit Sub
         End If
         If multiple Then
             Dim ar() As String = multref.Split(CChar(","))
