@@ -222,6 +222,10 @@ Partial Public Class frmEntradasRef
     ''' </summary>
     Private Sub cerrar()
         Dim i As Integer = 0
+        If txtOrigen.SelectedValue Is Nothing Then
+            MessageBox.Show("Seleccione antes la guia")
+            Exit Sub
+        End If
 
         Try
             ' Each pass clears the selection and selects row i, so afterwards only the last row is
@@ -234,10 +238,6 @@ Partial Public Class frmEntradasRef
         Catch ex As Exception
 
         End Try
-
-        ' This runs before the empty-grid check below, so it takes effect even when the method
-        ' then stops without saving any parts.
-        pfExecQuery("update tblProvisional set status = 1 where guia = '" & sqlTexto(txtOrigen.SelectedValue.ToString) & "'", Nothing)
 
         Try
             For i = 0 To Grid.Rows.Count - 1
@@ -286,6 +286,9 @@ Partial Public Class frmEntradasRef
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
+        ' This runs after the empty-grid check, so it takes effect only when there are parts to
+        ' save.
+        pfExecQuery("update tblProvisional set status = 1 where guia = '" & sqlTexto(txtOrigen.SelectedValue.ToString) & "'", Nothing)
         For i = 0 To total
             Dim clave As String = Grid.Rows(i).Cells.Item("clave").Value
             ' This grid column holds the description name, not its id, so the id is looked up by
@@ -382,22 +385,23 @@ Partial Public Class frmEntradasRef
             'añadimos a details.
 
             Try
-                ' The id starts as "1", and any lookup result other than "1" counts as found.
-                Dim idref As String = "1"
+                ' The id starts empty, and only a positive id from the lookup counts as found.
+                Dim idref As String = ""
                 Dim k As Integer = 0
                 Dim encontrado As Boolean = False
                 ' Up to 11 lookups are run back to back, with no wait between them.
                 For k = 0 To 10
                     idref = getdato("SELECT idrefacciones as dato from tblRefacciones inner join tblrelacion on idrel=idrelacion where Descripcion = '" & sqlTexto(desc) & "' and Linea = '" & sqlTexto(linea) & "' and Modelo= '" & sqlTexto(modelo) & "' and Marca= '" & sqlTexto(marca) & "' and no_inventario = '" & sqlTexto(inventario) & "'", "dato")
-                    If Not idref.Trim.Equals("1") Then
+                    If Val(idref) > 0 Then
                         encontrado = True
                         Exit For
                     End If
                 Next
-                ' Only a warning is shown here, and the detail insert below still runs with the
-                ' last looked-up value.
+                ' Only a warning is shown here, and the detail insert below is skipped for this
+                ' part.
                 If encontrado = False Then
                     MessageBox.Show("ocurrió un error con el inventario:" & inventario & " valide si se encuentra en sus refacciones, en caso contrario vuelva a ingresar la entrada")
+                    Continue For
                 End If
                 ' The detail log is keyed by part id, guide entry and order, so rerunning the
                 ' close adds no second log line for the same part and order.
