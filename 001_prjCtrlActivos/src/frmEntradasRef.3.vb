@@ -15,8 +15,6 @@ Partial Public Class frmEntradasRef
             If r > 0 Then
                 For i = 0 To r - 1
                     Dim id As String = Grid.SelectedRows(i).Cells("idnueva").Value.ToString
-                    pfExecQuery("update tblProvisional set status = 1 where idprovisional = " + sqlNumero(id), Nothing)
-                    pfExecQuery("update tblProvisional set status = 1 where idprovisional = " + sqlNumero(id), Nothing)
                 Next
             Else
                 MessageBox.Show("Seleccione al menos un registro de la tabla")
@@ -137,18 +135,19 @@ Partial Public Class frmEntradasRef
 
             Try
 
-                Dim idrefaccion As String = "1"
+                Dim idrefaccion As String = ""
                 Dim exist As Integer = 0
                 Dim tfound As Boolean = False
                 For exist = 0 To 10
                     idrefaccion = getdato("SELECT idrefacciones as dato from tblRefacciones inner join tblrelacion on idrel=idrelacion where Descripcion = '" + sqlTexto(d) + "' and Linea = '" + sqlTexto(l) + "' and Modelo= '" + sqlTexto(mo) + "' and Marca= '" + sqlTexto(ma) + "' and no_inventario = '" + sqlTexto(inventario) + "'", "dato")
-                    If Not idrefaccion.Trim.Equals("1") Then
+                    If Val(idrefaccion) > 0 Then
                         tfound = True
                         Exit For
                     End If
                 Next
                 If False = tfound Then
                     MessageBox.Show("ocurrió un error con el inventario:" + inventario + " valide si se encuentra en sus refacciones, en caso contrario vuelva a ingresar la entrada")
+                    Continue For
                 End If
 
                 Dim query2 As String = " If Not Exists(select * from tbldetalles_guia where idref=" + idrefaccion + " and identrada = " + sqlNumero(txtOrigen.SelectedValue.ToString) + ")"
@@ -157,8 +156,9 @@ Partial Public Class frmEntradasRef
                 query2 += " END"
 
                 query = pfExecQuery(query2, Nothing)
+                pfExecQuery("update tblProvisional set status = 1 where idprovisional = " + sqlNumero(Grid.SelectedRows(i).Cells("idnueva").Value.ToString), Nothing)
             Catch ex As Exception
-
+                MessageBox.Show("Error al registrar el detalle de la guía, inventario: " + inventario)
             End Try
 
 
@@ -227,6 +227,9 @@ Partial Public Class frmEntradasRef
         cmdOK.Connection = cn
         cmdOK.CommandType = CommandType.Text
         dr = pfExecQuerySelect(queryOK, cn).Tables(0)
+        cmdOK.Dispose()
+        cn.Close()
+        cn.Dispose()
         Dim totRowCuenta As Integer = dr.Rows.Count - 1
         Dim i As Integer = 0
         Dim j As Integer = 0
@@ -240,7 +243,7 @@ Partial Public Class frmEntradasRef
         Next
 
         totRowCuenta = Grid.Rows.Count - 1
-        For i = 0 To totRowCuenta
+        For i = totRowCuenta To 0 Step -1
 
 
             Try
@@ -248,7 +251,6 @@ Partial Public Class frmEntradasRef
                 If (Grid.Rows(i).Cells(0).Value.ToString.Length.ToString) <= 1 Then
 
                     Grid.Rows.RemoveAt(i)
-                    i = 0
 
                 End If
             Catch ex As Exception
