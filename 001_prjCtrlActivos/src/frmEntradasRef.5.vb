@@ -15,10 +15,17 @@ Partial Public Class frmEntradasRef
         ' The header is loaded only when the combo text has no period. Otherwise the labels and
         ' ids keep their earlier values.
         If txtOrigen.Text.Contains(".") = False Then
+            lblorigen.Text = ""
+            origen = ""
+            empresa = ""
+            lblempresa.Text = ""
+            idOrigen = Nothing
+            idEmpresa = Nothing
+            lblfecha.Text = ""
             Try
 
                 ' Five columns come back joined by '@'. If there are fewer fields, the error is
-                ' swallowed and the later labels keep their old values.
+                ' swallowed and the later labels stay blank.
                 Dim info() As String = getdatos("SELECT nombre_origen,nombre_empresa_entrega,idorigen,idempresa,fecha FROM [tblnuevaentrada]" &
                                 " inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa" &
                                 " inner join tblorigenes on idorigenes = idorigen" &
@@ -141,11 +148,13 @@ Partial Public Class frmEntradasRef
 
         ' The template is rewritten from the embedded resource on every print, so the file checked
         ' below is always that resource's copy.
+        Directory.CreateDirectory("c:\ControlActivos\Plantillas\")
         IO.File.WriteAllBytes("c:\ControlActivos\Plantillas\ENTRADAS.xlsx", My.Resources.ResourceManager.GetObject(strArchivo))
 
 
         If My.Computer.FileSystem.FileExists(strRuta) = False Then
             lfPlantillaNoEncontrada(False, Text)
+            xlApp.Quit()
             Exit Sub
         End If
 
@@ -153,6 +162,8 @@ Partial Public Class frmEntradasRef
             xlBooK = xlApp.Workbooks.Add(strRuta)
         Catch ex As Exception
             MessageBox.Show("Error archivo Excel: " & ex.Message.ToString)
+            xlApp.Quit()
+            Exit Sub
         End Try
 
 
@@ -237,6 +248,8 @@ Partial Public Class frmEntradasRef
             MessageBox.Show("Se ha detectado un error al intentar abrir el PDF")
         End Try
 
+        xlApp.Quit()
+
     End Sub
     Public Sub Pdf(ByVal xlBook As Microsoft.Office.Interop.Excel.Workbook, ByVal folio As String, ByVal j As Integer)
 
@@ -290,10 +303,10 @@ Partial Public Class frmEntradasRef
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         ' The position name must exist in tblposiciones before it is written to the grid. Its id
-        ' is taken from SelectedValue.
+        ' is looked up by that name.
         If Val(getdato("SELECT count(idposiciones) as dato from tblposiciones WHERE nombre = '" & txtposicion.Text.Trim.Replace("'", "''") & "'", "dato")) > 0 Then
             Dim pos As String = txtposicion.Text.Trim
-            Dim poss As String = txtposicion.SelectedValue.ToString.Trim
+            Dim poss As String = getdato("SELECT idposiciones as dato from tblposiciones WHERE nombre = '" & txtposicion.Text.Trim.Replace("'", "''") & "'", "dato").ToString.Trim
 
             Grid.Rows(filasel).Cells("Posicion").Value = pos
             Grid.Rows(filasel).Cells("idposicion").Value = poss
