@@ -178,6 +178,7 @@ Public Class frmEstacion
 
         ' Deletion is refused while any tblBien row still references this station; Val turns an
         ' empty result into 0.
+        If idselec Is Nothing Then Exit Sub
         If Val(lfGetDato("Select count(bieF_No_Estacion) as conteo from tblBien where bieF_No_Estacion = '" + idselec.Replace("'", "''") + "'", "conteo")) > 0 Then
             MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de bienes", "TortebexTrack")
             Exit Sub
