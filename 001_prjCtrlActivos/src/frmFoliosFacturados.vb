@@ -436,9 +436,11 @@ Public Class frmFoliosFacturados
             Try
                 If Grid.Item(20, i).Value.ToString.Trim.ToUpper.Contains("TR") Then
                     Grid.Rows(i).DefaultCellStyle.BackColor = Color.Red
+                    Continue For
                 End If
-                If Grid.Item(19, i).Value.ToString.Trim.ToUpper.Contains("TR") Then
+                If Grid.Item(19, i).Value.ToString.Trim.ToUpper.Contains("FA") Then
                     Grid.Rows(i).DefaultCellStyle.BackColor = Color.Yellow
+                    Continue For
                 End If
                 If Grid.Item(21, i).Value.ToString.Trim.ToUpper.Contains("TR") Then
                     Grid.Rows(i).DefaultCellStyle.BackColor = Color.Green
