@@ -195,6 +195,9 @@ Public Class frmHistorialEntradas
             End If
         Next
         laborsales = laborsales
+        If valor = 0 Then
+            laborsales = " where guia = '-1'"
+        End If
         cargagrid(laborsales)
         ' RowCount includes the blank new-row line the grid shows for user entry, hence the minus
         ' 1.
@@ -242,9 +245,12 @@ Public Class frmHistorialEntradas
         Me.DataGridView1.Columns.Add(column)
 
 
+        Dim origen As Object = Me.DataGridView1.DataSource
         lfCargarGrid2(sql)
         Me.Cursor = Cursors.Default
-        MessageBox.Show("Consulta realizada con éxito")
+        If Me.DataGridView1.DataSource IsNot origen Then
+            MessageBox.Show("Consulta realizada con éxito")
+        End If
 
     End Sub
 
@@ -293,13 +299,13 @@ Public Class frmHistorialEntradas
         Dim index As Integer = 0
 
         ' Pages hold 16 items, and cont is the number of extra sheets: the first i from 0 upward
-        ' with i <= val <= i + 1. With 20 rows, val = 19/16 = 1.1875, cont = 1, and two sheets are
+        ' with i <= val < i + 1. With 20 rows, val = 19/16 = 1.1875, cont = 1, and two sheets are
         ' filled. With no rows val is negative, nothing matches, and cont keeps 0, so one sheet is
         ' still produced.
         Dim val As Double = (tblTemp.Rows.Count - 1) / 16
         Dim cont As Integer
         For i As Integer = 0 To (100)
-            If (val >= i And val <= i + 1) Then
+            If (val >= i And val < i + 1) Then
                 cont = i
                 Exit For
             End If
@@ -333,6 +339,8 @@ Public Class frmHistorialEntradas
             xlLIBRO = xlAPP.Workbooks.Add(plantilla)
         Catch exc As Exception
             MessageBox.Show("Error archivo Excel: " & exc.Message.ToString)
+            xlAPP.Quit()
+            Exit Sub
         End Try
 
         For i = 0 To (cont)
@@ -400,6 +408,10 @@ Public Class frmHistorialEntradas
                         System.IO.File.Delete(pdff)
                     End If
                 Catch ex As Exception
+                    xlLIBRO.Close(False)
+                    xlAPP.Quit()
+                    MessageBox.Show(ex.Message)
+                    Exit Sub
                 End Try
             End If
         Next i
@@ -410,14 +422,15 @@ Public Class frmHistorialEntradas
         Catch ex As Exception
             MessageBox.Show("Se ha detectado un error al intentar abrir el PDF")
         End Try
+        xlAPP.Quit()
     End Sub
     ''' <summary>
-    ''' Uses the same 16-line layout as imprime on the LABOM template, but item values come from
-    ''' Grid cells by column name rather than from the query result.
+    ''' Uses the same 16-line layout as imprime on the LABOM template, and item values also come
+    ''' from the query result.
     ''' </summary>
     Public Sub imprimefolioentrada(ByVal folio As String)
-        Dim sql As String = " SELECT  [iddetalles_guia],[idref],no_inventario,linea,descripcion,marca,modelo,serie,tbldetalles_guia.[cantidad]
-    [cerrado], [identrada], [motivo_entrada], [aviso_entrada], [Condicion_Entrada], tblnuevaentrada.guia,OR1.nombre_origen,nombre_empresa_entrega
+        Dim sql As String = " SELECT  [iddetalles_guia],[idref],no_inventario,linea,descripcion,marca,modelo,serie,tbldetalles_guia.[cantidad] as cantidad
+    ,[cerrado], [identrada], [motivo_entrada], [aviso_entrada], [Condicion_Entrada], tblnuevaentrada.guia,OR1.nombre_origen,nombre_empresa_entrega,tblrelacion.clave as clave
   From tbldetalles_guia
   inner join tblnuevaentrada on idnuevaentrada = identrada inner join tblRefacciones on idRefacciones= idref inner join tblcondiciones on idcondiciones= idcondicion
    inner join tblposiciones on idposiciones = idalmacen  inner join tblrelacion on idrelacion = idrel  inner join tblorigenes OR1 on OR1.idorigenes = idorigen inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa
@@ -438,7 +451,7 @@ Public Class frmHistorialEntradas
 
         Dim numero As String = ""
         Try
-            numero = tblTEMP.Rows(0).Item(9).ToString.Trim
+            numero = tblTEMP.Rows(0).Item(10).ToString.Trim
             numero = "MANTO-" & numero
         Catch ex As Exception
         End Try
@@ -448,13 +461,13 @@ Public Class frmHistorialEntradas
         Catch ex As Exception
         End Try
         Dim maxitems As Integer = 9
-        maxitems = tblTEMP.Rows.Count - 1
+        maxitems = 16
         Dim index As Integer = 0
 
         Dim val As Double = (tblTEMP.Rows.Count - 1) / maxitems
         Dim cont As Integer
         For i As Integer = 0 To (100)
-            If (val >= i And val <= i + 1) Then
+            If (val >= i And val < i + 1) Then
                 cont = i
                 Exit For
             End If
@@ -499,18 +512,18 @@ Public Class frmHistorialEntradas
                 filas = Grid.Rows.Count
                 For k = i * 15 + i To i * 15 + 15 + i
                     Try
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "A").value = Grid.Rows(k).Cells("Inventario").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "B").value = Grid.Rows(k).Cells("Clave").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "C").value = Grid.Rows(k).Cells("Cantidad").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "D").value = Grid.Rows(k).Cells("Linea").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "E").value = Grid.Rows(k).Cells("Descripcion").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "F").value = Grid.Rows(k).Cells("Marca").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "G").value = Grid.Rows(k).Cells("Modelo").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "H").value = Grid.Rows(k).Cells("Serie").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "I").value = Grid.Rows(k).Cells("Condicion").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "J").value = Grid.Rows(k).Cells("Motivo").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "K").value = Grid.Rows(k).Cells("Cerrado").Value.ToString.Trim
-                        XLHOJA.Cells((k + 15 - i * 15 - i), "L").value = Grid.Rows(k).Cells("Aviso").Value.ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "A").value = tblTEMP.Rows(k).Item("no_inventario").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "B").value = tblTEMP.Rows(k).Item("clave").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "C").value = tblTEMP.Rows(k).Item("cantidad").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "D").value = tblTEMP.Rows(k).Item("Linea").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "E").value = tblTEMP.Rows(k).Item("Descripcion").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "F").value = tblTEMP.Rows(k).Item("Marca").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "G").value = tblTEMP.Rows(k).Item("Modelo").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "H").value = tblTEMP.Rows(k).Item("Serie").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "I").value = tblTEMP.Rows(k).Item("Condicion_entrada").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "J").value = tblTEMP.Rows(k).Item("Motivo_entrada").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "K").value = tblTEMP.Rows(k).Item("Cerrado").ToString.Trim
+                        XLHOJA.Cells((k + 15 - i * 15 - i), "L").value = tblTEMP.Rows(k).Item("Aviso_entrada").ToString.Trim
 
                     Catch ex As Exception
                     End Try
@@ -640,7 +653,7 @@ Public Class frmHistorialEntradas
         Dim val As Double = (tblTEMP.Rows.Count - 1) / 10
         Dim cont As Integer
         For i As Integer = 0 To (100)
-            If (val >= i And val <= i + 1) Then
+            If (val >= i And val < i + 1) Then
                 cont = i
                 Exit For
             End If
