@@ -40,7 +40,7 @@ Partial Public Class frmImportarDB
         For Each row As System.Data.DataRow In data.Tables(0).Rows
 
             actual = actual + 1
-            If row.Item(0).ToString.Trim.ToUpper.Length <= 0 Then Exit Sub
+            If row.Item(0).ToString.Trim.ToUpper.Length <= 0 Then Continue For
             If stepinc < 10 Then
                 stepinc = stepinc + 1
             Else
@@ -132,7 +132,7 @@ Partial Public Class frmImportarDB
         For Each row As System.Data.DataRow In data.Tables(0).Rows
 
             actual = actual + 1
-            If row.Item(0).ToString.Trim.ToUpper.Length <= 0 Then Exit Sub
+            If row.Item(0).ToString.Trim.ToUpper.Length <= 0 Then Continue For
             If stepinc < 10 Then
                 stepinc = stepinc + 1
             Else
