@@ -35,7 +35,7 @@ Partial Public Class frmImportarDB
         cont_tot = 0
         ' The bar runs from 1 to Rows.Count - 1. With 50 data rows the maximum is 49, and
         ' PerformStep stops at the maximum, so the last steps do not move it further.
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         ' DoEvents lets the form repaint and update the bar while this loop runs on the UI thread.
@@ -183,7 +183,7 @@ Partial Public Class frmImportarDB
             Exit Sub
         End Try
         cont_tot = 0
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -281,7 +281,7 @@ Partial Public Class frmImportarDB
             Exit Sub
         End Try
         cont_tot = 0
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -373,7 +373,7 @@ Partial Public Class frmImportarDB
             Exit Sub
         End Try
         cont_tot = 0
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -464,7 +464,7 @@ Partial Public Class frmImportarDB
             Exit Sub
         End Try
         cont_tot = 0
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
