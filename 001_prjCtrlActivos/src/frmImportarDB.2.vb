@@ -124,6 +124,7 @@ Partial Public Class frmImportarDB
             End If
         Catch ex As Exception
             MessageBox.Show("Error al insertar")
+            Return False
 
         End Try
 
