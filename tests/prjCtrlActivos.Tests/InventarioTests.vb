@@ -276,6 +276,51 @@ Public Class InventarioTests
         End Try
     End Sub
 
+    ''' <summary>Demostración on a machine where the reading mode and relay were never saved: connecting fails quietly with no reader, and a restricted asset with no serial typed in is denied.</summary>
+    <Fact>
+    Public Sub DemostracionSinAjustesDeniegaRestringidoSinSerie()
+        Dim tag = Nuevo()
+        Dato("UPDATE tblBien SET bieC_Serie = NULL WHERE bieIdBien = @p0", Bien(tag, restringido:=True))
+        Ajustes("SMSMail", "False", "WebMail", "False", "RFIDPort", "/tmp/" & tag)
+        For Each ajuste In {"TipoLectura", "Relevador"}
+            Try
+                DeleteSetting("ControldeActivos", "General", ajuste)
+            Catch ex As ArgumentException
+            End Try
+        Next
+        Dim f As frmEjemplo = Nothing
+        Try
+            Using ui As New Ui
+                f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
+                f.btnConectar.PerformClick()
+                f.TextBox1.Text = tag
+                Assert.Equal("Acceso denegado!!!!!!!", f.lblObservaciones.Text)
+                Assert.Equal("Acceso denegado!!!!!!!", Registros(tag))
+            End Using
+        Finally
+            f?.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Demostración by hand: a tag logged today two hours earlier is logged again.</summary>
+    <Fact>
+    Public Sub DemostracionRegistraLecturaDeOtraHora()
+        Dim tag = Nuevo()
+        Bien(tag)
+        Dato("INSERT INTO tblregistro (regTag, regStatus, regDate, regTime) VALUES (@p0, 'Autorizado', @p1, @p2)", tag, Format(Now(), "yyyy/MM/dd"), Format(Now().AddHours(-2), "hh") & ":59")
+        Ajustes("TipoLectura", "False", "Relevador", "False")
+        Dim f As frmEjemplo = Nothing
+        Try
+            Using ui As New Ui
+                f = Abrir(Of frmEjemplo)(Principal().tsbDemostracion)
+                f.TextBox1.Text = tag
+                Assert.Equal(2, CInt(Dato("SELECT COUNT(*) FROM tblregistro WHERE regTag = @p0", tag)))
+            End Using
+        Finally
+            f?.Close()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' A data folder (setting RutaDatos) whose tmp\images holds the fallback No.jpg, both as the program's path
     ''' names it and as libgdiplus opens it (it does not map the backslashes, MONO_IOMAP does).
