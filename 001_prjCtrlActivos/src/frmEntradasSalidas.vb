@@ -879,13 +879,13 @@ Public Class frmEntradasSalidas
                             LblNoTag.Text = ImgBn1.Tag
                             Dim Inventario As String
                             Dim Restringido1 As String
-                            Inventario = CStr(dsBien.Tables(0).Rows(0).Item("Placa"))
-                            LblDetalles.Text = CStr(dsBien.Tables(0).Rows(0).Item("Descripcion"))
-                            LblMarca.Text = CStr(dsBien.Tables(0).Rows(0).Item("Marca"))
-                            LblModelo.Text = CStr(dsBien.Tables(0).Rows(0).Item("Modelo"))
-                            LblNoSerie.Text = CStr(dsBien.Tables(0).Rows(0).Item("Serie"))
-                            LblEmpleado.Text = CStr(dsBien.Tables(0).Rows(0).Item("Usuario"))
-                            LblAsignadoA.Text = CStr(dsBien.Tables(0).Rows(0).Item("Usuario"))
+                            Inventario = dsBien.Tables(0).Rows(0).Item("Placa").ToString()
+                            LblDetalles.Text = dsBien.Tables(0).Rows(0).Item("Descripcion").ToString()
+                            LblMarca.Text = dsBien.Tables(0).Rows(0).Item("Marca").ToString()
+                            LblModelo.Text = dsBien.Tables(0).Rows(0).Item("Modelo").ToString()
+                            LblNoSerie.Text = dsBien.Tables(0).Rows(0).Item("Serie").ToString()
+                            LblEmpleado.Text = dsBien.Tables(0).Rows(0).Item("Usuario").ToString()
+                            LblAsignadoA.Text = dsBien.Tables(0).Rows(0).Item("Usuario").ToString()
                             ' Any value other than 1 counts as not restricted. A value that cannot
                             ' be compared throws, and the outer Catch then skips the rest of the
                             ' lookup.
