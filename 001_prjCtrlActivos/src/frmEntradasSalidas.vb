@@ -174,11 +174,11 @@ Public Class frmEntradasSalidas
         Return Replace(valor, "'", "''")
     End Function
     ''' <summary>
-    ''' With valor1 = 0, returns True only when today's first tblregistro row for the tag has a
-    ''' minute value plus 5 greater than the current minute. Hours are not compared. Example: stored
-    ''' "10:42" gives 47 and now "10:45" gives 45, so it returns True and the insert is skipped.
-    ''' With no row today, Rows(0) throws and the result is False. Any other valor1 always returns
-    ''' False.
+    ''' With valor1 = 0, returns True when one of today's tblregistro rows for the tag is less than
+    ''' 5 minutes old. Times are "hh:mm" on a 12-hour clock, so they are compared as minutes past 12
+    ''' over 12 hours. Example: stored "10:42" and now "10:45" are 3 minutes apart, so it returns
+    ''' True and the insert is skipped. With no row today the result is False. Any other valor1
+    ''' always returns False.
     ''' </summary>
     Public Function Verificar(ByVal valor As String, ByVal valor1 As Integer) As Boolean
         Dim dsRegistro As DataSet
@@ -200,16 +200,18 @@ Public Class frmEntradasSalidas
 
                 If valor1 = 0 Then
 
-                    If Trim(FechaHoy) = Trim(dsRegistro.Tables(0).Rows(0).Item("regDate")) Then
+                    For Each drReg As DataRow In dsRegistro.Tables(0).Rows
+                        If Trim(FechaHoy) = Trim(drReg.Item("regDate")) Then
 
-                        Dim horaDB1 As String = Val(Mid(Trim(dsRegistro.Tables(0).Rows(0).Item("regTime")), 4, 2)) + 5
-                        horaDb = Val(Mid(Trim(horaHoy), 4, 2))
+                            Dim horaDB1 As String = (Val(Mid(Trim(drReg.Item("regTime")), 1, 2)) Mod 12) * 60 + Val(Mid(Trim(drReg.Item("regTime")), 4, 2))
+                            horaDb = (Val(Mid(Trim(horaHoy), 1, 2)) Mod 12) * 60 + Val(Mid(Trim(horaHoy), 4, 2))
 
-                        If Val(horaDB1) > Val(horaDb) Then
-                            Verificar = True    'Existe...
+                            If (Val(horaDb) - Val(horaDB1) + 720) Mod 720 < 5 Then
+                                Verificar = True    'Existe...
+                            End If
+
                         End If
-
-                    End If
+                    Next
 
                 Else
 
