@@ -975,7 +975,7 @@ Public Class frmEntradasSalidas
     ''' <summary>
     ''' Sends one SMS through a modem on SerialPort2 using text-mode AT commands, with Chr(26)
     ''' (Ctrl+Z) ending the message body. The port is opened and closed for each message and no
-    ''' reply is read. Any failure is swallowed, so the pass is still processed.
+    ''' reply is read. Any failure closes the port and is swallowed, so the pass is still processed.
     ''' </summary>
     Public Sub MandarmsjTelcel(ByVal cadena As String)
         Try
@@ -993,6 +993,10 @@ Public Class frmEntradasSalidas
             SerialPort2.Write(cadena & Chr(26) + "z" & vbCr)
             SerialPort2.Close()
         Catch ex As Exception
+            Try
+                If SerialPort2.IsOpen Then SerialPort2.Close()
+            Catch
+            End Try
         End Try
     End Sub
     Private Sub LblNoTag_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LblNoTag.TextChanged
