@@ -816,10 +816,11 @@ Public Class frmEntradasSalidas
                             End Try
 
                             ' Slides the thumbnails right starting from the end, so each image is
-                            ' copied before it is overwritten. ImgBn6's old image is dropped and
-                            ' empty slots are skipped.
+                            ' copied before it is overwritten. ImgBn6's old image is released unless
+                            ' ImgBn5 shows it too, and empty slots are skipped.
                             Try
                                 If ImgBn5.BackgroundImage IsNot Nothing Then
+                                    If ImgBn6.BackgroundImage IsNot Nothing AndAlso ImgBn6.BackgroundImage IsNot ImgBn5.BackgroundImage Then ImgBn6.BackgroundImage.Dispose()
                                     ImgBn6.BackgroundImage = ImgBn5.BackgroundImage
                                     ImgBn6.Tag = ImgBn5.Tag
                                 End If
@@ -905,7 +906,9 @@ Public Class frmEntradasSalidas
                             Dim Imagençyp As String
                             Try
                                 Imagençyp = CStr(dsBien.Tables(0).Rows(0).Item("funImagen"))
+                                Dim imgAnterior As System.Drawing.Image = PictureBox1.BackgroundImage
                                 PictureBox1.BackgroundImage = System.Drawing.Bitmap.FromFile(lfRutaInventarios() & "images\" & dsBien.Tables(0).Rows(0).Item("funImagen"))
+                                If imgAnterior IsNot Nothing Then imgAnterior.Dispose()
                                 PictureBox1.BackgroundImageLayout = ImageLayout.Stretch
                             Catch ex As Exception
 
