@@ -171,6 +171,7 @@ Public Class erpComponentes
     End Sub
 
     Private Sub tsbCancelar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
+        ismod = False
         Call lfHabilitarControles(False)
     End Sub
 End Class
