@@ -136,8 +136,9 @@ Public Class ErpTests
 
     <Fact>
     Public Sub Contactos()
-        Dim k = Nuevo(), id = NuevoCliente(k)
+        Dim k = Nuevo(), id = NuevoCliente(k), otro = NuevoCliente(k & "B")
         Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_contactos WHERE idcliente = {id}")
+        Db($"INSERT INTO tbl_contactos (idcliente, Nombre, Celular, Telefono, Extension, Correo, Empresa, Puesto, Rol_contacto) VALUES ({otro}, 'LUIS {k}', '', '', '', 'luis@x.mx', '', '', '')")
         Using ui As New Ui
             Dim f = Abrir(Of erpContactos)("ToolStripMenuItem14")
             f.tsbNuevo.PerformClick()
@@ -155,6 +156,20 @@ Public Class ErpTests
             Fila(f, "Nombre_Contacto", "ANA " & k)
             f.tsbEliminar.PerformClick()
             Assert.Null(campo("idcontactos"))
+            ' a save keeps the chosen contact's own mail, and Cancelar ends Modificar, so Nuevo adds a contact
+            Fila(f, "Nombre_Contacto", "LUIS " & k)
+            f.tsbModificar.PerformClick()
+            f.txtpuesto.Text = "ventas"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("LUIS@X.MX", Db($"SELECT Correo FROM tbl_contactos WHERE idcliente = {otro}"))
+            Fila(f, "Nombre_Contacto", "LUIS " & k)
+            f.tsbModificar.PerformClick()
+            f.tsbCancelar.PerformClick()
+            f.tsbNuevo.PerformClick()
+            f.txtclientes.SelectedValue = otro
+            f.txtnombre.Text = "Eva " & k
+            f.tsbGuardar.PerformClick()
+            Assert.Equal(2, CInt(Db($"SELECT COUNT(*) FROM tbl_contactos WHERE idcliente = {otro}")))
             f.Close()
         End Using
     End Sub
@@ -200,8 +215,10 @@ Public Class ErpTests
             Fila(f, "Nombre", k)
             f.tsbModificar.PerformClick()
             f.txtprecio.Text = "120"
+            f.txtdescripcion.Text = "erp web"
             f.tsbGuardar.PerformClick()
             Assert.Equal(120D, CDec(campo("Precio")))
+            Assert.Equal("ERP WEB", campo("Descripcion"))
             Fila(f, "Nombre", k)
             f.tsbEliminar.PerformClick()
             Assert.Null(campo("idsoftwares"))
@@ -236,6 +253,12 @@ Public Class ErpTests
             f.txtprecioventa.Text = "15"
             f.tsbGuardar.PerformClick()
             Assert.Equal(15D, CDec(campo("Precio_Venta")))
+            ' the component, stored without a description, is the product a save then changes
+            Fila(f, "Nombre", "C" & k)
+            f.tsbModificar.PerformClick()
+            f.txtprecioventa.Text = "3"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal({3D, 15D}, {CDec(Db($"SELECT Precio_Venta FROM tbl_mercancias WHERE idmercancias = {comp}")), CDec(campo("Precio_Venta"))})
             Fila(f, "Nombre", k)
             Dim c = Abrir(Of erpComponentes)("ToolStripButton1", f)
             c.tsbNuevo.PerformClick()
@@ -463,13 +486,17 @@ Public Class ErpTests
             Dim lista = Function(g As DataGridView) g.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) $"{x.Cells("Evento").Value}|{x.Cells("Medio").Value}|{x.Cells("Es_Proyecto").Value}|{x.Cells("Contacto").Value}|{x.Cells("Quien_Realiza").Value}")
             Dim esperado = {$"PIDE COTIZACIÓN|TELEFONO|P{k}|ANA {k}|ADMINISTRADOR"}
             Assert.Equal(esperado, lista(f.Grid))
-            f.Close()
             Dim p = Abrir(Of erpProyectos)("ToolStripMenuItem23")
             p.txtclientes.SelectedValue = cliente
             Dim h = Abrir(Of erpHistEventos)("ToolStripButton2", p)
             Assert.Equal(esperado, lista(h.Grid))
             h.Close()
             p.Close()
+            ' whoever recorded the event may delete it
+            Fila(f, "Evento", "PIDE COTIZACIÓN")
+            f.tsbEliminar.PerformClick()
+            Assert.Null(Db($"SELECT ideventos FROM tbl_eventos WHERE idcliente = {cliente}"))
+            f.Close()
         End Using
     End Sub
 
@@ -514,6 +541,7 @@ Public Class ErpTests
                 a.txtcliente.SelectedValue = cliente
                 a.cmdBusquedaNext.PerformClick()
                 Assert.Equal({$"VISITA {k}|P{k}|ANA {k}|ADMINISTRADOR"}, a.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) $"{x.Cells("Tarea").Value}|{x.Cells("Proyecto").Value}|{x.Cells("Contacto").Value}|{x.Cells("Asignado_a").Value}"))
+                Assert.Equal("Total: 1", a.lblTot.Text)
                 a.Close()
                 Fila(f, "Tarea", "VISITA " & k)
                 f.tsbCancelar.PerformClick()
