@@ -289,6 +289,7 @@ Public Class frmCambiosCancel
         cmd1.Connection = cnn
         cmd1.CommandType = CommandType.Text
         Dim ds As DataSet = pfExecQuerySelect(sSQL, cnn)
+        cnn.Dispose()
         Dim dt As DataTable = ds.Tables(0)
         Dim tabla As String = "NotificaciOn de movimientos  <br>"
         Dim un As String = dt.Rows(0).Item("UN_Origen").ToString().Trim()
