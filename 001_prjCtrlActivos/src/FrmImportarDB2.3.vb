@@ -22,7 +22,7 @@ Partial Public Class frmImportarDB2
         End Try
         Dim ingresa As Boolean = False
         Dim i As Integer = 0
-        pgb.Maximum = sdata.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(sdata.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -87,7 +87,7 @@ Partial Public Class frmImportarDB2
         End Try
         Dim ingresa As Boolean = False
         Dim i As Integer = 0
-        pgb.Maximum = sdata.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(sdata.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -333,7 +333,7 @@ Partial Public Class frmImportarDB2
         End Try
         Dim ingresa As Boolean = False
         Dim i As Integer = 0
-        pgb.Maximum = sdata.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(sdata.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
