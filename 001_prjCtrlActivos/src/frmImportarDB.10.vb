@@ -31,7 +31,7 @@ Partial Public Class frmImportarDB
         End Try
 
         actual = 0
-        pgb.Maximum = data.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(data.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -123,7 +123,7 @@ Partial Public Class frmImportarDB
         End Try
 
         actual = 0
-        pgb.Maximum = data.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(data.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
