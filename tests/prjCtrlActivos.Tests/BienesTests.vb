@@ -236,6 +236,8 @@ Public Class BienesTests
         Bien(Nuevo())
         Using ui As New Ui
             Dim f = Abrir(Of frmBodegas)(Function(p) p.ToolStripButton2)
+            f.txtbodegas.SelectedIndex = -1
+            f.cmdBusquedaNext.PerformClick() ' no warehouse chosen: nothing to list
             f.txtbodegas.SelectedValue = bodega
             f.cmdBusquedaNext.PerformClick()
             Assert.Equal({tag}, Columna(f.Grid, "TAG"))
@@ -272,5 +274,24 @@ Public Class BienesTests
         For i = 0 To 1
             Assert.Equal($"S{tags(i)}|{cc}|2024-03-0{5 + i}", CStr(Db("SELECT CONCAT(bieC_Serie, '|', bieF_Centro_Costos, '|', CONVERT(varchar(10), bieC_Fecha_Adquisicion, 23)) FROM tblBien WHERE bieF_Tag = @p0", tags(i))))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub AltasMasivasImportaLasCientoUnFilas()
+        Dim libro = New Microsoft.Office.Interop.Excel.Application().Workbooks.Add()
+        Dim hoja = libro.Worksheets(1)
+        hoja.Range("B1").Value = "CONSECUTIVO"
+        For i = 1 To 101
+            hoja.Range("B" & i + 1).Value = i
+        Next
+        Dim ruta = IO.Path.Combine(IO.Path.GetTempPath(), Nuevo() & ".xlsx")
+        libro.SaveAs(ruta)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBienesAltasMasivas)(Function(p) p.AltasMasivasToolStripMenuItem)
+            f.txtRuta.Text = ruta
+            f.cmdImportar.PerformClick()
+            Assert.Equal(101, f.dgrdBienes.Rows.Count) ' the last block holds one row
+            Cerrar()
+        End Using
     End Sub
 End Class

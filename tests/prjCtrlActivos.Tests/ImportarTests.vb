@@ -118,15 +118,19 @@ Public Class ImportarTests
         Dim ruta = Libro("Empresa", {New Object() {"EMPRESA", "SOCIEDAD"}, New Object() {"em" & k, "S1"}, New Object() {"EN" & k, "S2"}},
                          "Claseactivo", {New Object() {"CLASE", "SAP"}, New Object() {"CA" & k, 77}},
                          "CentroCostos", {New Object() {"CC", "SAP", "UN", "LINEA"}, New Object() {"CC" & k, "C1", "UNIDAD PRINCIPAL", "L1"}, New Object() {"CX" & k, "C2", "NO EXISTE " & k, "L2"}},
-                         "Funcionarios", {New Object() {"NUM", "NOMBRE", "PUESTO", "MAIL"}, New Object() {"F" & k, "Ana", "Jefa", "ana@x"}})
+                         "Funcionarios", {New Object() {"NUM", "NOMBRE", "PUESTO", "MAIL"}, New Object() {"F" & k, "Ana", "Jefa", "ana@x"}},
+                         "TipoPropiedad", {New Object() {"TP", "NOTA"}, New Object() {"TA" & k, ""}, New Object() {"", "-"}, New Object() {"TB" & k, ""}},
+                         "Region", {New Object() {"REGION"}})
         Using ui As New Ui
             Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
             f.cem.Checked = True : f.cca.Checked = True : f.ccc.Checked = True : f.cfu.Checked = True
+            f.ctp.Checked = True : f.cre.Checked = True ' a blank row inside one sheet, only the header in the other
             Archivo(ui, ruta)
             f.lfImportarCatalogos.PerformClick()
             Dim grid = f.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells(0).Value}|{r.Cells(1).Value}|{r.Cells(2).Value}|{r.Cells(3).Value}").ToList()
             Assert.Contains("CENTRO DE COSTOS|CX" & k & "|SIN RELACION|2", grid)
             Assert.Contains("CENTRO DE COSTOS||ERRORES|1", grid)
+            Assert.Contains("tblTipoPropiedad||NUEVOS|2", grid)
             Cerrar()
         End Using
         Assert.Equal("S1", Db("SELECT SociedadSAP FROM tblEmpresa WHERE NombreEmpresa = @p0", "EM" & k))
