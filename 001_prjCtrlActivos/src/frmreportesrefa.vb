@@ -881,7 +881,7 @@ tblrelacion.modelo_terminal,
                     If Not String.IsNullOrEmpty(jsonData) Then
                         Dim response As String = frmAsignarGuiaSalida.SendDataToWebService(jsonData)
                         MessageBox.Show(response)
-                        If Not response.Contains("error") Then
+                        If Not response.ToLower().Contains("error") Then
                             DownloadGeneratedFile()
                         End If
                         Console.WriteLine("Respuesta del servidor: " & response)
