@@ -260,6 +260,8 @@ Public Class RefaccionesMovTests
                 h.TextBox1.Text = guia
                 h.cmdBusquedaNext.PerformClick()
                 Assert.Equal({guia, "CERRADA"}, {h.DataGridView1.Item(1, 0).Value, h.DataGridView1.Item(2, 0).Value})
+                h.Button2.PerformClick()
+                Assert.Equal("Total: 0", h.lblTotal.Text)
                 h.DataGridView1.Item(0, 0).Value = True
                 h.Button2.PerformClick()
                 Assert.Equal("H" & c.k, h.Grid.Rows(0).Cells("NO_inventario").Value)
@@ -272,6 +274,37 @@ Public Class RefaccionesMovTests
                 Assert.Equal({"Consulta realizada con éxito", "Entrada cerrada correctamente!"}, ui.Messages)
             End Using
             Assert.Equal("CERRADA OH" & c.k, Db("SELECT cerrado FROM tbldetalles_guia WHERE iddetalles_guia = @p0", idDet))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    ''' <summary>The text of a PDF the code wrote under C:\ControlActivos\Folios (pdftotext).</summary>
+    Private Shared Function TextoPdf(nombre As String) As String
+        Dim ruta = IO.Path.Combine(Environment.GetEnvironmentVariable("ACTIVOS_DATA"), "C:", "ControlActivos", "Folios", nombre)
+        Using p = Process.Start(New ProcessStartInfo("pdftotext", $"""{ruta}"" -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return p.StandardOutput.ReadToEnd()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub HistorialImprimeLasDiecisieteRefaccionesDeLaGuia()
+        Dim c As New Cat, guia = "2" & c.k
+        Dim idEntrada = Fila("tblnuevaentrada", "idnuevaentrada", "guia, idempresa, idorigen, fecha, fecha_apertura, finalizado", guia, c.idEmpresa, c.idOrigen, Now, Now, 1)
+        For n = 1 To 17
+            Fila("tbldetalles_guia", "iddetalles_guia", "guia, idref, identrada, cantidad, fecha, cerrado, motivo_entrada", guia, Refaccion(c, c.idNueva, $"G{n:00}{c.k}"), idEntrada, 1, Now, "", "OG" & c.k)
+        Next
+        Try
+            Using ui As New Ui
+                Abrir(Of frmEntradasRef)(Function(p) p.btn310).tsbGuardar.PerformClick()
+                Dim h = Ui.Find(Of frmHistorialEntradas)()
+                h.TextBox1.Text = guia
+                h.cmdBusquedaNext.PerformClick()
+                h.DataGridView1.Item(0, 0).Value = True
+                h.Button2.PerformClick()
+                h.Button3.PerformClick()
+            End Using
+            Assert.Contains($"G17{c.k}", TextoPdf("entradas.pdf"))
         Finally
             Cerrar()
         End Try
@@ -365,9 +398,30 @@ Public Class RefaccionesMovTests
             End Using
             Dim folio = CInt(Db("SELECT folio FROM tblSalidas_salas WHERE guia = @p0 AND idsolicitud = @p1", "GX" & c.k, s2))
             Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblSalidas_salas WHERE folio = @p0", folio)))
-            Assert.True(Pdf($"Folios-SALA-SALA-{folio}_0.pdf"))
+            Assert.True(Pdf($"Folios-SALA-{folio}_0.pdf"))
+            Assert.Contains("MUDANZAS " & c.k, TextoPdf($"Folios-SALA-{folio}_0.pdf"))
             Assert.Equal({"3/", "3/", "3/1"}, {estado(s1), estado(s2), estado(s3)})
             Assert.Contains($"To: sitio{c.k}@example.com, jefe{c.k}@example.com", Correo("Recordatorio", $"<td>Q3{c.k}</td>"))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    ''' <summary>The reprint of a room exit of eleven items not inventoried: ten on the first sheet, the eleventh under the second's header.</summary>
+    <Fact>
+    Public Sub SalidaASalaReimprimeOnceRefaccionesEnDosHojas()
+        Dim c As New Cat
+        For n = 1 To 11
+            Db("INSERT INTO tblnoinv (Folio_n, inventario, Cantidad, Linea, Descripcion, Marca, Modelo, Serie, Motivo, fecha) VALUES (@p0, @p1, 1, 'CABLES', @p2, 'MARCA', 'MODELO', '', @p3, @p4)", CInt(c.k), $"N{n:00}{c.k}", $"CABLE {n:00}", "ON" & c.k, Now)
+        Next
+        Try
+            Using ui As New Ui
+                Sesion.Entrar()
+                Forms.frmAsignarguiamov.imprimesalida(c.k)
+            End Using
+            Dim t = TextoPdf($"Folios-SALA-{c.k}_0.pdf")
+            Assert.Contains("CABLE 11", t)
+            Assert.Equal(2, Split(t, "Descripción").Length - 1)
         Finally
             Cerrar()
         End Try
@@ -417,6 +471,10 @@ Public Class RefaccionesMovTests
                 e.txtposicion.Text = c.posicion
                 e.txtestado.SelectedValue = c.idReparada
                 e.txtpersona.Text = "CAMBIO DE FUENTE " & c.k
+                e.checkreparador.Checked = True
+                e.tsbNuevo.PerformClick()
+                Assert.Equal("seleccione el reparador", ui.Messages.Last)
+                e.checkreparador.Checked = False
                 e.tsbNuevo.PerformClick()
                 Assert.Contains("Correo enviado", ui.Messages)
             End Using
@@ -426,7 +484,24 @@ Public Class RefaccionesMovTests
             Assert.True(Pdf($"Folios-MANTO-{folio}_0.pdf"))
             Dim m = Correo($"Envio a PROVEEDOR {c.k} MANTO-{folio}", tag)
             Assert.Contains($"To: taller{c.k}@example.com", m)
-            Assert.Contains($"<td>{tag}</td> <td>1</td> <td>LIN{c.k}</td> <td>DESC{c.k}</td>", m)
+            Assert.Contains($"<td>{tag}</td> <td>1</td> <td>DESC{c.k}</td> <td>MAR{c.k}</td> <td>MODS{c.k}</td> <td>SER{tag}</td> <td>LIN{c.k}</td>", m)
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MantenimientoCorreoListaLasDoceRefaccionesDelFolio()
+        Dim c As New Cat
+        For n = 1 To 12
+            Fila("tblsalidas_manto_ref", "idsalidas_manto_ref", "idref, iddestino, estado, folio, recibe", Refaccion(c, c.idDanada, $"M{n:00}{c.k}", 2), c.idProveedor, 1, CInt(c.k), "RECIBE " & c.k)
+        Next
+        Try
+            Using ui As New Ui
+                Sesion.Entrar()
+                Forms.frmAsignarGuiaSalida.imprimemanto("", c.k)
+                Assert.Contains($"<td>M12{c.k}</td>", Ui.Find(Of frmmail_refacciones)().tabla)
+            End Using
         Finally
             Cerrar()
         End Try
