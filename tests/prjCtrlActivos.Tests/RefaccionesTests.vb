@@ -241,6 +241,7 @@ Public Class RefaccionesTests
             a.Button1.PerformClick()
             Assert.Contains("Proceso finalizado", ui.Messages)
             Assert.Contains("T" & u & "B", Forms.frmmail_refacciones.txtmensaje.Text)
+            Assert.Equal("Refacciones listas para envio", Forms.frmmail_refacciones.txtasunto.Text)
             Assert.Equal(idb, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 1", "M" & u))
             Assert.Equal(5, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", idb))
         End Using
@@ -262,7 +263,7 @@ Public Class RefaccionesTests
             x.DataGridView1.ClearSelection()
             x.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("clave").Value.ToString()) = "K" & u & "L").Selected = True
             x.ToolStripButton1.PerformClick()
-            Dim c = Forms.frmConfirmarCantidad
+            Dim c = Ui.Find(Of frmConfirmarCantidad)()
             Assert.Equal(2D, c.nudCantidad.Value)
             c.cbAlmacen.SelectedValue = sec
             c.nudCantidad.Value = 1
