@@ -107,6 +107,36 @@ Public Class RefaccionesAdminTests
         Catalogo(Of Reparadores)("ToolStripMenuItem39", "tblreparadores", "nombre", vivos:="AND activo IS NULL")
     End Sub
 
+    ''' <summary>A deleted repairer (activo -1) is not found by the search.</summary>
+    <Fact>
+    Public Sub ReparadoresBorradosNoSeBuscan()
+        Dim nombre = Nuevo()
+        Db($"INSERT INTO tblreparadores (nombre, activo) VALUES ('{nombre}', -1)")
+        Using ui As New Ui
+            Dim f = Abrir(Of Reparadores)("ToolStripMenuItem39")
+            C(f, "txtbus").Text = nombre
+            C(f, "cmdBusquedaNext").PerformClick()
+            Assert.Empty(DirectCast(C(f, "Grid"), DataGridView).Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Delete with the grid's empty new-row line current deletes no description.</summary>
+    <Fact>
+    Public Sub DescripcionesEliminarEnLaFilaNuevaNoBorraNada()
+        Db($"INSERT INTO tblDescripcion_Ref (NombreDescripcion) VALUES ('{Nuevo()}')")
+        Dim antes = CInt(Db("SELECT COUNT(*) FROM tblDescripcion_Ref"))
+        Using ui As New Ui
+            Dim f = Abrir(Of frmDescripcion_Ref)("btn300")
+            Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+            grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells("NombreDescripcion")
+            C(f, "tsbEliminar").PerformClick()
+            Assert.DoesNotContain("Dato eliminado correctamente!", ui.Messages)
+            f.Close()
+        End Using
+        Assert.Equal(antes, CInt(Db("SELECT COUNT(*) FROM tblDescripcion_Ref")))
+    End Sub
+
     <Fact>
     Public Sub EmpresasDeEntrega()
         Catalogo(Of frmEntregas)("btn190", "tblEmpresas_entrega", "nombre_empresa_entrega", idArea:="idEmpresas_entrega")

@@ -222,6 +222,27 @@ Public Class RefaccionesMovTests
         End Try
     End Sub
 
+    ''' <summary>Closing with no guide chosen, or with the guide's parts not loaded, is refused and leaves its parts pending.</summary>
+    <Fact>
+    Public Sub EntradaNoCierraSinGuiaNiSinPartesYLasDejaPendientes()
+        Dim c As New Cat, guia = "2" & c.k
+        Dim idEntrada = Fila("tblnuevaentrada", "idnuevaentrada", "guia, idempresa, idorigen, fecha, fecha_apertura, finalizado", guia, c.idEmpresa, c.idOrigen, Now, Now, 0)
+        Fila("tblProvisional", "idprovisional", "clave, guia, motivo, status", c.clave, idEntrada.ToString, "OR" & c.k, 0)
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmEntradasRef)(Function(p) p.btn310)
+                f.txtOrigen.SelectedIndex = -1
+                f.tsbNuevo.PerformClick()
+                f.txtOrigen.SelectedValue = idEntrada
+                f.tsbNuevo.PerformClick()
+                Assert.Equal({"Seleccione antes la guia", "Debe antes ingresar las refaciones de la guia"}, ui.Messages)
+            End Using
+            Assert.Equal(0, CInt(Db("SELECT status FROM tblProvisional WHERE guia = @p0", idEntrada.ToString)))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub EntradaRechazaUnInventarioYaRegistradoOEnExistencia()
         Dim c As New Cat, guia = "3" & c.k
