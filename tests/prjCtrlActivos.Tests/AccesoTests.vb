@@ -201,10 +201,39 @@ Public Class AccesoTests
                 Pulsar(c, c.Button12)
                 Assert.Equal("La información fué respaldada con éxito", ui.Messages.Last())
             End Using
-            Dim hoja = My.Computer.FileSystem.ReadAllText("C:/ControlActivos/RESPALDO" & Now.Day & Now.Month & Now.Year & "/AREA.xls")
+            Dim hoja = My.Computer.FileSystem.ReadAllText("C:/ControlActivos/RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "/AREA.xls")
             Assert.Contains("<Data ss:Type=""String"">AREA " & marca & "</Data>", hoja)
             Assert.True(My.Computer.FileSystem.FileExists("C:/exportar_" & marca & ".bak"))
         Finally
+            Salir(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ElLogoGuardadoSeCopiaConSuNombreYSeVeEnLaVentanaPrincipal()
+        Dim marca = Guid.NewGuid().ToString("N"), tmp = IO.Path.GetTempPath()
+        Dim foto = IO.Path.Combine(tmp, "logo" & marca & ".jpg"), plantilla = IO.Path.Combine(tmp, "plantilla" & marca & ".xls")
+        Using b As New Drawing.Bitmap(8, 8)
+            b.Save(foto, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        FileCopy(foto, plantilla)
+        Dim logo = GetSetting("ControldeActivos", "General", "logo", ""), inventario = GetSetting("ControldeActivos", "General", "PlantillaInventario", "")
+        Dim f = Entrar()
+        Try
+            Dim c = ConfigDB(f)
+            Using ui As New Ui
+                Archivo(ui, foto)
+                Pulsar(c, c.Button1)
+                Archivo(ui, plantilla) ' a template picked afterwards goes through the same file dialog
+                Pulsar(c, c.cmdPlantillaInventarios)
+                Pulsar(c, c.btnGuardarImagen)
+                Assert.Equal({"Cambios Guardados"}, ui.Messages)
+            End Using
+            Assert.True(My.Computer.FileSystem.FileExists((GetSetting("ControldeActivos", "General", "RutaDatos", "@") & "\tmp\images\logo" & marca & ".jpg").Replace("\", "/")))
+            Assert.NotNull(f.BackgroundImage)
+        Finally
+            SaveSetting("ControldeActivos", "General", "logo", logo)
+            SaveSetting("ControldeActivos", "General", "PlantillaInventario", inventario)
             Salir(f)
         End Try
     End Sub
