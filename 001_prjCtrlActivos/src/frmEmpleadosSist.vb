@@ -637,8 +637,8 @@ Public Class frmEmpleadosSist
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
         Try
             OpenFileDialog1.InitialDirectory = lfRutaInventarios() & "images\"
-            OpenFileDialog1.Filter = "images(*.jpg)|"
-            OpenFileDialog1.FilterIndex = 2
+            OpenFileDialog1.Filter = "images(*.jpg)|*.jpg"
+            OpenFileDialog1.FilterIndex = 1
             OpenFileDialog1.RestoreDirectory = True
 
             If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
