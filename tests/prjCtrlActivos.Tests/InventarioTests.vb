@@ -158,6 +158,46 @@ Public Class InventarioTests
         End Using
     End Sub
 
+    ''' <summary>Sincronizar through the Ruta1 folder: a found reading of TORTEBEX.Txt is logged once and adds its new asset once.</summary>
+    <Fact>
+    Public Sub SincronizarCarpetaRegistraLecturaUnaVez()
+        Dim tag = Nuevo(), dev = Carpeta()
+        Dato("INSERT INTO tblArea (areArea) VALUES (@p0)", tag)
+        Dato("INSERT INTO tblEdificio (ed_Edificio) VALUES (@p0)", tag)
+        Dato("INSERT INTO tblPiso (ps_piso) VALUES (@p0)", tag)
+        Dato("INSERT INTO tblFuncionarios (funNombre_Usuario) VALUES (@p0)", tag)
+        SaveSetting("ControldeActivos", "General", "Ruta1", dev)
+        SaveSetting("ControldeActivos", "General", "av2", "NO")
+        ' A TORTEBEX.TXT left by an earlier run would be read instead of the copy TORTEBEX.Txt; the names differ in case only
+        For Each viejo In My.Computer.FileSystem.GetFiles(Application.StartupPath, FileIO.SearchOption.SearchTopLevelOnly, "TORTEBEX.*")
+            My.Computer.FileSystem.DeleteFile(viejo)
+        Next
+        Escribir(dev & "TORTEBEX.Txt", {"ID,TAG,USUARIO,AREA,ENCONTRADO,DESC,MARCA,SERIE,OBSERVACION,EDIFICIO,PISO,ESTACION", $"1,{tag},{tag},{tag},1,{tag},{tag},{tag},0,{tag},{tag},{tag}"})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
+            f.Button2.PerformClick()
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblInv WHERE Tag = @p0", tag)))
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0", tag)))
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Sincronizar through the Ruta1 folder: the new property type and asset class of NEWCAT.Txt are added and read back.</summary>
+    <Fact>
+    Public Sub SincronizarCarpetaAgregaNuevosCatalogos()
+        Dim tipo = Nuevo(), clase = Nuevo(), dev = Carpeta()
+        SaveSetting("ControldeActivos", "General", "Ruta1", dev)
+        SaveSetting("ControldeActivos", "General", "av2", "NO")
+        Escribir(dev & "NEWCAT.Txt", {"ID,DATO,CATALOGO,RELACION", $"1,{tipo},tblTipoPropiedad,0", $"2,{clase},tblClaseActivo,0"})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
+            f.Button6.PerformClick()
+            Assert.Equal(2, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) r.DefaultCellStyle.BackColor = Drawing.Color.Green))
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblClaseActivo WHERE NombreCA = @p0", clase)))
+            f.Close()
+        End Using
+    End Sub
+
     ''' <summary>Sincronizar with the Android handheld: Enviar catálogos pushes them, Cargar lecturas applies the tags it read.</summary>
     <Fact>
     Public Sub SincronizarAndroidEnviaCatalogosYCargaLecturas()
@@ -428,6 +468,9 @@ Public Class InventarioTests
         My.Computer.FileSystem.CreateDirectory(dev & "Activos/Datos")
         My.Computer.FileSystem.CreateDirectory(dev & "Activos/Inventarios")
         My.Computer.FileSystem.WriteAllText(dev & "Activos/Inventarios/" & tag & ".txt", tag, False)
+        Dim quien = Nuevo()
+        My.Computer.FileSystem.CreateDirectory(dev & "Activos/Aso")
+        Escribir(dev & "Activos/Aso/" & tag & ".a3k", {quien, tag})
         Environment.SetEnvironmentVariable("RAPI_DEVICE_DIR", dev)
         Ajustes("CarpetaHandHeld", "\Activos\Datos\")
         Using ui As New Ui
@@ -443,6 +486,8 @@ Public Class InventarioTests
             Assert.DoesNotContain(otro, bienes)
             Assert.True(My.Computer.FileSystem.FileExists(dir & "/tmp/" & tag & ".txt"))
             Assert.False(My.Computer.FileSystem.FileExists(dev & "Activos/Inventarios/" & tag & ".txt"))
+            Assert.True(Esperar(Function() CStr(Dato("SELECT bieF_Nombre_Usuario FROM tblBien WHERE bieF_Tag = @p0", tag)) = quien))
+            Assert.Equal(0, CInt(Dato("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag = @p0", quien)))
             Ui.Find(Of Inventario)().Close()
             f.Close()
         End Using
