@@ -509,7 +509,7 @@ Public Class BienesInactivos
                 System.Windows.Forms.Application.DoEvents()
                 swOut.WriteLine("        <Cell ss:StyleID=""isi"">")
                 ' A NULL cell holds DBNull, whose ToString is "", so it exports as an empty cell.
-                swOut.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(i, j).Value.ToString.Trim)
+                swOut.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(i, j).Value.ToString.Trim))
                 swOut.WriteLine("        </Cell>")
             Next    ''fila
 

@@ -293,7 +293,7 @@ Public Class frmAreas
             For intCol As Integer = 0 To DGV.Columns.Count - 1
                 Application.DoEvents()
                 fs.WriteLine("        <Cell ss:StyleID=""isi"">")
-                fs.WriteLine("            <Data ss:Type=""String"">{0}</Data>", Convert.ToString(DGV(intCol, intRow).Value).Trim())
+                fs.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(Convert.ToString(DGV(intCol, intRow).Value).Trim()))
                 fs.WriteLine("        </Cell>")
             Next
             fs.WriteLine("        </Row>")

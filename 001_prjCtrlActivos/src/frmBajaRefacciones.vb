@@ -92,7 +92,7 @@ Public Class frmBajaRefacciones
             For vB As Integer = 0 To DGV.Columns.Count - 1
                 Application.DoEvents()
                 strWrite.WriteLine("        <Cell ss:StyleID=""isi"">")
-                strWrite.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(vB, vA).Value.ToString.Trim)
+                strWrite.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(vB, vA).Value.ToString.Trim))
                 strWrite.WriteLine("        </Cell>")
             Next
             strWrite.WriteLine("        </Row>")

@@ -277,7 +277,7 @@ Partial Public Class frmConfigDB
                 ' тут можно менять тип значения  
                 ' String, Number, DateTime, Boolean, Error  
                 Sw.WriteLine("        <Cell ss:StyleID=""isi"">")
-                Sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Rows(i)(j).ToString())
+                Sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Rows(i)(j).ToString()))
                 Sw.WriteLine("        </Cell>")
             Next
             Sw.WriteLine("        </Row>")

@@ -175,7 +175,7 @@ Public Class frmCrearInventario
                         Application.DoEvents()
                         Try
                             sw.WriteLine("        <Cell ss:StyleID=""isi"">")
-                            sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", celda.Value.ToString)
+                            sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(celda.Value.ToString))
                             sw.WriteLine("        </Cell>")
                         Catch exc As Exception
                             MessageBox.Show(exc.Message)

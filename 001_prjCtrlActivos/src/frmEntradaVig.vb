@@ -606,7 +606,7 @@ Public Class frmEntradaVig
                 Application.DoEvents()
                 sw.WriteLine("        <Cell ss:StyleID=""isi"">")
                 Try
-                    sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(j, i).Value.ToString.Trim)
+                    sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(j, i).Value.ToString.Trim))
                 Catch ex As Exception
                     sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

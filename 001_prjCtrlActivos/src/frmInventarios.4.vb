@@ -67,7 +67,7 @@ Partial Public Class frmInventarios
             For C = 0 To DGV.Columns.Count - 1
                 System.Windows.Forms.Application.DoEvents()
                 strStreamWriter.WriteLine("        <Cell ss:StyleID=""isi"">")
-                strStreamWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(C, i).Value.ToString())
+                strStreamWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(C, i).Value.ToString()))
                 strStreamWriter.WriteLine("        </Cell>")
             Next
             strStreamWriter.WriteLine("        </Row>")
@@ -144,7 +144,7 @@ Partial Public Class frmInventarios
             For C As Integer = 0 To DGV.Columns.Count - 1
                 System.Windows.Forms.Application.DoEvents()
                 strStreamWriter.WriteLine("        <Cell ss:StyleID=""isi"">")
-                strStreamWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Rows(i).Item(C).ToString())
+                strStreamWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Rows(i).Item(C).ToString()))
                 strStreamWriter.WriteLine("        </Cell>")
             Next
             strStreamWriter.WriteLine("        </Row>")

@@ -447,7 +447,7 @@ count(*) as cantidad,
             For columna As Integer = 0 To DGV.Columns.Count - 1 ' RECORRER COLUMNAS
                 System.Windows.Forms.Application.DoEvents()
                 FileWriter.WriteLine("        <Cell ss:StyleID=""isi"">")
-                FileWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV(columna, fila).Value.ToString.Trim)
+                FileWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV(columna, fila).Value.ToString.Trim))
                 FileWriter.WriteLine("        </Cell>")
             Next columna
             FileWriter.WriteLine("        </Row>")

@@ -477,7 +477,7 @@ Public Class frmrelaciones
 
                             Try
                                 WorksheetXML.WriteLine("        <Cell ss:StyleID=""isi"">")
-                                WorksheetXML.WriteLine("            <Data ss:Type=""String"">{0}</Data>", celda.Value.ToString)
+                                WorksheetXML.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(celda.Value.ToString))
                                 WorksheetXML.WriteLine("        </Cell>")
                             Catch ex As Exception
                                 MessageBox.Show(ex.Message)

@@ -118,7 +118,7 @@ Public Class frmReporteInventarios
                 Try
                     ' A cell whose Value is Nothing throws on ToString, and the Catch writes an
                     ' empty cell in its place.
-                    strm.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(colCont, RowCont).Value.ToString.Trim)
+                    strm.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(colCont, RowCont).Value.ToString.Trim))
                 Catch ex As Exception
                     strm.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

@@ -228,7 +228,7 @@ Public Class frmReportePendientesubicacion
                 Try
                     ' A cell whose Value is Nothing throws on ToString. The Catch writes an empty
                     ' cell instead, so the row keeps all its columns.
-                    sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(j, i).Value.ToString().Trim())
+                    sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(j, i).Value.ToString().Trim()))
                 Catch
                     sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

@@ -1262,7 +1262,7 @@ Public Class frmSolicitar
                 For c = 0 To DGV.Columns.Count - 1
                     Application.DoEvents()
                     .WriteLine("        <Cell ss:StyleID=""isi"">")
-                    .WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV(c, r).Value.ToString.Trim)
+                    .WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV(c, r).Value.ToString.Trim))
                     .WriteLine("        </Cell>")
                 Next
                 .WriteLine("        </Row>")

@@ -331,7 +331,7 @@ Public Class frmTermino
                 Try
                     ' A cell whose Value is Nothing throws on ToString. The catch writes an empty
                     ' Data element instead, so every row keeps the same number of cells.
-                    objWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(K, J).Value.ToString.Trim)
+                    objWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(K, J).Value.ToString.Trim))
                 Catch ex As Exception
                     objWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

@@ -711,7 +711,7 @@ Public Class frmUNPendientes
                 System.Windows.Forms.Application.DoEvents()
                 writer.WriteLine("        <Cell ss:StyleID=""isi"">")
                 Try
-                    writer.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV(i, j).Value.ToString.Trim)
+                    writer.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV(i, j).Value.ToString.Trim))
                 Catch ex As Exception
                     writer.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

@@ -556,7 +556,7 @@ Public Class frmcambiosrefacciones
                 strFile.WriteLine("        <Cell ss:StyleID=""isi"">")
                 Try
                     ' A Nothing value throws on ToString and is written as an empty cell.
-                    strFile.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(column, row).Value.ToString.Trim)
+                    strFile.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(column, row).Value.ToString.Trim))
                 Catch ex As Exception
                     strFile.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

@@ -391,7 +391,7 @@ Public Class frminciref
                 Application.DoEvents()
                 tw.WriteLine("        <Cell ss:StyleID=""isi"">")
                 Try
-                    tw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV(x, y).Value.ToString.Trim)
+                    tw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV(x, y).Value.ToString.Trim))
                 Catch ex As Exception
                     tw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

@@ -752,7 +752,7 @@ Public Class frmpendientes
                 Try
                     ' A cell whose Value is Nothing throws on ToString and is written as an empty
                     ' cell.
-                    Lector.WriteLine("            <Data ss:Type=""String"">{0}</Data>", (DGV(k, i).Value.ToString.Trim))
+                    Lector.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape((DGV(k, i).Value.ToString.Trim)))
                 Catch ex As Exception
                     Lector.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

@@ -237,7 +237,7 @@ Public Class frmperfilesUN
                 wr.WriteLine("        <Cell ss:StyleID=""isi"">")
 
                 Try
-                    wr.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(j, i).Value.ToString().Trim)
+                    wr.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(j, i).Value.ToString().Trim))
                 Catch ex As Exception
                     wr.WriteLine("            <Data ss:Type=""String"">{0}</Data>", "")
                 End Try

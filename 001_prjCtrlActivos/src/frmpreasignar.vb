@@ -196,7 +196,7 @@ Public Class frmpreasignar
                 sw.WriteLine("        <Cell ss:StyleID=""isi"">")
                 ' A cell whose Value is Nothing throws here. The catch writes an empty cell, so
                 ' every row keeps the same number of cells as the header.
-                sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV(i, j).Value.ToString.Trim)
+                sw.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV(i, j).Value.ToString.Trim))
                 sw.WriteLine("        </Cell>")
             Catch ex As Exception
                 sw.WriteLine("        <Cell ss:StyleID=""isi"">")

@@ -103,7 +103,7 @@ Public Class frmreportesRefaHist
                 Writer.WriteLine("        <Cell ss:StyleID=""isi"">")
                 ' A DBNull value's ToString gives "", so empty database fields export as blank
                 ' cells. A Value of Nothing would throw here.
-                Writer.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(col, row).Value.ToString.Trim)
+                Writer.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(col, row).Value.ToString.Trim))
                 Writer.WriteLine("        </Cell>")
             Next
             Writer.WriteLine("        </Row>")

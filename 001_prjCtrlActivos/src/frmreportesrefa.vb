@@ -90,7 +90,7 @@ Public Class frmreportesrefa
             For I = 0 To DGV.Columns.Count - 1
                 Application.DoEvents()
                 writer.WriteLine("        <Cell ss:StyleID=""isi"">")
-                writer.WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(I, J).Value.ToString.Trim)
+                writer.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(I, J).Value.ToString.Trim))
                 writer.WriteLine("        </Cell>")
             Next
 

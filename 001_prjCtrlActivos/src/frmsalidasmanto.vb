@@ -896,7 +896,7 @@ Public Class frmsalidasmanto
                 .WriteLine("        <Row ss:StyleID=""ksg"" ss:utoFitHeight =""0"">")
                 For j = 0 To DGV.Columns.Count - 1
                     .WriteLine("        <Cell ss:StyleID=""isi"">")
-                    .WriteLine("            <Data ss:Type=""String"">{0}</Data>", DGV.Item(j, i).Value.ToString.Trim)
+                    .WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(j, i).Value.ToString.Trim))
                     .WriteLine("        </Cell>")
                 Next
                 .WriteLine("        </Row>")
