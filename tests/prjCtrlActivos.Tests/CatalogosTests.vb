@@ -140,6 +140,18 @@ Public Class CatalogosTests
         End Using
     End Sub
 
+    ''' <summary>A catalog entry with an ampersand in its name is exported into a well-formed workbook.</summary>
+    <Fact>
+    Public Sub ExportacionConAmpersand()
+        Db("INSERT INTO tblMarca (NombreMarca) VALUES (@p0)", "0&" & u)
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems("catmarca").PerformClick()
+            Dim f = Principal().ActiveMdiChild
+            Assert.Contains(Exportado(f), Function(r) r.Contains("0&" & u))
+            f.Close()
+        End Using
+    End Sub
+
     ''' <summary>"Sin Utilizar" lists only the entries no asset points at.</summary>
     <Theory>
     <InlineData("catarea", "tblArea", "NombreArea", "bieF_Area")>
