@@ -205,7 +205,7 @@ Public Class erpProyectos
     End Sub
 
     Private Sub cmdBusquedaNext_Click(sender As Object, e As EventArgs) Handles cmdBusquedaNext.Click
-        Dim texto As String = txtbus.Text.Replace("'", "''")
+        Dim texto As String = lfEscaparLike(txtbus.Text).Replace("'", "''")
         busca.Filter = "Nombre_Proyecto LIKE '%" & texto & "%' or Nombre_Comercial LIKE '%" & texto & "%' or Descripcion LIKE '%" & texto & "%'"
 
         Grid.Refresh()

@@ -225,7 +225,7 @@ Public Class erpSoftwares
     End Sub
 
     Private Sub cmdBusquedaNext_Click(sender As Object, e As EventArgs) Handles cmdBusquedaNext.Click
-        busca.Filter = "Nombre like '%" & lfSql(txtbus.Text) & "%'"
+        busca.Filter = "Nombre like '%" & lfSql(lfEscaparLike(txtbus.Text)) & "%'"
         Grid.Refresh()
 
     End Sub

@@ -218,7 +218,7 @@ Public Class erpclientes
     End Sub
 
     Private Sub cmdBusquedaNext_Click(sender As Object, e As EventArgs) Handles cmdBusquedaNext.Click
-        busca.Filter = "Nombre like '%" & lfTextoSql(txtbus.Text) & "%' or Nombre_Comercial like '%" & lfTextoSql(txtbus.Text) & "%'"
+        busca.Filter = "Nombre like '%" & lfTextoSql(lfEscaparLike(txtbus.Text)) & "%' or Nombre_Comercial like '%" & lfTextoSql(lfEscaparLike(txtbus.Text)) & "%'"
         Grid.Refresh()
     End Sub
 End Class

@@ -173,7 +173,7 @@ Public Class erpgiros
     End Sub
     Dim busca As New BindingSource
     Private Sub cmdBusquedaNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBusquedaNext.Click
-        busca.Filter = "Giro like '%" & Me.txtbus.Text.Replace("'", "''") & "%'"
+        busca.Filter = "Giro like '%" & lfEscaparLike(Me.txtbus.Text).Replace("'", "''") & "%'"
         Me.Grid.Refresh()
     End Sub
 

@@ -248,7 +248,7 @@ Public Class frmBajaRefacciones
     End Sub
 
     Private Sub cmdBusquedaNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBusquedaNext.Click
-        busca.Filter = cboFiltroColumna.Text & " like '%" & txtBusqueda.Text.Replace("'", "''") & "%'"
+        busca.Filter = cboFiltroColumna.Text & " like '%" & lfEscaparLike(txtBusqueda.Text).Replace("'", "''") & "%'"
         Grid.Refresh()
         lbltot.Text = "Total: " + Val(Grid.Rows.Count).ToString
     End Sub

@@ -178,7 +178,7 @@ count(*) as cantidad,
     End Sub
 
     Private Sub cmdBusquedaNext_Click(sender As System.Object, e As System.EventArgs) Handles cmdBusquedaNext.Click
-        busca.Filter = cboFiltroColumna.Text & " like '%" & txtBusqueda.Text & "%'"
+        busca.Filter = cboFiltroColumna.Text & " like '%" & lfEscaparLike(txtBusqueda.Text) & "%'"
         Grid.Refresh()
         lbltot.Text = "Total: " & Val(Grid.Rows.Count).ToString
     End Sub

@@ -259,7 +259,7 @@ Public Class frmpreasignar
     Private Sub cmdBusquedaNext_Click(sender As Object, e As EventArgs) Handles cmdBusquedaNext.Click
         ' The combo text is used as the column name. Apostrophes are doubled so they stay literal
         ' inside the LIKE pattern.
-        busca.Filter = Me.cboFiltroColumna.Text & " like '%" & Replace(Me.txtBusqueda.Text, "'", "''") & "%'"
+        busca.Filter = Me.cboFiltroColumna.Text & " like '%" & Replace(lfEscaparLike(Me.txtBusqueda.Text), "'", "''") & "%'"
         Grid.Refresh()
         ' After filtering, Rows.Count is the number of visible matching rows.
         lbltot.Text = "Total: " & Val(Grid.Rows.Count).ToString
