@@ -108,6 +108,21 @@ Public Class ErpTests
     End Sub
 
     <Fact>
+    Public Sub EmpresasDeEntregaBuscaUnCorchete()
+        Using ui As New Ui
+            Sesion.Entrar()
+            Dim k = Nuevo()
+            Db($"INSERT INTO tbl_empresasentrega (Nombre_Empresa_Entrega) VALUES ('[{k}')")
+            Dim f = Forms.erpempresasentrega
+            f.Show()
+            f.txtbus.Text = "[" & k
+            f.cmdBusquedaNext.PerformClick()
+            Assert.Equal(1, f.Grid.Rows.Cast(Of DataGridViewRow).Count(Function(r) Not r.IsNewRow))
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Clientes()
         Dim k = Nuevo(), giro = Db($"INSERT INTO tbl_giros (Giro) OUTPUT inserted.idgiros VALUES ('G{k}')")
         Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_clientes WHERE Nombre = 'N{k}'")
