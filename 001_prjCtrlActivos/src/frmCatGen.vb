@@ -172,7 +172,7 @@ Public Class frmCatGen
     ''' control.
     ''' </summary>
     Private Sub frmCatGen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If tsbGuardar.Enabled = True Then
+        If tsbGuardar.Visible = True Then
             If e.KeyCode = Keys.Enter Then
                 tsbGuardar_Click(e, New EventArgs())
             End If
