@@ -205,6 +205,7 @@ Public Class frmCentroCostos
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
         Dim sqlstring As String = ""
+        If idselec Is Nothing Then Exit Sub
         sqlstring = "DELETE FROM tblCentroCostos where idCentroCostos = '" + idselec.Replace("'", "''") + "'"
         If Val(lfGetDato("Select count(bieF_Centro_Costos) as conteo from tblBien where bieF_Centro_Costos = '" + idselec.Replace("'", "''") + "'", "conteo")) > 0 Then
             MessageBox.Show("Este Dato lo contiene algún elemento de la tabla de Bienes", "TortebexTrack")
