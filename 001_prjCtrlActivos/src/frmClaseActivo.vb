@@ -176,6 +176,7 @@ Public Class frmClaseActivo
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
         Dim Sql As String = ""
+        If idselec Is Nothing Then Exit Sub
 
         Sql = "DELETE FROM tblClaseActivo where idClaseActivo = '" & idselec.Replace("'", "''") & "'"
         ' The delete is refused while any tblTipoActivo row still uses this class. The count is
