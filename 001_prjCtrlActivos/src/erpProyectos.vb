@@ -163,6 +163,7 @@ Public Class erpProyectos
 
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
+        If idselec Is Nothing Then Exit Sub
         If MessageBox.Show("Está seguro de eliminar?", "TortebexTrack", MessageBoxButtons.YesNo) = DialogResult.Yes Then
 
             Dim sql As String = ""
