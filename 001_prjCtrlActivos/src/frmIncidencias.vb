@@ -174,6 +174,7 @@ Public Class frmIncidencias
     End Sub
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
+        If idselec Is Nothing Then Exit Sub
         If MessageBox.Show("Está seguro de eliminar?, la información relacionada al dato se eliminará", _
                 "TortebexTrack", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
             Dim Sql As String = ""
