@@ -168,6 +168,7 @@ Public Class frmLineas
     End Sub
 
     Private Sub tsbEliminar_Click(sender As System.Object, e As System.EventArgs) Handles tsbEliminar.Click
+        If idselec Is Nothing Then Exit Sub
 
         If MessageBox.Show("Está seguro de eliminar?, la información relacionada al dato se eliminará", "TortebexTrack", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
             Dim sqlinsert As String = ""
