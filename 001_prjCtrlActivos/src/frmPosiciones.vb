@@ -157,6 +157,7 @@ Public Class frmPosiciones
   End Sub
 
   Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
+    If idselec Is Nothing Then Exit Sub
 
     Dim query As String = ""
 
