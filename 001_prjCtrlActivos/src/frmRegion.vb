@@ -152,6 +152,7 @@ Public Class frmRegion
     End Sub
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
+        If idselec Is Nothing Then Exit Sub
         Dim sql As String = ""
         sql = "DELETE FROM tblRegion where idRegion = '" + idselec.Replace("'", "''") + "'"
 
