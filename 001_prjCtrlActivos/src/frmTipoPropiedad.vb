@@ -151,6 +151,7 @@ Public Class frmTipoPropiedad
     End Sub
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
+        If idselec Is Nothing Then Exit Sub
         Dim resp As String = ""
         Dim strSQL As String = ""
 
