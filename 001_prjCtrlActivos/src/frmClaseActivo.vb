@@ -219,7 +219,7 @@ Public Class frmClaseActivo
 
         ' With no rows the old file is already gone and nothing is written, so the Process.Start
         ' below fails and the error is ignored.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             frmAreas.ExportToExcel(Grid, ruta)
         End If
         Try
