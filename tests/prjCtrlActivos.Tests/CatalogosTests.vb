@@ -365,6 +365,82 @@ Public Class CatalogosTests
         End Using
     End Sub
 
+    ''' <summary>Status de Baja: with the first entry deleted, the entry shown next is the one edited, twice in a row.</summary>
+    <Fact>
+    Public Sub StatusBajaTrasBorrarLaPrimeraSeModificaLaSiguiente()
+        Db("INSERT INTO tblStatusBaja (stbStatusBaja) VALUES (@p0); INSERT INTO tblStatusBaja (stbStatusBaja) VALUES (@p1)", "00A" & u, "00B" & u)
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems("tsbCatStatusBaja").PerformClick()
+            Dim f = Forms.frmCatStatusBaja
+            Elegir(f.dgrdLista, "00A" & u)
+            f.tsbEliminar.PerformClick()
+            For Each n In {"00C", "00D"}
+                f.tsbModificar.PerformClick()
+                f.txtNombre.Text = n & u
+                f.tsbGuardar.PerformClick()
+            Next
+            Assert.Equal({0, 0, 1}, {Cuenta("tblStatusBaja", "stbStatusBaja", "00B" & u), Cuenta("tblStatusBaja", "stbStatusBaja", "00C" & u), Cuenta("tblStatusBaja", "stbStatusBaja", "00D" & u)})
+        End Using
+    End Sub
+
+    ''' <summary>Centro de Costos: Nuevo after a cancelled Modificar adds the entry and leaves the other as it was.</summary>
+    <Fact>
+    Public Sub CentroCostosNuevoTrasCancelarUnCambioSeAgrega()
+        Db("INSERT INTO tblCentroCostos (NombreCC, CodigoSAPCC, idUnidadNegocio) VALUES (@p0, '', 1)", "CC" & u)
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems("catcc").PerformClick()
+            Dim f = Forms.frmCentroCostos
+            Elegir(f.Grid, "CC" & u)
+            f.tsbModificar.PerformClick()
+            f.tsbCancelar.PerformClick()
+            f.tsbNuevo.PerformClick()
+            f.txtNombre.Text = "NUEVO" & u
+            f.tsbGuardar.PerformClick()
+            Assert.Equal({1, 1}, {Cuenta("tblCentroCostos", "NombreCC", "CC" & u), Cuenta("tblCentroCostos", "NombreCC", "NUEVO" & u)})
+        End Using
+    End Sub
+
+    ''' <summary>Clase de Activo: an entry without SAP code, chosen after another, is the one deleted.</summary>
+    <Fact>
+    Public Sub ClaseActivoSinCodigoSeBorraLaElegida()
+        Db("INSERT INTO tblClaseActivo (NombreCA, CodigoSAP) VALUES (@p0, '1'); INSERT INTO tblClaseActivo (NombreCA) VALUES (@p1)", "CA" & u, "CN" & u)
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems("catca").PerformClick()
+            Dim f = Forms.frmClaseActivo
+            Elegir(f.Grid, "CA" & u)
+            Elegir(f.Grid, "CN" & u)
+            f.tsbEliminar.PerformClick()
+            Assert.Equal({1, 0}, {Cuenta("tblClaseActivo", "NombreCA", "CA" & u), Cuenta("tblClaseActivo", "NombreCA", "CN" & u)})
+        End Using
+    End Sub
+
+    ''' <summary>Estaciones: Eliminar on the grid's blank new-row line deletes nothing and does not fail.</summary>
+    <Fact>
+    Public Sub EstacionEliminarEnLaLineaNuevaNoFalla()
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems("catestacion").PerformClick()
+            Dim f = Forms.frmEstacion
+            f.Grid.CurrentCell = f.Grid.Rows(f.Grid.NewRowIndex).Cells(1)
+            f.tsbEliminar.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>Empleados: an employee imported without extension or tag shows them empty, and Nuevo clears the mail.</summary>
+    <Fact>
+    Public Sub EmpleadoImportadoNoMuestraDatosDelAnterior()
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, funPuesto, fun_mail, funExtension, funEstacion, funImagen, funTag, bloqueado) VALUES (@p0, 'CON DATOS', 'P', 'c@x', '11', 'E1', '', 'TC', 0)", "C" & u)
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, funPuesto, fun_mail) VALUES (@p0, 'IMPORTADO', 'P', 'd@x')", "D" & u)
+        Using ui As New Ui
+            Principal().ToolStripMenuItem29.PerformClick()
+            Dim f = Forms.frmEmpleados
+            ElegirEmpleado(f, "C" & u)
+            ElegirEmpleado(f, "D" & u)
+            Assert.Equal({"", ""}, {f.txtNoExtension.Text, f.TxtTag.Text})
+            f.tsbNuevo.PerformClick()
+            Assert.Equal("", f.txtmail.Text)
+        End Using
+    End Sub
+
     ''' <summary>Log de Cambios lists an asset's logged change of the chosen days with the asset's data.</summary>
     <Fact>
     Public Sub LogDeCambiosListaElCambioDelBien()
