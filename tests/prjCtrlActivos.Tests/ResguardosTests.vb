@@ -350,8 +350,13 @@ Public Class ResguardosTests
             Assert.Equal("FS " & u, f.txtNombre.Text)
             f.tsbModificar.PerformClick()
             f.txtNombre.Text = "OTRO " & u
+            f.txtmail.Text = "otro@x"
             f.tsbGuardar.PerformClick()
             Assert.Equal("OTRO " & u, Db("SELECT funNombre_Usuario FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "1"))
+            Protegido(f.dgrdLista, "OnCellClick", New DataGridViewCellEventArgs(1, 0))
+            f.tsbModificar.PerformClick()
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("otro@x", Db("SELECT fun_mail FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "1"))
             f.tsbEliminar.PerformClick()
             Assert.Equal(0, Db("SELECT COUNT(*) FROM tblFuncSistemas WHERE funNo_Empleado = @p0", "N" & u & "1"))
             Assert.Equal(0, f.dgrdLista.Rows.Count)
