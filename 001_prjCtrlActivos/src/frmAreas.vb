@@ -224,7 +224,7 @@ Public Class frmAreas
 
         ' With no rows no file is written. The open attempt below then fails, and that error is
         ' ignored.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             ExportToExcel(Grid, name)
         End If
         Try

@@ -515,7 +515,7 @@ Public Class frmEntradaVig
             Exit Sub
         End Try
 
-        If Me.Grid.RowCount > 0 Then
+        If Me.Grid.RowCount > 0 AndAlso Not (Me.Grid.RowCount = 1 AndAlso Me.Grid.Rows(0).IsNewRow) Then
             Call ExportToExcel(Me.Grid)
         End If
 

@@ -1620,7 +1620,7 @@ a1:
             Exit Sub
         End Try
 
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             ExportToExcel(Grid)
         End If
 

@@ -247,7 +247,7 @@ Partial Public Class frmInventarios
             Exit Sub
         End Try
 
-        If DGV.RowCount > 0 Then
+        If DGV.RowCount > 0 AndAlso Not (DGV.RowCount = 1 AndAlso DGV.Rows(0).IsNewRow) Then
             ExportToExcel(DGV)
         End If
         Try

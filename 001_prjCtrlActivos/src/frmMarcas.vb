@@ -230,7 +230,7 @@ Public Class frmMarcas
             Exit Sub
         End Try
 
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             frmAreas.ExportToExcel(Grid, psNombreArch)
         End If
 

@@ -258,7 +258,7 @@ Public Class frmModelo
             Exit Sub
         End Try
 
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             frmAreas.ExportToExcel(Grid, sFile)
         End If
         Try

@@ -366,7 +366,7 @@ Public Class frmPendienteUbica
             Exit Sub
         End Try
 
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             Call ExportToExcel(Grid, excel)
         End If
         Try

@@ -876,7 +876,7 @@ Public Class frmPermisosES
             Exit Sub
         End Try
 
-        If Grid.RowCount > 0 Then ExportToExcel(Grid)
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then ExportToExcel(Grid)
 
         Try
             System.Diagnostics.Process.Start("C:\ControlActivos\CONSULTA.xls")

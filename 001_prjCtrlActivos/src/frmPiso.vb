@@ -266,7 +266,7 @@ Public Class frmPiso
             Me.Cursor = Cursors.Arrow
             Return
         End Try
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             My.Forms.frmAreas.ExportToExcel(Grid, strDocNombre)
         End If
         Try

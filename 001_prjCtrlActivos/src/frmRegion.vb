@@ -208,7 +208,7 @@ Public Class frmRegion
 
         ' With no rows nothing is written. The file was already deleted, so opening it below fails
         ' and that error is ignored.
-        If Me.Grid.RowCount > 0 Then frmAreas.ExportToExcel(Me.Grid, ArchivoExcel)
+        If Me.Grid.RowCount > 0 AndAlso Not (Me.Grid.RowCount = 1 AndAlso Me.Grid.Rows(0).IsNewRow) Then frmAreas.ExportToExcel(Me.Grid, ArchivoExcel)
 
         Try
             Process.Start("C:\ControlActivos\CONSULTA.xls")

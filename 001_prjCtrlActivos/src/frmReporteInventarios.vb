@@ -36,7 +36,7 @@ Public Class frmReporteInventarios
 
         ' With an empty grid no file is written. The open below then fails, and its Try hides the
         ' error.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             ExportToExcel(Grid)
         End If
 

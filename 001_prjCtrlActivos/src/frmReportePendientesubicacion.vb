@@ -141,7 +141,7 @@ Public Class frmReportePendientesubicacion
 
         ' With no rows nothing is written. Process.Start then finds no file, and that error is
         ' ignored below.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             ExportToExcel(Grid)
         End If
 

@@ -1290,7 +1290,7 @@ Public Class frmSolicitar
             Me.Cursor = Cursors.Arrow
             Exit Sub
         End Try
-        If DataGridView2.RowCount > 0 Then
+        If DataGridView2.RowCount > 0 AndAlso Not (DataGridView2.RowCount = 1 AndAlso DataGridView2.Rows(0).IsNewRow) Then
             ExportToExcel(DataGridView2)
         End If
         Try

@@ -243,7 +243,7 @@ Public Class frmTermino
 
         ' With no rows nothing is written. Any earlier file was already deleted, so the Start
         ' below fails and the failure is ignored.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             ExportToExcel(Grid)
         End If
 

@@ -203,7 +203,7 @@ Public Class frmTipoPropiedad
             Me.Cursor = Cursors.Arrow
             Exit Sub
         End Try
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             My.Forms.frmAreas.ExportToExcel(Grid, Archivo)
 
         End If

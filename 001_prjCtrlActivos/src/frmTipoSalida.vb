@@ -224,7 +224,7 @@ Public Class frmTipoSalida
         End Try
         ' With zero rows no file is written, and the open attempt below fails silently because the
         ' old file was already deleted.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             Call frmAreas.ExportToExcel(Grid, lstrFile)
         End If
         Try

@@ -642,7 +642,7 @@ Public Class frmUNPendientes
             Exit Sub
         End Try
 
-        If dgrdBienes.RowCount > 0 Then
+        If dgrdBienes.RowCount > 0 AndAlso Not (dgrdBienes.RowCount = 1 AndAlso dgrdBienes.Rows(0).IsNewRow) Then
             ExportToExcel(dgrdBienes)
         End If
 

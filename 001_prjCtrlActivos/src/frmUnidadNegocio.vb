@@ -306,7 +306,7 @@ Public Class frmUnidadNegocio
             Exit Sub
         End Try
 
-        If Me.Grid.RowCount > 0 Then
+        If Me.Grid.RowCount > 0 AndAlso Not (Me.Grid.RowCount = 1 AndAlso Me.Grid.Rows(0).IsNewRow) Then
             My.Forms.frmAreas.ExportToExcel(Me.Grid, FileToCreate)
         End If
 

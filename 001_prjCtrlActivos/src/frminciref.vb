@@ -320,7 +320,7 @@ Public Class frminciref
 
         ' With no rows nothing is written; the old file is already deleted, so the open below
         ' fails silently.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             ExportToExcel(Grid)
         End If
 

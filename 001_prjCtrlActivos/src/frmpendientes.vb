@@ -664,7 +664,7 @@ Public Class frmpendientes
         End Try
         ' With an empty grid no file is written, and the open attempt below fails quietly because
         ' the old file was deleted.
-        If dgrdBienes.RowCount > 0 Then
+        If dgrdBienes.RowCount > 0 AndAlso Not (dgrdBienes.RowCount = 1 AndAlso dgrdBienes.Rows(0).IsNewRow) Then
             ExportToExcel(dgrdBienes)
         End If
         Try

@@ -161,7 +161,7 @@ Public Class frmperfilesUN
             Exit Sub
         End Try
 
-        If dgrdBienes.RowCount > 0 Then ExportToExcel(dgrdBienes)
+        If dgrdBienes.RowCount > 0 AndAlso Not (dgrdBienes.RowCount = 1 AndAlso dgrdBienes.Rows(0).IsNewRow) Then ExportToExcel(dgrdBienes)
         Try
             System.Diagnostics.Process.Start("C:\ControlActivos\CONSULTA.xls")
         Catch ex As Exception

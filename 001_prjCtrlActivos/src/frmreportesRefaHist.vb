@@ -23,7 +23,7 @@ Public Class frmreportesRefaHist
             Me.Cursor = Cursors.Arrow
             Return
         End Try
-        If Grid.RowCount > 0 Then ExportToExcel(Grid)
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then ExportToExcel(Grid)
         Try
             Process.Start("C:\ControlActivos\CONSULTA.xls")
         Catch ex As Exception

@@ -27,7 +27,7 @@ Public Class frmreportesrefa
             Exit Sub
         End Try
 
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             ExportToExcel(Grid)
         End If
         Try

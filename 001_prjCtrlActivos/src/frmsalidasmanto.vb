@@ -925,7 +925,7 @@ Public Class frmsalidasmanto
         End Try
         ' With an empty grid nothing is written. The old file was already deleted, so opening it
         ' below fails and the error is ignored.
-        If Grid.RowCount > 0 Then
+        If Grid.RowCount > 0 AndAlso Not (Grid.RowCount = 1 AndAlso Grid.Rows(0).IsNewRow) Then
             ExportToExcel(Grid)
         End If
         Try
