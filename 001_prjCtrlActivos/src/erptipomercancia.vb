@@ -187,6 +187,7 @@ Public Class erptipomercancia
     End Sub
 
     Private Sub tsbEliminar_Click(sender As Object, e As EventArgs) Handles tsbEliminar.Click
+        If idselec Is Nothing Then Exit Sub
         If MessageBox.Show("Está seguro de eliminar?", "TortebexTrack", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
             Dim query As String = ""
