@@ -22,7 +22,7 @@ Partial Public Class frmImportarDB
             Return
         End Try
         Dim q As Integer = 0
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()

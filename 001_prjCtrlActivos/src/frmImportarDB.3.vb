@@ -143,7 +143,7 @@ Partial Public Class frmImportarDB
         ' Adaptarse al tamaño de nuestra tabla
         Dim dCount As Integer = 0
 
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         System.Windows.Forms.Application.DoEvents()
@@ -191,7 +191,7 @@ Partial Public Class frmImportarDB
         End Try
         Dim linea As Integer = 0
 
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         System.Windows.Forms.Application.DoEvents()

@@ -45,7 +45,7 @@ Partial Public Class frmImportarDB
 
         Fila = 0
 
-        pgb.Maximum = DSFullInfo.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(DSFullInfo.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         System.Windows.Forms.Application.DoEvents()
@@ -276,7 +276,7 @@ Partial Public Class frmImportarDB
         End Try
         nElem = 0
 
-        pgb.Maximum = DSFullInfo.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(DSFullInfo.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         System.Windows.Forms.Application.DoEvents()
@@ -361,7 +361,7 @@ SALTE:
         End Try
         nElem = 0
 
-        pgb.Maximum = DSFullInfo.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(DSFullInfo.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         System.Windows.Forms.Application.DoEvents()
@@ -476,7 +476,7 @@ SALTE:
         End Try
         nElem = 0
 
-        pgb.Maximum = DSFullInfo.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(DSFullInfo.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         System.Windows.Forms.Application.DoEvents()

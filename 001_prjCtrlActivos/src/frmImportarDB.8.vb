@@ -105,7 +105,7 @@ Partial Public Class frmImportarDB
             ' Each row calls PerformStep once, and PerformStep stops at Maximum. With 10 rows,
             ' Maximum is 9 and the bar starts at 1, so it fills after 8 steps and the last 2 steps
             ' leave it at 9.
-            pgb.Maximum = ds.Tables(0).Rows.Count - 1
+            pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
             pgb.Step = 1
@@ -184,7 +184,7 @@ Partial Public Class frmImportarDB
             ins = 0
             rep = 0
             Dim a As Integer = 0
-            pgb.Maximum = ds.Tables(0).Rows.Count - 1
+            pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
             pgb.Step = 1
@@ -318,7 +318,7 @@ Partial Public Class frmImportarDB
             lblProgreso.Text = "Tipo de Centro de Costos..."
             pgbProgreso.Value = 16
             Application.DoEvents()
-            pgb.Maximum = ds_ce.Tables(0).Rows.Count - 1
+            pgb.Maximum = Math.Max(ds_ce.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
             pgb.Step = 1
@@ -408,7 +408,7 @@ Partial Public Class frmImportarDB
             pgbProgreso.Value = 17
             Application.DoEvents()
             'Funcionarios
-            pgb.Maximum = ds_fu.Tables(0).Rows.Count - 1
+            pgb.Maximum = Math.Max(ds_fu.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
             pgb.Step = 1

@@ -23,7 +23,7 @@ Partial Public Class frmImportarDB
 
         ' Maximum is set before Minimum, and the bar starts at 1 with one step per row. With N
         ' rows the bar runs from 1 to N-1, and PerformStep stops at Maximum.
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         pgb.Step = 1
@@ -184,7 +184,7 @@ Partial Public Class frmImportarDB
         adp.TableMappings.Add("Table", "Test")
         ds = New DataSet
         adp.Fill(ds)
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         pgb.Step = 1
@@ -394,7 +394,7 @@ Partial Public Class frmImportarDB
 
         Dim xx As Integer = 1
 
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -503,7 +503,7 @@ Partial Public Class frmImportarDB
 
         Dim xx As Integer = 1
 
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()

@@ -29,7 +29,7 @@ Partial Public Class frmImportarDB2
         Dim nCont As Integer = 0
         ' With 11 rows, Maximum is 10 and the bar starts at 1. PerformStep stops at Maximum, so
         ' the bar stays full once it has stepped 9 times.
-        pgb.Maximum = dsAccess.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dsAccess.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -142,7 +142,7 @@ Partial Public Class frmImportarDB2
             Exit Sub
         End Try
         Dim nCont As Integer = 0
-        pgb.Maximum = dsAccess.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dsAccess.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()

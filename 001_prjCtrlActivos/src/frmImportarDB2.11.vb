@@ -34,7 +34,7 @@ Partial Public Class frmImportarDB2
         pasos = 0
         ' With 10 data rows the bar runs from 1 to 9. Each non-blank row steps by 1, and
         ' PerformStep stops at Maximum.
-        pgb.Maximum = dtSet.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dtSet.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         ' DoEvents repaints the form between rows. It also lets other UI events run while the
@@ -175,7 +175,7 @@ Partial Public Class frmImportarDB2
         End Try
 
         pasos = 0
-        pgb.Maximum = dtSet.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dtSet.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -273,7 +273,7 @@ Partial Public Class frmImportarDB2
         End Try
 
         pasos = 0
-        pgb.Maximum = dtSet.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dtSet.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -376,7 +376,7 @@ Partial Public Class frmImportarDB2
         End Try
 
         pasos = 0
-        pgb.Maximum = dtSet.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dtSet.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -479,7 +479,7 @@ Partial Public Class frmImportarDB2
         End Try
 
         pasos = 0
-        pgb.Maximum = dtSet.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dtSet.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()

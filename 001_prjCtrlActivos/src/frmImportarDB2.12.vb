@@ -33,7 +33,7 @@ Partial Public Class frmImportarDB2
         End Try
 
         Dim contador As Integer = 0
-        pgb.Maximum = ds.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(ds.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()

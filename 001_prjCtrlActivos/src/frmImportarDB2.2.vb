@@ -440,7 +440,7 @@ Partial Class frmImportarDB2
         cont = 0
 
 
-        pgb.Maximum = oleDs.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(oleDs.Tables(0).Rows.Count - 1, 1)
 
         pgb.Minimum = 1
         pgb.Value = 1

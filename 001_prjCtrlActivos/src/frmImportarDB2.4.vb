@@ -28,7 +28,7 @@ Partial Public Class frmImportarDB2
         Dim c As Integer = 0
 
         ' PerformStep runs once per processed row, so the bar is sized from the row count.
-        pgb.Maximum = dset.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dset.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -96,7 +96,7 @@ Siguiente2:
 
         Dim c As Integer = 0
 
-        pgb.Maximum = dset.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dset.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -145,7 +145,7 @@ Siguiente2:
 
         Dim c As Integer = 0
 
-        pgb.Maximum = dset.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dset.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -223,7 +223,7 @@ Siguiente2:
 
         Dim c As Integer = 0
 
-        pgb.Maximum = dset.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dset.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()

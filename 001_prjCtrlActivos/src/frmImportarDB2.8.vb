@@ -130,7 +130,7 @@ Partial Public Class frmImportarDB2
             ' The row bar runs from 1 to Count - 1 and PerformStep stops at Maximum. With 10 rows
             ' the range is 1..9, so the bar fills one row before the loop ends. Maximum is set
             ' before Minimum on each reset.
-            pgb.Maximum = dsEmpresa.Tables(0).Rows.Count - 1
+            pgb.Maximum = Math.Max(dsEmpresa.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
             pgb.Step = 1
@@ -225,7 +225,7 @@ Partial Public Class frmImportarDB2
             insertEmpresa = 0
             layerNew = 0
             layerRepetido = 0
-            pgb.Maximum = dsClaseactivo.Tables(0).Rows.Count - 1
+            pgb.Maximum = Math.Max(dsClaseactivo.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
             pgb.Step = 1
@@ -391,7 +391,7 @@ Partial Public Class frmImportarDB2
             pgbProgreso.Value = 16
             Application.DoEvents()
 
-            pgb.Maximum = dsCentroC.Tables(0).Rows.Count - 1
+            pgb.Maximum = Math.Max(dsCentroC.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
             pgb.Step = 1
@@ -493,7 +493,7 @@ encontro_producto:
             Application.DoEvents()
 
             'funcionarios
-            pgb.Maximum = dsFuncionarios.Tables(0).Rows.Count - 1
+            pgb.Maximum = Math.Max(dsFuncionarios.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
             pgb.Step = 1

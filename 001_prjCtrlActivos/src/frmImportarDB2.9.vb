@@ -20,7 +20,7 @@ Partial Public Class frmImportarDB2
 
         ' PerformStep stops at Maximum. With N rows and a start at 1, the bar is full after N-2
         ' steps, and later steps have no visible effect.
-        pgb.Maximum = dfilas.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dfilas.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         pgb.Step = 1
@@ -162,7 +162,7 @@ Partial Public Class frmImportarDB2
         Dim dfilas As New DataSet
         da.Fill(dfilas)
 
-        pgb.Maximum = dfilas.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dfilas.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         pgb.Step = 1
@@ -350,7 +350,7 @@ Partial Public Class frmImportarDB2
         filanum = 0
 
 
-        pgb.Maximum = dfilas.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dfilas.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()
@@ -447,7 +447,7 @@ Partial Public Class frmImportarDB2
         filanum = 0
 
 
-        pgb.Maximum = dfilas.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(dfilas.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         Application.DoEvents()

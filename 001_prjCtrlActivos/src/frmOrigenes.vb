@@ -288,7 +288,7 @@ Public Class frmOrigenes
         total = 0
         ' The bar advances once per processed row and PerformStep stops at Maximum. For example,
         ' 11 data rows give a range of 1 to 10.
-        pgb.Maximum = HojasEx_DataSet.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(HojasEx_DataSet.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         ' The loop runs on the UI thread; DoEvents lets the bar repaint between rows.

@@ -237,7 +237,7 @@ count(*) as cantidad,
             Exit Sub
         End Try
         Dim contFilas As Integer = 0
-        pgb.Maximum = MyExcelDataSet.Tables(0).Rows.Count - 1
+        pgb.Maximum = Math.Max(MyExcelDataSet.Tables(0).Rows.Count - 1, 1)
         pgb.Minimum = 1
         pgb.Value = 1
         System.Windows.Forms.Application.DoEvents()
