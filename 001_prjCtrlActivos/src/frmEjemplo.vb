@@ -110,12 +110,6 @@ Public Class frmEjemplo
         End Select
     End Sub
 
-    Private Sub lfLiberarImagen(ByVal pControl As Control)
-        Dim img As System.Drawing.Image = pControl.BackgroundImage
-        pControl.BackgroundImage = Nothing
-        If img IsNot Nothing Then img.Dispose()
-    End Sub
-
     Private Function lfSql(ByVal valor As String) As String
         Return Replace(valor, "'", "''")
     End Function

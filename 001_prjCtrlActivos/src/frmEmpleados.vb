@@ -402,16 +402,10 @@ Public Class frmEmpleados
 
     End Sub
 
-    Private Sub lfLiberarImagen()
-        Dim img As System.Drawing.Image = logo.BackgroundImage
-        logo.BackgroundImage = Nothing
-        If img IsNot Nothing Then img.Dispose()
-    End Sub
-
     Private Sub LimpImagen()
         txtImagen.Text = ""
         Try
-            lfLiberarImagen()
+            lfLiberarImagen(logo)
         Catch ex As Exception
 
         End Try
@@ -422,7 +416,7 @@ Public Class frmEmpleados
         Try
             txtImagen.Text = ""
             Try
-                lfLiberarImagen()
+                lfLiberarImagen(logo)
             Catch ex As Exception
 
             End Try
@@ -595,7 +589,7 @@ Public Class frmEmpleados
     '=======================================================================================================
     Sub cargarImagen()
         Try
-            lfLiberarImagen()
+            lfLiberarImagen(logo)
             logo.BackgroundImage = Image.FromFile(lfRutaInventarios() & "images\" & Trim(txtImagen.Text))
             logo.BackgroundImageLayout = ImageLayout.Stretch
 

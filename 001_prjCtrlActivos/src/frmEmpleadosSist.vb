@@ -485,7 +485,7 @@ Public Class frmEmpleadosSist
 
             txtImagen.Text = ""
             Try
-                lfQuitarImagen()
+                lfLiberarImagen(logo)
             Catch ex As Exception
 
             End Try
@@ -691,17 +691,9 @@ Public Class frmEmpleadosSist
 
     End Sub
 
-    Private Sub lfQuitarImagen()
-        Dim imgAnt As System.Drawing.Image = logo.BackgroundImage
-        logo.BackgroundImage = Nothing
-        If imgAnt IsNot Nothing Then
-            imgAnt.Dispose()
-        End If
-    End Sub
-
     Public Sub cargarImagen()
         Try
-            lfQuitarImagen()
+            lfLiberarImagen(logo)
 
             ' Path is the inventory folder + "images\" + the trimmed name. An empty name points at
             ' the folder itself and leaves the picture blank.

@@ -1187,6 +1187,13 @@ Module mdlFunciones
     End Function
 #End Region
 
+    ''' <summary>The control's background image is taken off and disposed, so its file is no longer held.</summary>
+    Public Sub lfLiberarImagen(ByVal pControl As Control)
+        Dim img As System.Drawing.Image = pControl.BackgroundImage
+        pControl.BackgroundImage = Nothing
+        If img IsNot Nothing Then img.Dispose()
+    End Sub
+
     ''' <summary>The text with [, ], * and % each put in brackets, so a LIKE filter of a DataView takes them as themselves.</summary>
     Public Function lfEscaparLike(ByVal pstrTexto As String) As String
         Dim sb As New System.Text.StringBuilder
