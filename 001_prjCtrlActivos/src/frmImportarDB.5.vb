@@ -30,7 +30,10 @@ Partial Public Class frmImportarDB
         Dim lrango As Long
         Dim li As Integer
         Dim liAlmacen As Long
+        Dim liErrores As Long
+        Dim cnnConsulta As SqlConnection = Nothing
 
+        Try
         'abre el libro
         excelLibro = excel.Workbooks.Open(pstrRuta)
         ' Only the first worksheet of the workbook is read.
@@ -41,7 +44,7 @@ Partial Public Class frmImportarDB
         'ejecuta la importación
         Dim cmdConsulta As New SqlCommand
         Dim strSQL As String = ""
-        Dim cnnConsulta As SqlConnection = pfAbrirConexionEx()
+        cnnConsulta = pfAbrirConexionEx()
 
 
         cnnConsulta.Open()
@@ -102,8 +105,8 @@ Partial Public Class frmImportarDB
 
         '******************EN ESTE FOR, obtiene los datos de acuerdo al rango de arriba
         For li = 1 To UBound(misDatos)
-            ' A row whose insert throws does not advance the bar. The next chunk starts from the
-            ' bar value, not from the row after the last one read.
+            ' A row whose insert throws is counted and still advances the bar, so the next chunk
+            ' starts from the row after the last one read.
             Try
                 liAlmacen += 1
                 ' Clearing per row restarts lfParametro names at @p0 for each INSERT.
@@ -298,6 +301,11 @@ Partial Public Class frmImportarDB
                 ' run here.
                 System.Windows.Forms.Application.DoEvents()
             Catch ex As Exception
+                liErrores += 1
+                Try
+                    pgbProgreso.Value += 1
+                Catch
+                End Try
             End Try
         Next li
 
@@ -311,16 +319,26 @@ Partial Public Class frmImportarDB
         If strIdioma = "INGLES" Then
             strMensaje = "This process has finished correctly"
         End If
+        If liErrores > 0 Then
+            If strIdioma = "INGLES" Then
+                strMensaje = strMensaje & vbCrLf & liErrores & " rows could not be imported."
+            Else
+                strMensaje = strMensaje & vbCrLf & liErrores & " registros no se pudieron importar."
+            End If
+        End If
         MsgBox(strMensaje, MsgBoxStyle.Information, "Importar DB")
 Salir:
+        Finally
+        If cnnConsulta IsNot Nothing Then cnnConsulta.Dispose()
         cnnConsulta = Nothing
         ' False closes without saving and without a prompt. Quit then closes the Excel instance
         ' started above.
-        excelLibro.Close(False)
+        If excelLibro IsNot Nothing Then excelLibro.Close(False)
         excel.Quit()
         excelHoja = Nothing
         excelLibro = Nothing
         excel = Nothing
+        End Try
     End Sub
 
     ''' <summary>
