@@ -57,6 +57,7 @@ Partial Public Class frmImportarDB
            vbCrLf + "Preciona NO para actualizar los datos existentes", "Sustituir",
            MessageBoxButtons.YesNoCancel)
         If pintRes = System.Windows.Forms.DialogResult.Cancel Then
+            pcnConn.Close()
             Call pobjLibro.Close(False)
             Call pobjAcad.Quit()
             Exit Sub
@@ -64,6 +65,7 @@ Partial Public Class frmImportarDB
 
 
         If pintRes = System.Windows.Forms.DialogResult.No Then
+            Do
             If plngY = 0 Then
                 plngY = pgbProgreso.Minimum
                 plngProgMax = pgbProgreso.Maximum
@@ -295,15 +297,16 @@ Partial Public Class frmImportarDB
                     lblProgreso.Text = CStr(pgbProgreso.Value - (pgbProgreso.Minimum - 1)) + " de " +
                                        CStr(pgbProgreso.Maximum - (pgbProgreso.Minimum - 1)) +
                                        " registros."
-                    Try
-                        pgbProgreso.Value += 1
-                    Catch ex As Exception
-                    End Try
-
                     System.Windows.Forms.Application.DoEvents()
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
+                Try
+                    pgbProgreso.Value += 1
                 Catch ex As Exception
                 End Try
             Next
+            Loop While pgbProgreso.Value <> plngProgMax
         ElseIf pintRes = System.Windows.Forms.DialogResult.Yes Then
 
 
@@ -314,6 +317,10 @@ Partial Public Class frmImportarDB
                 pcmdTmp.CommandTimeout = 30
             Catch ex As Exception
                 MsgBox("Error " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Tortebex-Track")
+                pcnConn.Close()
+                Call pobjLibro.Close(False)
+                Call pobjAcad.Quit()
+                Exit Sub
             End Try
 
         Else
@@ -395,6 +402,7 @@ Partial Public Class frmImportarDB
                         pstrTmp = pstrTmp + ", bieF_Estado_Conserv"
                         pstrTmp = pstrTmp + ", bieF_Tipo_Usuario"
                         pstrTmp = pstrTmp + ", bieF_Observ"
+                        pstrTmp = pstrTmp + ", bieF_No_Folio_Resguardo"
                         pstrTmp = pstrTmp + ", bieF_Restringido"
                         pstrTmp = pstrTmp + ", bieF_TipoEqmto"
                         pstrTmp = pstrTmp + ", bieC_IniGtia"
@@ -461,6 +469,7 @@ Partial Public Class frmImportarDB
                         pstrTmp = pstrTmp + ", '" + Mid(pfVerifStr(pvarValor(pintY, 43)), 1, 12) + "'"
                         pstrTmp = pstrTmp + ", '" + Mid(pfVerifStr(pvarValor(pintY, 44)), 1, 50) + "'"
                         pstrTmp = pstrTmp + ", '" + Mid(pfVerifStr(pvarValor(pintY, 45)), 1, 150) + "'"
+                        pstrTmp = pstrTmp + ", '" + Mid(pfVerifStr(pvarValor(pintY, 46)), 1, 10) + "'"
                         pstrTmp = pstrTmp + ", '" + "False" + "'"
                         pstrTmp = pstrTmp + ", '" + Mid(pfVerifStr(pvarValor(pintY, 47)), 1, 50) + "'"
                         pstrTmp = pstrTmp + ", " + pfFechaSQL(CDate(IIf(IsDate(pvarValor(pintY, 48)),
@@ -480,14 +489,13 @@ Partial Public Class frmImportarDB
                         lblProgreso.Text = CStr(pgbProgreso.Value - (pgbProgreso.Minimum - 1)) + " de " +
                                            CStr(pgbProgreso.Maximum - (pgbProgreso.Minimum - 1)) +
                                            " registros."
-                        Try
-                            pgbProgreso.Value += 1
-                        Catch ex As Exception
-                        End Try
-
                         System.Windows.Forms.Application.DoEvents()
                     Catch ex As Exception
                         MsgBox(ex.Message)
+                    End Try
+                    Try
+                        pgbProgreso.Value += 1
+                    Catch ex As Exception
                     End Try
                 Next
 
@@ -506,6 +514,7 @@ Partial Public Class frmImportarDB
         MsgBox(pstrMsg, MsgBoxStyle.Information, "Importar DB")
         End If
 
+        If pcnConn IsNot Nothing Then pcnConn.Close()
         pcnConn = Nothing
         Call pobjLibro.Close(False)
         Call pobjAcad.Quit()
