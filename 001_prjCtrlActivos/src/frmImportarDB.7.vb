@@ -129,6 +129,7 @@ Partial Public Class frmImportarDB
         mySqlCmd.Connection = myConn
         ' The timeout applies to each DELETE separately.
         mySqlCmd.CommandTimeout = 120 '2 minutes
+        Try
 
         pfExecQuery("DELETE FROM tblBien", mySqlCmd)
         pfExecQuery("DELETE FROM tblFuncionarios", mySqlCmd)
@@ -151,6 +152,9 @@ Partial Public Class frmImportarDB
 
         pfExecQuery("DELETE FROM tblCategEq", mySqlCmd)
         pfExecQuery("DELETE FROM tblTipoEqpmto", mySqlCmd)
+        Finally
+            myConn.Close()
+        End Try
 
         pgbProgreso.Style = ProgressBarStyle.Blocks
         MsgBox("Se ha limpiado la base de datos.", MsgBoxStyle.Information, "Limpiar Base de Datos")
@@ -166,6 +170,7 @@ Partial Public Class frmImportarDB
 
         Dim strPrevNoEmplado As String = ""
         Dim strPrevNombreUsuario As String = ""
+        Dim myConn As SqlConnection = Nothing
 
         lblStatus.Text = "Creando Catalogo de Funcionarios..."
         lblProgreso.Text = "Calculando..."
@@ -183,7 +188,7 @@ Partial Public Class frmImportarDB
             strQuery &= " FROM tblBien"
             strQuery &= " ORDER By bieF_No_Empleado ASC"
 
-            Dim myConn As SqlConnection = pfAbrirConexionEx()
+            myConn = pfAbrirConexionEx()
             myConn.Open()
             Dim objAdapter As New SqlDataAdapter(strQuery, myConn)
             Dim objDataSet As New DataSet
@@ -200,11 +205,11 @@ Partial Public Class frmImportarDB
             pgbProgreso.Value = 0
             pgbProgreso.Maximum = objDataSet.Tables(0).Rows.Count
             For intRow = 0 To objDataSet.Tables(0).Rows.Count - 1 Step 1
-                strNoEmpleado = objDataSet.Tables(0).Rows(intRow).Item("bieF_No_Empleado")
-                strNombreUsuario = objDataSet.Tables(0).Rows(intRow).Item("bieF_Nombre_Usuario")
-                strPuesto = objDataSet.Tables(0).Rows(intRow).Item("bieF_Puesto")
-                strExtension = objDataSet.Tables(0).Rows(intRow).Item("bieF_No_Extension")
-                strEstacion = objDataSet.Tables(0).Rows(intRow).Item("bieF_No_Estacion")
+                strNoEmpleado = objDataSet.Tables(0).Rows(intRow).Item("bieF_No_Empleado").ToString()
+                strNombreUsuario = objDataSet.Tables(0).Rows(intRow).Item("bieF_Nombre_Usuario").ToString()
+                strPuesto = objDataSet.Tables(0).Rows(intRow).Item("bieF_Puesto").ToString()
+                strExtension = objDataSet.Tables(0).Rows(intRow).Item("bieF_No_Extension").ToString()
+                strEstacion = objDataSet.Tables(0).Rows(intRow).Item("bieF_No_Estacion").ToString()
 
                 ' Rows with both number and name blank are skipped, as are rows repeating the
                 ' previous number and name.
@@ -253,6 +258,8 @@ Partial Public Class frmImportarDB
             Next intRow
         Catch Ex As Exception
 
+        Finally
+            If myConn IsNot Nothing Then myConn.Close()
         End Try
     End Sub
 
@@ -267,6 +274,7 @@ Partial Public Class frmImportarDB
         Application.DoEvents()
 
         Dim strQuery As String
+        Dim myConn As SqlConnection = Nothing
 
         Try
             strQuery = "SELECT DISTINCT "
@@ -275,7 +283,7 @@ Partial Public Class frmImportarDB
             strQuery &= "LTrim(RTrim(" & pstrSourceFldName & ")) AS " & pstrSourceFldName & " "
             strQuery &= " FROM " & pstrSourceTableName
 
-            Dim myConn As SqlConnection = pfAbrirConexionEx()
+            myConn = pfAbrirConexionEx()
             myConn.Open()
             Dim objAdapter As New SqlDataAdapter(strQuery, myConn)
             Dim objDataSet As New DataSet
@@ -289,7 +297,7 @@ Partial Public Class frmImportarDB
             pgbProgreso.Value = 0
             pgbProgreso.Maximum = objDataSet.Tables(0).Rows.Count
             For intRow = 0 To objDataSet.Tables(0).Rows.Count - 1 Step 1
-                strValor = objDataSet.Tables(0).Rows(intRow).Item(pstrSourceFldName)
+                strValor = objDataSet.Tables(0).Rows(intRow).Item(pstrSourceFldName).ToString()
 
                 strQuery = "INSERT INTO " & pstrDestinationTableName & " ("
                 strQuery &= pstrDestinationFldName & ""
@@ -315,6 +323,8 @@ Partial Public Class frmImportarDB
 
         Catch Ex As Exception
 
+        Finally
+            If myConn IsNot Nothing Then myConn.Close()
         End Try
 
     End Sub
