@@ -87,10 +87,9 @@ Partial Public Class frmImportarDB
                     query = query & " UPDATE " & tabla & " SET " & columna & " = '" & (r(0).ToString.Trim.ToUpper.Replace("'", "''")) & "', " & idcolumna & " = " & Val(idexiste) & ", CBSAP = '" & r(2).ToString.Trim.ToUpper.Replace("'", "''") & "' WHERE " & columna & " = '" & (r(0).ToString.Trim.ToUpper.Replace("'", "''")) & "'"
                     query = query & " END"
                 Else
-                    ' This branch takes every row with non-empty column 0, whatever the sheet
-                    ' name. The "ipoActiv" test below is therefore reached only when column 0 is
-                    ' empty.
-                    If r(0).ToString.Trim.ToUpper.Length > 0 Then
+                    ' This branch takes rows with non-empty column 0 on sheets not named like
+                    ' "ipoActiv". Rows of other sheets with empty column 0 are skipped.
+                    If r(0).ToString.Trim.ToUpper.Length > 0 AndAlso Not hoja.Contains("ipoActiv") Then
                         query = ""
                         query = query & "IF (NOT EXISTS(SELECT * FROM " & tabla & " WHERE " & columna & " = '" & (r(0).ToString.Trim.ToUpper.Replace("'", "''")) & "'))" & " "
                         query = query & "  BEGIN"
@@ -108,6 +107,8 @@ Partial Public Class frmImportarDB
                         query = query & " INSERT INTO " & tabla & "(" & columna & ", " & idcolumna & ") "
                         query = query & " VALUES('" & r(0).ToString.Trim.ToUpper.Replace("'", "''") & "', " & Val(idexiste) & ") "
                         query = query & " END"
+                    Else
+                        Continue For
                     End If
                 End If
                 query = pfExecQuery(query, Nothing)
@@ -331,9 +332,8 @@ Partial Public Class frmImportarDB
                 If resu.Contains("0") Then
                     noerr = noerr + 1
                     Try
-                        ' The grid shows column 0, which is not the imported column when nocolumna
-                        ' is not 0.
-                        Dim row0 As String() = New String() {hoja, r(0).ToString.Trim.ToUpper, "ERROR", cc.ToString}
+                        ' The grid shows the imported column.
+                        Dim row0 As String() = New String() {hoja, r(nocolumna).ToString.Trim.ToUpper, "ERROR", cc.ToString}
                         Me.DataGridView1.Rows.Add(row0)
                     Catch ex As Exception
 
@@ -403,10 +403,10 @@ Partial Public Class frmImportarDB
         Dim cc As Integer = 0
         For Each r As DataRow In ds.Tables(0).Rows
             cc = cc + 1
-            ' The first row with an empty column 0 is treated as the end of data. Exit Sub also
-            ' skips the summary rows below, so an early blank row leaves no totals in the grid.
+            ' The first row with an empty column 0 is treated as the end of data. Exit For leaves
+            ' the loop, so the summary rows below are still added.
             If r(0).ToString.Trim.ToUpper.Length <= 0 Then
-                Exit Sub
+                Exit For
             End If
 
             If xx < 10 Then
@@ -513,7 +513,7 @@ Partial Public Class frmImportarDB
         For Each r As DataRow In ds.Tables(0).Rows
             cc = cc + 1
             If r(0).ToString.Trim.ToUpper.Length <= 0 Then
-                Exit Sub
+                Exit For
             End If
 
             If xx < 10 Then
@@ -558,8 +558,8 @@ Partial Public Class frmImportarDB
             ' doubled.
             query = query & "values (" & nums("Folio") & "," & nums("idBien") & ",'" & r("ispendiente").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("istransito").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("iscompleto").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("isfacturado").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("iscambiofolio").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("iscancelado").ToString.Trim.ToUpper.Replace("'", "''") & "'," & nums("idPisoS") & "," & nums("idUNS") & ""
             ' Each date goes through CDate, which parses with the current culture, and then
-            ' through pfFechaSQL. An empty or unparsable date cell throws here.
-            query = query & "," & nums("idUNE") & "," & nums("idResponsable") & "," & nums("idTipoSalida") & "," & pfFechaSQL(CDate(r("feReg").ToString.Trim)) & "," & pfFechaSQL(CDate(r("fePendiente").ToString.Trim)) & "," & pfFechaSQL(CDate(r("feTransito").ToString.Trim)) & "," & pfFechaSQL(CDate(r("feCompleto").ToString.Trim)) & "," & pfFechaSQL(CDate(r("fePermisoProv").ToString.Trim)) & "," & nums("folioAnt") & "," & nums("idRespCF") & "," & nums("idRespC") & ",'" & r("entrega").ToString.Trim.ToUpper.Replace("'", "''") & "')"
+            ' through pfFechaSQL. An empty date cell is sent as NULL; an unparsable one throws here.
+            query = query & "," & nums("idUNE") & "," & nums("idResponsable") & "," & nums("idTipoSalida") & "," & fechaSQL(r("feReg")) & "," & fechaSQL(r("fePendiente")) & "," & fechaSQL(r("feTransito")) & "," & fechaSQL(r("feCompleto")) & "," & fechaSQL(r("fePermisoProv")) & "," & nums("folioAnt") & "," & nums("idRespCF") & "," & nums("idRespC") & ",'" & r("entrega").ToString.Trim.ToUpper.Replace("'", "''") & "')"
             Dim resu As String
             resu = pfExecQuery(query, Nothing)
             If resu.Contains("-") Then
@@ -621,6 +621,11 @@ Partial Public Class frmImportarDB
         End If
         literal = ""
         Return False
+    End Function
+
+    Private Function fechaSQL(ByVal valor As Object) As String
+        If valor Is Nothing OrElse valor.ToString.Trim.Length = 0 Then Return "NULL"
+        Return pfFechaSQL(CDate(valor.ToString.Trim)).ToString
     End Function
 
 End Class
