@@ -225,7 +225,7 @@ Partial Class frmImportarDB
         'ctp
         '
         Me.ctp.AutoSize = True
-        Me.ctp.Location = New System.Drawing.Point(18, 177)
+        Me.ctp.Location = New System.Drawing.Point(18, 200)
         Me.ctp.Name = "ctp"
         Me.ctp.Size = New System.Drawing.Size(95, 17)
         Me.ctp.TabIndex = 24
