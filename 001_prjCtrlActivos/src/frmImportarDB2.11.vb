@@ -59,11 +59,12 @@ Partial Public Class frmImportarDB2
                 ban = True
                 Try
                     If reg("CLAVE").ToString.Trim.ToUpper.Length > 0 Then
-                        ' Order matters: an exact match on all five fields is checked first, so an
-                        ' unchanged row counts as repeated and sends no SQL. Otherwise a matching
+                        ' Order matters: an exact match on all six fields is checked first (a blank
+                        ' LLEVA_SERIE matching a stored NULL), so an unchanged row counts as repeated
+                        ' and sends no SQL. Otherwise a matching
                         ' CLAVE updates the other fields, a match on the four descriptive fields
                         ' updates CLAVE, and anything else is inserted.
-                        If Val(getdato("SELECT count(linea) as dato FROM " & tabla & " WHERE linea='" & SqlTexto(reg("LINEA").ToString.Trim.ToUpper) & "' and descripcion='" & SqlTexto(reg("DESCRIPCION").ToString.Trim.ToUpper) & "' and marca='" & SqlTexto(reg("MARCA").ToString.Trim.ToUpper) & "' and modelo='" & SqlTexto(reg("MODELO").ToString.Trim.ToUpper) & "'  and clave='" & SqlTexto(reg("CLAVE").ToString.Trim.ToUpper) & "'", "dato")) > 0 Then
+                        If Val(getdato("SELECT count(linea) as dato FROM " & tabla & " WHERE linea='" & SqlTexto(reg("LINEA").ToString.Trim.ToUpper) & "' and descripcion='" & SqlTexto(reg("DESCRIPCION").ToString.Trim.ToUpper) & "' and marca='" & SqlTexto(reg("MARCA").ToString.Trim.ToUpper) & "' and modelo='" & SqlTexto(reg("MODELO").ToString.Trim.ToUpper) & "'  and clave='" & SqlTexto(reg("CLAVE").ToString.Trim.ToUpper) & "' and (llevaserie=" & SqlNumero(reg("LLEVA_SERIE").ToString.Trim) & " or llevaserie is null and " & SqlNumero(reg("LLEVA_SERIE").ToString.Trim) & " is null)", "dato")) > 0 Then
                             ban = False
                         ElseIf Val(getdato("SELECT count(linea) as dato FROM " & tabla & " WHERE clave='" & SqlTexto(reg("CLAVE").ToString.Trim.ToUpper) & "'", "dato")) > 0 Then
                             query = query & " UPDATE " & tabla & " SET linea='" & SqlTexto(reg("LINEA").ToString.Trim.ToUpper) & "',descripcion='" & SqlTexto(reg("DESCRIPCION").ToString.Trim.ToUpper) & "',marca='" & SqlTexto(reg("MARCA").ToString.Trim.ToUpper) & "',modelo='" & SqlTexto(reg("MODELO").ToString.Trim.ToUpper) & "',llevaserie=" & SqlNumero(reg("LLEVA_SERIE").ToString.Trim)
@@ -572,9 +573,9 @@ Partial Public Class frmImportarDB2
     ''' </summary>
     Private Function SqlNumero(ByVal valor As String) As String
         Dim numero As Decimal
-        ' An empty value is returned unchanged, without quotes.
+        ' An empty value is returned as NULL, without quotes.
         If String.IsNullOrEmpty(valor) Then
-            Return valor
+            Return "NULL"
         End If
         ' Parsing uses InvariantCulture with Float. So 1.5 and 1E3 stay bare, while 1,5 is not a
         ' number here and becomes '1,5'.
