@@ -38,20 +38,18 @@ Partial Public Class frmImportarDB2
 
         For Each Row As DataRow In dset.Tables(0).Rows()
             c += 1
-            ' A blank business unit ends the scan and returns 0, even if earlier rows were already
-            ' listed in the grid.
-            If Row("UnidadNegocio").ToString.Trim.ToUpper.Length <= 0 Then Exit Function
+            ' A blank business unit is skipped and the scan goes on with the next row.
+            If Row("UnidadNegocio").ToString.Trim.ToUpper.Length <= 0 Then Continue For
             existe = 0
             Dim cat As String = Row("UnidadNegocio").ToString.Trim.ToUpper
             ' The query sorts by this column, so equal values are adjacent. Only the first row of
             ' each run is compared and listed.
             If unidadnegocio <> cat Then
                 unidadnegocio = cat
-                ' A match with the stored UnidadNegocio setting jumps past the loop and returns
-                ' whatever was flagged before it.
+                ' A match with the stored UnidadNegocio setting is not listed, and the scan goes on
+                ' with the following values.
                 If GetSetting("ControldeActivos", "General", "UnidadNegocio", "").ToUpper.Trim = cat Then
                     existe = 1
-                    GoTo Siguiente2
                 End If
                 If existe <> 1 Then
                     Try
@@ -103,15 +101,19 @@ Siguiente2:
 
         pgb.Step = 1
 
+        valid = 1
         For Each Row As DataRow In dset.Tables(0).Rows()
             c += 1
-            ' A blank first cell ends the scan with a result of 0.
-            If Row(0).ToString.Trim.ToUpper.Length <= 0 Then Exit Function
+            ' A blank first cell is skipped.
+            If Row(0).ToString.Trim.ToUpper.Length <= 0 Then Continue For
             Dim cat As String = Row(0).ToString.Trim.ToUpper
             If unidadnegocio <> cat Then
-                ' Stops at the first row matching the configured unit. valid is never set here, so
-                ' the result is 1 only when the file can't be read.
-                If GetSetting("ControldeActivos", "General", "UnidadNegocio", "").ToUpper.Trim = cat Then Exit For
+                ' Stops at the first row matching the configured unit and returns 0. Without a
+                ' match the result is 1.
+                If GetSetting("ControldeActivos", "General", "UnidadNegocio", "").ToUpper.Trim = cat Then
+                    valid = 0
+                    Exit For
+                End If
                 unidadnegocio = cat
             End If
             pgb.PerformStep()
@@ -169,9 +171,8 @@ Siguiente2:
 
         For Each Row As DataRow In dset.Tables(0).Rows()
             c += 1
-            ' A blank cell jumps past the assignment of valid, so the function returns 0 even if
-            ' rows were listed.
-            If Row(0).ToString.Trim.ToUpper.Length <= 0 Then GoTo Siguiente2
+            ' A blank cell is skipped and the scan goes on with the next row.
+            If Row(0).ToString.Trim.ToUpper.Length <= 0 Then Continue For
             cuenta = 0
 
             Dim cat As String = Row(0).ToString.Trim.ToUpper
@@ -274,7 +275,7 @@ Siguiente2:
 
         For Each Row As DataRow In dset.Tables(0).Rows()
             c += 1
-            If Row(0).ToString.Trim.ToUpper.Length <= 0 Then GoTo Siguiente2
+            If Row(0).ToString.Trim.ToUpper.Length <= 0 Then Continue For
 
             cuenta = 0
             ' colhoja must select floor, building, location and region in this order, because
@@ -310,9 +311,8 @@ Siguiente2:
                 If cuenta <> 1 Then
                     Try
                         valid = 1
-                        ' The fourth grid column holds the catalog SQL text here, not a row
-                        ' position.
-                        Dim renglon() As String = {"Piso", cat, "NUEVO DATO " & colhoja, sSql}
+                        ' The fourth grid column holds c, the 1-based position in sorted order.
+                        Dim renglon() As String = {"Piso", cat, "NUEVO DATO " & colhoja, c.ToString}
                         DataGridView1.Rows.Add(renglon)
                     Catch ex As Exception
 
