@@ -27,8 +27,10 @@ Partial Public Class frmImportarDB2
         Dim lngIdx As Long
         Dim lngTotal As Long
         Dim lngRegistro As Integer
-        Dim mobjCnn As SqlConnection
+        Dim mobjCnn As SqlConnection = Nothing
+        Dim lngErrores As Long = 0
 
+        Try
         ' If this check fails, nothing is deleted or inserted and only the Excel cleanup runs.
         If (lfVerificaSiContinuar(mobjHoja)) Then
             Dim mblnOk As Boolean = False
@@ -66,6 +68,7 @@ Partial Public Class frmImportarDB2
                 mobjCmd.CommandTimeout = 30
             Catch ex As Exception
                 MsgBox("Error " & ex.Message, MsgBoxStyle.Critical, "Tortebex-Track")
+                GoTo Salir_Cancel
             End Try
 
 
@@ -77,7 +80,7 @@ Partial Public Class frmImportarDB2
                     lngTotal = 0
                 Else
                     ' Each later block starts at the current progress value. That value goes up by
-                    ' one only for a row whose insert ran without error. It must stay in step with
+                    ' one for every row read, whether its insert ran or not. It must stay in step with
                     ' the rows read, or rows are reread or skipped.
                     lngIdx = pgbProgreso.Value
                 End If
@@ -94,7 +97,7 @@ Partial Public Class frmImportarDB2
                 strArreglo = mobjHoja.Range("B" & lngIdx, "BK" & (lngIdx + dblAvance)).Value
                 For lngRegistro = 1 To UBound(strArreglo)
 
-                    ' A failed row is dropped without any message, and the loop goes on with the
+                    ' A failed row is counted and reported at the end, and the loop goes on with the
                     ' next array row.
                     Try
 
@@ -320,7 +323,8 @@ Partial Public Class frmImportarDB2
                         System.Windows.Forms.Application.DoEvents()
 
                     Catch ex As Exception
-
+                        lngErrores += 1
+                        pgbProgreso.Value = CInt(Math.Min(lngIdx + lngRegistro, dblFinal))
                     End Try
 
                 Next
@@ -342,19 +346,30 @@ Partial Public Class frmImportarDB2
                     strmsj = "El proceso ha terminado exitosamente."
             End Select
 
+            If lngErrores > 0 Then
+                If GetSetting("ControldeActivos", "General", "idioma", "ESPANOL") = "INGLES" Then
+                    strmsj = "The process finished, but " & lngErrores & " rows were not imported."
+                Else
+                    strmsj = "El proceso terminó, pero " & lngErrores & " registros no se importaron."
+                End If
+            End If
+
             MsgBox(strmsj, MsgBoxStyle.Information, "Importar DB")
 
         End If
 
-' This is reached both after the import and from every cancel path. The workbook is closed without
-' saving, and the Excel instance started above is quit.
-Salir_Cancel:
+        Finally
+' This runs after the import, on every cancel path and when an exception escapes. The workbook is
+' closed without saving, and the Excel instance started above is quit.
+        If mobjCnn IsNot Nothing Then mobjCnn.Close()
         mobjCnn = Nothing
         mobjLibro.Close(False)
         mobjApp.Quit()
         mobjHoja = Nothing
         mobjLibro = Nothing
         mobjApp = Nothing
+        End Try
+Salir_Cancel:
     End Sub
 
     ''' <summary>
