@@ -6,7 +6,7 @@ Partial Public Class frmImportarDB2
 
     Private Sub lfImportar(pstrRuta As String)
 
-        Dim cnn As SqlClient.SqlConnection
+        Dim cnn As SqlClient.SqlConnection = Nothing
         Dim intContador, lngIniCiclo As Long
         Dim intMaxContador As Long
         Dim intRegsRestantes As Long
@@ -19,8 +19,9 @@ Partial Public Class frmImportarDB2
         Dim xlQueHoja As Integer = 1
 
         Dim excApp As New Microsoft.Office.Interop.Excel.Application
-        Dim excLibro As Microsoft.Office.Interop.Excel.Workbook
+        Dim excLibro As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim excHoja As Microsoft.Office.Interop.Excel.Worksheet
+        Try
         excLibro = excApp.Workbooks.Open(pstrRuta)
         excHoja = excLibro.Worksheets(xlQueHoja)
         Dim varArray(,) As Object
@@ -38,12 +39,11 @@ Partial Public Class frmImportarDB2
             Dim MsgboxQ As MsgBoxResult = MessageBox.Show("Sustituir la base de datos con la importación. " & vbCrLf & "Preciona NO para actualizar los datos existentes", "Sustituir", MessageBoxButtons.YesNoCancel)
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
             If MsgboxQ = MsgBoxResult.Cancel Then
-                excLibro.Close(False)
-                excApp.Quit()
                 Exit Sub
             ElseIf MsgboxQ = MsgBoxResult.No Then
 
 
+                Do
                 If intContador = 0 Then
                     intContador = pgbProgreso.Minimum
                     intMaxContador = pgbProgreso.Maximum
@@ -250,17 +250,18 @@ Partial Public Class frmImportarDB2
 
 
                         End If
-                        lblProgreso.Text = pgbProgreso.Value - (pgbProgreso.Minimum - 1) & " de " & pgbProgreso.Maximum - (pgbProgreso.Minimum - 1) & " registros."
-                        Try
-                            pgbProgreso.Value += 1
-                        Catch ex As Exception
-                            'No hacer nada
-                        End Try
-                        Application.DoEvents()
+                    Catch ex As Exception
+                        MsgBox(ex.Message)
+                    End Try
+                    lblProgreso.Text = pgbProgreso.Value - (pgbProgreso.Minimum - 1) & " de " & pgbProgreso.Maximum - (pgbProgreso.Minimum - 1) & " registros."
+                    Try
+                        pgbProgreso.Value += 1
                     Catch ex As Exception
                         'No hacer nada
                     End Try
+                    Application.DoEvents()
                 Next
+                Loop Until pgbProgreso.Value = intMaxContador
 
 
 
@@ -273,6 +274,7 @@ Partial Public Class frmImportarDB2
                     cnnCommand.CommandTimeout = 30
                 Catch ex As Exception
                     MsgBox("Error " & ex.Message(), MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Tortebex-Track")
+                    Exit Sub
                 End Try
 
                 Do
@@ -343,6 +345,7 @@ Partial Public Class frmImportarDB2
                             strSQL = strSQL & ", bieF_Estado_Conserv"
                             strSQL = strSQL & ", bieF_Tipo_Usuario"
                             strSQL = strSQL & ", bieF_Observ"
+                            strSQL = strSQL & ", bieF_No_Folio_Resguardo"
                             strSQL = strSQL & ", bieF_Restringido"
                             strSQL = strSQL & ", bieF_TipoEqmto"
                             strSQL = strSQL & ", bieC_IniGtia"
@@ -403,6 +406,7 @@ Partial Public Class frmImportarDB2
                             strSQL = strSQL & ", '" & Mid(mdlFunciones.pfVerifStr(varArray(i, 43)), 1, 12) & "'"
                             strSQL = strSQL & ", '" & Mid(mdlFunciones.pfVerifStr(varArray(i, 44)), 1, 50) & "'" '50'
                             strSQL = strSQL & ", '" & Mid(mdlFunciones.pfVerifStr(varArray(i, 45)), 1, 150) & "'"
+                            strSQL = strSQL & ", '" & Mid(mdlFunciones.pfVerifStr(varArray(i, 46)), 1, 10) & "'"
                             strSQL = strSQL & ", '" & "False" & "'"
 
                             strSQL = strSQL & ", '" & Mid(mdlFunciones.pfVerifStr(varArray(i, 47)), 1, 50) & "'" '54'
@@ -421,16 +425,16 @@ Partial Public Class frmImportarDB2
                             '**************************************************************************************************************************************************
                             '**************************************************************************************************************************************************
 
-                            lblProgreso.Text = pgbProgreso.Value - (pgbProgreso.Minimum - 1) & " de " & pgbProgreso.Maximum - (pgbProgreso.Minimum - 1) & " registros."
-                            Try
-                                pgbProgreso.Value += 1
-                            Catch ex As Exception
-                                'No hacer nada
-                            End Try
-                            Application.DoEvents()
                         Catch ex As Exception
                             MsgBox(ex.Message)
                         End Try
+                        lblProgreso.Text = pgbProgreso.Value - (pgbProgreso.Minimum - 1) & " de " & pgbProgreso.Maximum - (pgbProgreso.Minimum - 1) & " registros."
+                        Try
+                            pgbProgreso.Value += 1
+                        Catch ex As Exception
+                            'No hacer nada
+                        End Try
+                        Application.DoEvents()
                     Next
 
                 Loop Until pgbProgreso.Value = intMaxContador
@@ -450,13 +454,16 @@ Partial Public Class frmImportarDB2
 
         End If
 
+        Finally
+        If cnn IsNot Nothing Then cnn.Close()
         cnn = Nothing
-        excLibro.Close(False)
+        If excLibro IsNot Nothing Then excLibro.Close(False)
         excApp.Quit()
 
         excHoja = Nothing
         excLibro = Nothing
         excApp = Nothing
+        End Try
 
     End Sub
 
