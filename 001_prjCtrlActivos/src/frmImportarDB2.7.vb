@@ -147,6 +147,7 @@ Partial Public Class frmImportarDB2
         ' Marquee style because the DELETE statements report no progress.
         pgbProgreso.Style = System.Windows.Forms.ProgressBarStyle.Marquee
         connection = pfAbrirConexionEx()
+        Try
         connection.Open()
         comman.Connection = connection
         ' Gives each DELETE up to 120 seconds.
@@ -170,7 +171,11 @@ Partial Public Class frmImportarDB2
         pfExecQuery("DELETE FROM tblRegistro", comman)
         pfExecQuery("DELETE FROM tblCategEq", comman)
         pfExecQuery("DELETE FROM tblTipoEqpmto", comman)
-        pgbProgreso.Style = System.Windows.Forms.ProgressBarStyle.Blocks
+        Finally
+            pgbProgreso.Style = System.Windows.Forms.ProgressBarStyle.Blocks
+            comman.Dispose()
+            connection.Dispose()
+        End Try
 
         MsgBox("Se ha limpiado la base de datos.", MsgBoxStyle.Information, "Limpiar Base de Datos")
     End Sub
@@ -209,11 +214,11 @@ Partial Public Class frmImportarDB2
             pgbProgreso.Value = 0
             pgbProgreso.Maximum = dset.Tables(0).Rows.Count
             For iIntCt = 0 To dset.Tables(0).Rows.Count - 1
-                istrNoEmpleado = CType(dset.Tables(0).Rows(iIntCt)("bieF_No_Empleado"), String)
-                istrNombreUsuario = CType(dset.Tables(0).Rows(iIntCt)("bieF_Nombre_Usuario"), String)
-                istrPuesto = CType(dset.Tables(0).Rows(iIntCt)("bieF_Puesto"), String)
-                istrNoExtension = CType(dset.Tables(0).Rows(iIntCt)("bieF_No_Extension"), String)
-                istrNoEstacion = CType(dset.Tables(0).Rows(iIntCt)("bieF_No_Estacion"), String)
+                istrNoEmpleado = Convert.ToString(dset.Tables(0).Rows(iIntCt)("bieF_No_Empleado"))
+                istrNombreUsuario = Convert.ToString(dset.Tables(0).Rows(iIntCt)("bieF_Nombre_Usuario"))
+                istrPuesto = Convert.ToString(dset.Tables(0).Rows(iIntCt)("bieF_Puesto"))
+                istrNoExtension = Convert.ToString(dset.Tables(0).Rows(iIntCt)("bieF_No_Extension"))
+                istrNoEstacion = Convert.ToString(dset.Tables(0).Rows(iIntCt)("bieF_No_Estacion"))
                 ' Rows with neither an employee number nor a name are not inserted.
                 If istrNoEmpleado = "" And istrNombreUsuario = "" Then GoTo Sig
                 ' A row whose number and name match the row just before is skipped, so only the
@@ -238,7 +243,7 @@ Partial Public Class frmImportarDB2
                 istrSQL &= ", @Extension"
                 istrSQL &= ", @Estacion"
                 istrSQL &= ")"
-                ' A failed insert is ignored and does not advance the bar, so the bar can stop
+                ' A failed insert is logged in the grid and does not advance the bar, so the bar can stop
                 ' short of its maximum.
                 Try
                     command.CommandText = istrSQL
@@ -254,10 +259,15 @@ Partial Public Class frmImportarDB2
                     ' Lets the labels and the bar repaint during long loops.
                     System.Windows.Forms.Application.DoEvents()
                 Catch ex As Exception
+                    DataGridView1.Rows.Add("tblFuncionarios", istrNoEmpleado, "ERROR", ex.Message)
                 End Try
 Sig:
             Next
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Importar DB")
+        Finally
+            command.Dispose()
+            If connection IsNot Nothing Then connection.Dispose()
         End Try
     End Sub
 
@@ -298,7 +308,7 @@ Sig:
             ' Añadimos registros
             For iIntCt = 0 To dset.Tables(0).Rows.Count - 1
 
-                istrValor = CType(dset.Tables(0).Rows(iIntCt)(pstrSourceFldName), String)
+                istrValor = Convert.ToString(dset.Tables(0).Rows(iIntCt)(pstrSourceFldName))
                 istrSQL = "INSERT INTO " & pstrDestinationTableName & " ("
                 istrSQL &= pstrDestinationFldName
                 istrSQL &= ") VALUES ("
@@ -317,9 +327,14 @@ Sig:
                     lblProgreso.Text = CStr(pgbProgreso.Value) & " de " & CStr(pgbProgreso.Maximum) & " registros."
                     System.Windows.Forms.Application.DoEvents()
                 Catch ex As Exception
+                    DataGridView1.Rows.Add(pstrDestinationTableName, istrValor, "ERROR", ex.Message)
                 End Try
             Next
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Importar DB")
+        Finally
+            command.Dispose()
+            If connection IsNot Nothing Then connection.Dispose()
         End Try
     End Sub
 
