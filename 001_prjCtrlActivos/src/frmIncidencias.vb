@@ -32,6 +32,8 @@ Public Class frmIncidencias
     End Sub
 
     Private Sub tsbCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
+        ismod = False
+        txtNombre.Text = CStr(txtNombre.Tag)
         lfHabilitarControles(False)
     End Sub
 
