@@ -136,7 +136,8 @@ Partial Public Class frmInventarios
         Catch ex As Exception
 
             adapter2.Dispose()
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         Dim enc As Integer = 0
