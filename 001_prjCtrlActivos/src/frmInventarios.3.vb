@@ -233,6 +233,7 @@ Partial Public Class frmInventarios
             Erase strData
 
         Catch exc As Exception
+            MessageBox.Show(exc.Message)
 
         End Try
 
@@ -255,6 +256,8 @@ Partial Public Class frmInventarios
             Da.Dispose()
             Cn.Close()
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Exit Sub
 
         End Try
 
@@ -269,6 +272,8 @@ Partial Public Class frmInventarios
 
         If Not My.Computer.FileSystem.FileExists(strFile) Then
             lfPlantillaNoEncontrada(True, Me.Text)
+            xlApp.Quit()
+            Marshal.ReleaseComObject(xlApp)
             Exit Sub
         End If
 
@@ -281,8 +286,8 @@ Partial Public Class frmInventarios
         dgvReporte2.Columns.RemoveAt(0)
 
         ' After these four lines the thread culture is en-US. The saved original is put back only
-        ' in the middle, so en-US stays in force for the Excel calls and after this method
-        ' returns.
+        ' in the middle, so en-US stays in force for the Excel calls until the export finishes,
+        ' when the original is restored.
         Dim originalCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
         Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
         Thread.CurrentThread.CurrentCulture = originalCulture
@@ -301,6 +306,7 @@ Partial Public Class frmInventarios
             lfExportarFilas(dgvReporte2, xlSheet, intRow, intMaxRows, intRow)
         Next
         xlApp.Visible = True
+        Thread.CurrentThread.CurrentCulture = originalCulture
 
         xlSheet = Nothing
         xlApp = Nothing
@@ -407,6 +413,7 @@ Partial Public Class frmInventarios
         sqlgroupc = sqlgroupc + or_
 
         Dim o_data As DataTable = pfExecQuerySelect(consulta, Cn).Tables(0)
+        Cn.Close()
         ' The day and month are not zero-padded and there is one name per calendar day, so a
         ' second export on the same day replaces the first.
         FlNm = "C:\ControlActivos\INVENTARIOS\" & "INVENTARIO " & Now.Day & "-" & Now.Month & "-" & Now.Year
@@ -427,6 +434,8 @@ Partial Public Class frmInventarios
         Dim colm As String() = {"TAG", "TAG ANTERIOR", "DESCRIPCION", "MARCA", "MODELO", "SERIE", "ORDEN DE COMPRA", "OBSERVACION", "EMPRESA", "UNIDAD DE NEGOCIO", "EDIFICIO", "PISO", "AREA", "CENTRO DE COSTOS", "CLASE DE ACTIVO", "TIPO DE PROPIEDAD", "TIPO DE ACTIVO", "FECHA DE ULTIMO INVENTARIO", "UBICACION", "REGION", "ESTACION", "USUARIO QUIEN RESGUARDA", "ESTADO DE INVENTARIO"}
         If o_data.Rows.Count > 0 Then
             ExportToExceldt(o_data, colm)
+        Else
+            MessageBox.Show("No hay datos para exportar", "TortebexTrack")
         End If
         Try
             ' When no rows came back no workbook is written, and the previous file was already
