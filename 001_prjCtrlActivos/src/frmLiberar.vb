@@ -51,8 +51,8 @@ Public Class frmLiberar
         Try
 
 
-            Grid.Columns("idConceptos_salidas").Visible = False
             lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            Grid.Columns("idConceptos_salidas").Visible = False
         Catch ex As Exception
 
         End Try
@@ -64,7 +64,7 @@ Public Class frmLiberar
         Dim sql As String = ""
 
 
-        sql += " SELECT estado_ref as Estado,no_inventario,tblrelacion.linea,tblrelacion.descripcion,tblrelacion.marca,tblrelacion.modelo,IIF(idref_recomendada=idrefacciones,'NO HAY RELACION SOLICITUDES','SI HAY RELACION SOLICITUDES') as comparacion"
+        sql += " SELECT estado_ref as Estado,no_inventario,tblrelacion.linea,tblrelacion.descripcion,tblrelacion.marca,tblrelacion.modelo,IIF(idref_recomendada=idrefacciones,'SI HAY RELACION SOLICITUDES','NO HAY RELACION SOLICITUDES') as comparacion"
         sql += " FROM [JalvofenBD].[dbo].tblRefacciones"
         sql += " left join [tblSolicitudes_Ref] on idRef_recomendada = idRefacciones"
         sql += " inner join [tblrelacion] on idrel = idrelacion"
@@ -78,7 +78,7 @@ Public Class frmLiberar
                 Dim sql As String = ""
 
 
-                sql += " SELECT estado_ref as Estado,no_inventario,tblrelacion.linea,tblrelacion.descripcion,tblrelacion.marca,tblrelacion.modelo,IIF(idref_recomendada=idrefacciones,'NO HAY RELACION SOLICITUDES','SI HAY RELACION SOLICITUDES') as comparacion"
+                sql += " SELECT estado_ref as Estado,no_inventario,tblrelacion.linea,tblrelacion.descripcion,tblrelacion.marca,tblrelacion.modelo,IIF(idref_recomendada=idrefacciones,'SI HAY RELACION SOLICITUDES','NO HAY RELACION SOLICITUDES') as comparacion"
                 sql += " FROM [JalvofenBD].[dbo].tblRefacciones"
                 sql += " left join [tblSolicitudes_Ref] on idRef_recomendada = idRefacciones"
                 sql += " inner join [tblrelacion] on idrel = idrelacion"
