@@ -174,7 +174,7 @@ Public Class frmLineas
             Dim sqlinsert As String = ""
             ' Related rows in tblRelacion are matched by the line's name, not its id. Any match
             ' blocks the delete.
-            If Val(lfGetDato("Select count(linea) as conteo from tblRelacion where linea = '" & txtNombre.Text.Trim.Replace("'", "''") & "'", "conteo")) > 0 Then
+            If Val(lfGetDato("Select count(linea) as conteo from tblRelacion where linea = '" & Convert.ToString(txtNombre.Tag).Trim.Replace("'", "''") & "'", "conteo")) > 0 Then
                 MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de relación", "TortebexTrack")
                 Return
             End If
