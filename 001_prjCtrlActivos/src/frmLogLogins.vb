@@ -55,6 +55,7 @@ Public Class frmLogLogins
             MessageBox.Show(ex.Message)
         Finally
             adaptador1.Dispose()
+            If connection IsNot Nothing Then connection.Dispose()
         End Try
     End Sub
 
@@ -75,6 +76,7 @@ Public Class frmLogLogins
             MessageBox.Show(ex.Message)
         Finally
             adaptador1.Dispose()
+            If connection IsNot Nothing Then connection.Dispose()
         End Try
     End Sub
 
@@ -116,7 +118,7 @@ Public Class frmLogLogins
 
                 If radiocon.Checked Then
                     Dim numfolio As String = CStr(Grid.Rows(e.RowIndex).Cells("Nombre_Unidad_Negocio").Value)
-                    Dim consultagruper As String = " select top 50 rtrim(ltrim([funnombre_usuario])), fecha, NombreUN from tblloglogin inner join tblFuncionarios on funId = iduser inner join tblUnidadNegocio on idUnidadNegocio = idun where NombreUN = @valor"
+                    Dim consultagruper As String = " select top 50 rtrim(ltrim([funnombre_usuario])), fecha, NombreUN from tblloglogin inner join tblFuncionarios on funId = iduser inner join tblUnidadNegocio on idUnidadNegocio = idun where NombreUN = @valor order by fecha desc"
                     Consultar(consultagruper, numfolio)
                     ' The detail grid lacks the summary's name columns, so clicks stay off until
                     ' the next search.
@@ -125,7 +127,7 @@ Public Class frmLogLogins
                     Dim numfolio As String = CStr(Grid.Rows(e.RowIndex).Cells("Nombre").Value)
                     ' Compares against the same trimmed name shown in the Nombre column, so the
                     ' clicked value matches.
-                    Dim consultagruper As String = " select top 50 rtrim(ltrim([funnombre_usuario])), fecha, NombreUN from tblloglogin inner join tblFuncionarios on funId = iduser inner join tblUnidadNegocio on idUnidadNegocio = idun where rtrim(ltrim([funnombre_usuario])) = @valor"
+                    Dim consultagruper As String = " select top 50 rtrim(ltrim([funnombre_usuario])), fecha, NombreUN from tblloglogin inner join tblFuncionarios on funId = iduser inner join tblUnidadNegocio on idUnidadNegocio = idun where rtrim(ltrim([funnombre_usuario])) = @valor order by fecha desc"
                     Consultar(consultagruper, numfolio)
                     permiso = False
                 End If
