@@ -134,7 +134,7 @@ inst:
 
                 If ismod = True Then
 
-                    Dim conteo As Double = Val(lfGetDato("SELECT count(nombre_modelo_ref) as conteo FROM tblmodelos_Ref WHERE nombre_modelo_ref = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "'", "conteo"))
+                    Dim conteo As Double = Val(lfGetDato("SELECT count(nombre_modelo_ref) as conteo FROM tblmodelos_Ref WHERE nombre_modelo_ref = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "' AND idmodelos_ref <> " & idselec, "conteo"))
 
                     If conteo > 0 Then
                         MessageBox.Show("Este dato existe en la tabla", "TortebexTrack")
