@@ -266,9 +266,8 @@ cant,tblrelacion.descripcion,tblrelacion.marca,tblrelacion.modelo,serie,nombre_c
 
             Dim corr As String
 
-            ' Doubling single quotes keeps a destination name containing an apostrophe inside the
-            ' SQL literal.
-            corr = getdato("select correo as dato from tblorigenes where nombre_origen ='" & Replace(destino, "'", "''") & "'", "dato")
+            ' The address is taken from this request's idDestino, which all selected rows share.
+            corr = getdato("select correo as dato from tblorigenes where idorigenes = " & Grid.SelectedRows(0).Cells("idDestino").Value, "dato")
             ' The stored list is normalized to comma separators without spaces, so "a; b" becomes
             ' "a,b".
             corr = corr.Replace(" ", "")
