@@ -53,6 +53,10 @@ Public Class frmNueva
             ' These date strings are concatenated into the insert without added quotes.
             Dim fecha As String = pfFechaSQL(dtreg.Value)
             Dim fecha_apertura As String = pfFechaSQL(dtaper.Value)
+            If txtEmpresa.SelectedValue Is Nothing Then
+                MessageBox.Show("Seleccione la empresa")
+                Return
+            End If
             ' The guía is uppercased and trimmed here exactly as in the inserts, so lookups
             ' compare against stored values in the same form.
             Dim guiaproc = getdato2("select guia as dato from tblnuevaentrada where guia= '" & txtguia.Text.ToUpper.Trim.Replace("'", "''") & "'", "dato")
@@ -66,12 +70,12 @@ Public Class frmNueva
             End If
 
             If valnumerica = True Then
-                If Val(getdato2("select guia as dato from tblnuevaentrada where guia= '" & txtguia.Text.ToUpper.Trim.Replace("'", "''") & "' and finalizado=0", "dato")) > 0 Then
+                If Len(getdato2("select guia as dato from tblnuevaentrada where guia= '" & txtguia.Text.ToUpper.Trim.Replace("'", "''") & "' and finalizado=0", "dato")) > 0 Then
                     MessageBox.Show("La guía se encuentra abierta")
                     Me.Cursor = Cursors.Default
                     Return
                 Else
-                    If Val(guiaproc) > 0 Then
+                    If Len(guiaproc) > 0 Then
                         ' Re-enabling adds a new row with finalizado=0 and leaves the earlier row
                         ' as it was.
                         r = MessageBox.Show("Esta guia ya se ha registrado, desea volver a habilitar la guía?", "TortebexTrack Entrada de refacción", MessageBoxButtons.YesNo)
