@@ -45,8 +45,10 @@ Public Class frmNuevoInv
     Private Sub lfCargarItemDesdeGrid(ByVal pintRowIndex As Integer)
 
         Try
-            txtNombre.Text = Grid.Rows(pintRowIndex).Cells("motivo").Value
-            idselec = Grid.Rows(pintRowIndex).Cells("folio").Value
+            idselec = ""
+            txtNombre.Text = Convert.ToString(Grid.Rows(pintRowIndex).Cells("motivo").Value)
+            idselec = Convert.ToString(Grid.Rows(pintRowIndex).Cells("folio").Value)
+            dti.Value = CDate(Grid.Rows(pintRowIndex).Cells("limite").Value)
         Catch ex As Exception
         End Try
 
@@ -78,8 +80,8 @@ Public Class frmNuevoInv
         End Try
 
         Try
-            Grid.Columns("idMarca").Visible = False
             lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            Grid.Columns("idMarca").Visible = False
         Catch ex As Exception
         End Try
 
@@ -162,7 +164,8 @@ Public Class frmNuevoInv
 
     Private Sub cmdBusquedaNext_Click(sender As Object, e As EventArgs) Handles cmdBusquedaNext.Click
         Try
-            Consultar("Select idMarca, NombreMarca as NombreMarca from tblMarca where NombreMarca like '%" & txtbus.Text.Trim.ToUpper.Replace("'", "''") & "%'")
+            Consultar("  select folio,totalRefacciones, motivo, limite, creado, funNombre_Usuario from tblrefCabInv
+  inner join tblFuncionarios on funId = usuario where motivo like '%" & txtbus.Text.Trim.ToUpper.Replace("'", "''") & "%'")
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         End Try
