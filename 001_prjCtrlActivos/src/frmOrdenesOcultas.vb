@@ -13,7 +13,7 @@ Public Class frmOrdenesOcultas
             Grid.Rows.Clear()
             provisional(txtdato.Text)
         Catch ex As Exception
-
+            MessageBox.Show("Error al cargar los datos: " & ex.Message)
         End Try
         Cursor = Cursors.Default
     End Sub
@@ -30,10 +30,16 @@ Public Class frmOrdenesOcultas
                         " where tblProvisionalog.motivo='" & Replace(cual, "'", "''") & "'"
         Dim aComm As New SqlClient.SqlCommand
         Dim cn As SqlClient.SqlConnection = pfAbrirConexionEx()
-        cn.Open()
-        aComm.Connection = cn
-        aComm.CommandType = CommandType.Text
-        Dim DtrAux As DataTable = pfExecQuerySelect(cadena, cn).Tables(0)
+        Dim DtrAux As DataTable
+        Try
+            cn.Open()
+            aComm.Connection = cn
+            aComm.CommandType = CommandType.Text
+            DtrAux = pfExecQuerySelect(cadena, cn).Tables(0)
+        Finally
+            aComm.Dispose()
+            cn.Dispose()
+        End Try
         Dim j As Integer = 0
         Dim i As Integer = 0
         For j = 0 To DtrAux.Rows.Count - 1
@@ -45,11 +51,10 @@ Public Class frmOrdenesOcultas
             Grid.Rows(j).Cells("idnueva").Value = DtrAux.Rows(j).Item("idprovisional").ToString
         Next
 
-        For j = 0 To Grid.Rows.Count - 1
+        For j = Grid.Rows.Count - 1 To 0 Step -1
             Try
                 If Grid.Rows(j).Cells(0).Value.ToString.Length.ToString <= 1 Then
                     Grid.Rows.RemoveAt(j)
-                    j = 0
                 End If
             Catch ex As Exception
 
@@ -66,6 +71,15 @@ Public Class frmOrdenesOcultas
         Dim idprov As String
         Try
             If cuantas > 0 Then
+                If Grid.RowCount - 2 < 0 Then
+                    MessageBox.Show("Debe antes ingresar las refaciones de la guia")
+                    Cursor = Cursors.Default
+                    Exit Sub
+                End If
+                If Convert.ToInt32(getdato2("select count(*) as dato from tbldetalles_guia where motivo_entrada = '" + txtdato.Text.Trim.ToUpper.Replace("'", "''") + "'", "dato")) > 0 Then
+                    MessageBox.Show("Este motivo ya tiene su ingreso consulte sus detalles")
+                    Exit Sub
+                End If
                 For cual = 0 To cuantas - 1
                     idprov = Grid.SelectedRows(cual).Cells("idnueva").Value.ToString
                     Dim cadactualiza As String = "update tblProvisional set status = 1 where idprovisional = " & idprov.Trim
@@ -81,11 +95,6 @@ Public Class frmOrdenesOcultas
             Exit Sub
         End Try
 
-        If Grid.RowCount - 2 < 0 Then
-            MessageBox.Show("Debe antes ingresar las refaciones de la guia")
-            Cursor = Cursors.Default
-            Exit Sub
-        End If
         For cual = 0 To cuantas - 1
             Dim claver As String = Grid.SelectedRows(cual).Cells("clave").Value
             Dim iddescripcion As String = getdato("select iddescripcion as dato from tblDescripcion where [NombreDescripcion] ='" & textoSql(Grid.SelectedRows(cual).Cells("iddescripcion").Value) & "'", "dato")
@@ -117,11 +126,6 @@ Public Class frmOrdenesOcultas
             Dim marcainventario As String = Grid.SelectedRows(cual).Cells("Marca").Value
             Dim modeloinventario As String = Grid.SelectedRows(cual).Cells("Modelo").Value
             Dim lineainventario As String = Grid.SelectedRows(cual).Cells("Linea").Value
-
-            If Convert.ToInt32(getdato2("select count(*) as dato from tbldetalles_guia where motivo_entrada = '" + txtdato.Text.Trim.ToUpper.Replace("'", "''") + "'", "dato")) > 0 Then
-                MessageBox.Show("Este motivo ya tiene su ingreso consulte sus detalles")
-                Exit Sub
-            End If
 
             Dim cadins As String = ""
             If actualiza.Contains("0") Then 'pasar a inventario
@@ -169,7 +173,7 @@ Public Class frmOrdenesOcultas
                 Dim flagx As Boolean = False
                 For i = 0 To 10
                     keyref = getdato("SELECT idrefacciones as dato from tblRefacciones inner join tblrelacion on idrel=idrelacion where Descripcion = '" & textoSql(descripcioninventario) & "' and Linea = '" & textoSql(lineainventario) & "' and Modelo= '" & textoSql(modeloinventario) & "' and Marca= '" & textoSql(marcainventario) & "' and no_inventario = '" & textoSql(notag) & "'", "dato")
-                    If Not keyref.Trim.Equals("1") Then
+                    If Not keyref.Trim.Equals("-1") AndAlso keyref.Trim.Length > 0 Then
                         flagx = True
                         Exit For
                     End If
@@ -177,6 +181,7 @@ Public Class frmOrdenesOcultas
                 Next
                 If Not flagx Then
                     MessageBox.Show("ocurrió un error con el inventario:" & notag & " valide si se encuentra en sus refacciones, en caso contrario vuelva a ingresar la entrada")
+                    Continue For
                 End If
 
                 Dim cadinsert As String = " If Not Exists(select * from tbldetalles_guia where idref=" & keyref & " and identrada = " & iddoc & ")"
@@ -185,6 +190,7 @@ Public Class frmOrdenesOcultas
                 cadinsert = cadinsert & " END"
                 cadins = pfExecQuery(cadinsert, Nothing)
             Catch ex As Exception
+                MessageBox.Show("Error al registrar el detalle de la guía, tag: " & notag & " " & ex.Message)
             End Try
 
         Next
