@@ -335,6 +335,11 @@ Public Class frmOrigenes
             End If
             Application.DoEvents()
         Next
+        If errores > 0 Or ingnorados > 0 Then
+            MessageBox.Show("Actualizados: " & insertados.ToString & ", errores: " & errores.ToString & ", ignorados: " & ingnorados.ToString)
+        Else
+            MessageBox.Show("Actualizado con éxito")
+        End If
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
@@ -352,7 +357,6 @@ Public Class frmOrigenes
             ' ORIGENES is matched against nombre_origen.
             catsimpleref4("tblorigenes", "nombre_origen", "ORIGENES", strFile, "ORIGENES", "MANTENIMIENTO", "MANTENIMIENTO",
                           "CORREO", "CORREO", "ZONA", "ZONA")
-            MessageBox.Show("Actualizado con éxito")
             Try
                 ' Minimum is lowered first because setting Value below the current Minimum throws.
                 pgb.Minimum = 0
