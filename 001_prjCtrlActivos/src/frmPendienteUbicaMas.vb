@@ -39,12 +39,13 @@ Public Class frmPendienteUbicaMas
             MessageBox.Show(ex.Message)
         Finally
             lwAdapter.Dispose()
+            If lwCnx IsNot Nothing Then lwCnx.Dispose()
         End Try
         ' RowCount includes the empty new-row line, so 10 data rows give RowCount 11 and "Total:
         ' 10".
         Me.lbltot.Text = "Total: " & Grid.RowCount - 1
         ' The query must return bieIdBien. The column stays readable by index while hidden.
-        Grid.Columns("bieIdBien").Visible = False
+        If Grid.Columns.Contains("bieIdBien") Then Grid.Columns("bieIdBien").Visible = False
 
     End Sub
     
@@ -303,6 +304,10 @@ Public Class frmPendienteUbicaMas
         'si no se ha seleccionado ningun elemento del grid, el contador c se quedara en cero.
         If c = 0 Then
             MessageBox.Show("No ha seleccionado ningun Activo")
+            Exit Sub
+        End If
+        If Me.txtPiso.SelectedValue Is Nothing OrElse Me.txtArea.SelectedValue Is Nothing OrElse Me.txtCC.SelectedValue Is Nothing Then
+            MessageBox.Show("Seleccione Piso, Area y Centro de Costos")
             Exit Sub
         End If
         'si el contador c es 1, significa que hay un solo elemento seleccionado para ubicar
