@@ -181,7 +181,7 @@ Public Class frmPermisos
             If ismod = True Then
                 'aqui esta lo de modificar
 
-                If checktp.Checked = True Then
+                If checktp.Checked = True AndAlso txttp.SelectedValue IsNot Nothing Then
                     valor = "IF (NOT EXISTS(SELECT * FROM tblPerfiles WHERE Nombre = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "')) " & _
                                           "  BEGIN" & _
                                           " UPDATE tblPerfiles SET Nombre = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "', Perfil = '" & lstrCadenaPermisos & "', idtp=" & txttp.SelectedValue.ToString & " " & _
@@ -209,7 +209,7 @@ Public Class frmPermisos
 
 
             Else
-                If checktp.Checked = True Then
+                If checktp.Checked = True AndAlso txttp.SelectedValue IsNot Nothing Then
                     valor = "IF (NOT EXISTS(SELECT * FROM tblPerfiles WHERE Nombre = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "')) " & _
                          "  BEGIN" & _
                          " INSERT INTO tblPerfiles(Nombre, Perfil,idtp) " & _
@@ -380,6 +380,7 @@ Public Class frmPermisos
     Private Sub lfChecarNodo(ByVal pNodes As TreeNodeCollection, ByVal pbolCheck As Boolean)
         For Each ln As TreeNode In pNodes
             ln.Checked = pbolCheck
+            lfChecarNodo(ln.Nodes, pbolCheck)
         Next
     End Sub
     Private Sub lfChecarNodosCadenaPermisos(ByVal pstrPermisos As String)
