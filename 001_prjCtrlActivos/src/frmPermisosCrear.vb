@@ -72,6 +72,7 @@ Public Class frmPermisosCrear
         Dim cmd As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand()
         Dim con As SqlClient.SqlConnection
         Dim dr As DataGridViewRow
+        Dim trn As SqlClient.SqlTransaction
 
         Dim strSQL As String
 
@@ -79,6 +80,9 @@ Public Class frmPermisosCrear
         con.Open()
         cmd.CommandType = CommandType.Text
         cmd.Connection = con
+        trn = con.BeginTransaction()
+        cmd.Transaction = trn
+        Try
 
         '--Borrar contenido 
         strSQL = "DELETE FROM tblPermisos"
@@ -102,6 +106,11 @@ Public Class frmPermisosCrear
             strSQL = strSQL & ") VALUES (" & i + 1 & "" & ", '" & Replace(Convert.ToString(dr.Cells("perNombre").Value), "'", "''") & "'" & ", '" & Replace(Convert.ToString(dr.Cells("perDescripcion").Value), "'", "''") & "'" & ")"
             pfExecQuery(strSQL, cmd)
         Next
+            trn.Commit()
+        Catch
+            If trn.Connection IsNot Nothing Then trn.Rollback()
+            Throw
+        End Try
 
         con.Close()
         con = Nothing
