@@ -441,8 +441,15 @@ Public Class frmPermisosES
         SqlCmd = New SqlCommand
         SqlCmd.Connection = cnn
         SqlCmd.CommandType = CommandType.Text
-        RecordSet = pfExecQuerySelect(consulta_bienes, cnn)
+        Try
+            RecordSet = pfExecQuerySelect(consulta_bienes, cnn)
+        Finally
+            cnn.Close()
+        End Try
         dtbRecordSet = RecordSet.Tables(0)
+        If dtbRecordSet.Rows.Count = 0 Then
+            Exit Sub
+        End If
 
 
         Dim mensaje As String = "NotificaciOn de movimientos  <br>"
@@ -549,12 +556,11 @@ Public Class frmPermisosES
 
                 enviacorreocoderesala(tp, movimiento, correos, correos, "control.bienes@empresa.example", "ADMINISTRACION Y FINANZAS", "CONTROL DE BIENES", (mensaje), encabezado, footer)
 
+                MessageBox.Show("Correo enviados correctamente")
             End If
         Catch ex As Exception
             MessageBox.Show("Envio de correo ex: " & ex.Message.ToString)
         End Try
-
-        MessageBox.Show("Correo enviados correctamente")
 
     End Sub
     Public Sub enviasalidalogistica(ByVal folio As String)
@@ -658,7 +664,11 @@ Public Class frmPermisosES
         SqlCmd = New SqlCommand
         SqlCmd.Connection = cnn
         SqlCmd.CommandType = CommandType.Text
-        RecordSet = pfExecQuerySelect(consulta_bienes, cnn)
+        Try
+            RecordSet = pfExecQuerySelect(consulta_bienes, cnn)
+        Finally
+            cnn.Close()
+        End Try
         dtbRecordSet = RecordSet.Tables(0)
 
 
