@@ -110,8 +110,13 @@ Public Class frmPosiciones
 
     If txtNombre.Text.Length > 0 Then
 
+      If txtmarca.SelectedValue Is Nothing Then
+        MessageBox.Show("Seleccione un pasillo", "TortebexTrack")
+        Return
+      End If
+
       If ismod = True Then
-        If Val(lfGetDato("SELECT count(nombre) as conteo FROM tblPosiciones WHERE nombre = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "'", "conteo")) > 0 Then
+        If Val(lfGetDato("SELECT count(nombre) as conteo FROM tblPosiciones WHERE nombre = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "' AND idposiciones <> '" & Convert.ToString(idselec).Replace("'", "''") & "'", "conteo")) > 0 Then
           MessageBox.Show("Este dato existe en la tabla", "TortebexTrack")
           Return
         End If
