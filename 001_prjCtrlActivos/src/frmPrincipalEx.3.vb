@@ -316,9 +316,9 @@ Partial Public Class frmPrincipalEx
 
     End Sub
     ''' <summary>
-    ''' Seeds the three connection sets (P, P2 and unsuffixed) with the same values. Contains is a
-    ''' substring test, so a stored server that includes the address plus a port or instance suffix
-    ''' also counts as already seeded. Once written, later runs leave every setting as it is. An
+    ''' Seeds the three connection sets (P, P2 and unsuffixed) with the same values. Any stored
+    ''' ServerP value, whatever server it names, counts as already seeded. Once written, later runs
+    ''' leave every setting as it is. An
     ''' empty ServerP on first run always triggers the write.
     ''' </summary>
     Private Sub def()
@@ -333,7 +333,7 @@ Partial Public Class frmPrincipalEx
         passCo = "<password>"
         serverCo = ip
         BDPCo = "JalvofenBD"
-        If Not ServerP.Contains(ip) Then
+        If ServerP = "" Then
             SaveSetting("ControldeActivos", "General", "SecurityP", "False")
             SaveSetting("ControldeActivos", "General", "ServerP", serverCo)
             SaveSetting("ControldeActivos", "General", "DBP", BDPCo)
