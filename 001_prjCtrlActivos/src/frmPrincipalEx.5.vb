@@ -109,6 +109,8 @@ ByVal pstrPassword As String)
 
         Catch ex As Exception
             MsgBox("Error en la conexión, vuelva a intentar por favor.", MsgBoxStyle.Critical, Me.Text)
+        Finally
+            If objCon IsNot Nothing Then objCon.Close()
         End Try
 
     End Sub
