@@ -458,8 +458,12 @@ Partial Public Class frmPrincipalEx
     End Sub
 
     Private Sub CambioRefaccionesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CambioRefaccionesToolStripMenuItem.Click
-        ' This item shows the same frmcambiosrefacciones instance that
-        ' CambioRelaciónManttoToolStripMenuItem_Click uses, without touching relacion.
+        ' This item shows the same frmcambiosrefacciones default instance that
+        ' CambioRelaciónManttoToolStripMenuItem_Click uses. An open instance in relation mode is
+        ' released first so My.Forms creates one in the parts mode.
+        If My.Forms.frmcambiosrefacciones.Visible AndAlso My.Forms.frmcambiosrefacciones.relacion Then
+            My.Forms.frmcambiosrefacciones = Nothing
+        End If
         With My.Forms.frmcambiosrefacciones
             .MdiParent = Me
             .Location = locLocation
@@ -469,13 +473,16 @@ Partial Public Class frmPrincipalEx
     End Sub
 
     Private Sub CambioRelaciónManttoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CambioRelaciónManttoToolStripMenuItem.Click
+        If My.Forms.frmcambiosrefacciones.Visible AndAlso Not My.Forms.frmcambiosrefacciones.relacion Then
+            My.Forms.frmcambiosrefacciones = Nothing
+        End If
         With My.Forms.frmcambiosrefacciones
             .MdiParent = Me
             .Location = locLocation
             ' This handler and CambioRefaccionesToolStripMenuItem_Click share the
-            ' frmcambiosrefacciones default instance, and that handler never assigns relacion. So
-            ' the True set here stays on the instance until the user closes it and My.Forms
-            ' creates a new one. Setting it before Show lets Load see it on the first open.
+            ' frmcambiosrefacciones default instance, and each releases an open instance that is
+            ' in the other mode, so My.Forms creates a new one. Setting it before Show lets Load
+            ' see it on the first open.
             .relacion = True
             .StartPosition = FormStartPosition.Manual
             .Show()
