@@ -70,20 +70,21 @@ Public Class frmReenviomail
             Dim puesto As String
             Dim tabla As String
             Dim comentarios As String
+            Dim fallos As Boolean = False
 
 
             ' Cells are read by name, so the query must return all nine columns used below.
             For i As Integer = 0 To selectedr - 1
 
-                asunto = Grid.SelectedRows.Item(i).Cells("asunto").Value
-                paras = Grid.SelectedRows.Item(i).Cells("paras").Value
-                saludo = Grid.SelectedRows.Item(i).Cells("saludo").Value
-                mensaje = Grid.SelectedRows.Item(i).Cells("mensaje").Value
-                de = Grid.SelectedRows.Item(i).Cells("de").Value
-                nombre = Grid.SelectedRows.Item(i).Cells("nombre").Value
-                puesto = Grid.SelectedRows.Item(i).Cells("puesto").Value
-                tabla = Grid.SelectedRows.Item(i).Cells("tabla").Value
-                comentarios = Grid.SelectedRows.Item(i).Cells("comentarios").Value
+                asunto = Convert.ToString(Grid.SelectedRows.Item(i).Cells("asunto").Value)
+                paras = Convert.ToString(Grid.SelectedRows.Item(i).Cells("paras").Value)
+                saludo = Convert.ToString(Grid.SelectedRows.Item(i).Cells("saludo").Value)
+                mensaje = Convert.ToString(Grid.SelectedRows.Item(i).Cells("mensaje").Value)
+                de = Convert.ToString(Grid.SelectedRows.Item(i).Cells("de").Value)
+                nombre = Convert.ToString(Grid.SelectedRows.Item(i).Cells("nombre").Value)
+                puesto = Convert.ToString(Grid.SelectedRows.Item(i).Cells("puesto").Value)
+                tabla = Convert.ToString(Grid.SelectedRows.Item(i).Cells("tabla").Value)
+                comentarios = Convert.ToString(Grid.SelectedRows.Item(i).Cells("comentarios").Value)
 
                 ' Each send has its own Try, so one failure shows its message and the loop goes on
                 ' with the next row.
@@ -91,13 +92,18 @@ Public Class frmReenviomail
 
                     enviacorreocodere2(asunto, paras, saludo, mensaje, de, nombre, puesto, tabla, comentarios)
                 Catch ex As Exception
+                    fallos = True
                     MessageBox.Show(ex.Message.ToString)
                 End Try
             Next
 
             Me.Cursor = Cursors.Default
 
-            MessageBox.Show("Enviados con éxito")
+            If fallos Then
+                MessageBox.Show("Algunos correos no se pudieron enviar")
+            Else
+                MessageBox.Show("Enviados con éxito")
+            End If
 
         Else
             MessageBox.Show("Seleccione al menos un dato de la tabla")
