@@ -91,7 +91,7 @@ Public Class frmRefaccionesDes
             ' CLng throws when nothing is selected, for example while the list is being bound. The
             ' error is swallowed and the positions list is left unchanged.
             Dim consulta As String = "SELECT idposiciones,nombre from tblposiciones where idpasillo = " & CLng(txtpasillo.SelectedValue.ToString.Trim) & " order by nombre asc"
-            lfCargarCatalogoIDConsulta(txtposicion, "iddescripcion", "nombre", consulta)
+            lfCargarCatalogoIDConsulta(txtposicion, "idposiciones", "nombre", consulta)
         Catch ex As Exception
 
         End Try
