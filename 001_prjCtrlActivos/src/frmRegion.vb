@@ -98,7 +98,7 @@ Public Class frmRegion
     Private Sub tsbGuardar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbGuardar.Click
 
         ' An empty name does nothing and the form stays in edit mode.
-        If Me.txtNombre.Text.Length > 0 Then
+        If Me.txtNombre.Text.Trim().Length > 0 Then
             Dim sql As String = ""
 
             If ismod = True Then
