@@ -15,15 +15,18 @@ Public Class frmRegistrooEx
     '/////////////////////////////////////////////////////////////  
 
     Private Sub btnConsultar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConsultar.Click
-        ValidarBusqueda()
+        If chkCorrectos.Checked = False And chkDesconocidos.Checked = False And chkdengdos.Checked = False And chktodo.Checked = False Then
+            ValidarBusqueda()
+            Exit Sub
+        End If
         mdCargarData()
         Resumen()
         ' Columns are loaded only on the first query. The query always returns the same columns,
         ' so later queries keep the list and any selection in it.
-        If bandera Then
+        If bandera And dgvReporte.DataSource IsNot Nothing Then
             lfCargarComboColumnas()
+            bandera = False
         End If
-        bandera = False
     
         cboFiltroColumna.Enabled = True
 
@@ -75,6 +78,8 @@ Public Class frmRegistrooEx
             End If
         Next
         lblCorrecto.Text = verde & ""
+        ' lblDesconocidos is the count shown beside "Registros Restringidos:"; lbldenegados and its
+        ' caption are hidden, so the restricted count goes to lblDesconocidos as meant.
         lblDesconocidos.Text = denegado & ""
         lbldenegados.Text = desconocidos & ""
     End Sub
@@ -136,7 +141,7 @@ Public Class frmRegistrooEx
             
             lblRegistros.Text = dgvReporte.RowCount
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
         End Try
     End Sub
 
@@ -148,6 +153,7 @@ Public Class frmRegistrooEx
         If chktodo.Checked = False Then
             chkCorrectos.Enabled = True
             chkdengdos.Enabled = True
+            chkDesconocidos.Enabled = True
             If chkCorrectos.Checked Or chkDesconocidos.Checked Then
                 chkCorrectos.Checked = False
                 chkdengdos.Checked = False
@@ -282,8 +288,8 @@ Public Class frmRegistrooEx
         oSheet.Cells(6, 8) = "Ubicacion"
         oSheet.Cells(6, 9) = "Tipo Equipo"
         oSheet.Cells(6, 10) = "Factura"
-        oSheet.Cells(6, 11) = "No. Piso"
-        oSheet.Cells(6, 12) = "No. Edificio"
+        oSheet.Cells(6, 11) = "No. Edificio"
+        oSheet.Cells(6, 12) = "No. Piso"
         oSheet.Cells(6, 13) = "Fecha Adquisicion"
         oSheet.Cells(6, 14) = "Status"
         oSheet.Cells(6, 15) = "Fecha Registro"
@@ -361,6 +367,7 @@ Public Class frmRegistrooEx
         PGBPROGRESO.Visible = False
         oSheet = Nothing
         oExcel = Nothing
+        System.Threading.Thread.CurrentThread.CurrentCulture = OBJcultura
 
 
     End Sub
