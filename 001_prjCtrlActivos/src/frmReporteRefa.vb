@@ -141,12 +141,12 @@ or descripcion like '%' + " & token & " + '%') and"
     ''' </summary>
     Private Sub Grid_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
         Try
-            linea = Grid.Rows(e.RowIndex).Cells("linea").Value
-            modelo_terminal = Grid.Rows(e.RowIndex).Cells("modelo_terminal").Value
-            descripcion = Grid.Rows(e.RowIndex).Cells("descripcion").Value
-            marca = Grid.Rows(e.RowIndex).Cells("marca").Value
-            modelo = Grid.Rows(e.RowIndex).Cells("modelo").Value
-            nombre_condicion = Grid.Rows(e.RowIndex).Cells("nombre_condicion").Value
+            linea = Convert.ToString(Grid.Rows(e.RowIndex).Cells("linea").Value)
+            modelo_terminal = Convert.ToString(Grid.Rows(e.RowIndex).Cells("modelo_terminal").Value)
+            descripcion = Convert.ToString(Grid.Rows(e.RowIndex).Cells("descripcion").Value)
+            marca = Convert.ToString(Grid.Rows(e.RowIndex).Cells("marca").Value)
+            modelo = Convert.ToString(Grid.Rows(e.RowIndex).Cells("modelo").Value)
+            nombre_condicion = Convert.ToString(Grid.Rows(e.RowIndex).Cells("nombre_condicion").Value)
         Catch ex As Exception
 
         End Try
