@@ -120,6 +120,8 @@ Public Class frmResguardosEx
             ' On failure the grid keeps its previous data and the caller resets the cursor.
             MessageBox.Show("Error de Consulta de bienes Resguardo :" & excepErr.Message.ToString)
             Exit Sub
+        Finally
+            sqlConnection1.Close()
         End Try
         dgrdBienes.DataSource = dtb
         Cursor = Cursors.Default
@@ -206,6 +208,7 @@ Public Class frmResguardosEx
                 ' The suggested number is only a default; whatever the box returns is used as the
                 ' folio on every sheet and in the updates. Cancel returns an empty string.
                 strNumFolio2 = InputBox(strNumFolio2, "Favor de Capturar el Folio: ", numFolio)
+                If strNumFolio2 = "" Then Exit Sub
             Catch Err As Exception
             End Try
 
@@ -217,8 +220,8 @@ Public Class frmResguardosEx
             System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
             System.Threading.Thread.CurrentThread.CurrentCulture = lcultAnterior
 
-            ' The Excel automation calls below run under en-US. The thread culture is still en-US
-            ' when this method returns.
+            ' The Excel automation calls below run under en-US. The previous thread culture is put
+            ' back once the workbook is shown.
             System.Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.CreateSpecificCulture("en-US")
 
             wbExcel = xlApp.Workbooks.Add(strFormato)
@@ -230,9 +233,9 @@ Public Class frmResguardosEx
             numRows = 10
 
             ' Sheet 1 already holds the employee header, so every copy carries it too. One copy is
-            ' added per full 10 of dgrdTemp.RowCount: a count of 25 gives two copies, three sheets
-            ' in all.
-            For rowIndex = 1 To dgrdTemp.RowCount \ numRows
+            ' added per further 10 of dgrdTemp.RowCount after the first 10: a count of 25 gives two
+            ' copies, three sheets in all.
+            For rowIndex = 1 To (dgrdTemp.RowCount - 1) \ numRows
                 wsMain.Copy(, wbExcel.Worksheets(wbExcel.Worksheets.Count))
             Next
 
@@ -317,6 +320,7 @@ Public Class frmResguardosEx
             wsMain = Nothing
             wbExcel = Nothing
             xlApp = Nothing
+            System.Threading.Thread.CurrentThread.CurrentCulture = lcultAnterior
 
         End If
 
@@ -591,6 +595,7 @@ Public Class frmResguardosEx
         If UNPermisos.Length < 7 Then
             MessageBox.Show("Seleccione antes sus unidades de negocio de consultas")
             Close()
+            Exit Sub
         End If
 
         Dim strCadena As String
@@ -718,6 +723,7 @@ Public Class frmResguardosEx
 
             strCadena = "SELECT DISTINCT (RTRIM(funNombre_Usuario)) as Nombre, funId  from tblFuncionarios "
             strCadena = strCadena & " INNER JOIN tblBien ON bieF_Nombre_Usuario = funNombre_Usuario "
+            strCadena = strCadena & " INNER JOIN tblResguardos ON funId = id_funcionario "
             strCadena = strCadena & " INNER JOIN tblCentroCostos"
             strCadena = strCadena & " on tblBien.bieF_Centro_Costos = tblCentroCostos.idCentroCostos"
             strCadena = strCadena & " INNER JOIN tblUnidadNegocio"
@@ -739,6 +745,7 @@ Public Class frmResguardosEx
                         "RTRIM(bieF_No_Folio_Resguardo) = 'N/A') AND firmado = 0  ORDER BY Nombre ASC "
             strCadena = "SELECT DISTINCT (RTRIM(funNombre_Usuario)) as Nombre, funId  from tblFuncionarios "
             strCadena = strCadena & " INNER JOIN tblBien ON bieF_Nombre_Usuario = funNombre_Usuario "
+            strCadena = strCadena & " INNER JOIN tblResguardos ON funId = id_funcionario "
             strCadena = strCadena & " INNER JOIN tblCentroCostos"
             strCadena = strCadena & " on tblBien.bieF_Centro_Costos = tblCentroCostos.idCentroCostos"
             strCadena = strCadena & " INNER JOIN tblUnidadNegocio"
@@ -896,6 +903,9 @@ Public Class frmResguardosEx
         Catch ex As Exception
             MessageBox.Show("¡Error al actualizar Resguardo!", "Tortebex-Track", MessageBoxButtons.OK)
             Return False
+        Finally
+            cmd.Dispose()
+            Conn.Dispose()
         End Try
 
     End Function
@@ -921,7 +931,7 @@ Public Class frmResguardosEx
     ''' </summary>
     Function EncodeFile(srcFile As String)
 
-        Dim strm As New FileStream(srcFile, FileMode.Open)
+        Dim strm As New FileStream(srcFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
         Dim bt64(CInt(strm.Length) - 1) As Byte
 
         strm.Read(bt64, 0, strm.Length)
@@ -963,7 +973,7 @@ Public Class frmResguardosEx
                     Try
                         Process.Start(RutaPDFTmp)
                     Catch ex As Exception
-                        Console.WriteLine(ex.Message)
+                        MessageBox.Show("No se pudo abrir el documento: " & ex.Message)
                     End Try
 
                 End If
