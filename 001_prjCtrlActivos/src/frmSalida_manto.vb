@@ -54,10 +54,11 @@ Public Class frmsalida_manto
         Dim dt As DataTable
         ds2 = pfExecQuerySelect(sql2, cnn)
         dt = ds2.Tables(0)
+        cnn.Close()
         Dim k As Integer = 0
         Dim num As Double = (dt.Rows.Count - 1) / 10
         For i As Integer = 0 To 100
-            If num >= i And num <= i + 1 Then
+            If num >= i And num < i + 1 Then
                 cur = i
                 Exit For
             End If
@@ -72,6 +73,7 @@ Public Class frmsalida_manto
 
         If My.Computer.FileSystem.FileExists(nomplantilla) = False Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            ExcelApp.Quit()
             Exit Sub
         End If
         Libro = ExcelApp.Workbooks.Add(nomplantilla)
@@ -149,6 +151,10 @@ Public Class frmsalida_manto
         Dim x As String = txtOrigen.Text
         SaveSetting("ControldeActivos", "General", "CORIGEN", x)
         Dim ult As Integer = Val(getdato("select MAX(folio) as dato from tblsalidas_manto_ref", "dato")) + 1
+        If txtOrigen.SelectedValue Is Nothing Then
+            MessageBox.Show("Seleccione un origen válido del catálogo")
+            Exit Sub
+        End If
         If multiple = True Then
             If txtOrigen.Text.Contains("LABORA") = True Then
                 MessageBox.Show("El tipo de salida por selección múltiple solo estan disponibles proveedores externos")
@@ -174,9 +180,11 @@ Public Class frmsalida_manto
                 sql = pfExecQuery(sql, Nothing)
                 If sql.Contains("0") = True Then
                     MessageBox.Show("Datos no insertados")
+                    Exit Sub
                 End If
             Catch ex As Exception
                 MessageBox.Show("Error al insertar")
+                Exit Sub
             End Try
             sql = "update tblrefacciones set estado_ref=1 where idrefacciones = " + idref
             pfExecQuery(sql, Nothing)
@@ -208,9 +216,12 @@ Public Class frmsalida_manto
                     Try
                         sql = pfExecQuery(sql, Nothing)
                         If sql.Contains("0") = True Then
+                            MessageBox.Show("Datos no insertados")
+                            Continue For
                         End If
                     Catch ex As Exception
                         MessageBox.Show("Error al insertar")
+                        Continue For
                     End Try
                     sql = "update tblrefacciones set estado_ref=1 where idrefacciones = " + idref
                     pfExecQuery(sql, Nothing)
