@@ -150,6 +150,10 @@ Public Class frmTipoActivo
         If Me.checkforzar.Checked = True Then
             forzarres = 1
         End If
+        If Me.txtSociedad.SelectedValue Is Nothing OrElse Me.txtperfil.SelectedValue Is Nothing Then
+            MessageBox.Show("Seleccione la clase de activo y el perfil")
+            Exit Sub
+        End If
         Dim select_query As String = ""
 
         If ismod = True Then
