@@ -104,7 +104,7 @@ Public Class frmTipoBaja
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         ' With an empty name nothing is saved and the form stays in edit mode.
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
 
 
             Dim pstrInsert As String = ""
