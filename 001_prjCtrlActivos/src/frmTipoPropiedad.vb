@@ -28,6 +28,7 @@ Public Class frmTipoPropiedad
     End Sub
 
     Private Sub tsbCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
+        ismod = False
         lfHabilitarControles(False)
     End Sub
 
@@ -94,7 +95,7 @@ Public Class frmTipoPropiedad
     End Sub
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             Dim resp As String = ""
             Dim strSql As String = ""
             ' The name is trimmed and upper-cased before both the duplicate check and the write,
