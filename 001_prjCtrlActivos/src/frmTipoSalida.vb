@@ -35,33 +35,41 @@ Public Class frmTipoSalida
     End Sub
 
     Private Sub tsbCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
+        ismod = False
         Call lfHabilitarControles(False)
     End Sub
     Private Sub tsbModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbModificar.Click
-        ' This stays True until the next save. Cancelar does not clear it.
+        ' This stays True until the next save or Cancelar.
         ismod = True
         Call lfHabilitarControles(True)
     End Sub
 
     ''' <summary>
-    ''' Errors are swallowed. If a cell is DBNull or a column is missing, the fields after it keep
-    ''' the previous row's values.
+    ''' Errors are swallowed. If the name cell is DBNull or a column is missing, the fields after it
+    ''' keep the previous row's values.
     ''' </summary>
     Private Sub lfCargarItemDesdeGrid(ByVal pintRowIndex As Integer)
         Try
+            ' This is set first, so idselec always belongs to the row being loaded.
+            idselec = Grid.Rows(pintRowIndex).Cells("idTipoSalida").Value
             txtNombre.Text = Grid.Rows(pintRowIndex).Cells("TipoSalida").Value
             txtNombre.Tag = txtNombre.Text
-            checkDes.Checked = Grid.Rows(pintRowIndex).Cells("Deshabilita").Value
-            checkFac.Checked = Grid.Rows(pintRowIndex).Cells("Factura").Value
-            checkPro.Checked = Grid.Rows(pintRowIndex).Cells("Proveedor").Value
-            checkUN.Checked = Grid.Rows(pintRowIndex).Cells("CambiaUN").Value
-            checUbi.Checked = Grid.Rows(pintRowIndex).Cells("CambiaUbi").Value
-            ' This is set last, so idselec keeps the previous row's id whenever any earlier cell
-            ' fails to convert.
-            idselec = Grid.Rows(pintRowIndex).Cells("idTipoSalida").Value
+            checkDes.Checked = lfValorBit(Grid.Rows(pintRowIndex).Cells("Deshabilita").Value)
+            checkFac.Checked = lfValorBit(Grid.Rows(pintRowIndex).Cells("Factura").Value)
+            checkPro.Checked = lfValorBit(Grid.Rows(pintRowIndex).Cells("Proveedor").Value)
+            checkUN.Checked = lfValorBit(Grid.Rows(pintRowIndex).Cells("CambiaUN").Value)
+            checUbi.Checked = lfValorBit(Grid.Rows(pintRowIndex).Cells("CambiaUbi").Value)
         Catch ex As Exception
         End Try
     End Sub
+
+    Private Function lfValorBit(ByVal pobjValor As Object) As Boolean
+        Try
+            Return Not IsDBNull(pobjValor) AndAlso CBool(pobjValor)
+        Catch
+            Return False
+        End Try
+    End Function
     Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         Call lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
@@ -129,9 +137,9 @@ Public Class frmTipoSalida
             cambia_ubicación = "1"
         End If
 
-        ' An empty box saves nothing and the form stays in edit mode. The length is taken before
-        ' Trim, so spaces alone pass.
-        If txtNombre.Text.Length > 0 Then
+        ' An empty box saves nothing and the form stays in edit mode. The length is taken after
+        ' Trim, so spaces alone do not pass.
+        If txtNombre.Text.Trim.Length > 0 Then
             Dim bd As String = ""
             If ismod = True Then
                 bd &= " UPDATE tblTipoSalida SET TipoSalida = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "' "
