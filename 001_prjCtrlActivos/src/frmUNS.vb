@@ -112,7 +112,7 @@ Public Class frmUNS
         For i = 0 To DataGridView1.Rows.Count - 1
             ' Convert.ToString: on Mono the row walk above leaves a new row whose cells hold Nothing.
             Dim N As String = "'" & Convert.ToString(DataGridView1.Item(1, i).Value).Trim().ToUpper().Replace("'", "''") & "'"
-            If setting.Contains(N) Then
+            If setting.ToUpper().Contains(N) Then
                 DataGridView1.Item(0, i).Value = True
             End If
         Next
@@ -131,6 +131,7 @@ Public Class frmUNS
             End If
         Catch ex As Exception
             MessageBox.Show("Error al insertar permiso")
+            Exit Sub
         End Try
 
         MessageBox.Show("Unidades seleccionadas para reportes")
