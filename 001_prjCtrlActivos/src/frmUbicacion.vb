@@ -120,6 +120,10 @@ Public Class frmUbicacion
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         ' With an empty name nothing is saved and the form stays in edit mode.
         If txtNombre.Text.Length > 0 Then
+            If txtSociedad.SelectedValue Is Nothing Then
+                MessageBox.Show("Error al insertar")
+                Exit Sub
+            End If
             Dim Ssql As String = ""
 
 
