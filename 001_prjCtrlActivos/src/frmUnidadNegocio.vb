@@ -61,6 +61,7 @@ Public Class frmUnidadNegocio
     End Sub
 
     Private Sub tsbCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
+        ismod = False
         lfHabilitarControles(False)
     End Sub
 
@@ -79,7 +80,7 @@ Public Class frmUnidadNegocio
             Me.txtSociedad.Tag = Me.txtSociedad.Text
             idselec = Me.Grid.Rows(pintRowIndex).Cells("idUnidadNegocio").Value
 
-            Me.txtcb.Text = Me.Grid.Rows(pintRowIndex).Cells("CentroBeneficoSAP").Value
+            Me.txtcb.Text = Convert.ToString(Me.Grid.Rows(pintRowIndex).Cells("CentroBeneficoSAP").Value)
 
             Try
                 Me.checkbodega.Checked = Me.Grid.Rows(pintRowIndex).Cells("isBodega").Value
@@ -166,6 +167,10 @@ Public Class frmUnidadNegocio
                 cad &= " WHERE idUnidadNegocio = " & idselec
                 cad &= " END"
             Else
+                If Me.txtSociedad.SelectedValue Is Nothing Then
+                    MessageBox.Show("Seleccione una sociedad")
+                    Exit Sub
+                End If
                 cad &= "IF (NOT EXISTS(SELECT * FROM tblUnidadNegocio WHERE NombreUN = '" & nombre & "')) "
                 cad &= "  BEGIN"
                 cad &= " INSERT INTO tblUnidadNegocio(NombreUN, idEmpresa, CBSAP, isBodega,Exportar) "
