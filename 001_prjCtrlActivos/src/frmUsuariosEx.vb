@@ -75,6 +75,7 @@ Public Class frmUsuariosEx
             dgrdLista.DataSource = dstDataSet.Tables(0)
 
         Catch excError As Exception
+            MsgBox("Error al cargar la lista." & vbCrLf & vbCrLf & excError.Message, MsgBoxStyle.Critical, Me.Text)
         Finally
             sdaAdapter.Dispose()
         End Try
@@ -391,12 +392,14 @@ Public Class frmUsuariosEx
                   ", usuNombre" & _
                   ", usuPass" & _
                   ", usuIdFunc" & _
+                   ", usuPermisos" & _
                    ", idUnidadNegocio" & _
                    ") VALUES (" & _
                     nid & "" & _
                     ", '" & lfSqlTexto(txtNombre.Text) & "'" & _
                     ", '" & lfSqlTexto(txtPass.Text) & "'" & _
                     ", " & Val(lblIdFunc.Text) & "" & _
+                    ", '" & lfSqlTexto(permisos) & "'" & _
                     ", " & uni & "" & _
                   ") ", Nothing)
 
@@ -471,18 +474,18 @@ Public Class frmUsuariosEx
         '---------------------------------------------------------------------------------------------
         Try
 
-            lblId.Text = dgrdLista.Rows(pintRowIndex).Cells("usuId").Value
+            lblId.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("usuId").Value)
 
-            txtPass.Text = dgrdLista.Rows(pintRowIndex).Cells("usuPass").Value
-            txtNombre.Text = dgrdLista.Rows(pintRowIndex).Cells("usuNombre").Value
-            nom = dgrdLista.Rows(pintRowIndex).Cells("usuNombre").Value
-            lblPermisos.Text = dgrdLista.Rows(pintRowIndex).Cells("usuPermisos").Value
+            txtPass.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("usuPass").Value)
+            txtNombre.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("usuNombre").Value)
+            nom = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("usuNombre").Value)
+            lblPermisos.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("usuPermisos").Value)
 
-            cboFuncionario.Text = dgrdLista.Rows(pintRowIndex).Cells("Nombre_Usuario").Value
+            cboFuncionario.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("Nombre_Usuario").Value)
 
-            idselec = dgrdLista.Rows(pintRowIndex).Cells("UN").Value
+            idselec = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("UN").Value)
 
-            lblUN.Text = dgrdLista.Rows(pintRowIndex).Cells("NombreUnidadNegocio").Value
+            lblUN.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("NombreUnidadNegocio").Value)
 
         Catch excError As Exception
 
@@ -605,6 +608,7 @@ Public Class frmUsuariosEx
         txtNombre.Text = ""
         txtPass.Text = ""
         lblPermisos.Text = ""
+        permisoD = ""
 
         txtNombre.Focus()
 
@@ -844,7 +848,10 @@ Public Class frmUsuariosEx
                 End Try
             Next
         Catch ex As Exception
-
+            MsgBox("Error al guardar el nuevo elemento." & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, Me.Text)
+            ProgressBar1.Value = 0
+            Me.Cursor = Cursors.Default
+            Exit Sub
         End Try
         ProgressBar1.Value = 0
         MsgBox("¡Se ha actualizado el elemento con exito!", MsgBoxStyle.Information, Me.Text)
@@ -1041,6 +1048,7 @@ Public Class frmUsuariosEx
     End Sub
 
     Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
+        Dim cn As SqlConnection = Nothing
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim fd As OpenFileDialog = New OpenFileDialog()
@@ -1061,7 +1069,7 @@ Public Class frmUsuariosEx
 
                 Dim cmdd As SqlCommand = New SqlCommand()
 
-                Dim cn As SqlConnection = pfAbrirConexionEx()
+                cn = pfAbrirConexionEx()
                 cn.Open()
                 cmdd.Connection = cn
                 cmdd.CommandType = CommandType.Text
@@ -1107,14 +1115,6 @@ Public Class frmUsuariosEx
                         MessageBox.Show("Ingrese al menos un usuario manualmente del empleado " & xrow("EMPLEADO").ToString().Trim().ToUpper())
                         Continue For
                     End If
-                    '---DELETE USERS 
-                    Dim sqldeleteusers As String = ("delete from tblusuarios where usuIdFunc=" & idfunc)
-
-                    If (Not allusers.Contains("," & xrow("EMPLEADO").ToString().Trim().ToUpper() & ",")) Then
-                        sqldeleteusers = pfExecQuery(sqldeleteusers, Nothing)
-                        allusers = allusers & "," & xrow("EMPLEADO").ToString().Trim().ToUpper() & ","
-                    End If
-
                     Dim existperfil As Boolean = False
                     Dim yyu As Integer = 0
                     For yyu = 0 To countrow
@@ -1132,6 +1132,14 @@ Public Class frmUsuariosEx
                         MessageBox.Show("El perfil (" & xrow("PERFIL").ToString().Trim().ToUpper() & ") no existe")
                         Continue For
                     End If
+                    '---DELETE USERS 
+                    Dim sqldeleteusers As String = ("delete from tblusuarios where usuIdFunc=" & idfunc)
+
+                    If (Not allusers.Contains("," & xrow("EMPLEADO").ToString().Trim().ToUpper() & ",")) Then
+                        sqldeleteusers = pfExecQuery(sqldeleteusers, Nothing)
+                        allusers = allusers & "," & xrow("EMPLEADO").ToString().Trim().ToUpper() & ","
+                    End If
+
                     Dim idperfil As String = dtt.Rows(nodtt)("idPerfil").ToString.ToUpper
                     Dim perfil As String = dtt.Rows(nodtt)("Perfil").ToString.ToUpper
 
@@ -1168,6 +1176,10 @@ Public Class frmUsuariosEx
 
         Catch ex As Exception
             MessageBox.Show("Ha ocurrido un error al importar los datos " & ex.Message.ToString)
+        Finally
+            If cn IsNot Nothing Then
+                cn.Dispose()
+            End If
         End Try
     End Sub
 End Class
