@@ -148,6 +148,7 @@ Public Class frmagregacolumna
             Application.DoEvents()
             Cursor = System.Windows.Forms.Cursors.Default
         Catch ex As Exception
+            Cursor = System.Windows.Forms.Cursors.Default
             MessageBox.Show("The file is not available, " & ex.Message.ToString)
             Exit Sub
         End Try
