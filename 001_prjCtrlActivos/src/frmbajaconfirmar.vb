@@ -85,6 +85,8 @@ UNION ALL
             ' Manejo de errores
             Console.WriteLine("Error en la consulta SQL: " & ex.Message)
             Return String.Empty
+        Finally
+            connection.Close()
         End Try
     End Function
     Function SendDataToWebService(jsonData As String) As String
@@ -105,6 +107,9 @@ UNION ALL
         Catch ex As Exception
             ' Manejo de errores
             Return "Error en la solicitud HTTP: " & ex.Message
+        Finally
+            content.Dispose()
+            client.Dispose()
         End Try
     End Function
     Sub imprimebaja(folio As String)
@@ -274,14 +279,14 @@ UNION ALL
 
                         End Try
 
-                        worksheet.Cells(i + 10, "I").value = dt.Rows(i)("no_inventario").ToString.Trim
+                        worksheet.Cells(i + 10, "B").value = dt.Rows(i)("no_inventario").ToString.Trim
                     End If
                 Catch ex As Exception
 
                 End Try
 
 
-                worksheet.Cells(i + 10, "B").value = 1
+                If dt.Rows(i)("isnoinv").ToString.Trim.Contains("0") Then worksheet.Cells(i + 10, "B").value = 1
 
                 worksheet.Cells(i + 10, "C").value = dt.Rows(i)("descripcion").ToString.Trim
 
@@ -436,7 +441,7 @@ UNION ALL
         Dim iend As Integer
         Dim loopTo As Integer = 100
         For i = 0 To loopTo
-            If nofilas >= i And nofilas <= i + 1 Then
+            If nofilas >= i And nofilas < i + 1 Then
                 iend = i
                 Exit For
             End If
@@ -480,7 +485,7 @@ UNION ALL
             Catch ex As Exception
 
             End Try
-            folio = "BAJA-" & folio
+            folio = folio2
             Try
                 worksheet.Cells(1, "J").value = folio
             Catch ex As Exception
