@@ -32,6 +32,12 @@ Public Class frmcambiarsolicitud
             Exit Sub
         End If
 
+        Dim lidfunc As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
+        If lidfunc.Length <= 0 Then
+            MessageBox.Show("Error obteniendo idFuncionario")
+            Exit Sub
+        End If
+
         If CStr(pfExecQuery("update tblSolicitudes_Ref set idref_recomendada=" & idselec & " where idSolicitudes_Ref=" & idsol, Nothing)).Contains("1") Then
             MessageBox.Show("Cambio realizado")
         Else
@@ -44,10 +50,6 @@ Public Class frmcambiarsolicitud
         End If
         pfExecQuery("update tblRefacciones set estado_ref = 11 where idRefacciones = " & idselec & "", Nothing)
 
-        Dim lidfunc As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
-        If lidfunc.Length <= 0 Then
-            MessageBox.Show("Error obteniendo idFuncionario")
-        End If
         pfExecQuery("insert into tblcambiosol(idrefant,idrefnew,idsol,fecha_registro,motivo_cambio,iduser)VALUES(" & idrecom & "," & idselec & "," & idsol & "," & pfFechaSQL(Now()) & ",'" & txtguia.Text.Replace("'", "''") & "'," & Val(lidfunc).ToString & ")", Nothing)
 
         Cursor = Cursors.WaitCursor
