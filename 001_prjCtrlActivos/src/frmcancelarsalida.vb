@@ -148,7 +148,7 @@ Public Class frmcancelarsalida
         Dim ind As Integer
         Dim lim As Integer = 100
         For lp = 0 To lim Step 1
-            If st >= lp And st <= lp + 1 Then
+            If st >= lp And st < lp + 1 Then
                 loteacero = lp
                 Exit For
             End If
@@ -167,6 +167,7 @@ Public Class frmcancelarsalida
 
         If My.Computer.FileSystem.FileExists(papel) = False Then
             lfPlantillaNoEncontrada(False, Text)
+            xlsx.Quit()
             Exit Sub
         End If
         libros = xlsx.Workbooks.Add(papel)
@@ -231,11 +232,11 @@ Public Class frmcancelarsalida
                             temtit = temtit + " <tr>"
                             temtit = temtit + " <td>" + dt.Rows(ind)(0).ToString().Trim() + "</td>"
                             temtit = temtit + " <td>" + "1" + "</td>"
-                            temtit = temtit + " <td>" + dt.Rows(ind)(1).ToString().Trim() + "</td>"
                             temtit = temtit + " <td>" + dt.Rows(ind)(2).ToString().Trim() + "</td>"
                             temtit = temtit + " <td>" + dt.Rows(ind)(3).ToString().Trim() + "</td>"
                             temtit = temtit + " <td>" + dt.Rows(ind)(4).ToString().Trim() + "</td>"
                             temtit = temtit + " <td>" + dt.Rows(ind)(5).ToString().Trim() + "</td>"
+                            temtit = temtit + " <td>" + dt.Rows(ind)(1).ToString().Trim() + "</td>"
                             temtit = temtit + " <td>" + dt.Rows(ind)(6).ToString().Trim() + "</td>"
                             temtit = temtit + " <td>" + dt.Rows(ind)(7).ToString().Trim() + "</td>"
                             tit = tit + temtit
