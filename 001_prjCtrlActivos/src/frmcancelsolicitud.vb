@@ -23,6 +23,7 @@ Public Class frmcancelsolicitud
             Me.Close()
         Else
             MessageBox.Show("Error al cancelar, intente nuevamente")
+            Exit Sub
         End If
         If Not idrecom.Contains("-") Then
             pfExecQuery(If("update tblRefacciones set estado_ref = 0 where idRefacciones = " & idrecom, ""), Nothing)
