@@ -12,9 +12,8 @@ Public Class frmempsis
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Dim fecha As String = pfFechaSQL(Now.ToString())
-        pfExecQuery("insert into tblresguardos_sis(Fecha_ini,Firmado,Activo)values(" & fecha & ",0,1)")
+        Dim idres As String = getdato("insert into tblresguardos_sis(Fecha_ini,Firmado,Activo) output inserted.Id_Resguardo as dato values(" & fecha & ",0,1)", "dato")
         Dim fs = getdatos2("select [funNombre_Usuario],[funPuesto],[funNo_Empleado],[funExtension],fun_mail from tblFuncSistemas where funId = " & Me.cboFuncionarios.SelectedValue.ToString, 5).Split("|")
-        Dim idres As String = getdato("select Id_Resguardo as dato from tblresguardos_sis order by Id_Resguardo desc", "dato")
         pfExecQuery("update tblBien set  " & vbNewLine & _
                     "bieF_Nombre_Usuario = '" & fs(0).Replace("'", "''") & "', " & vbNewLine & _
                     "bieF_Puesto = '" & fs(1).Replace("'", "''") & "' , " & vbNewLine & _
