@@ -41,6 +41,11 @@ Public Class pruebas
     Private Sub rfid_peRespuesta(ByRef pstrDato As String) Handles rfid.peRespuesta
 
         ' Inserting at index 0 keeps the most recent tag read at the top of the list.
+        Dim strDato As String = pstrDato
+        If ListBox1.InvokeRequired Then
+            ListBox1.BeginInvoke(New MethodInvoker(Sub() ListBox1.Items.Insert(0, strDato)))
+            Return
+        End If
         ListBox1.Items.Insert(0, pstrDato)
 
     End Sub
@@ -75,7 +80,7 @@ Public Class pruebas
         Cursor.Current = Cursors.WaitCursor
         ' The device folder is joined to the file name with no separator, so it must end in a
         ' backslash: "\Temp\" & "a.txt" gives "\Temp\a.txt".
-        strDevPath = txtMSN.Text
+        strDevPath = txtMSN.Text.Split(New String() {vbNewLine}, StringSplitOptions.None)(0)
 
         Try
             'Verifica si la PDA esta conectada
@@ -106,7 +111,6 @@ Public Class pruebas
                         Else
                             If strMensaje = "" Then
                                 rapiConexion.CopyFileToDevice(strPCPath, strDevPath & strNombreArchivo, True)
-                                rapiConexion.Dispose()
                                 strMensajeAdvertencia = strMensajeAdvertencia & " Archivo sincronizado correctamente." & vbNewLine
                             End If
                         End If
@@ -129,6 +133,8 @@ Public Class pruebas
             ' uncaught.
             Cursor.Current = Cursors.Default
             MsgBox(ex.Message)
+        Finally
+            rapiConexion.Dispose()
         End Try
 
 
