@@ -390,7 +390,7 @@
         '
         'dtHora
         '
-        Me.dtHora.CustomFormat = "hh:mm"
+        Me.dtHora.CustomFormat = "HH:mm"
         Me.dtHora.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.dtHora.Location = New System.Drawing.Point(103, 20)
         Me.dtHora.Name = "dtHora"
