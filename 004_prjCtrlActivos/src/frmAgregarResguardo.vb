@@ -364,6 +364,10 @@ Friend Class frmAgregarResguardo
         ' plCargarDetalle, identifies the record to update.
         If Val(lblModificado.Text) = 0 Then 'Nuevo Resguardo
             mlngIdResguardo = mobjResguardos.pcfGuardar
+            If mlngIdResguardo = 0 Then
+                MsgBox("Hubo un error al momento de guardar el resguardo.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Agregar Resguardo")
+                Exit Sub
+            End If
         Else 'Modificamos el Resguardo seleccionado
             mlngIdResguardo = Val(lblResguardo.Tag)
             mobjResguardos.Id = mlngIdResguardo
@@ -398,7 +402,7 @@ Friend Class frmAgregarResguardo
         mlngIdResguardoDet = mobjNDetalle.pcfGuardar(mcolDetalle)
 
         If Val(lblModificado.Text) = 0 Then
-            If mlngIdResguardo = 0 Then
+            If mlngIdResguardoDet = 0 Then
                 MsgBox("Hubo un error al momento de guardar el resguardo.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Agregar Resguardo")
                 'Aqui Hay que tratar de destruir el Resguardo Creado para evitar datos supérfluos
                 mobjResguardos.Id = mlngIdResguardo
@@ -409,7 +413,7 @@ Friend Class frmAgregarResguardo
                 Me.Close()
             End If
         Else
-            If mlngIdResguardo = 0 Then
+            If mlngIdResguardo = 0 Or mlngIdResguardoDet = 0 Then
                 MsgBox("Hubo un error al momento de actualizar el resguardo.", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Agregar Resguardo")
                 Exit Sub
             Else
