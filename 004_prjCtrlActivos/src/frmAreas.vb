@@ -179,6 +179,7 @@ Friend Class frmareas
                     lblId.Text = CStr(.pcfGuardar())
                     If Val(lblId.Text) = 0 Then
                         MsgBox("Error al guardar el registro.", MsgBoxStyle.Information, "Áreas")
+                        Exit Sub
                     Else
                         MsgBox("Se ha guardado el registro correctamente.", MsgBoxStyle.Information, "Áreas")
                     End If
@@ -209,10 +210,10 @@ Friend Class frmareas
     End Sub
 
     Private Sub cmdDirector_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDirector.Click
-        Dim nForm As New frmFuncionarios
-
         ' When opened from frmFuncionarios, another one is not opened, so the two can't nest.
         If Me.Tag = "frmFuncionarios" Then Exit Sub
+
+        Dim nForm As New frmFuncionarios
 
         nForm.Tag = "frmAreas"
 
