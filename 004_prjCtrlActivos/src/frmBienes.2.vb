@@ -156,6 +156,7 @@ Partial Class frmBienes
         Me.txtDepreciacionAñoAnterior.Text = ""
         Me.txtDepreciacionPeriodo.Text = ""
         Me.txtValorEnLibros.Text = ""
+        Me.ntxtValorEnLibros.Value = 0
 
         ' The employee list is reloaded on every clear, and "No Asignar" is put back at index 0,
         ' which plCargarItem relies on.
@@ -279,6 +280,7 @@ Partial Class frmBienes
                 Me.grdGrid.Col = 7
                 Me.grdGrid.CellFontSize = 14
                 Me.grdGrid.CellFontName = "Wingdings"
+                Me.grdGrid.set_TextMatrix(i, 8, "")
                 If lrsTemp2 IsNot Nothing And pfCampo(lrsTemp, "bieIdEmpleadoAsignado") > 0 Then
                     ' Clearing the filter first brings back the full employee set before filtering
                     ' on this asset's holder.
