@@ -182,6 +182,7 @@ Partial Class frmBienes
                         'si no acepta la asignacion del bien, conservar el empleado anterior
                         If intResp = MsgBoxResult.No Then
                             .Ubicacion = Val(cboEmpleado.Tag)
+                            .NoEmpleado = Val(cboEmpleado.Tag)
                             ' When the reassignment is declined, the custody steps are skipped but
                             ' the other edited fields are still saved at Fin.
                             GoTo Fin
