@@ -102,6 +102,8 @@ Friend Class frmBusquedaBienes
     End Sub
 
     Private Sub cmdAceptar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAceptar.Click
+        ' Row 0 holds the titles, so there is no asset to load.
+        If grdGrid.Row < 1 Then Exit Sub
         frmBienes.plCargarItem(CLng(Val(grdGrid.TextMatrix(grdGrid.Row, 0))))
         Me.Close()
     End Sub
