@@ -48,7 +48,7 @@ Public Class frmClavesRFID
 ' After a clash the number is bumped and the scan restarts from row 1, so the new candidate is
 ' checked against every row above.
 Buscar:
-            For llngAux = 1 To grdGrid.Row
+            For llngAux = 1 To I - 1
                 If grdGrid.get_TextMatrix(llngAux, 0) = lstrParteClave & Format(llngNumClave, lstrCeros) Then
                     llngNumClave = llngNumClave + 1
                     GoTo Buscar
@@ -57,7 +57,7 @@ Buscar:
             grdGrid.set_TextMatrix(I, 0, lstrParteClave & Format(llngNumClave, lstrCeros))
             grdGrid.set_TextMatrix(I, 1, Chr(168))
 
-            ' Moving Row here widens the clash scan above to every row filled so far.
+            ' Moving Row here selects the cell whose font is set below.
             grdGrid.Row = I
             grdGrid.Col = 1
 
