@@ -56,6 +56,10 @@ Partial Public Class frmColores
     Private Sub tsbModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbModificar.Click
         Dim oFrm As New frmColoresModificar
 
+        If Val(Me.grdGrid.get_TextMatrix(Me.grdGrid.Row, 0)) = 0 Then
+            oFrm.Dispose()
+            Exit Sub
+        End If
         oFrm.txtDescripcion.Tag = Val(Me.grdGrid.get_TextMatrix(Me.grdGrid.Row, 0))
         oFrm.txtDescripcion.Text = Me.grdGrid.get_TextMatrix(Me.grdGrid.Row, 1)
         oFrm.ShowDialog()
@@ -97,6 +101,9 @@ Partial Public Class frmColores
         ' This only acts when the calling form set Tag to "frmBienes". The combo is reloaded
         ' before the selection, so a colour added here is already in its list.
         If Me.Tag = "frmBienes" Then         'Carga el Color en el Combo de la forma que llamo
+            If Val(Me.grdGrid.get_TextMatrix(Me.grdGrid.Row, 0)) = 0 Then
+                Exit Sub
+            End If
             pfCargarComboCat(frmBienes.cboColor, eCatalogo.eiColores, "")
             pfSelectComboItem(frmBienes.cboColor, CLng(Me.grdGrid.get_TextMatrix(Me.grdGrid.Row, 0)))
             Me.Close()
