@@ -44,8 +44,10 @@ Public Class frmConfigDB
         For Each r In tableDataSources.Rows
             For Each col In tableDataSources.Columns
                 If col.ColumnName = "ServerName" Then
-                    cboServer.Items.Add(r(col) & "\" & r("InstanceName"))
-                    cboServerRestaurar.Items.Add(r(col) & "\" & r("InstanceName"))
+                    Dim nombreServidor As String = r(col).ToString()
+                    If Not IsDBNull(r("InstanceName")) AndAlso r("InstanceName").ToString() <> "" Then nombreServidor &= "\" & r("InstanceName").ToString()
+                    cboServer.Items.Add(nombreServidor)
+                    cboServerRestaurar.Items.Add(nombreServidor)
                 End If
             Next col
         Next r
@@ -125,6 +127,8 @@ Public Class frmConfigDB
                 R.MoveNext()
             Loop
 
+            R.Close()
+            Cn.Close()
             R = Nothing
             Cn = Nothing
             cboDB.Text = GetSetting("ControldeActivos", _
@@ -137,6 +141,9 @@ Public Class frmConfigDB
                 Exit Sub
             End If
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Configuracion de DB")
+        Finally
+            If R IsNot Nothing AndAlso R.State = ADODB.ObjectStateEnum.adStateOpen Then R.Close()
+            If Cn IsNot Nothing AndAlso Cn.State = ADODB.ObjectStateEnum.adStateOpen Then Cn.Close()
         End Try
 
     End Sub
@@ -159,6 +166,8 @@ Public Class frmConfigDB
                 txtUsuario.Text, txtPass.Text)
             R.Open("SELECT NAME AS strDB From sys.databases ORDER BY NAME;", Cn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
             MsgBox("Se ha verificado la base de datos exitosamente.", MsgBoxStyle.Information, "Configuracion de DB")
+            R.Close()
+            Cn.Close()
             R = Nothing
             Cn = Nothing
 
@@ -174,6 +183,9 @@ Public Class frmConfigDB
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Configuracion de DB")
                 Exit Sub
             End If
+        Finally
+            If R IsNot Nothing AndAlso R.State = ADODB.ObjectStateEnum.adStateOpen Then R.Close()
+            If Cn IsNot Nothing AndAlso Cn.State = ADODB.ObjectStateEnum.adStateOpen Then Cn.Close()
         End Try
     End Sub
 
@@ -197,6 +209,7 @@ Public Class frmConfigDB
             Try
                 Conexion.Open()
                 Dim comando As New SqlClient.SqlCommand(Consulta, Conexion)
+                comando.CommandTimeout = 0
                 comando.Parameters.AddWithValue("@Base", txtBase.Text)
                 comando.Parameters.AddWithValue("@Archivo", txtBackup.Text)
                 comando.ExecuteNonQuery()
@@ -222,8 +235,9 @@ Public Class frmConfigDB
     Private Sub cmdBuscarDisp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBuscarDisp.Click
 
         OpenFileDialog1.Filter = "Backup de SQL (*.bak)|*.bak|Todos los archivos (*.*)|*.*"
-        OpenFileDialog1.ShowDialog()
-        txtBackup.Text = OpenFileDialog1.FileName
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            txtBackup.Text = OpenFileDialog1.FileName
+        End If
 
     End Sub
 
