@@ -51,6 +51,8 @@ Public Class frmCrearCatalogoMobile
 
         Catch ex As Exception
             MsgBox("Hubo un error al momento de preparar los archivos." & vbCrLf & vbCrLf & ex.Message, MsgBoxStyle.Critical, Me.Text)
+        Finally
+            If lConn IsNot Nothing Then lConn.Dispose()
         End Try
     End Sub
 
@@ -69,10 +71,13 @@ Public Class frmCrearCatalogoMobile
             If Not lRAPI.DevicePresent Then Exit Sub
             lRAPI.Connect()
             If Not System.IO.File.Exists(lstrFileNameSource) Then Exit Sub
-            Rapi.CopyFileToDevice(lstrFileNameSource, lstrFileNameDest, True)
-            Rapi.Dispose()
+            lRAPI.CopyFileToDevice(lstrFileNameSource, lstrFileNameDest, True)
         Catch ex As OpenNETCF.Desktop.Communication.RAPIException
             MsgBox(ex.Message)
+        Finally
+            If lRAPI.Connected Then lRAPI.Disconnect()
+            lRAPI.Dispose()
+            Rapi.Dispose()
         End Try
     End Sub
 
@@ -98,13 +103,12 @@ Public Class frmCrearCatalogoMobile
                     ' file of the same name. Only names ending in "A3K" (any case) are then
                     ' deleted from the device and counted. If the copy throws, the delete is
                     ' skipped and the file stays on the device.
-                    Rapi.CopyFileFromDevice("C:\ACTCK\" & lRCFI.FileName, "\My Documents\ACTCK\" & lRCFI.FileName, True)
+                    lRAPI.CopyFileFromDevice("C:\ACTCK\" & lRCFI.FileName, "\My Documents\ACTCK\" & lRCFI.FileName, True)
                     If UCase(Microsoft.VisualBasic.Right(lRCFI.FileName, 3)) = "A3K" Then
-                        Rapi.DeleteDeviceFile("\My Documents\ACTCK\" & lRCFI.FileName)
+                        lRAPI.DeleteDeviceFile("\My Documents\ACTCK\" & lRCFI.FileName)
                         lintCont = lintCont + 1
                     End If
                 Next
-                Rapi.Dispose()
             End If
 
             lblContador.Text = lintCont
@@ -122,6 +126,10 @@ Public Class frmCrearCatalogoMobile
 
         Catch ex As OpenNETCF.Desktop.Communication.RAPIException
             MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
+        Finally
+            If lRAPI.Connected Then lRAPI.Disconnect()
+            lRAPI.Dispose()
+            Rapi.Dispose()
         End Try
 
 
