@@ -176,11 +176,11 @@ Public Class frmEmpleados
     Private Sub lfCargarItemDesdeGrid(ByVal pintRowIndex As Integer)
         Try
             ' The empty Catch means a failing cell stops the copy and leaves the later fields with
-            ' their earlier values. CStr throws on DBNull, for example.
-            lblId.Text = CStr(dgrdLista.Rows(pintRowIndex).Cells("funId").Value)
-            txtClave.Text = CStr(dgrdLista.Rows(pintRowIndex).Cells("funNo_Empleado").Value)
-            txtNombre.Text = CStr(dgrdLista.Rows(pintRowIndex).Cells("funNombre_Usuario").Value)
-            cboPuesto.Text = CStr(dgrdLista.Rows(pintRowIndex).Cells("funPuesto").Value)
+            ' their earlier values. Convert.ToString reads DBNull as an empty string.
+            lblId.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funId").Value)
+            txtClave.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funNo_Empleado").Value)
+            txtNombre.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funNombre_Usuario").Value)
+            cboPuesto.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funPuesto").Value)
         Catch exError As Exception
             ' No hacer nada.
         End Try
