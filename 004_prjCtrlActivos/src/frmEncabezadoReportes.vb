@@ -22,8 +22,11 @@ Friend Class frmEncabezadoReportes
             MsgBox("Se han guardado los encabezados exitosamente.", MsgBoxStyle.Information, "Encabezado de Reportes")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error en " & Me.ToString())
+            ' cmdAceptar carries DialogResult Cancel, so resetting it to None keeps the dialog open.
+            Me.DialogResult = System.Windows.Forms.DialogResult.None
+            Exit Sub
         End Try
-        ' Runs after both success and error, so typed text is lost when saving fails.
+        ' Runs only after a successful save, so typed text is kept when saving fails.
         Me.Close()
     End Sub
 
