@@ -20,6 +20,7 @@ Public Class frmEquiposAgregar
         ' An Id of 0 from pcfGuardar marks a failed save.
         If objEquipos.Id = 0 Then
             MsgBox("Error al guardar el registro.", MsgBoxStyle.Exclamation, "Equipos")
+            Me.DialogResult = System.Windows.Forms.DialogResult.None
             Exit Sub
         End If
 
