@@ -525,15 +525,15 @@ Friend Class frmFuncionarios
 
         Winsock1.GetData(Cadena)
 
-        ' An empty or lone Chr(2) packet is ignored and the socket stays open for the next packet.
+        ' An empty packet, a lone Chr(2) packet or one shorter than three characters is ignored and
+        ' the socket stays open for the next packet.
         If Cadena = Nothing Then
 
-        ElseIf Cadena = Chr(2) Then
+        ElseIf Cadena = Chr(2) OrElse Len(Cadena) < 3 Then
 
         Else
             ' The reader's reply carries three trailing characters that are not part of the card
-            ' number, so a 10-character reply keeps its first 7. A reply shorter than three
-            ' characters makes Left throw, since the length goes negative.
+            ' number, so a 10-character reply keeps its first 7.
             Cadena = Strings.Left(Cadena, Len(Cadena) - 3)
             txtClaveNomina.Text = Cadena
             ' Closing after the first full reading means each click of cmdLeer yields one card
