@@ -33,7 +33,14 @@ Public Class frmImportarDB
         Dim booContinuar As Boolean = lfVerificaSiContinuar(xlSheet)
 
         ' Nothing is deleted unless the header was found and the user confirmed.
-        If Not booContinuar Then Return
+        If Not booContinuar Then
+            xlBook.Close(False)
+            xlApp.Quit()
+            xlSheet = Nothing
+            xlBook = Nothing
+            xlApp = Nothing
+            Return
+        End If
 
         'Comando para las instrucciones SQL
         Dim xcmdComando As New SqlCommand
@@ -42,6 +49,7 @@ Public Class frmImportarDB
         'Abrir conexion
         Dim conn As SqlConnection = pfAbrirConexionEx()
         conn.Open()
+        Try
 
         xcmdComando.CommandType = CommandType.Text
         xcmdComando.Connection = conn
@@ -200,7 +208,7 @@ Public Class frmImportarDB
 
                 Try
                     ' Setting Value past Maximum throws, and that is swallowed here. On the last
-                    ' row Value stays at Maximum, and the exit test below relies on that.
+                    ' row Value stays at Maximum.
                     pgbProgreso.Value += 1
                 Catch ex As Exception
                 End Try
@@ -208,7 +216,7 @@ Public Class frmImportarDB
                 Application.DoEvents()
             Next
 
-            If pgbProgreso.Value = lngLimit1 Then Exit While
+            If lngI + lngStep >= lngLimit1 Then Exit While
         End While
 
         ' The catalogues are built from tblBien, so they must run after the inserts.
@@ -216,8 +224,11 @@ Public Class frmImportarDB
 
         MsgBox("El proceso ha terminado exitosamente.", MsgBoxStyle.Information, "Importar DB")
 
-        'Cerramos la conexion
-        conn = Nothing
+        Finally
+            'Cerramos la conexion
+            conn.Close()
+            conn = Nothing
+        End Try
 
         xlBook.Close()
         xlApp.Quit()
@@ -331,6 +342,7 @@ Public Class frmImportarDB
 
         ' tblUsuarios is emptied too, and lfCargarCatalogos never refills it.
         pfExecQuery("DELETE FROM tblUsuarios", xcmd)
+        conn.Close()
 
         'Regresar la barra de progreso a modo normal
         pgbProgreso.Style = ProgressBarStyle.Blocks
@@ -416,6 +428,7 @@ Public Class frmImportarDB
 
                 End If
             Next
+            conn.Close()
         Catch ex As Exception
         End Try
     End Sub
@@ -484,6 +497,7 @@ Public Class frmImportarDB
                 Catch ex As Exception
                 End Try
             Next
+            conn.Close()
         Catch ex As Exception
         End Try
     End Sub
