@@ -463,8 +463,8 @@ Public Class frmInventarios
     ''' <summary>
     ''' Builds dgrdLista for one inventory file in three phases: reads found among the area's assets
     ''' (OK), reads found in tblBien under another area (status is that area), and reads not in
-    ''' tblBien (Tag Inexistente). Any error ends the load with the rows already added and shows no
-    ''' message.
+    ''' tblBien (Tag Inexistente). Any error ends the load with the rows already added and shows the
+    ''' error message.
     ''' </summary>
     Public Sub lfCargarListaTags(ByVal pstrArea As String)
         Dim oStream As StreamReader
@@ -485,6 +485,7 @@ Public Class frmInventarios
 
             oStream = File.OpenText(strArchivo)
             strLinea = oStream.ReadToEnd()
+            oStream.Close()
 
             strLineas = Split(strLinea, CStr(vbCrLf))
 
@@ -533,7 +534,7 @@ Public Class frmInventarios
                 For intFila = 0 To dgrdBienes.RowCount - 1
                     ' bieF_Tag comes trimmed from the query and the file lines are not trimmed, so
                     ' a read matches only if its line has no surrounding spaces.
-                    If dgrdBienes.Rows(intFila).Cells("bieF_Tag").Value = lstTags.Items(intLinea) Then
+                    If Not IsDBNull(dgrdBienes.Rows(intFila).Cells("bieF_Tag").Value) AndAlso dgrdBienes.Rows(intFila).Cells("bieF_Tag").Value = lstTags.Items(intLinea) Then
                         ' Row text is the tag, the status, then every asset cell in column order,
                         ' joined with tabs. It is split back into an array for Rows.Add, so a tab
                         ' inside any value would split that value and shift the cells after it.
@@ -594,7 +595,7 @@ Public Class frmInventarios
             Next
 
         Catch ExceptionObject As Exception
-
+            MessageBox.Show(ExceptionObject.Message)
         End Try
     End Sub
 
@@ -608,7 +609,7 @@ Public Class frmInventarios
         ' DateTime  : 20/06/2008 13:37
         ' Purpose   : Permite exportar a excel el listado de bienes del inventario
         '---------------------------------------------------------------------------------------
-        Dim xlApplication As New Excel.ApplicationClass
+        Dim xlApplication As Excel.ApplicationClass
         Dim xlWorkBook As Excel.Workbook
         Dim xlSheet As Excel.Worksheet
         Dim strPlantilla As String
@@ -629,6 +630,7 @@ Public Class frmInventarios
         End If
 
         'ABRIR DOCUMENTO PARA PROCESAMIENTO
+        xlApplication = New Excel.ApplicationClass
         xlWorkBook = xlApplication.Workbooks.Add(strPlantilla)
         xlSheet = xlWorkBook.Worksheets(1)
 
@@ -706,7 +708,7 @@ Public Class frmInventarios
         'PROCESAMIENTO INDIVIDUAL DE CADA CELDA
         For intRow = 0 To UBound(strGridRows)
             strGridElements = Split(strGridRows(intRow), CStr(vbTab))
-            For intCol = 0 To pgrdGrid.ColumnCount - 1
+            For intCol = 0 To Math.Min(UBound(strGridElements), pgrdGrid.ColumnCount - 1)
                 strArrayData(intRow, intCol) = strGridElements(intCol)
             Next intCol
         Next intRow
