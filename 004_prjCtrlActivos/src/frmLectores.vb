@@ -197,6 +197,7 @@ Public Class frmLectores
             lblID.Text = pcllectores.pcfGuardar()
             If Val(lblID.Text) = 0 Then
                 MsgBox("Error al guardar el registro.", MsgBoxStyle.Information, "Lectores")
+                Exit Sub
             Else
                 MsgBox("Se ha guardado el registro correctamente.", MsgBoxStyle.Information, "Lectores")
             End If
