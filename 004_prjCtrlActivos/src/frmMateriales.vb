@@ -103,7 +103,7 @@ Public Class frmMateriales
         ' reloaded before the id is selected so newly added materials can be found.
         If Me.Tag = "frmBienes" Then
             pfCargarComboCat(frmBienes.cboMaterial, eCatalogo.eiMateriales, "")
-            pfSelectComboItem(frmBienes.cboMaterial, CLng(grdGrid.get_TextMatrix(grdGrid.Row, 0)))
+            pfSelectComboItem(frmBienes.cboMaterial, CLng(Val(grdGrid.get_TextMatrix(grdGrid.Row, 0))))
             Close()
         End If
     End Sub
