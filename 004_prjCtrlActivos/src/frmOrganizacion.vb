@@ -102,12 +102,15 @@ Partial Friend Class frmOrganizacion
                 ' keeps whatever Image and Tag it already had.
                 Try
                     If FileIO.FileSystem.FileExists(.NombreLogo) = True Then
-                        picLogo1.Image = System.Drawing.Image.FromFile(.NombreLogo)
+                        plAsignarLogo(picLogo1, System.Drawing.Image.FromFile(.NombreLogo))
                         ' Tag keeps the file path, and plGuardar saves that path, not the image.
                         picLogo1.Tag = .NombreLogo
                     End If
+                Catch ex As Exception
+                End Try
+                Try
                     If FileIO.FileSystem.FileExists(.NombreLogo2) = True Then
-                        picLogo2.Image = System.Drawing.Image.FromFile(.NombreLogo2)
+                        plAsignarLogo(picLogo2, System.Drawing.Image.FromFile(.NombreLogo2))
                         picLogo2.Tag = .NombreLogo2
                     End If
                 Catch ex As Exception
@@ -122,7 +125,7 @@ Partial Friend Class frmOrganizacion
     End Sub
 
     Public Sub plLimpiarControles()
-        ' The picture box Tags are not reset here, only their images.
+        ' The picture box images and Tags are both reset here.
         Me.cboArea.SelectedItem = Nothing
         Me.cboFuncionario.SelectedItem = Nothing
         Me.cboDepartamento.SelectedItem = Nothing
@@ -132,8 +135,10 @@ Partial Friend Class frmOrganizacion
         Me.txtTelefono1.Text = ""
         Me.txtTelefono2.Text = ""
         Me.chkAjustarImagen.Checked = False
-        Me.picLogo1.Image = Nothing
-        Me.picLogo2.Image = Nothing
+        plAsignarLogo(Me.picLogo1, Nothing)
+        plAsignarLogo(Me.picLogo2, Nothing)
+        Me.picLogo1.Tag = ""
+        Me.picLogo2.Tag = ""
         Me.SSTab1.SelectedIndex = 0
     End Sub
 
@@ -181,6 +186,7 @@ Partial Friend Class frmOrganizacion
             lblId.Text = clsOrgani_.pcfGuardar()
             If Val(lblId.Text) = 0 Then
                 MsgBox("Error al guardar el registro.", MsgBoxStyle.Information, "Organizacion")
+                Exit Sub
             Else
                 MsgBox("Se ha guardado el registro correctamente.", MsgBoxStyle.Information, "Organizacion")
             End If
@@ -211,7 +217,8 @@ Partial Friend Class frmOrganizacion
     End Sub
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         plGuardar()
-        Call plCargarUltimoRegistro()
+        ' plGuardar leaves the controls enabled when nothing was saved, so the entered data stays.
+        If Not txtOrganizacion.Enabled Then Call plCargarUltimoRegistro()
     End Sub
 
     Private Sub tsbCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
@@ -284,13 +291,19 @@ Partial Friend Class frmOrganizacion
 
     End Sub
 
+    Private Sub plAsignarLogo(ByVal pic As PictureBox, ByVal img As System.Drawing.Image)
+        Dim imgAnterior As System.Drawing.Image = pic.Image
+        pic.Image = img
+        If imgAnterior IsNot Nothing Then imgAnterior.Dispose()
+    End Sub
+
     Private Sub cmdEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEliminar.Click
         ' Logo actions always apply to the tab that is currently shown.
         If SSTab1.SelectedIndex = 0 Then
-            picLogo1.Image = Nothing
+            plAsignarLogo(picLogo1, Nothing)
             picLogo1.Tag = ""
         ElseIf SSTab1.SelectedIndex = 1 Then
-            picLogo2.Image = Nothing
+            plAsignarLogo(picLogo2, Nothing)
             picLogo2.Tag = ""
         End If
     End Sub
@@ -304,14 +317,14 @@ Partial Friend Class frmOrganizacion
         If opdImagen.FileName = "" Then Exit Sub
         Try
             If SSTab1.SelectedIndex = 0 Then
-                picLogo1.Image = System.Drawing.Image.FromFile(opdImagen.FileName)
+                plAsignarLogo(picLogo1, System.Drawing.Image.FromFile(opdImagen.FileName))
                 picLogo1.Tag = opdImagen.FileName
 
 
             End If
 
             If SSTab1.SelectedIndex = 1 Then
-                picLogo2.Image = System.Drawing.Image.FromFile(opdImagen.FileName)
+                plAsignarLogo(picLogo2, System.Drawing.Image.FromFile(opdImagen.FileName))
                 picLogo2.Tag = opdImagen.FileName
 
             End If
