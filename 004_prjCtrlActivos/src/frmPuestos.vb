@@ -50,6 +50,9 @@ Public Class frmPuestos
     End Sub
 
     Private Sub tsbModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbModificar.Click
+        If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then
+            Exit Sub
+        End If
         Dim frmPuestosModificar As New frmPuestosModificar
         With frmPuestosModificar
             ' The Id reaches the edit dialog through the text box Tag.
