@@ -511,9 +511,10 @@ Class frmRecepcionDeResguardo
             'Si el estado elegido Inactiva al bien, entonces éste debera colocarse como Inactivo en DB.
             If Not objRS Is Nothing Then
                 objRS.Filter = ""
-                ' This inactivation check uses column 10, the state the good had when loaded. A
-                ' newly chosen inactivating state is caught by the purple check below.
-                objRS.Filter = "estIdEstado = " & Val(grdGrid.TextMatrix(intIdx, 10))
+                ' This inactivation check uses column 12, the state chosen for the good, or column
+                ' 10, the state it had when loaded, where none was chosen (-1: ignored or acta rows).
+                ' A newly chosen inactivating state is caught by the purple check below.
+                objRS.Filter = "estIdEstado = " & Val(grdGrid.TextMatrix(intIdx, IIf(Val(grdGrid.TextMatrix(intIdx, 12)) = -1, 10, 12)))
                 If Not objRS.EOF Then
                     strCampo = "estInactivaBien"
                     lblnInactivaBien = pfCampo(objRS, strCampo)
@@ -794,7 +795,7 @@ Class frmRecepcionDeResguardo
                 Call plColorearItem(intIdx, Color.Black)
                 grdGrid.TextMatrix(intIdx, 17) = "IG"
                 grdGrid.TextMatrix(intIdx, 15) = Chr(254)   'Los marco como "solventado" y quito de la lista de pendientes.
-                grdGrid.TextMatrix(grdGrid.Row, 14) = Chr(168)
+                grdGrid.TextMatrix(intIdx, 14) = Chr(168)
             End If
         Next intIdx
     End Sub
