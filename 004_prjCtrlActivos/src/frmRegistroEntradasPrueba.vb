@@ -32,7 +32,7 @@ Public Class frmRegistroEntradasPrueba
     End Sub
 
     Private Sub Winsock1_CloseEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Winsock1.CloseEvent
-        txtLog.Text = vbNewLine & StrDup(20, "-") & vbNewLine & "Desconectado"
+        txtLog.Text = txtLog.Text & vbNewLine & StrDup(20, "-") & vbNewLine & "Desconectado"
     End Sub
 
     Private Sub Winsock1_ConnectEvent(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Winsock1.ConnectEvent
@@ -55,10 +55,10 @@ Public Class frmRegistroEntradasPrueba
             Exit Sub
         End If
 
-        ' Drops the last three characters, so a 10-character message keeps its first 7. Needs at
-        ' least three characters, since a shorter message gives Left a negative length, which
-        ' throws.
-        strData = Strings.Left(strData, Len(strData) - 3)
+        ' Drops the last three characters, so a 10-character message keeps its first 7. A
+        ' message shorter than three characters is cut to an empty
+        ' string.
+        strData = Strings.Left(strData, Math.Max(0, Len(strData) - 3))
 
         Dim buscar As String = " "
 
