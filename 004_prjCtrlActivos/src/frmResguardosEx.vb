@@ -40,6 +40,7 @@ Public Class frmResguardosEx
         dtaBien.SelectCommand.Parameters.AddWithValue("@NombreFuncionario", pstrNombreFuncionario & "")
         dstBien = New DataSet
         dtaBien.Fill(dstBien, "Bien")
+        conAdmin.Dispose()
 
         'Asigna los datos del dataset al formulario
         lstResguardos.Items.Clear()
@@ -218,7 +219,7 @@ Public Class frmResguardosEx
     End Sub
 
     Private Sub lfExportarResguardoFormatoER()
-        Dim xlApp As Excel.Application = New Excel.ApplicationClass
+        Dim xlApp As Excel.Application
         Dim xlWSheet As Excel.Worksheet
         Dim xlWBook As Excel.Workbook
         Dim strTemplate As String
@@ -262,6 +263,7 @@ Public Class frmResguardosEx
 
 
                 'Crear nuevo libro con la plantilla
+                xlApp = New Excel.ApplicationClass
                 xlWBook = xlApp.Workbooks.Add(strTemplate)
                 'Seleccionando la hoja actual ó la primera dependiendo la cantidad de registros
                 xlWSheet = xlWBook.Worksheets(1)
@@ -270,12 +272,12 @@ Public Class frmResguardosEx
                 Call Me.lfExportarDatosFuncionariosFormatoER(xlWSheet, Me.cboFuncionarios.SelectedItem, Me.lblFuncRecibe.Text)
 
                 ' Each form sheet holds 10 assets in rows 20 to 29. A RowCount of 25 gives
-                ' Fix(2.5) = 2 copies, so 3 sheets for blocks 0–9, 10–19 and 20–24. With 0 rows no
+                ' Fix(2.4) = 2 copies, so 3 sheets for blocks 0–9, 10–19 and 20–24. With 0 rows no
                 ' copy is made and only the header is filled.
                 MaxRows = 10
 
                 'Determinar la cantidad de formatos incluyendo el original (por defecto es el no. 10)
-                intCantFormatos = Fix(dgrdTemp.RowCount / 10)
+                intCantFormatos = Fix((dgrdTemp.RowCount - 1) / 10)
                 '--------------Copia de hoja con Formato---------------
                 For intIndex = 1 To intCantFormatos
                     ' Sheet 1 already holds the employee header at this point, so every copy
@@ -445,7 +447,7 @@ Public Class frmResguardosEx
     End Sub
 
     Private Sub lfExportarListado()
-        Dim xlApp As Excel.Application = New Excel.ApplicationClass
+        Dim xlApp As Excel.Application
         Dim xlWSheet As Excel.Worksheet
         Dim xlWBook As Excel.Workbook
         Dim strTemplate As String
@@ -497,6 +499,7 @@ Public Class frmResguardosEx
 
 
         'Crear nuevo libro con la plantilla
+        xlApp = New Excel.ApplicationClass
         xlWBook = xlApp.Workbooks.Add(strTemplate)
         'Seleccionando la hoja actual ó la primera dependiendo la cantidad de registros
         xlWSheet = xlWBook.Worksheets(1)
