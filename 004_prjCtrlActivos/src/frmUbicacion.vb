@@ -91,6 +91,7 @@ Friend Class frmUbicacion
             ' The search key is the description, 300 spaces, then the id, so it must match the
             ' item text built by pfCargarComboCat.
             ltIndex = My.Forms.frmFuncionarios.cboUbicacion.FindString(grdGrid.get_TextMatrix(grdGrid.Row, 1) & Space(300) & grdGrid.get_TextMatrix(grdGrid.Row, 0))
+            If ltIndex < 0 Then Exit Sub
             My.Forms.frmFuncionarios.cboUbicacion.SelectedItem = My.Forms.frmFuncionarios.cboUbicacion.Items(ltIndex)
             Me.Close()
         ElseIf Me.Tag = "frmBienes" Then
