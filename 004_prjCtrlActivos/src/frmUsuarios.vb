@@ -61,9 +61,9 @@ Friend Class frmUsuarios
         grdGrid.set_ColWidth(2, 2800)
 
         lrsRecordset = loUsuarios.pcfBuscarRS(0)
-        lrsRecordset.Sort = "usrCveUsuario"
 
         If lrsRecordset Is Nothing Then Exit Sub
+        lrsRecordset.Sort = "usrCveUsuario"
         ' Row 0 is the header, so the grid needs one row per record plus one; with no records only
         ' the header row is left.
         grdGrid.Rows = lrsRecordset.RecordCount + 1
