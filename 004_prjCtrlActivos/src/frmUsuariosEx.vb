@@ -6,7 +6,7 @@ Public Class frmUsuariosEx
 
     Private Sub frmUsuariosEx_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
-        If tsbGuardar.Enabled = False Then Exit Sub
+        If tsbGuardar.Available = False Then Exit Sub
 
         If e.KeyCode = Keys.Enter Then
             tsbGuardar_Click(e, New EventArgs)
@@ -198,9 +198,9 @@ Public Class frmUsuariosEx
             lblId.Text = dgrdLista.Rows(pintRowIndex).Cells("usuId").Value
             txtPass.Text = dgrdLista.Rows(pintRowIndex).Cells("usuPass").Value
             txtNombre.Text = dgrdLista.Rows(pintRowIndex).Cells("usuNombre").Value
-            lblPermisos.Text = dgrdLista.Rows(pintRowIndex).Cells("usuPermisos").Value
-            lblIdFunc.Text = dgrdLista.Rows(pintRowIndex).Cells("usuIdFunc").Value
-            cboFuncionario.Text = dgrdLista.Rows(pintRowIndex).Cells("funNombre_Usuario").Value
+            lblPermisos.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("usuPermisos").Value)
+            lblIdFunc.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("usuIdFunc").Value)
+            cboFuncionario.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funNombre_Usuario").Value)
         Catch ex As Exception
 
         End Try
