@@ -37,6 +37,7 @@ Friend Class frmcategoriadebienes
             x = x + 1
             lRs.MoveNext()
         Loop
+        lRs.Close()
 
     End Sub
 
