@@ -194,6 +194,7 @@ Friend Class frmdepartamentos
             Me.lblId.Text = lobjDepartamento.pcfGuardar()
             If Val(Me.lblId.Text) = 0 Then
                 VB.MsgBox("Error al guardar el registro.", MsgBoxStyle.Critical, "Departamentos")
+                Exit Sub
             Else
                 VB.MsgBox("Se ha guardado el registro correctamente.", MsgBoxStyle.Information, "Departamentos")
             End If
@@ -384,6 +385,9 @@ Friend Class frmdepartamentos
         End If
         ' Drops the last three characters of the reader's reply. For example, a 13-character reply
         ' leaves 10 characters in txtRFID.
+        If Len(lstrTemp) < 3 Then
+            Exit Sub
+        End If
         lstrTemp = VB.Left(lstrTemp, Len(lstrTemp) - 3)
         Me.txtRFID.Text = lstrTemp
         ' Closing after one card means the next click on Leer Tarjeta sets up a new connection.
