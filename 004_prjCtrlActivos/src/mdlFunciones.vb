@@ -262,8 +262,8 @@ Module mdlFunciones
                 Dim oEmp As New cFuncionarios
                 RS = oEmp.pcfBuscarRS
                 pcboCombo.Items.Clear()
-                RS.Filter = "funActivo = 'TRUE'"
                 If RS Is Nothing Then Exit Sub
+                RS.Filter = "funActivo = 'TRUE'"
                 While Not RS.EOF
                     oEmp.Nombre = pfCampo(RS, "funNombre")
                     oEmp.APaterno = pfCampo(RS, "funApePat")
@@ -559,6 +559,8 @@ Module mdlFunciones
             pfLastReg = lngLastReg
         Catch ex As Exception
             pfLastReg = Nothing
+        Finally
+            If oCn IsNot Nothing Then oCn.Close()
         End Try
     End Function
 
@@ -577,7 +579,11 @@ Module mdlFunciones
             oCmd = pCmd
         End If
         oCmd.CommandText = strSQL
-        pfExecQuery = oCmd.ExecuteNonQuery
+        Try
+            pfExecQuery = oCmd.ExecuteNonQuery
+        Finally
+            If pCmd Is Nothing Then oCmd.Connection.Close()
+        End Try
     End Function
 
     ''' <summary>
@@ -599,6 +605,8 @@ Module mdlFunciones
             pfExecQuerySelect = oDS
         Catch ex As Exception
             pfExecQuerySelect = Nothing
+        Finally
+            If poCon Is Nothing Then oCon.Close()
         End Try
     End Function
 
@@ -619,6 +627,7 @@ Module mdlFunciones
         oAdp = New SqlClient.SqlDataAdapter(strSQL, oCn)
         oDS = New DataSet
         oAdp.Fill(oDS, "Bien")
+        oCn.Close()
         pcboCombo.Items.Clear()
         For i = 0 To oDS.Tables(0).Rows.Count - 1
             pcboCombo.Items.Add(oDS.Tables(0).Rows(i).Item(pstrSourceFldName))
@@ -640,6 +649,7 @@ Module mdlFunciones
         oAdp = New SqlClient.SqlDataAdapter(strSQL, oCn)
         oDS = New DataSet
         oAdp.Fill(oDS, "Bien")
+        oCn.Close()
         pcboCombo.Items.Clear()
         For i = 0 To oDS.Tables(0).Rows.Count - 1
             ' The index returned by Add is used instead of Count - 1, so item data lands on the
