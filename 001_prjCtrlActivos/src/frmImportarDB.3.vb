@@ -11,6 +11,8 @@ Partial Public Class frmImportarDB
         lblProgreso.Text = "Conteo tag"
         System.Windows.Forms.Application.DoEvents()
         totales = cuentadatos("", "", "ALTA", "TAG", fname, "")
+        ' Mended: a count that could not be read is -1 (no longer a fake 1), and stops the check.
+        If totales < 0 Then Return False
 
         pgbProgreso.Value = 2
         lblProgreso.Text = "Conteo Marca"
@@ -137,7 +139,7 @@ Partial Public Class frmImportarDB
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
             MessageBox.Show("El archivo no está disponible: " & exc.Message.ToString)
-            Return 1
+            Return -1
         End Try
 
         ' Adaptarse al tamaño de nuestra tabla
@@ -364,18 +366,22 @@ Partial Public Class frmImportarDB
 
                     If unmovEntrada <> idUNE Then
 
-                        Query = pfExecQuery(setmov(idbien, idUNE, unmov, fol), Nothing)
+                        ' Mended: setmov's "Error" (no user) is no longer run as SQL.
+                        Dim mov As String = setmov(idbien, idUNE, unmov, fol)
+                        If mov <> "Error" Then Query = pfExecQuery(mov, Nothing)
 
                     End If
 
                 Else
                     If conteo <> idUNE Then
-                        Query = pfExecQuery(setmov(idbien, idUNE, conteo, fol), Nothing)
+                        Dim mov As String = setmov(idbien, idUNE, conteo, fol)
+                        If mov <> "Error" Then Query = pfExecQuery(mov, Nothing)
                     End If
                 End If
             Else
 
-                MessageBox.Show("es nuevo")
+                ' Mended: a new asset is shown in the label, no longer in a message box per row.
+                lblProgreso.Text = "es nuevo"
             End If
             Query = ""
             pgb.PerformStep()
