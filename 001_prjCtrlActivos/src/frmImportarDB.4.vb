@@ -562,7 +562,8 @@ SALTE:
 
                 Try
                     ErrorMsg = 1
-                    Dim NewRowList() = New String() {"Piso", rec, "NUEVO DATO " + colhoja, sSQL}
+                    ' Mended: the last cell is the sheet row number, as in the other checks, not the SQL text.
+                    Dim NewRowList() = New String() {"Piso", rec, "NUEVO DATO " + colhoja, nElem.ToString}
                     Me.DataGridView1.Rows.Add(NewRowList)
 
                 Catch ex As Exception
