@@ -309,8 +309,9 @@ Partial Public Class frmImportarDB
             End Try
         Next li
 
-        ' Reading continues until the bar reaches lfin. Rows beyond Maximum are never imported.
-        If pgbProgreso.Value <> lfin Then GoTo ReadMisDatos
+        ' Reading continues until a chunk has reached lfin (mended: the bar alone reaches lfin one
+        ' row early when the rows are one more than a multiple of 1000). Rows beyond Maximum are never imported.
+        If linicio + lrango < lfin Then GoTo ReadMisDatos
 
         Call lfCargarCatalogos()
         ' Any stored value other than "INGLES" gives the Spanish message.

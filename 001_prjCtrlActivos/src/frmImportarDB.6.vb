@@ -306,7 +306,8 @@ Partial Public Class frmImportarDB
                 Catch ex As Exception
                 End Try
             Next
-            Loop While pgbProgreso.Value <> plngProgMax
+            ' Mended: the chunk's end decides, as the bar reaches the last row one row early with 1001 rows.
+            Loop While plngY + plngMultiploMax < plngProgMax
         ElseIf pintRes = System.Windows.Forms.DialogResult.Yes Then
 
 
@@ -499,7 +500,7 @@ Partial Public Class frmImportarDB
                     End Try
                 Next
 
-            Loop While pgbProgreso.Value <> plngProgMax
+            Loop While plngY + plngMultiploMax < plngProgMax
         End If
 
         Call lfCargarCatalogos()
