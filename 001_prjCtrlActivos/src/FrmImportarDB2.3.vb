@@ -251,7 +251,9 @@ Partial Public Class frmImportarDB2
                     If Val(lfGetDato(consulta_10002, "conteo")) = 0 Then
 
                         If unidadne_actual <> unidadne_excel Then
-                            querys = pfExecQuery(setmov(idbien_pmp, unidadne_excel, unidadne_actual, folio), Nothing)
+                            ' Mended: setmov's "Error" (no user) is no longer run as SQL.
+                            Dim mov As String = setmov(idbien_pmp, unidadne_excel, unidadne_actual, folio)
+                            If mov <> "Error" Then querys = pfExecQuery(mov, Nothing)
                         End If
 
                     Else
@@ -263,7 +265,8 @@ Partial Public Class frmImportarDB2
                         elfolio = lfGetDato("select top 1 Folio, idUNS as conteo  from tblES where idBien = " & idbien_pmp & " order by Folio desc ", "conteo")
                         unidadne_actual = lfGetDato("select top 1 Folio, idUNE as conteo  from tblES where idBien = " & idbien_pmp & " order by Folio desc ", "conteo")
                         If unidadne_actual <> unidadne_excel Then
-                            querys = pfExecQuery(setmov(idbien_pmp, unidadne_excel, unidadne_actual, folio), Nothing)
+                            Dim mov As String = setmov(idbien_pmp, unidadne_excel, unidadne_actual, folio)
+                            If mov <> "Error" Then querys = pfExecQuery(mov, Nothing)
                         End If
 
                     End If
