@@ -271,7 +271,8 @@ Partial Public Class frmImportarDB2
 
                     End If
                 Else
-                    MessageBox.Show("es nuevo")
+                    ' Mended: a new asset is shown in the label, no longer in a message box per row.
+                    lblProgreso.Text = "es nuevo"
                 End If
                 querys = ""
             End If
