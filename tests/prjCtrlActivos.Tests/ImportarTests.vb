@@ -282,4 +282,22 @@ Public Class ImportarTests
             Cerrar()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ImportarCatalogosTipoActivoAgregaUnNombreRepetidoEnOtraClase()
+        Dim k = Nuevo()
+        Fila("tblTipoActivo", "NombreTA, idClaseActivo", "TA" & k, Fila("tblClaseActivo", "NombreCA", "CA" & k))
+        Fila("tblClaseActivo", "NombreCA", "CB" & k)
+        Dim ruta = Libro("Empresa", {New Object() {"EMPRESA", "SOCIEDAD"}}, "Claseactivo", {New Object() {"CLASE", "SAP"}},
+                         "CentroCostos", {New Object() {"CC", "SAP", "UN", "LINEA"}}, "Funcionarios", {New Object() {"NUM", "NOMBRE", "PUESTO", "MAIL"}},
+                         "TipoActivo", {New Object() {"TIPO", "CLASE"}, New Object() {"TA" & k, "CB" & k}})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
+            f.cta.Checked = True
+            Archivo(ui, ruta)
+            f.lfImportarCatalogos.PerformClick()
+            Cerrar()
+        End Using
+        Assert.Equal(2, CInt(Db("SELECT COUNT(DISTINCT idClaseActivo) FROM tblTipoActivo WHERE NombreTA = @p0", "TA" & k)))
+    End Sub
 End Class
