@@ -300,4 +300,18 @@ Public Class ImportarTests
         End Using
         Assert.Equal(2, CInt(Db("SELECT COUNT(DISTINCT idClaseActivo) FROM tblTipoActivo WHERE NombreTA = @p0", "TA" & k)))
     End Sub
+
+    <Fact>
+    Public Sub ImportarBienesListaUnPisoNuevoConSuFila()
+        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
+        Dim cat = Catalogos(k, ids)
+        cat(4) = "PX" & k
+        Using ui As New Ui
+            Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
+            Archivo(ui, Libro("ALTA", {Alta, FilaAlta(k & "A", cat, "")}))
+            f.cmdImportar.PerformClick()
+            Assert.Contains(f.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(0).Value) = "Piso" AndAlso CStr(r.Cells(3).Value) = "1")
+            Cerrar()
+        End Using
+    End Sub
 End Class
