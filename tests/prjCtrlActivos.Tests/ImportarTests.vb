@@ -314,4 +314,17 @@ Public Class ImportarTests
             Cerrar()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ImportarBienesDeUnaFilaSinUnaColumnaSeDetieneEnElConteo()
+        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
+        Dim sinUN = Function(r As Object()) r.Where(Function(c, i) i <> 12).ToArray() ' no UnidadNegocio
+        Using ui As New Ui
+            Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
+            Archivo(ui, Libro("ALTA", {sinUN(Alta), sinUN(FilaAlta(k & "A", Catalogos(k, ids), ""))}))
+            f.cmdImportar.PerformClick()
+            Assert.Contains("No coincide conteo de Unidad de Negocio", ui.Messages)
+            Cerrar()
+        End Using
+    End Sub
 End Class
