@@ -54,8 +54,9 @@ Partial Public Class frmImportarDB2
             If encuentra Then
                 ' Branch order matters. A sheet named with "Piso" or "odelo" is keyed by name plus
                 ' parent id, so one name may exist under several parents. "egocio" also writes
-                ' CBSAP from the third column. Any other sheet is keyed by name alone, so a new
-                ' parent for an existing name overwrites the link.
+                ' CBSAP from the third column. A sheet named with "ipoActiv" is keyed by name plus
+                ' class. Any other sheet is keyed by name alone, so a new parent for an existing
+                ' name overwrites the link, and a row with an empty name there is skipped.
                 If hoja.Contains("Piso") Or hoja.Contains("odelo") Then
                     sqlstr = ""
                     ' Insert-or-update in one batch lets the same sheet be imported again. The
@@ -82,7 +83,7 @@ Partial Public Class frmImportarDB2
                     sqlstr &= "  BEGIN"
                     sqlstr &= " UPDATE " & tabla & " SET " & columna & " = '" & drfila(0).ToString.Trim.ToUpper.Replace("'", "''") & "', " & idcolumna & " = " & Val(idop) & ", CBSAP = '" & drfila(2).ToString.Trim.ToUpper.Replace("'", "''") & "' WHERE " & columna & " = '" & drfila(0).ToString.Trim.ToUpper.Replace("'", "''") & "'"
                     sqlstr &= " END"
-                ElseIf drfila(0).ToString.Trim.ToUpper.Length > 0 Then
+                ElseIf drfila(0).ToString.Trim.ToUpper.Length > 0 AndAlso Not hoja.Contains("ipoActiv") Then
                     sqlstr = ""
                     sqlstr &= "IF (NOT EXISTS(SELECT * FROM " & tabla & " WHERE " & columna & " = '" & drfila(0).ToString.Trim.ToUpper.Replace("'", "''") & "')) "
                     sqlstr &= "  BEGIN"
@@ -100,6 +101,8 @@ Partial Public Class frmImportarDB2
                     sqlstr &= " INSERT INTO " & tabla & "(" & columna & ", " & idcolumna & ") "
                     sqlstr &= " VALUES('" & drfila(0).ToString.Trim.ToUpper.Replace("'", "''") & "', " & Val(idop) & ") "
                     sqlstr &= " END"
+                Else
+                    Continue For
                 End If
                 sqlstr = pfExecQuery(sqlstr, Nothing)
 
