@@ -327,4 +327,27 @@ Public Class ImportarTests
             Cerrar()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ImportarDesdeBienesRevisaCadaUnidadYCatalogoAunTrasUnRenglonEnBlanco()
+        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
+        Dim cat = Catalogos(k, ids)
+        Dim otra = FilaAlta(k & "A", cat, "S1")
+        otra(12) = "ZZ OTRA " & k ' sorts after the unit signed in
+        Dim nueva = FilaAlta(k & "B", cat, "S2")
+        nueva(1) = "MARCA NUEVA " & k
+        Dim blanca = Alta.Select(Function(c) CObj("")).ToArray() ' sorts first
+        Using ui As New Ui
+            Dim b = Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes)
+            b.tsbImportar.PerformClick()
+            Dim f = Ui.Find(Of frmImportarDB2)()
+            Archivo(ui, Libro("ALTA", {Alta, FilaAlta(k & "C", cat, "S3"), otra}))
+            f.cmdImportar.PerformClick()
+            Archivo(ui, Libro("ALTA", {Alta, nueva, blanca}))
+            f.cmdImportar.PerformClick()
+            Assert.Equal({"Diferentes Unidades de Negocio", "Atienda nuevos catálogos"}, ui.Messages)
+            Cerrar()
+        End Using
+        Assert.Equal(0, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag LIKE @p0", k & "%")))
+    End Sub
 End Class
