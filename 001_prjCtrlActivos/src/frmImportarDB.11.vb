@@ -546,13 +546,14 @@ Partial Public Class frmImportarDB
     ''' <summary>
     ''' Returns the text unquoted when it parses as an invariant-culture decimal with an optional
     ''' leading sign and a "." point. Otherwise it returns a quoted text literal. "-3.25" gives
-    ''' -3.25, while "1,5" and "SI" give '1,5' and 'SI'. An empty string is returned unchanged.
+    ''' -3.25, while "1,5" and "SI" give '1,5' and 'SI'. An empty string gives NULL.
     ''' </summary>
     Private Shared Function sqlNumero(ByVal valor As String) As String
         Dim d As Decimal
+        If valor.Length = 0 Then Return "NULL"
         ' The styles allow no spaces, thousands separators or exponent, which is why callers trim
         ' before calling.
-        If valor.Length = 0 OrElse Decimal.TryParse(valor, System.Globalization.NumberStyles.AllowLeadingSign Or System.Globalization.NumberStyles.AllowDecimalPoint, System.Globalization.CultureInfo.InvariantCulture, d) Then
+        If Decimal.TryParse(valor, System.Globalization.NumberStyles.AllowLeadingSign Or System.Globalization.NumberStyles.AllowDecimalPoint, System.Globalization.CultureInfo.InvariantCulture, d) Then
             Return valor
         End If
         Return "'" + sqlTexto(valor) + "'"
