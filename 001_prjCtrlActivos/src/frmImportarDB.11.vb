@@ -66,9 +66,10 @@ Partial Public Class frmImportarDB
             Try
                 If dr("CLAVE").ToString().Trim().ToUpper().Length > 0 Then
 
-                    ' A row that matches on all five fields runs no statement. It is forced into
-                    ' the REPETIDOS total through the "-" marker set below.
-                    If Val(getdato("SELECT count(linea) as dato FROM " + tabla + " WHERE linea='" + sqlTexto(dr("LINEA").ToString().Trim().ToUpper()) + "' and descripcion='" + sqlTexto(dr("DESCRIPCION").ToString().Trim().ToUpper()) + "' and marca='" + sqlTexto(dr("MARCA").ToString().Trim().ToUpper()) + "' and modelo='" + sqlTexto(dr("MODELO").ToString().Trim().ToUpper()) + "'  and clave='" + sqlTexto(dr("CLAVE").ToString().Trim().ToUpper()) + "'", "dato")) > 0 Then
+                    ' A row that matches on all five fields and on LLEVA_SERIE (a blank one
+                    ' matching a stored NULL) runs no statement. It is forced into the REPETIDOS
+                    ' total through the "-" marker set below.
+                    If Val(getdato("SELECT count(linea) as dato FROM " + tabla + " WHERE linea='" + sqlTexto(dr("LINEA").ToString().Trim().ToUpper()) + "' and descripcion='" + sqlTexto(dr("DESCRIPCION").ToString().Trim().ToUpper()) + "' and marca='" + sqlTexto(dr("MARCA").ToString().Trim().ToUpper()) + "' and modelo='" + sqlTexto(dr("MODELO").ToString().Trim().ToUpper()) + "'  and clave='" + sqlTexto(dr("CLAVE").ToString().Trim().ToUpper()) + "' and (llevaserie=" + sqlNumero(dr("LLEVA_SERIE").ToString().Trim()) + " or llevaserie is null and " + sqlNumero(dr("LLEVA_SERIE").ToString().Trim()) + " is null)", "dato")) > 0 Then
                         opse = False
                     Else
                         ' The key already exists but its descriptive fields differ, so the row
