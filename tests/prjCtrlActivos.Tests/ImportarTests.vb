@@ -350,4 +350,18 @@ Public Class ImportarTests
         End Using
         Assert.Equal(0, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieF_Tag LIKE @p0", k & "%")))
     End Sub
+
+    <Fact>
+    Public Sub ImportarRelacionGuardaUnLlevaSerieCambiadoOEnBlanco()
+        Dim k = Nuevo()
+        Using ui As New Ui
+            Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
+            For Each serie In {CObj(0), 1, ""}
+                Archivo(ui, Libro("RELACION", {New Object() {"CLAVE", "LINEA", "DESCRIPCION", "MARCA", "MODELO", "LLEVA_SERIE"}, New Object() {"K" & k, "L", "D", "M", "MO", serie}}))
+                f.Button5.PerformClick()
+                Assert.Equal(If(TypeOf serie Is String, -1, serie), CInt(Db("SELECT COALESCE(CAST(llevaserie AS INT), -1) FROM tblrelacion WHERE clave = @p0", "K" & k)))
+            Next
+            Cerrar()
+        End Using
+    End Sub
 End Class
