@@ -39,15 +39,16 @@ Partial Public Class frmInventarios
         Dim dataset2 As New DataSet
         Try
             adapter2.Fill(dataset2, "tabla1")
-            ' The adapter is disposed on both paths. If Fill fails, the grid keeps its previous
-            ' rows and the counts below recount those, with no message shown.
+            ' The adapter is disposed on both paths. If Fill fails, the error is shown and the
+            ' counts are left as they were.
             adapter2.Dispose()
             Me.dgvReporte2.DataSource = dataset2.Tables(0)
 
         Catch ex As Exception
 
             adapter2.Dispose()
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         Dim enc As Integer = 0
@@ -189,7 +190,8 @@ Partial Public Class frmInventarios
         Catch ex As Exception
 
             adapter2.Dispose()
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
         Dim enc As Integer = 0
