@@ -12,6 +12,7 @@ Partial Public Class frmInventarios
 
         ' get a stream writer for the file to export to
         strStreamWriter = New StreamWriter(FlNm, False)
+        Try
 
         strStreamWriter.WriteLine("<?xml version=""1.0""?>")
         strStreamWriter.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
@@ -67,7 +68,7 @@ Partial Public Class frmInventarios
             For C = 0 To DGV.Columns.Count - 1
                 System.Windows.Forms.Application.DoEvents()
                 strStreamWriter.WriteLine("        <Cell ss:StyleID=""isi"">")
-                strStreamWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Item(C, i).Value.ToString()))
+                strStreamWriter.WriteLine("            <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(Convert.ToString(DGV.Item(C, i).Value)))
                 strStreamWriter.WriteLine("        </Cell>")
             Next
             strStreamWriter.WriteLine("        </Row>")
@@ -77,7 +78,9 @@ Partial Public Class frmInventarios
         strStreamWriter.WriteLine("    </Worksheet>")
         strStreamWriter.WriteLine("</Workbook>")
 
-        strStreamWriter.Close()
+        Finally
+            strStreamWriter.Close()
+        End Try
         strStreamWriter = Nothing
     End Sub
 
@@ -88,6 +91,7 @@ Partial Public Class frmInventarios
 
         ' get a stream writer for the file to export to
         strStreamWriter = New StreamWriter(FlNm, False)
+        Try
 
         strStreamWriter.WriteLine("<?xml version=""1.0""?>")
         strStreamWriter.WriteLine("<?mso-application progid=""Excel.Sheet""?>")
@@ -128,7 +132,7 @@ Partial Public Class frmInventarios
 
         For i = 0 To encabezado.Length - 1
             Dim z As String
-            z = DGV.Rows(0).Item(i).ToString
+            If DGV.Rows.Count > 0 AndAlso i < DGV.Columns.Count Then z = DGV.Rows(0).Item(i).ToString
             System.Windows.Forms.Application.DoEvents()
             strStreamWriter.WriteLine("            <Cell ss:StyleID=""hdr"">")
 
@@ -154,7 +158,9 @@ Partial Public Class frmInventarios
         strStreamWriter.WriteLine("    </Worksheet>")
         strStreamWriter.WriteLine("</Workbook>")
 
-        strStreamWriter.Close()
+        Finally
+            strStreamWriter.Close()
+        End Try
         strStreamWriter = Nothing
 
 
@@ -223,9 +229,9 @@ Partial Public Class frmInventarios
         qry = qry + " (select COUNT(bieidbien) from tblBien inner join tblCentroCostos cc1 on cc1.idCentroCostos = tblBien.bieF_Centro_Costos where cc1.idUnidadNegocio = " + emp + " and MONTH(tblBien.bieF_Fecha_Inventario)<=month(UN1.feReg) and YEAR(tblBien.bieF_Fecha_Inventario)=" + Me.comboano.Text.Trim + ") as Verificados,"
         qry = qry + " IIF ( (select COUNT(bieidbien) from tblBien inner join tblCentroCostos cc1 on cc1.idCentroCostos = tblBien.bieF_Centro_Costos where cc1.idUnidadNegocio = " + emp + ")=0, 'NA', "
         qry = qry + " CONCAT(CAST(ROUND((((select COUNT(bieidbien) from tblBien inner join tblCentroCostos cc1 on cc1.idCentroCostos = tblBien.bieF_Centro_Costos where cc1.idUnidadNegocio = " + emp + " and MONTH(tblBien.bieF_Fecha_Inventario)<=month(UN1.feReg) and YEAR(tblBien.bieF_Fecha_Inventario)=" + Me.comboano.Text.Trim + ")*1.0/(select COUNT(bieidbien) from tblBien inner join tblCentroCostos cc1 on cc1.idCentroCostos = tblBien.bieF_Centro_Costos where cc1.idUnidadNegocio = " + emp + ")*1.0)*100.0),2) AS float),'%')) as Avance,"
-        qry = qry + " (select COUNT(Folio) from tblES ES1 where MONTH(ES1.feReg)    = MONTH(UN1.feReg)  and iscancelado =0 and ES1.idUNE =" + emp + " and YEAR(UN1.feReg)=" + Me.comboano.Text.Trim + ") as Total_Entradas,"
+        qry = qry + " (select COUNT(Folio) from tblES ES1 where MONTH(ES1.feReg)    = MONTH(UN1.feReg)  and iscancelado =0 and ES1.idUNE =" + emp + " and YEAR(ES1.feReg)=" + Me.comboano.Text.Trim + ") as Total_Entradas,"
 
-        qry = qry + " (select COUNT(Folio) from tblES ES2 where MONTH(ES2.feReg )   = MONTH(UN1.feReg)  and iscancelado =0 and ES2.idUNS =" + emp + " and YEAR(UN1.feReg)=" + Me.comboano.Text.Trim + ") as Total_Salidas"
+        qry = qry + " (select COUNT(Folio) from tblES ES2 where MONTH(ES2.feReg )   = MONTH(UN1.feReg)  and iscancelado =0 and ES2.idUNS =" + emp + " and YEAR(ES2.feReg)=" + Me.comboano.Text.Trim + ") as Total_Salidas"
         qry = qry + " from tblmes UN1"
         qry = qry + " order by idm "
 
