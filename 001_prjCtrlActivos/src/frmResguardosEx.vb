@@ -128,7 +128,7 @@ Public Class frmResguardosEx
     End Sub
 
     Private Sub lfExportarResguardoFormatoER()
-        Dim xlApp As New Excel.Application
+        Dim xlApp As Excel.Application
 
         If Not dgrdBienes.DataSource Is Nothing Then
 
@@ -224,6 +224,7 @@ Public Class frmResguardosEx
             ' back once the workbook is shown.
             System.Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.CreateSpecificCulture("en-US")
 
+            xlApp = New Excel.Application
             wbExcel = xlApp.Workbooks.Add(strFormato)
             wsMain = wbExcel.Worksheets(1)
 
@@ -406,7 +407,7 @@ Public Class frmResguardosEx
 
 
     Private Sub lfExportarListado()
-        Dim xlApp As New Excel.Application
+        Dim xlApp As Excel.Application
         Dim wsMain As Excel.Worksheet
         Dim strFormato As String
         Dim rowIndex As Integer, numRows As Integer
@@ -447,6 +448,7 @@ Public Class frmResguardosEx
             dgrdTemp.Columns.Insert(58, New DataGridViewTextBoxColumn)
 
 
+            xlApp = New Excel.Application
             wsMain = xlApp.Workbooks.Add(strFormato).Worksheets(1)
             numRows = 500
 
