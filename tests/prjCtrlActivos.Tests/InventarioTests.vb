@@ -79,7 +79,8 @@ Public Class InventarioTests
     ''' <summary>Avance por mes: assets of the unit verified up to each month of the chosen year, and its export.</summary>
     <Fact>
     Public Sub InventariosAvancePorMes()
-        Bien(Nuevo(), New Date(2018, 3, 15))
+        Dim b = Bien(Nuevo(), New Date(2018, 3, 15))
+        Dato("INSERT INTO tblES (Folio, idBien, ispendiente, istransito, iscompleto, iscambiofolio, iscancelado, idUNS, idUNE, feReg) VALUES (@p0, @p1, 1, 1, 1, 0, 0, 1, 1, @p2)", New Random().Next(100000, 999999), b, New Date(2018, 3, 20))
         Using ui As New Ui
             Dim f = Abrir(Of frmInventarios)(Principal().catinventarios)
             f.TabControl1.SelectedTab = f.TabPage5
@@ -89,6 +90,7 @@ Public Class InventarioTests
             Assert.Equal(0, CInt(mes(2).Cells("Verificados").Value))
             Assert.True(CInt(mes(3).Cells("Verificados").Value) >= 1)
             Assert.EndsWith("%", CStr(mes(3).Cells("Avance").Value))
+            Assert.True(CInt(mes(3).Cells("Total_Entradas").Value) >= 1) ' the year is the entry's, not tblmes's
             f.Button9.PerformClick()
             Assert.Contains(">March<", My.Computer.FileSystem.ReadAllText("C:/ControlActivos/CONSULTA.xls"))
             f.Close()
