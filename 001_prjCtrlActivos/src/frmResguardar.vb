@@ -126,9 +126,11 @@ Public Class frmResguardar
             .Folio = folio
             .Tipo = cmbTipo.Text
             Dim idun = getdato("Select idUnidadNegocio as idun from tblUnidadNegocio where NombreUN= '" + SqlTexto(un) + "'", "idun")
-            pfExecQuery("INSERT INTO tblResguardos (Tipo,Fecha_ini,Fecha_fin,Firmado,id_funcionario,Activo,idunres) " & vbCrLf &
+            ' The folio is the id this insert gets, not the one guessed before it (another user may take that one).
+            folio = Val(getdato("INSERT INTO tblResguardos (Tipo,Fecha_ini,Fecha_fin,Firmado,id_funcionario,Activo,idunres) OUTPUT inserted.Id_Resguardo AS dato " & vbCrLf &
                         "VALUES ('" & .Tipo & "',CONVERT(date,'" & .Fecha_ini & "'), " & vbCrLf &
-                        "CONVERT(date,'" & .Fecha_fin & "')," & .Firmado & "," & QuienResguarda.Id & ",1," + idun + ")", Nothing)
+                        "CONVERT(date,'" & .Fecha_fin & "')," & .Firmado & "," & QuienResguarda.Id & ",1," + idun + ")", "dato"))
+            txtFolio.Text = folio.ToString
 
             'Actualiza tabla de bienes
             For i As Integer = 0 To dgv.RowCount - 1
@@ -1101,9 +1103,9 @@ sale:
                     .Tipo = cmbTipo.Text
                     GetSetting("ControldeActivos", "General", "UnidadNegocio", "0")
                     Dim idUn As String = GetSetting("ControldeActivos", "General", "idUnidadNegocio", "0")
-                    pfExecQuery("INSERT INTO tblResguardos (Tipo,Fecha_ini,Fecha_fin,Firmado,id_funcionario,Activo,idunres) " & vbCrLf &
+                    txtFolio.Text = getdato("INSERT INTO tblResguardos (Tipo,Fecha_ini,Fecha_fin,Firmado,id_funcionario,Activo,idunres) OUTPUT inserted.Id_Resguardo AS dato " & vbCrLf &
                                 "VALUES ('Liberado',CONVERT(date,'" & .Fecha_ini & "'), " & vbCrLf &
-                                "CONVERT(date,'" & .Fecha_fin & "')," & 1 & "," & QuienResguarda.Id & ",1," + idUn + ")", Nothing)
+                                "CONVERT(date,'" & .Fecha_fin & "')," & 1 & "," & QuienResguarda.Id & ",1," + idUn + ")", "dato")
                     'Actualiza tabla de bienes
                     For i As Integer = 0 To dgv.RowCount - 1
 
