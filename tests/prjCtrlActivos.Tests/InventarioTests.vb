@@ -448,6 +448,8 @@ Public Class InventarioTests
             Dim f = Abrir(Of frmRegistrooEx)(Principal().tsbREgistro)
             Dim tags = Function() f.dgvReporte.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells("No. Tag").Value)).ToList()
             f.chktodo.Checked = False
+            f.btnConsultar.PerformClick() ' no criterion: the warning, and no query
+            Assert.Empty(tags())
             f.chkCorrectos.Checked = True
             f.btnConsultar.PerformClick()
             Assert.Contains(bien, tags())
