@@ -23,6 +23,7 @@ Public Class frmAreas
         End If
     End Sub
     Private Sub tsbCancelar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCancelar.Click
+        ismod = False
         Call lfHabilitarControles(False)
     End Sub
     Private Sub tsbModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbModificar.Click
