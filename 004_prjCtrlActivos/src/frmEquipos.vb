@@ -53,6 +53,8 @@ Public Class frmEquipos
     End Sub
 
     Private Sub tsbModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbModificar.Click
+        ' As in delete, the header row (Val gives 0) has no equipment to edit.
+        If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then Exit Sub
         Dim objfrmEquiposModificar As New frmEquiposModificar
 
         ' The Id travels to the dialog in the Tag of its text box.

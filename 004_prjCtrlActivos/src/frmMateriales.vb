@@ -57,6 +57,8 @@ Public Class frmMateriales
     End Sub
 
     Private Sub tsbModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbModificar.Click
+        ' As in delete, the header row (Val gives 0) has no material to edit.
+        If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then Exit Sub
         Dim frmEditar As New frmMaterialesModificar
 
         ' The Tag carries the material id to the edit form.

@@ -64,6 +64,10 @@ Friend Class frmMotivosCambioEstado
 	End Sub
 	
 	Private Sub tsbModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbModificar.Click
+		' As in delete, the header row (Val gives 0) has no reason to edit.
+		If (Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0) Then
+			Exit Sub
+		End If
 		Dim loForm As New frmMotivosCambioModificar
 		
 		' The hidden Id travels to the edit dialog in the Tag; the grid is reloaded however the

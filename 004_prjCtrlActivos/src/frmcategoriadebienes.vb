@@ -54,6 +54,8 @@ Friend Class frmcategoriadebienes
     End Sub
 
     Private Sub tsbModificar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbModificar.Click
+        ' As in delete, the header row (Val gives 0) has no category to edit.
+        If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then Exit Sub
         Dim lfrmNuevo As New frmModificarCategoriadeBienes
         ' The edit form receives the Id through the Tag.
         lfrmNuevo.txtDescripcion.Tag = Val(grdGrid.get_TextMatrix(grdGrid.Row, 0))
