@@ -305,8 +305,9 @@ Partial Friend Class frmBienes
         Winsock1.GetData(strData1)
 
         If strData1 = vbNullString Then Exit Sub
-        ' A reply made of the single control character Chr(2) carries no key and is ignored.
-        If strData1 = Chr(2) Then
+        ' A reply made of the single control character Chr(2), or one shorter than the three
+        ' characters dropped below, carries no key and is ignored.
+        If strData1 = Chr(2) OrElse Len(strData1) < 3 Then
             Exit Sub
         End If
         ' Replies longer than 14 characters are ignored, so only a short tag frame fills in the

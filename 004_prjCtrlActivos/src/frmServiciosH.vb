@@ -440,8 +440,9 @@ Public Class frmServiciosH
         If pID_Nomina = Nothing Then
             Exit Sub
         End If
-        ' A read consisting only of Chr(2) is ignored.
-        If pID_Nomina = Chr(2) Then
+        ' A read consisting only of Chr(2), or one shorter than the three characters dropped
+        ' below, is ignored.
+        If pID_Nomina = Chr(2) OrElse Len(pID_Nomina) < 3 Then
             Exit Sub
         End If
 
@@ -483,8 +484,7 @@ Public Class frmServiciosH
         End If
 
         ' Drops the last three characters of the received badge text, so a 10-character read keeps
-        ' its first 7. Reads shorter than three characters make the length negative, and
-        ' Strings.Left throws.
+        ' its first 7. Reads shorter than three characters were ignored above.
         pID_Nomina = Strings.Left(pID_Nomina, Len(pID_Nomina) - 3)
 
         rsFuncionario = clsFuncionario.pcfBuscarRS()
