@@ -305,6 +305,7 @@ Friend Class frmFuncionarios
 
             If Val(lblId.Text) = 0 Then
                 MsgBox("Error al guardar el registro.", MsgBoxStyle.Information, "Empleados Asignados")
+                Exit Sub
             Else
                 MsgBox("Se ha guardado el registro correctamente.", MsgBoxStyle.Information, "Empleados Asignados")
             End If

@@ -226,6 +226,7 @@ Public Class frmHabitacion
             If Val(lblID.Text) = 0 Then
                 ' pcfGuardar returning 0 means the room was not saved.
                 MsgBox("Error al guardar el registro.", MsgBoxStyle.Information, "Habitaciones")
+                Exit Sub
             Else
                 'Notificamos que el registro ha sido guardado
                 MsgBox("Se ha guardado el registro correctamente.", MsgBoxStyle.Information, "Habitaciones")

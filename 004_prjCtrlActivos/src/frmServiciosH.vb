@@ -269,6 +269,7 @@ Public Class frmServiciosH
             lblId.Text = pclsServiciosH.pcfGuardar()
             If Val(lblId.Text) = 0 Then
                 MsgBox("Error al guardar el registro.", MsgBoxStyle.Information, "Servicios")
+                Exit Sub
             Else
                 MsgBox("Se ha guardado el registro correctamente.", MsgBoxStyle.Information, "Servicios")
             End If
@@ -277,7 +278,7 @@ Public Class frmServiciosH
             pclsServiciosH.pcfModificar()
             MsgBox("Se ha modificado el registro correctamente.", MsgBoxStyle.Information, "Servicios")
         End If
-        ' The form is cleared and the grid reloaded even after a failed insert.
+        ' A failed insert left above, so the entered data stays.
         plLimpiarControles()
         plCargarGrid()
         plHabilitarControles(False)

@@ -254,6 +254,7 @@ Friend Class frmUsuarios
             lblId.Text = loUsuarios.pcfGuardar()
             If Val(lblId.Text) = 0 Then
                 MsgBox("Error al guardar el registro.", MsgBoxStyle.Information, "Usuarios")
+                Exit Sub
             Else
                 MsgBox("Se ha guardado el registro correctamente.", MsgBoxStyle.Information, "Usuarios")
             End If
@@ -263,8 +264,8 @@ Friend Class frmUsuarios
             loUsuarios.pcfModificar()
             MsgBox("Se ha modificado el registro correctamente.", MsgBoxStyle.Information, "Usuarios")
         End If
-        ' The form is cleared and returned to browse mode after both a save and a change, whatever
-        ' the result.
+        ' The form is cleared and returned to browse mode after a save or a change; a failed insert
+        ' left above.
         plLimpiarControles()  ' metodo que deja los txt, cmb y lbl en blanco    
         plCargarGrid()
         plHabilitarControles(False)
