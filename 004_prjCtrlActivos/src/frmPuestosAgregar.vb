@@ -18,6 +18,8 @@ Public Class frmPuestosAgregar
         oCBD.Id = oCBD.pcfGuardar
         If oCBD.Id = 0 Then
             MsgBox("Error al guardar el registro.", MsgBoxStyle.Exclamation, "Puestos")
+            ' cmdAceptar carries DialogResult Cancel, so resetting it to None keeps the dialog open.
+            Me.DialogResult = System.Windows.Forms.DialogResult.None
             Exit Sub
         End If
 
