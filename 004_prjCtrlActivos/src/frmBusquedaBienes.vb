@@ -96,7 +96,9 @@ Friend Class frmBusquedaBienes
     End Sub
 
     Private Sub grdGrid_DblClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdGrid.DblClick
-        ' Column 0 holds the Id, hidden by its zero width.
+        ' Column 0 holds the Id, hidden by its zero width. Row 0 holds the titles, so there is no
+        ' asset to load.
+        If grdGrid.Row < 1 Then Exit Sub
         frmBienes.plCargarItem(CLng(Val(grdGrid.TextMatrix(grdGrid.Row, 0))))
         Me.Close()
     End Sub
