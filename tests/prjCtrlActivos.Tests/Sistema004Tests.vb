@@ -283,6 +283,12 @@ Public Class Sistema004Tests
             f.txtOrganizacion.Text = otro
             f.tsbGuardar.PerformClick()
             Assert.Equal({Nothing, director & "/CALLE 1"}, {guardado(nombre), guardado(otro)})
+            ' saving without a name is refused, and the other edits stay on screen
+            f.tsbModificar.PerformClick()
+            f.txtDireccion.Text = "CALLE 2"
+            f.txtOrganizacion.Text = ""
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("CALLE 2", f.txtDireccion.Text)
             f.Close()
         End Using
     End Sub
