@@ -293,6 +293,20 @@ Public Class Sistema004Tests
         End Using
     End Sub
 
+    ''' <summary>Generating the RFID keys again from the same first key gives the same keys.</summary>
+    <Fact>
+    Public Sub ClavesRFIDGeneradasDeNuevo()
+        Using ui As New Ui, f As New frmClavesRFID
+            f.lblCantidad.Text = "3"
+            f.txtInicial.Text = "K001"
+            f.plDimensionarGrid()
+            f.plClavesAutomaticas("K001", 1)
+            f.Show()
+            f.cmdAuto.PerformClick()
+            Assert.Equal({"K001", "K002", "K003"}, Enumerable.Range(1, 3).Select(Function(r) f.grdGrid.get_TextMatrix(r, 0)))
+        End Using
+    End Sub
+
     ''' <summary>An employee in a new area and department, and an available asset of a new category in a new state; returns {area, department, employee, asset, category, state}.</summary>
     Private Shared Function Resguardante() As Integer()
         Dim idArea = Area(), idDepto = Depto(idArea), idFun = Funcionario(idDepto), ids = Catalogos()
