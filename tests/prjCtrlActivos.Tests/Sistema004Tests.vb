@@ -355,6 +355,8 @@ Public Class Sistema004Tests
     <Fact>
     Public Sub RecepcionAuditadaYExportada()
         Dim d = Resguardante(), idRes = Resguardo(d)
+        ' the asset was since put in a state that inactivates it, and is found in working order
+        Db("UPDATE Bienes SET bieIdEstado = @p0, bieActivo = 0 WHERE bieIdBien = @p1", Db("INSERT INTO EstadoBien (estDescEstado, estInactivaBien) OUTPUT inserted.estIdEstado VALUES (@p0, 1)", Nuevo()), d(3))
         Using ui As New Ui
             Dim f = Abrir(Of frmResguardos)(Function(p) p.tsbProResguardos)
             ElegirFuncionario(f, d)
@@ -368,6 +370,7 @@ Public Class Sistema004Tests
             Assert.Equal(2, CInt(Db("SELECT resEstado FROM Resguardos WHERE resIdResguardo = @p0", idRes)))
             Dim idAud = CInt(Db("SELECT audIdAuditoria FROM Auditorias WHERE audIdResguardo = @p0 AND audTipo = 1 AND audEstado = 3", idRes))
             Assert.Equal("AC/NA", Db("SELECT dtanObservacion + '/' + dtanSolucion FROM AuditoriasDetalle WHERE dtanIdAuditoria = @p0 AND dtanIdBien = @p1", idAud, d(3)))
+            Assert.Equal(d(5) & "/1", Db("SELECT CAST(bieIdEstado AS varchar(10)) + '/' + CAST(bieActivo AS varchar(10)) FROM Bienes WHERE bieIdBien = @p0", d(3)))
             Assert.Equal("Recibido", f.grdResguardos.Rows(0).Cells(3).Value)
             f.Close()
             ' the audits of today list it, and it is exported to a workbook Excel shows
