@@ -264,6 +264,21 @@ Public Class Sistema004Tests
         End Using
     End Sub
 
+    ''' <summary>The holder column follows the first listed asset when the list is filtered again.</summary>
+    <Fact>
+    Public Sub BienesFiltradosConSuResguardante()
+        Dim con = Resguardante(), sin = Resguardante()
+        Db("UPDATE Bienes SET bieUbicacion = @p0 WHERE bieIdBien = @p1", con(2), con(3))
+        Using ui As New Ui
+            Dim b = Abrir(Of frmBienes)(Function(p) p.tsbCatBienes)
+            Elegir(b.cboCategoBienes, con(4))
+            Assert.StartsWith(CStr(Db("SELECT funNombre FROM Funcionarios WHERE funIdFuncionario = @p0", con(2))), b.grdGrid.get_TextMatrix(1, 8))
+            Elegir(b.cboCategoBienes, sin(4))
+            Assert.Equal({CStr(sin(3)), ""}, {b.grdGrid.get_TextMatrix(1, 0), b.grdGrid.get_TextMatrix(1, 8)})
+            b.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Organizacion()
         Dim idArea = Area(), idDepto = Depto(idArea), director = Funcionario(idDepto), nombre = Nuevo(), otro = Nuevo()
