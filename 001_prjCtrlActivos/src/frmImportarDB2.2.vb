@@ -259,6 +259,7 @@ Partial Class frmImportarDB2
             Return False
         Else
             total = cuentadatos("", "", "ALTA", "TAG", fname, "")
+            If total < 0 Then Return False
         End If
 
 
@@ -401,7 +402,7 @@ Partial Class frmImportarDB2
         Return True
     End Function
     Private Function cuentadatos(ByVal tabla As String, ByVal columna As String, ByVal hoja As String, ByVal colhoja As String, ByVal fname As String, ByVal cons As String) As Integer
-        'Returns 1 if the file cannot be read, otherwise the count read from the sheet
+        'Returns -1 if the file cannot be read, otherwise the count read from the sheet
         Dim errores As Integer
         errores = 0
 
@@ -429,8 +430,8 @@ Partial Class frmImportarDB2
             MessageBox.Show(ex.Message.ToString)
             MessageBox.Show("El archivo no está disponible: " + ex.Message.ToString)
 
-            ' On a read failure 1 is returned after the messages are shown.
-            cuentadatos = 1
+            ' On a read failure -1 is returned after the messages are shown.
+            cuentadatos = -1
             Exit Function
         End Try
         Dim datos As DataRow
