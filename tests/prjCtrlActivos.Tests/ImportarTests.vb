@@ -329,6 +329,19 @@ Public Class ImportarTests
     End Sub
 
     <Fact>
+    Public Sub ImportarDesdeBienesUnaFilaSinUnaColumnaSeDetieneEnElConteo()
+        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
+        Dim sinUN = Function(r As Object()) r.Where(Function(c, i) i <> 12).ToArray() ' no UnidadNegocio
+        Using ui As New Ui
+            Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes).tsbImportar.PerformClick()
+            Archivo(ui, Libro("ALTA", {sinUN(Alta), sinUN(FilaAlta(k & "A", Catalogos(k, ids), ""))}))
+            Ui.Find(Of frmImportarDB2)().cmdImportar.PerformClick()
+            Assert.Contains("No coincide conteo de Unidad de Negocio", ui.Messages)
+            Cerrar()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ImportarDesdeBienesRevisaCadaUnidadYCatalogoAunTrasUnRenglonEnBlanco()
         Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
         Dim cat = Catalogos(k, ids)
