@@ -156,7 +156,7 @@ Partial Public Class frmImportarDB2
                     query = query & "IF (NOT EXISTS(SELECT * FROM tblEmpresa WHERE NombreEmpresa = '" & EscaparSql(dataR(0).ToString.Trim.ToUpper) & "')) "
                     query = query & "  BEGIN"
                     query = query & " INSERT INTO tblEmpresa(NombreEmpresa, SociedadSAP) "
-                    query = query & " VALUES('" & EscaparSql(dataR(0).ToString.Trim.ToUpper) & "', '" & EscaparSql(dataR(1).ToString.Trim) & "') "
+                    query = query & " VALUES('" & EscaparSql(dataR(0).ToString.Trim.ToUpper) & "', '" & EscaparSql(dataR(1).ToString.Trim.ToUpper) & "') "
                     query = query & "END"
                     query = query & " ELSE"
                     query = query & " BEGIN"
