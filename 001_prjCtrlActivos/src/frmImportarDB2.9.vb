@@ -364,9 +364,9 @@ Partial Public Class frmImportarDB2
         For Each drfila As DataRow In dfilas.Tables(0).Rows
 
             filanum += 1
-            ' The first row with an empty first column is treated as end of data. The method
-            ' returns there, so later rows and the summary rows are skipped.
-            If drfila(0).ToString.Trim.ToUpper.Length <= 0 Then Exit Sub
+            ' The first row with an empty first column is treated as end of data. The loop
+            ' ends there, so later rows are skipped but the summary rows are still added.
+            If drfila(0).ToString.Trim.ToUpper.Length <= 0 Then Exit For
             If pgbval < 10 Then
                 pgbval += 1
             Else
@@ -461,9 +461,9 @@ Partial Public Class frmImportarDB2
         For Each drfila As DataRow In dfilas.Tables(0).Rows
 
             filanum += 1
-            ' Same end-of-data rule as restMOVS: an empty first column ends the method before the
-            ' summary rows.
-            If drfila(0).ToString.Trim.ToUpper.Length <= 0 Then Exit Sub
+            ' Same end-of-data rule as restMOVS: an empty first column ends the loop, and the
+            ' summary rows are still added.
+            If drfila(0).ToString.Trim.ToUpper.Length <= 0 Then Exit For
             If pgbval < 10 Then
                 pgbval += 1
             Else
