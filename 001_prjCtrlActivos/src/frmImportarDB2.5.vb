@@ -312,8 +312,7 @@ Partial Public Class frmImportarDB2
                         lblProgreso.Text = (pgbProgreso.Value - (pgbProgreso.Minimum - 1)) & " de " & (pgbProgreso.Maximum - (pgbProgreso.Minimum - 1)) & " registros."
                         Try
                             ' ProgressBar throws when Value would pass Maximum. The catch absorbs
-                            ' that on the last row, so Value stays at Maximum and the loop exit
-                            ' condition is met.
+                            ' that on the last row, so Value stays at Maximum.
                             pgbProgreso.Value += 1
                         Catch ex2 As Exception
                         End Try
@@ -329,7 +328,7 @@ Partial Public Class frmImportarDB2
 
                 Next
 
-            Loop Until pgbProgreso.Value = dblFinal
+            Loop Until lngIdx + dblAvance >= dblFinal
 
             ' Catalogs are reloaded so the form reflects the rows just inserted.
             lfCargarCatalogos()

@@ -261,7 +261,7 @@ Partial Public Class frmImportarDB2
                     End Try
                     Application.DoEvents()
                 Next
-                Loop Until pgbProgreso.Value = intMaxContador
+                Loop Until intContador + intRegsRestantes >= intMaxContador
 
 
 
@@ -437,7 +437,7 @@ Partial Public Class frmImportarDB2
                         Application.DoEvents()
                     Next
 
-                Loop Until pgbProgreso.Value = intMaxContador
+                Loop Until intContador + intRegsRestantes >= intMaxContador
 
 
             End If
