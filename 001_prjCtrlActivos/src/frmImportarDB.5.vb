@@ -15,6 +15,7 @@ Partial Public Class frmImportarDB
     ''' </summary>
     Private Sub lfImportarPrivemex(ByVal pstrRuta As String)
         'Fomato en el que se esta exportando
+        Dim objCultura As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("en-US")
 
         'INICIALIZA VARIABLES Privemex
@@ -339,6 +340,7 @@ Salir:
         excelHoja = Nothing
         excelLibro = Nothing
         excel = Nothing
+        System.Threading.Thread.CurrentThread.CurrentCulture = objCultura
         End Try
     End Sub
 

@@ -25,7 +25,9 @@ Partial Public Class frmImportarDB
 
 
         'Inicializa Excel
+        Dim pobjCultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.CreateSpecificCulture("en-US")
+        Try
 
 
         pobjAcad = New Excel.Application
@@ -525,7 +527,9 @@ Partial Public Class frmImportarDB
         pobjLibro = Nothing
         pobjAcad = Nothing
 
-
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = pobjCultura
+        End Try
     End Sub
 
 

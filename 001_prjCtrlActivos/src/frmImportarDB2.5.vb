@@ -18,6 +18,7 @@ Partial Public Class frmImportarDB2
         ' Numbers from Val are joined into the SQL text with the current culture, and IsDate also
         ' reads dates with it. en-US keeps "." as the decimal separator, so a value such as 1234.5
         ' is not written as "1234,5".
+        Dim objCultura As System.Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("en-US")
 
         Dim mobjApp As New Excel.Application
@@ -367,6 +368,7 @@ Partial Public Class frmImportarDB2
         mobjHoja = Nothing
         mobjLibro = Nothing
         mobjApp = Nothing
+        Threading.Thread.CurrentThread.CurrentCulture = objCultura
         End Try
 Salir_Cancel:
     End Sub

@@ -14,6 +14,7 @@ Partial Public Class frmImportarDB2
         Dim i As Integer
 
         ' Set CurrentCulture to en-US
+        Dim objCultura As CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.CreateSpecificCulture("en-US")
 
         Dim xlQueHoja As Integer = 1
@@ -463,6 +464,7 @@ Partial Public Class frmImportarDB2
         excHoja = Nothing
         excLibro = Nothing
         excApp = Nothing
+        System.Threading.Thread.CurrentThread.CurrentCulture = objCultura
         End Try
 
     End Sub
