@@ -190,7 +190,7 @@ Public Class frmMarcasRef
         Dim mes As String
         'Base de datos
 
-        If Val(lfGetDato("Select count(marca) as conteo from tblRelacion where marca = '" & txtNombre.Text.Trim.Replace("'", "''") & "'", "conteo")) > 0 Then
+        If Val(lfGetDato("Select count(marca) as conteo from tblRelacion where marca = '" & Convert.ToString(txtNombre.Tag).Trim.Replace("'", "''") & "'", "conteo")) > 0 Then
 
             MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de relacion", "TortebexTrack")
             Exit Sub

@@ -210,7 +210,7 @@ inst:
 Windows.Forms.DialogResult.Yes Then
             Dim sqlstring As String = ""
 
-            Dim conteo As Double = Val(lfGetDato("Select count(modelo) as conteo from tblRelacion where modelo = '" & txtNombre.Text.Trim.Replace("'", "''") & "'", "conteo"))
+            Dim conteo As Double = Val(lfGetDato("Select count(modelo) as conteo from tblRelacion where modelo = '" & Convert.ToString(txtNombre.Tag).Trim.Replace("'", "''") & "'", "conteo"))
 
             If conteo > 0 Then
                 MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de relación", "TortebexTrack")
