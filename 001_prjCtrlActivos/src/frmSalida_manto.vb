@@ -235,9 +235,11 @@ Public Class frmsalida_manto
                     sql = pfExecQuery(sql, Nothing)
                     If sql.Contains("0") = True Then
                         MessageBox.Show("Datos no insertados")
+                        Exit Sub
                     End If
                 Catch ex As Exception
                     MessageBox.Show("Error al insertar")
+                    Exit Sub
                 End Try
                 sql = "update tblrefacciones set estado_ref=1 where idrefacciones = " + idref
                 pfExecQuery(sql, Nothing)
