@@ -852,7 +852,7 @@ tblrelacion.modelo_terminal,
     Private Sub Grid_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
         iden = ""
         Try
-            folio = Grid.Rows(e.RowIndex).Cells("folio").Value
+            folio = Convert.ToString(Grid.Rows(e.RowIndex).Cells("folio").Value)
         Catch ex As Exception
 
         End Try
@@ -984,8 +984,12 @@ tblrelacion.modelo_terminal,
 
         Dim filtro As String = ""
         If txtBusqueda.Text.Length < 2 Then
-            filtro = "no_inventario  like '%" & txtBusqueda.Text & "%'"
-            busca.Filter = filtro
+            filtro = "no_inventario  like '%" & txtBusqueda.Text.Replace("'", "''") & "%'"
+            Try
+                busca.Filter = filtro
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
             Grid.Refresh()
             lbltot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
             Exit Sub
@@ -1002,7 +1006,7 @@ tblrelacion.modelo_terminal,
             filtro = cboFiltroColumna.Text & " = " & txtBusqueda.Text & ""
             busca.Filter = filtro
         Catch ex As Exception
-            filtro = cboFiltroColumna.Text & " = '" & txtBusqueda.Text & "'"
+            filtro = cboFiltroColumna.Text & " = '" & txtBusqueda.Text.Replace("'", "''") & "'"
             busca.Filter = filtro
         End Try
         Try
