@@ -1052,7 +1052,7 @@ tblrelacion.modelo_terminal,
                 filtro = cboFiltroColumna.Text & " = " & txtBusqueda.Text & ""
                 busca.Filter = filtro
             Catch ex As Exception
-                filtro = cboFiltroColumna.Text & " = '" & txtBusqueda.Text & "'"
+                filtro = cboFiltroColumna.Text & " = '" & txtBusqueda.Text.Replace("'", "''") & "'"
                 busca.Filter = filtro
             End Try
             Try
