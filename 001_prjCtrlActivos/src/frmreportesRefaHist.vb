@@ -993,8 +993,12 @@ Public Class frmreportesRefaHist
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim consult As String = ""
         If txtBusqueda.Text.Length < 2 Then
-            consult = "no_inventario  like '%" & txtBusqueda.Text & "%'"
-            busca.Filter = consult
+            consult = "no_inventario  like '%" & txtBusqueda.Text.Replace("'", "''") & "%'"
+            Try
+                busca.Filter = consult
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            End Try
             Grid.Refresh()
 
             ' Minus 1 for the new-row placeholder, which stays visible under a filter.
@@ -1011,7 +1015,7 @@ Public Class frmreportesRefaHist
             consult = cboFiltroColumna.Text & " = " & txtBusqueda.Text & ""
             busca.Filter = consult
         Catch ex As Exception
-            consult = cboFiltroColumna.Text & " = '" & txtBusqueda.Text & "'"
+            consult = cboFiltroColumna.Text & " = '" & txtBusqueda.Text.Replace("'", "''") & "'"
             busca.Filter = consult
         End Try
 
@@ -1061,7 +1065,7 @@ Public Class frmreportesRefaHist
                 consult = cboFiltroColumna.Text & " = " & txtBusqueda.Text & ""
                 busca.Filter = consult
             Catch ex As Exception
-                consult = cboFiltroColumna.Text & " = '" & txtBusqueda.Text & "'"
+                consult = cboFiltroColumna.Text & " = '" & txtBusqueda.Text.Replace("'", "''") & "'"
                 busca.Filter = consult
             End Try
 
