@@ -928,14 +928,15 @@ Public Class frmreportesRefaHist
     Dim iden As String = ""
     ''' <summary>
     ''' Each lookup has its own Try because the column exists only in some reports. Cells("name")
-    ''' throws for a missing column, and a DBNull value fails to convert to String. In both cases
-    ''' folio and hacia keep their previous values. iden is cleared first, so it is non-empty only
+    ''' throws for a missing column, and a DBNull hacia fails to convert to String. In both cases
+    ''' folio and hacia keep their previous values; a DBNull folio reads as "".
+    ''' iden is cleared first, so it is non-empty only
     ''' when the entered row has a usable iddetalles_guia.
     ''' </summary>
     Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         iden = ""
         Try
-            folio = (Grid.Rows(e.RowIndex).Cells("folio").Value)
+            folio = Convert.ToString(Grid.Rows(e.RowIndex).Cells("folio").Value)
         Catch ex As Exception
 
         End Try
