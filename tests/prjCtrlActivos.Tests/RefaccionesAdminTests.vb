@@ -86,6 +86,22 @@ Public Class RefaccionesAdminTests
         Catalogo(Of frmLineas)("btn186", "tblLineas", "nombre_linea")
     End Sub
 
+    ''' <summary>A line some relation names stays when it is deleted after Nuevo and Cancelar left the name box empty.</summary>
+    <Fact>
+    Public Sub LineaEnUsoNoSeBorraTrasNuevo()
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblLineas (nombre_linea) VALUES ('{k}'); INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', '{k}')")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmLineas)("btn186")
+            Fila(DirectCast(C(f, "Grid"), DataGridView), "nombre_linea", k)
+            C(f, "tsbNuevo").PerformClick()
+            C(f, "tsbCancelar").PerformClick()
+            C(f, "tsbEliminar").PerformClick()
+            Assert.Equal(1, CInt(Db($"SELECT COUNT(*) FROM tblLineas WHERE nombre_linea = '{k}'")))
+            f.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Descripciones()
         Catalogo(Of frmDescripcion_Ref)("btn300", "tblDescripcion_Ref", "NombreDescripcion")
