@@ -436,7 +436,7 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
-    ''' <summary>Visibilidad frees a hidden part (estado 11) found by its inventory number; one a pending request recommends stays hidden, and an inventory number that doesn't exist is refused.</summary>
+    ''' <summary>Visibilidad frees a hidden part (estado 11) found by its inventory number; one a pending request recommends is shown as related and stays hidden, and an inventory number that doesn't exist is refused.</summary>
     <Fact>
     Public Sub LiberarRefaccion()
         Dim k = Nuevo()
@@ -451,6 +451,7 @@ Public Class RefaccionesAdminTests
                 C(f, "txtbus").Text = inventario
                 C(f, "cmdBusquedaNext").PerformClick()
                 Assert.Equal(inventario, CStr(DirectCast(C(f, "Grid"), DataGridView).Rows(0).Cells("no_inventario").Value))
+                Assert.Equal(If(inventario = k & "B", "SI", "NO") & " HAY RELACION SOLICITUDES", CStr(DirectCast(C(f, "Grid"), DataGridView).Rows(0).Cells("comparacion").Value))
                 C(f, "tsbNuevo").PerformClick()
             Next
             C(f, "txtbus").Text = k & "C"
