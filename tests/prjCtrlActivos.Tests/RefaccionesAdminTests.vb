@@ -481,7 +481,7 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
-    ''' <summary>Órdenes: the parts of an order kept aside are listed by its reason and entered into the stock with their guide detail.</summary>
+    ''' <summary>Órdenes: the parts of an order kept aside are listed by its reason and entered, all that are selected, into the stock with their guide detail.</summary>
     <Fact>
     Public Sub OrdenOcultaIngresa()
         Dim k = Nuevo(), orden = "ORD" & k
@@ -489,17 +489,21 @@ Public Class RefaccionesAdminTests
              $"INSERT INTO tblmodelos_Ref (nombre_modelo_ref, idmarca_ref) SELECT 'O{k}', MAX(idmarcas_ref) FROM tblMarcas_Ref")
         Dim rel = Db($"INSERT INTO tblrelacion (clave, linea, descripcion, marca, modelo, llevaserie) OUTPUT inserted.idrelacion VALUES ('{k}', 'L{k}', 'D{k}', 'M{k}', 'O{k}', 1)")
         Dim entrada = Db($"INSERT INTO tblnuevaentrada (guia, fecha) OUTPUT inserted.idnuevaentrada VALUES ('G{k}', GETDATE())")
-        Db("INSERT INTO tblProvisionalog (idprovisional, clave, linea, inventario, cantidad, descripcion, marca, modelo, serie, condicion, observaciones, idlinea, iddescripcion, idmarca, idmodelo, " &
-             "idcondicion, idposicion, motivo, esnueva, llevaserie, idrelacion, actualiza, cerrado, aviso, guia) " &
-             $"VALUES ({entrada}, '{k}', 'L{k}', 'I{k}', '1', 'D{k}', 'M{k}', 'O{k}', 'S{k}', 'USADA', 'ok', 1, 'D{k}', 'M{k}', 'O{k}', 2, 1, '{orden}', '1', '1', {rel}, '0', '0', '', 'G{k}')")
+        For Each p In {"", "B"} ' two parts of one order
+            Db("INSERT INTO tblProvisionalog (idprovisional, clave, linea, inventario, cantidad, descripcion, marca, modelo, serie, condicion, observaciones, idlinea, iddescripcion, idmarca, idmodelo, " &
+                 "idcondicion, idposicion, motivo, esnueva, llevaserie, idrelacion, actualiza, cerrado, aviso, guia) " &
+                 $"VALUES ({entrada}, '{k}', 'L{k}', 'I{k}{p}', '1', 'D{k}', 'M{k}', 'O{k}', 'S{k}', 'USADA', 'ok', 1, 'D{k}', 'M{k}', 'O{k}', 2, 1, '{orden}', '1', '1', {rel}, '0', '0', '', 'G{k}')")
+        Next
         Using ui As New Ui
             Dim f = Abrir(Of frmOrdenesOcultas)("ÓrdenesToolStripMenuItem")
             Dim grid = DirectCast(C(f, "Grid"), DataGridView)
             C(f, "txtdato").Text = orden
             C(f, "Button4").PerformClick()
-            Assert.Equal({k}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("Clave").Value)))
+            Assert.Equal({k, k}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells("Clave").Value)))
             grid.Rows(0).Selected = True
+            grid.Rows(1).Selected = True
             C(f, "tsbNuevo").PerformClick()
+            Assert.Equal(2, CInt(Db($"SELECT COUNT(*) FROM tbldetalles_guia WHERE motivo_entrada = '{orden}'")))
             Assert.Equal($"S{k}|G{k}", Db("SELECT serie + '|' + guia FROM tblRefacciones INNER JOIN tbldetalles_guia ON idref = idrefacciones " &
                                             $"WHERE no_inventario = 'I{k}' AND motivo_entrada = '{orden}' AND identrada = {entrada}"))
             f.Close()
