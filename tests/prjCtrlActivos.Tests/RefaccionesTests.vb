@@ -287,6 +287,20 @@ Public Class RefaccionesTests
     End Sub
 
     <Fact>
+    Public Sub ModificarElMotivoDeUnInventarioConservaSuLimite()
+        Db("INSERT INTO tblrefCabInv (motivo, limite, creado, usuario, totalRefacciones) SELECT @p0, @p1, GETDATE(), MIN(funId), 0 FROM tblFuncionarios", "M" & u, New Date(2030, 1, 15))
+        Using ui As New Ui
+            Principal().ToolStripMenuItem33.PerformClick()
+            Dim f = Forms.frmNuevoInv
+            Fila(f.Grid, "motivo", "M" & u)
+            f.tsbModificar.PerformClick()
+            f.txtNombre.Text = "N" & u
+            f.tsbGuardar.PerformClick()
+        End Using
+        Assert.Equal(New Date(2030, 1, 15), CDate(Db("SELECT limite FROM tblrefCabInv WHERE motivo = @p0", "N" & u)).Date)
+    End Sub
+
+    <Fact>
     Public Sub InventarioSeCreaUnaVezYSeAjustaUnaDeSusPartes()
         Dim id = Parte("I")
         Dim otra = Parte("J")
