@@ -369,6 +369,20 @@ Public Class RefaccionesTests
     End Sub
 
     <Fact>
+    Public Sub BuscarEnUnReporteUnValorConApostrofo()
+        Using ui As New Ui
+            Principal().btn313.PerformClick()
+            Dim f = Forms.frmreportesrefa
+            f.ComboBox1.Text = "SOLICITUDES"
+            f.cmdBusquedaNext.PerformClick()
+            f.cboFiltroColumna.Text = "Orden"
+            f.txtBusqueda.Text = "O'X" & u
+            f.Button4.PerformClick()
+            Assert.Empty(Columna(f.Grid, "Orden"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ReportesHistoricosListanSinError()
         Componente()
         Using ui As New Ui
