@@ -118,6 +118,23 @@ Public Class RefaccionesAdminTests
         Catalogo(Of frmModelosRef)("btn188", "tblmodelos_Ref", "nombre_modelo_ref", "txtmarca", marca)
     End Sub
 
+    ''' <summary>A model keeps its name and moves to another brand.</summary>
+    <Fact>
+    Public Sub ModeloCambiaSoloDeMarca()
+        Dim k = Nuevo()
+        Dim otra = CInt(Db($"INSERT INTO tblMarcas_Ref (nombre_marca_ref) VALUES ('A{k}'); INSERT INTO tblMarcas_Ref (nombre_marca_ref) OUTPUT inserted.idmarcas_ref VALUES ('B{k}')"))
+        Db($"INSERT INTO tblmodelos_Ref (nombre_modelo_ref, idmarca_ref) SELECT '{k}', idmarcas_ref FROM tblMarcas_Ref WHERE nombre_marca_ref = 'A{k}'")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmModelosRef)("btn188")
+            Fila(DirectCast(C(f, "Grid"), DataGridView), "nombre_modelo_ref", k)
+            C(f, "tsbModificar").PerformClick()
+            C(f, "txtmarca").SelectedValue = otra
+            C(f, "tsbGuardar").PerformClick()
+            Assert.Equal(otra, CInt(Db($"SELECT idmarca_ref FROM tblmodelos_Ref WHERE nombre_modelo_ref = '{k}'")))
+            f.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Reparadores()
         Catalogo(Of Reparadores)("ToolStripMenuItem39", "tblreparadores", "nombre", vivos:="AND activo IS NULL")
