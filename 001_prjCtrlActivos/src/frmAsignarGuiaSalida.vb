@@ -214,6 +214,9 @@ Public Class frmAsignarGuiaSalida
 
         Catch ex As Exception
             Return "Error en la solicitud HTTP: " & ex.Message
+        Finally
+            content.Dispose()
+            httpClient.Dispose()
         End Try
     End Function
     ''' <summary>
