@@ -633,6 +633,9 @@ Public Class frmAsignarguiamov
         Catch ex As Exception
             ' Maneja errores de solicitud HTTP.
             Return "Error en la solicitud HTTP: " & ex.Message
+        Finally
+            content.Dispose()
+            client.Dispose()
         End Try
     End Function
 
