@@ -237,6 +237,7 @@ Public Class erpCotizacion
 
         If Not My.Computer.FileSystem.FileExists(rutaArchivo) Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            ExcelApp.Quit()
             Exit Sub
         End If
 
