@@ -316,6 +316,7 @@ Public Class frmAsignarGuiaSalida
         End If
         If My.Computer.FileSystem.FileExists(laplantilla) = False Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            appExcel.Quit()
             Exit Sub
         End If
         'carga plantilla
