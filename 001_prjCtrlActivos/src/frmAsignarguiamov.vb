@@ -108,6 +108,7 @@ Public Class frmAsignarguiamov
         ruta = GetSetting("ControldeActivos", "General", "PSALAS", "")
         If Not My.Computer.FileSystem.FileExists(ruta) Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            app.Quit()
             Exit Sub
         End If
         wb = app.Workbooks.Add(ruta)
@@ -249,6 +250,7 @@ Public Class frmAsignarguiamov
 
         If Not My.Computer.FileSystem.FileExists(ruta) Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            app.Quit()
             Exit Sub
         End If
         wb = app.Workbooks.Add(ruta)
