@@ -851,6 +851,7 @@ Public Class frmFolios
         System.IO.File.WriteAllBytes("c:\ControlActivos\Plantillas\salidas.xlsx", My.Resources.ResourceManager.GetObject(NombreSoloPlantilla))
         If Not My.Computer.FileSystem.FileExists(buscar) Then
             Call lfPlantillaNoEncontrada(False, Text)
+            ExcelApp.Quit()
             Exit Sub
         End If
         Try
@@ -1121,6 +1122,7 @@ a1:
         System.IO.File.WriteAllBytes("c:\ControlActivos\Plantillas\salidas.xlsx", My.Resources.ResourceManager.GetObject(NombreSoloPlantilla))
         If Not My.Computer.FileSystem.FileExists(buscar) Then
             Call lfPlantillaNoEncontrada(False, Text)
+            ExcelApp.Quit()
             Exit Sub
         End If
         Try
@@ -1401,6 +1403,7 @@ a1:
             Dim buscar As String = GetSetting("ControldeActivos", "General", "PlantillaSalidas", "")
             If Not My.Computer.FileSystem.FileExists(buscar) Then
                 Call lfPlantillaNoEncontrada(False, Text)
+                ExcelApp.Quit()
                 Exit Sub
             End If
             libro = ExcelApp.Workbooks.Add(buscar)
