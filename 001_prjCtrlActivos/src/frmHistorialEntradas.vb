@@ -330,6 +330,7 @@ Public Class frmHistorialEntradas
         System.IO.File.WriteAllBytes("c:\ControlActivos\Plantillas\" + "ENTRADAS.xlsx", My.Resources.ResourceManager.GetObject(archivo))
         If Not My.Computer.FileSystem.FileExists(plantilla) Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            xlAPP.Quit()
             Exit Sub
         End If
 
@@ -493,6 +494,7 @@ Public Class frmHistorialEntradas
 
         If Not My.Computer.FileSystem.FileExists(plantilla) Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            xlAPP.Quit()
             Exit Sub
         End If
         xlLIBRO = xlAPP.Workbooks.Add(plantilla)
@@ -666,6 +668,7 @@ Public Class frmHistorialEntradas
         ' plantilla comes from the registry; an empty or missing path stops the print here.
         If Not My.Computer.FileSystem.FileExists(plantilla) Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            xlAPP.Quit()
             Exit Sub
         End If
         xlLIBRO = xlAPP.Workbooks.Add(plantilla)
@@ -899,6 +902,7 @@ Public Class frmHistorialEntradas
             Dim plantilla As String = GetSetting("ControldeActivos", "General", "PlantillaSalidas", "")
             If Not My.Computer.FileSystem.FileExists(plantilla) Then
                 lfPlantillaNoEncontrada(False, Me.Text)
+                xlAPP.Quit()
                 Exit Sub
             End If
             xlLIBRO = xlAPP.Workbooks.Add(plantilla)
