@@ -295,6 +295,7 @@ Public Class frmResguardar
             If My.Computer.FileSystem.FileExists(RutaPlantilla) = False Then
                 If r = 3 Then
                     MessageBox.Show("No se ha seleccionado un archivo correcto.")
+                    ExcelAplication.Quit()
                     GoTo sale
                 Else
                     lfPlantillaNoEncontrada(False, Me.Text)
@@ -479,6 +480,7 @@ sale:
             If My.Computer.FileSystem.FileExists(RutaPlantilla) = False Then
                 If r = 3 Then
                     MessageBox.Show("No se ha seleccionado un archivo correcto.")
+                    ExcelAplication.Quit()
                     GoTo sale
                 Else
                     lfPlantillaNoEncontrada(False, Me.Text)
@@ -657,6 +659,7 @@ sale:
         If My.Computer.FileSystem.FileExists(RutaPlantilla) = False Then
             If r = 3 Then
                 MessageBox.Show("No se ha seleccionado un archivo correcto.")
+                ExcelAplication.Quit()
                 GoTo sale
             Else
                 lfPlantillaNoEncontrada(False, Me.Text)
@@ -765,6 +768,7 @@ sale:
         If My.Computer.FileSystem.FileExists(RutaPlantilla) = False Then
             If r = 3 Then
                 MessageBox.Show("No se ha seleccionado un archivo correcto.")
+                ExcelAplication.Quit()
                 GoTo sale
             Else
                 lfPlantillaNoEncontrada(False, Me.Text)
