@@ -668,6 +668,7 @@ Public Class frmsalidasmanto
         Dim plant As String = GetSetting("ControldeActivos", "General", "PlantillaSalidas", "")
         If My.Computer.FileSystem.FileExists(plant) = False Then
             lfPlantillaNoEncontrada(False, Me.Text)
+            xlApp.Quit()
             Exit Sub
         End If
         ' Workbooks.Add with a path creates a new workbook based on the template and leaves the
