@@ -131,6 +131,21 @@ Public Class RefaccionesMovTests
         End Try
     End Sub
 
+    ''' <summary>A guía that starts with a letter is open after its entry, so a second one is refused.</summary>
+    <Fact>
+    Public Sub RegistroDeGuiaConLetraRechazaLaAbierta()
+        Dim c As New Cat, guia = "G" & c.k
+        Try
+            Using ui As New Ui
+                Dim f = Atajo(Of frmNueva)(Keys.G)
+                Assert.Equal({"Datos insertados correctamente!"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
+                Assert.Equal({"La guía se encuentra abierta"}, Registrar(f, c.origen, c.idEmpresa, guia, ui))
+            End Using
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
     ''' <summary>Adds a part on frmagregaRefaccion, opened from frmEntradasRef's Agregar: found by its key, at the position, new.</summary>
     Private Shared Sub Agregar(f As frmEntradasRef, c As Cat, clave As String, cantidad As String, tag As String, serie As String, orden As String)
         f.tsbModificar.PerformClick()
