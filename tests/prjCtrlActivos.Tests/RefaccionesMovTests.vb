@@ -412,6 +412,7 @@ Public Class RefaccionesMovTests
         Dim mudanza = Fila("tblEmpresas_entrega", "idEmpresas_entrega", "nombre_empresa_entrega", "MUDANZAS " & c.k)
         Dim sol = Function(tag As String, destino As Integer) Fila("tblSolicitudes_Ref", "idSolicitudes_Ref", "idRef_asignada, cant, motivo, estado, idDestino, Fecha_Registro, fecha_Asignacion", Refaccion(c, c.idNueva, tag, 5), 1, "O" & tag, 2, destino, Now, Now)
         Dim s1 = sol("Q1" & c.k, c.idOrigen), s2 = sol("Q2" & c.k, sala2), s3 = sol("Q3" & c.k, c.idOrigen)
+        Db("INSERT INTO tblSolicitudes_Ref (idRef_asignada, cant, motivo, estado, idDestino, Fecha_Registro, fecha_Asignacion) SELECT idRef_asignada, 1, 'OTRA', 3, @p1, @p2, @p2 FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", s3, sala2, Now.AddDays(1))
         Dim estado = Function(idSol As Integer) $"{Db("SELECT estado FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)}/{Db("SELECT Correos_Enviados FROM tblSolicitudes_Ref WHERE idSolicitudes_Ref = @p0", idSol)}"
         Try
             Using ui As New Ui
