@@ -484,6 +484,22 @@ Public Class CatalogosTests
         End Using
     End Sub
 
+    ''' <summary>Perfiles: "select all" reaches the items under each section, so ticked and unticked it leaves none.</summary>
+    <Fact>
+    Public Sub SeleccionarTodoAlcanzaLosPermisosDeCadaSeccion()
+        Using ui As New Ui
+            Principal().ToolStripMenuItem4.PerformClick()
+            Dim pf = Forms.frmPermisos
+            pf.tsbNuevo.PerformClick()
+            pf.txtNombre.Text = "TODO" & u
+            pf.chkSelectAll.Checked = True
+            pf.chkSelectAll.Checked = False
+            pf.tsbGuardar.PerformClick()
+            pf.Close()
+        End Using
+        Assert.Equal("", CStr(Db("SELECT Perfil FROM tblPerfiles WHERE Nombre = @p0", "TODO" & u)))
+    End Sub
+
     ''' <summary>Administración > Crear Permisos opens the permission catalog the profiles' tree is made of.</summary>
     <Fact>
     Public Sub CrearPermisosListaElCatalogoDePermisos()
