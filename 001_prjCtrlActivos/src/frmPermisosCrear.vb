@@ -178,11 +178,17 @@ Public Class frmPermisosCrear
         Dim cmd As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand()
         Dim con As SqlClient.SqlConnection
         Dim strSQL As String
+        Dim trn As SqlClient.SqlTransaction
 
         con = pfAbrirConexionEx()
         con.Open()
         cmd.CommandType = CommandType.Text
         cmd.Connection = con
+        ' Mended as in saving: the delete and the inserts are one transaction, so a failed insert
+        ' leaves the table as it was.
+        trn = con.BeginTransaction()
+        cmd.Transaction = trn
+        Try
 
         ' The same wholesale replacement as in saving; whatever the grid holds is ignored here.
         strSQL = "DELETE FROM tblPermisos"
@@ -208,6 +214,11 @@ Public Class frmPermisosCrear
             ' example, Bienes gets 1-4 and Area gets 6-9.
             iteration += 5
         Next
+            trn.Commit()
+        Catch
+            If trn.Connection IsNot Nothing Then trn.Rollback()
+            Throw
+        End Try
 
         con.Close()
         con = Nothing
