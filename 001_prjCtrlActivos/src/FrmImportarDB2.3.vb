@@ -251,7 +251,6 @@ Partial Public Class frmImportarDB2
                     If Val(lfGetDato(consulta_10002, "conteo")) = 0 Then
 
                         If unidadne_actual <> unidadne_excel Then
-                            ' Mended: setmov's "Error" (no user) is no longer run as SQL.
                             Dim mov As String = setmov(idbien_pmp, unidadne_excel, unidadne_actual, folio)
                             If mov <> "Error" Then querys = pfExecQuery(mov, Nothing)
                         End If
@@ -271,7 +270,6 @@ Partial Public Class frmImportarDB2
 
                     End If
                 Else
-                    ' Mended: a new asset is shown in the label, no longer in a message box per row.
                     lblProgreso.Text = "es nuevo"
                 End If
                 querys = ""

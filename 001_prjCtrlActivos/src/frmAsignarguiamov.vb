@@ -532,7 +532,7 @@ Public Class frmAsignarguiamov
         End If
 
         Dim referencias As String
-        ' Mended: the address is taken from the request's idDestino (iddest, the last selected row's, as
+        ' The address is taken from the request's idDestino (iddest, the last selected row's, as
         ' destin is), not looked up by destin, the site of the part's latest assignment.
         Dim correo_destino = getdato("select correo as dato from tblorigenes where idorigenes = " & Val(iddest), "dato")
         correo_destino = correo_destino.Replace(" ", "")

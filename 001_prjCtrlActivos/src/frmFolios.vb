@@ -822,7 +822,7 @@ Public Class frmFolios
         Dim reg As Double = (dt1.Rows.Count - 1) / 10
         Dim frm As Integer
         For i = 0 To 100 Step 1
-            ' Mended: a whole-number ratio (11, 21... rows) now opens the next sheet, so its last row is printed.
+            ' A whole-number ratio (11, 21... rows) opens the next sheet, so its last row is printed.
             If (reg >= i) And (reg < i + 1) Then
                 frm = i
                 Exit For
@@ -1388,7 +1388,7 @@ a1:
         Dim reg As Double = (dt1.Rows.Count - 1) / 10
         Dim frm As Integer
         For i = 0 To 100 Step 1
-            ' Mended: a whole-number ratio (11, 21... rows) now opens the next sheet, so its last row is printed.
+            ' A whole-number ratio (11, 21... rows) opens the next sheet, so its last row is printed.
             If (reg >= i) And (reg < i + 1) Then
                 frm = i
                 Exit For

@@ -883,7 +883,7 @@ Public Class frmHistorialEntradas
         Dim val As Double = (tblTemp.Rows.Count - 1) / 10
         Dim cont As Integer
         For i As Integer = 0 To (100)
-            ' Mended: a whole-number ratio (11, 21... rows) now opens the next sheet, so its last row is printed.
+            ' A whole-number ratio (11, 21... rows) opens the next sheet, so its last row is printed.
             If (val >= i And val < i + 1) Then
                 cont = i
                 Exit For

@@ -11,7 +11,7 @@ Partial Public Class frmImportarDB
         lblProgreso.Text = "Conteo tag"
         System.Windows.Forms.Application.DoEvents()
         totales = cuentadatos("", "", "ALTA", "TAG", fname, "")
-        ' Mended: a count that could not be read is -1 (no longer a fake 1), and stops the check.
+        ' A count that could not be read is -1 and stops the check.
         If totales < 0 Then Return False
 
         pgbProgreso.Value = 2
@@ -366,7 +366,6 @@ Partial Public Class frmImportarDB
 
                     If unmovEntrada <> idUNE Then
 
-                        ' Mended: setmov's "Error" (no user) is no longer run as SQL.
                         Dim mov As String = setmov(idbien, idUNE, unmov, fol)
                         If mov <> "Error" Then Query = pfExecQuery(mov, Nothing)
 
@@ -380,7 +379,6 @@ Partial Public Class frmImportarDB
                 End If
             Else
 
-                ' Mended: a new asset is shown in the label, no longer in a message box per row.
                 lblProgreso.Text = "es nuevo"
             End If
             Query = ""

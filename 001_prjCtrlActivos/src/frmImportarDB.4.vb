@@ -562,7 +562,6 @@ SALTE:
 
                 Try
                     ErrorMsg = 1
-                    ' Mended: the last cell is the sheet row number, as in the other checks, not the SQL text.
                     Dim NewRowList() = New String() {"Piso", rec, "NUEVO DATO " + colhoja, nElem.ToString}
                     Me.DataGridView1.Rows.Add(NewRowList)
 

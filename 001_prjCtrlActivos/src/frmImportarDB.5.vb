@@ -310,7 +310,7 @@ Partial Public Class frmImportarDB
             End Try
         Next li
 
-        ' Reading continues until a chunk has reached lfin (mended: the bar alone reaches lfin one
+        ' Reading continues until a chunk has reached lfin (the bar alone reaches lfin one
         ' row early when the rows are one more than a multiple of 1000). Rows beyond Maximum are never imported.
         If linicio + lrango < lfin Then GoTo ReadMisDatos
 

@@ -308,7 +308,7 @@ Partial Public Class frmImportarDB
                 Catch ex As Exception
                 End Try
             Next
-            ' Mended: the chunk's end decides, as the bar reaches the last row one row early with 1001 rows.
+            ' The chunk's end decides, as the bar reaches the last row one row early with 1001 rows.
             Loop While plngY + plngMultiploMax < plngProgMax
         ElseIf pintRes = System.Windows.Forms.DialogResult.Yes Then
 

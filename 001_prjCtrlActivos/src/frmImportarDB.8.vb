@@ -124,7 +124,6 @@ Partial Public Class frmImportarDB
                     q = q & "IF (NOT EXISTS(SELECT * FROM tblEmpresa WHERE NombreEmpresa = '" & r(0).ToString.Trim.ToUpper.Replace("'", "''") & "')) "
                     q = q & "  BEGIN"
                     q = q & " INSERT INTO tblEmpresa(NombreEmpresa, SociedadSAP) "
-                    ' Mended: SociedadSAP is stored upper-cased on insert too, as the update and frmEmpresas store it.
                     q = q & " VALUES('" & r(0).ToString.Trim.ToUpper.Replace("'", "''") & "', '" & r(1).ToString.Trim.ToUpper.Replace("'", "''") & "') "
                     q = q & "END"
                     q = q & " ELSE"

@@ -184,7 +184,7 @@ Public Class frmPermisosCrear
         con.Open()
         cmd.CommandType = CommandType.Text
         cmd.Connection = con
-        ' Mended as in saving: the delete and the inserts are one transaction, so a failed insert
+        ' As in saving, the delete and the inserts are one transaction, so a failed insert
         ' leaves the table as it was.
         trn = con.BeginTransaction()
         cmd.Transaction = trn

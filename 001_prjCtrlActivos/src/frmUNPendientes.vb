@@ -272,7 +272,7 @@ Public Class frmUNPendientes
 
         For i = 0 To DataGridView1.Rows.Count - 1
             Dim buscar As String = "'" & DataGridView1(1, i).Value.ToString.Trim.ToUpper & "'"
-            ' Mended: units are stored as frmUNS saves them, in mixed case; compared without case.
+            ' Units are stored as frmUNS saves them, in mixed case; compared without case.
             If ors.ToUpper().Contains(buscar) Then
                 DataGridView1(0, i).Value = True
             End If

@@ -652,7 +652,7 @@ Public Class frmsalidasmanto
         ' Only i up to 100 is tried. Above 1011 rows no range matches, cociente stays 0, and a
         ' single sheet is produced.
         For i As Integer = 0 To 100
-            ' Mended: a whole-number ratio (11, 21... rows) now opens the next sheet, so its last row is printed.
+            ' A whole-number ratio (11, 21... rows) opens the next sheet, so its last row is printed.
             If k >= i And k < i + 1 Then
                 cociente = i
                 Exit For
