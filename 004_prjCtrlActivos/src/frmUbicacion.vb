@@ -98,6 +98,7 @@ Friend Class frmUbicacion
             Call mdlFunciones.pfCargarComboCat(My.Forms.frmBienes.cboUbicacion, mdlFunciones.eCatalogo.eiUbicacion, "")
 
             ltIndex = My.Forms.frmBienes.cboUbicacion.FindString(grdGrid.get_TextMatrix(grdGrid.Row, 1) & Space(300) & grdGrid.get_TextMatrix(grdGrid.Row, 0))
+            If ltIndex < 0 Then Exit Sub
             My.Forms.frmBienes.cboUbicacion.SelectedItem = My.Forms.frmBienes.cboUbicacion.Items(ltIndex)
             Me.Close()
 
