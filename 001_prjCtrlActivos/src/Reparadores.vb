@@ -90,7 +90,7 @@ Public Class Reparadores
     End Sub
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
-        If Me.txtNombre.Text.Length > 0 Then
+        If Me.txtNombre.Text.Trim.Length > 0 Then
             Dim Sql As String = ""
             If ismod Then
                 If Val(mdlFunciones.lfGetDato("SELECT count(nombre) as conteo FROM tblreparadores WHERE nombre = '" + Me.txtNombre.Text.Trim.ToUpper.Replace("'", "''") + "'", "conteo")) > 0 Then

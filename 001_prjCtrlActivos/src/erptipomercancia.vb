@@ -116,7 +116,7 @@ Public Class erptipomercancia
         End With
     End Sub
     Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbGuardar.Click
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             ' Flags are written into the SQL as literal 0 or 1.
             Dim xesLote As String = "0"
             Dim xesMp As String = "0"

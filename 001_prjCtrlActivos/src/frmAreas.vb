@@ -95,7 +95,7 @@ Public Class frmAreas
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         ' An empty name does nothing, and the form stays in edit mode.
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             Dim q As String = ""
             If (ismod) Then
                 ' A rename is refused when any area already has the trimmed, uppercased name,

@@ -117,7 +117,7 @@ Public Class frmCentroCostos
 
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
 
             Dim sqlstring As String = ""
             If ismod = True Then

@@ -90,7 +90,7 @@ Public Class frmConceptos
         End Try
     End Sub
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
 
         Else
             Exit Sub

@@ -105,7 +105,7 @@ Public Class frmCondiciones
     End Sub
 
     Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbGuardar.Click
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             Dim Sql = ""
             If ismod Then
 

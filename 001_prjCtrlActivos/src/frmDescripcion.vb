@@ -104,7 +104,7 @@ Public Class frmDescripcion
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         ' Save does nothing while the name box is empty, and edit mode stays on.
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
 
             Dim resultado As String
             Dim sSQLQuery As String = ""

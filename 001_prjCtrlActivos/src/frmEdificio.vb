@@ -102,7 +102,7 @@ Public Class frmEdificio
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         Dim sql As String = ""
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             If txtSociedad.SelectedValue Is Nothing Then
                 MessageBox.Show("Seleccione una ubicación")
                 Exit Sub

@@ -125,7 +125,7 @@ Public Class frmEmpresas
     Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbGuardar.Click
         Dim rowaffected As String
         ' An empty name does nothing: no message is shown and the form stays in edit mode.
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
 
             Dim querystring As String = ""
             If ismod = True Then

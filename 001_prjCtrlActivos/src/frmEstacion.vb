@@ -116,7 +116,7 @@ Public Class frmEstacion
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
 
         ' An empty box saves nothing and leaves the form in edit mode.
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             Dim Sql As String = ""
             If ismod Then
 

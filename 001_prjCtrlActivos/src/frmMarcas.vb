@@ -97,7 +97,7 @@ Public Class frmMarcas
     End Sub
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             Dim sql As String = ""
             If ismod = True Then
                 sql = sql + "IF (NOT EXISTS(SELECT * FROM tblMarca WHERE NombreMarca = '" + txtNombre.Text.Trim.ToUpper.Replace("'", "''") + "')) "

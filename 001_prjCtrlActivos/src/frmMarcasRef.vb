@@ -117,7 +117,7 @@ Public Class frmMarcasRef
         Dim mes As String
 
 
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
 
 
             Dim strsql2 As String = ""

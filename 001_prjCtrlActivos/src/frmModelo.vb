@@ -119,7 +119,7 @@ Public Class frmModelo
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         ' An empty box writes nothing and leaves edit mode open.
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             Dim sqlQueryHead As String = ""
 
             If ismod = True Then

@@ -97,7 +97,7 @@ Public Class frmPasillos
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
 
-        If Me.txtNombre.Text.Length > 0 Then
+        If Me.txtNombre.Text.Trim.Length > 0 Then
             Dim sConsultaSQL As String = ""
 
             If ismod = True Then
