@@ -116,7 +116,7 @@ Public Class frmPiso
     End Sub
 
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
-        If txtNombre.Text.Length > 0 AndAlso txtSociedad.SelectedValue IsNot Nothing Then
+        If txtNombre.Text.Trim.Length > 0 AndAlso txtSociedad.SelectedValue IsNot Nothing Then
             Dim strSql As String = ""
 
             If ismod = True Then

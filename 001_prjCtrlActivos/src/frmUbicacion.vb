@@ -119,7 +119,7 @@ Public Class frmUbicacion
     End Sub
     Private Sub tsbGuardar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbGuardar.Click
         ' With an empty name nothing is saved and the form stays in edit mode.
-        If txtNombre.Text.Length > 0 Then
+        If txtNombre.Text.Trim.Length > 0 Then
             If txtSociedad.SelectedValue Is Nothing Then
                 MessageBox.Show("Error al insertar")
                 Exit Sub

@@ -151,7 +151,7 @@ Public Class frmUnidadNegocio
         Catch ex As Exception
         End Try
 
-        If Me.txtNombre.Text.Length > 0 Then
+        If Me.txtNombre.Text.Trim.Length > 0 Then
             Dim nombre As String = Me.txtNombre.Text.Trim.ToUpper.Replace("'", "''")
             Dim cb As String = Me.txtcb.Text.ToString.Trim.ToUpper.Replace("'", "''")
             Dim cad As String = ""
