@@ -140,6 +140,55 @@ Public Class CatalogosTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A change cancelled leaves edit mode, so Nuevo and Guardar add an entry and the chosen one keeps its
+    ''' name; a name of spaces alone is refused.
+    ''' </summary>
+    <Theory>
+    <InlineData("catun", "tblUnidadNegocio", "NombreUN")>
+    <InlineData("catarea", "tblArea", "NombreArea")>
+    <InlineData("catts", "tblTipoSalida", "TipoSalida")>
+    <InlineData("cattp", "tblTipoPropiedad", "NombreTP")>
+    Public Sub CambioCanceladoYNombreEnBlancoNoTocanOtraEntrada(item As String, tabla As String, campo As String)
+        Dim a = "A" & u & item.ToUpper(), b = "B" & u & item.ToUpper()
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems(item).PerformClick()
+            Dim f = Principal().ActiveMdiChild, txt = Ctl(Of TextBox)(f, "txtNombre")
+            Boton(f, "tsbNuevo").PerformClick()
+            txt.Text = a
+            Boton(f, "tsbGuardar").PerformClick()
+            Elegir(Lista(f), a)
+            Boton(f, "tsbModificar").PerformClick()
+            Boton(f, "tsbCancelar").PerformClick()
+            For Each n In {b, "  "}
+                Boton(f, "tsbNuevo").PerformClick()
+                txt.Text = n
+                Boton(f, "tsbGuardar").PerformClick()
+            Next
+            Assert.Equal({1, 1, 0}, {Cuenta(tabla, campo, a), Cuenta(tabla, campo, b), Cuenta(tabla, campo, "")})
+            f.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A new entry saved with its parent list cleared is not saved, and the screen does not fail.</summary>
+    <Theory>
+    <InlineData("catun", "tblUnidadNegocio", "NombreUN")>
+    <InlineData("catubicacion", "tblUbicacion", "NombreUbicacion")>
+    <InlineData("catpiso", "tblPiso", "NombrePiso")>
+    <InlineData("catta", "tblTipoActivo", "NombreTA")>
+    Public Sub SinPadreElegidoNoSeGuarda(item As String, tabla As String, campo As String)
+        Using ui As New Ui
+            Principal().tsbCatalogos.DropDownItems(item).PerformClick()
+            Dim f = Principal().ActiveMdiChild
+            Boton(f, "tsbNuevo").PerformClick()
+            Ctl(Of TextBox)(f, "txtNombre").Text = "C" & u & item.ToUpper()
+            Ctl(Of ComboBox)(f, "txtSociedad").SelectedIndex = -1
+            Boton(f, "tsbGuardar").PerformClick()
+            Assert.Equal(0, Cuenta(tabla, campo, "C" & u & item.ToUpper()))
+            f.Close()
+        End Using
+    End Sub
+
     ''' <summary>A catalog entry with an ampersand in its name is exported into a well-formed workbook.</summary>
     <Fact>
     Public Sub ExportacionConAmpersand()
@@ -535,6 +584,30 @@ Public Class CatalogosTests
             Dim fu = UsuarioNuevo()
             Elegir(fu.dgrdLista, "UNIDAD PRINCIPAL")
             fu.tsbModificar.PerformClick()
+            ui.OnForm(Of frmPermisosEx)(Sub(f)
+                                            For Each n As TreeNode In f.trvPermisos.Nodes
+                                                n.Checked = CStr(n.Tag) = "6"
+                                            Next
+                                            f.cmdAceptar.PerformClick()
+                                        End Sub)
+            Clic(fu.cmdPermisos) ' hidden in the designer
+            fu.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(2).Value) = "UNIDAD PRINCIPAL").Cells(0).Value = True
+            fu.tsbGuardar.PerformClick()
+            Assert.Equal("6/7/8/9", Db("SELECT usuPermisos FROM tblUsuarios WHERE usuNombre = @p0", "U" & u))
+        End Using
+    End Sub
+
+    ''' <summary>Usuarios: a new user saved after its permissions are chosen gets them in the unit ticked.</summary>
+    <Fact>
+    Public Sub UsuarioNuevoGuardaLosPermisosElegidos()
+        Db("INSERT INTO tblFuncionarios (funNo_Empleado, funNombre_Usuario, bloqueado) VALUES (@p0, @p1, 0)", "E" & u, "EMP" & u)
+        Using ui As New Ui
+            Principal().catusuarios.PerformClick()
+            Dim fu = Forms.frmUsuariosEx
+            fu.tsbNuevo.PerformClick()
+            fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
+            fu.txtNombre.Text = "U" & u
+            fu.txtPass.Text = "clave"
             ui.OnForm(Of frmPermisosEx)(Sub(f)
                                             For Each n As TreeNode In f.trvPermisos.Nodes
                                                 n.Checked = CStr(n.Tag) = "6"
