@@ -165,6 +165,21 @@ Public Class AccesoTests
         End Try
     End Sub
 
+    ''' <summary>The server Configurar BD saved (in ServerP and Server) stays when the main window loads again.</summary>
+    <Fact>
+    Public Sub ElServidorConfiguradoSigueAlCargarLaVentanaPrincipal()
+        Dim antes = GetAllSettings("ControldeActivos", "General"), servidor = GetSetting("ControldeActivos", "General", "Server", "")
+        SaveSetting("ControldeActivos", "General", "ServerP", servidor)
+        Try
+            GetType(frmPrincipalEx).GetMethod("def", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Forms.frmPrincipalEx, Nothing) ' Load's first step
+            Assert.Equal(servidor, GetSetting("ControldeActivos", "General", "Server", ""))
+        Finally
+            For i = 0 To antes.GetUpperBound(0)
+                SaveSetting("ControldeActivos", "General", antes(i, 0), antes(i, 1))
+            Next
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RespaldarEscribeElRespaldoYRestaurarDevuelveLosDatos()
         Dim marca = Guid.NewGuid().ToString("N")
