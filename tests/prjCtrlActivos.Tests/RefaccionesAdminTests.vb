@@ -453,6 +453,17 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
+    ''' <summary>Each change item shows its own mode while the other's screen is still open.</summary>
+    <Fact>
+    Public Sub CadaCambioAbreSuModoConElOtroAbierto()
+        Using ui As New Ui
+            Abrir(Of frmcambiosrefacciones)("CambioRelaciónManttoToolStripMenuItem")
+            Dim f = Abrir(Of frmcambiosrefacciones)("CambioRefaccionesToolStripMenuItem")
+            Assert.False(f.relacion)
+            f.Close()
+        End Using
+    End Sub
+
     ''' <summary>Visibilidad frees a hidden part (estado 11) found by its inventory number; one a pending request recommends is shown as related and stays hidden, and an inventory number that doesn't exist is refused.</summary>
     <Fact>
     Public Sub LiberarRefaccion()
