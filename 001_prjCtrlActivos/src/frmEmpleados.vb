@@ -421,13 +421,13 @@ Public Class frmEmpleados
 
             End Try
 
-            ' Assigning a DBNull cell to Text throws. The outer Try then stops the load, so the
-            ' fields after the failing one keep the previous row's values. A header click
-            ' (RowIndex -1) also ends here.
-            lblId.Text = dgrdLista.Rows(pintRowIndex).Cells("funId").Value
-            txtClave.Text = dgrdLista.Rows(pintRowIndex).Cells("funNo_Empleado").Value
-            txtNombre.Text = dgrdLista.Rows(pintRowIndex).Cells("funNombre_Usuario").Value
-            cboPuesto.Text = dgrdLista.Rows(pintRowIndex).Cells("funPuesto").Value
+            ' Convert.ToString reads a DBNull cell as an empty string, so an empty cell no longer
+            ' stops the load with the previous row's values left in the fields after it. A header
+            ' click (RowIndex -1) still ends in the outer Try.
+            lblId.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funId").Value)
+            txtClave.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funNo_Empleado").Value)
+            txtNombre.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funNombre_Usuario").Value)
+            cboPuesto.Text = Convert.ToString(dgrdLista.Rows(pintRowIndex).Cells("funPuesto").Value)
             Try
                 ' ToString turns a DBNull mail into an empty string instead of throwing.
                 txtmail.Text = dgrdLista.Rows(pintRowIndex).Cells("fun_mail").Value.ToString()
