@@ -559,7 +559,7 @@ Partial Public Class frmImportarDB
             query = query & "values (" & nums("Folio") & "," & nums("idBien") & ",'" & r("ispendiente").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("istransito").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("iscompleto").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("isfacturado").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("iscambiofolio").ToString.Trim.ToUpper.Replace("'", "''") & "','" & r("iscancelado").ToString.Trim.ToUpper.Replace("'", "''") & "'," & nums("idPisoS") & "," & nums("idUNS") & ""
             ' Each date goes through CDate, which parses with the current culture, and then
             ' through pfFechaSQL. An empty date cell is sent as NULL; an unparsable one throws here.
-            query = query & "," & nums("idUNE") & "," & nums("idResponsable") & "," & nums("idTipoSalida") & "," & fechaSQL(r("feReg")) & "," & fechaSQL(r("fePendiente")) & "," & fechaSQL(r("feTransito")) & "," & fechaSQL(r("feCompleto")) & "," & fechaSQL(r("fePermisoProv")) & "," & nums("folioAnt") & "," & nums("idRespCF") & "," & nums("idRespC") & ",'" & r("entrega").ToString.Trim.ToUpper.Replace("'", "''") & "')"
+            query = query & "," & nums("idUNE") & "," & nums("idResponsable") & "," & nums("idTipoSalida") & "," & pfFechaSQLoNulo(r("feReg")) & "," & pfFechaSQLoNulo(r("fePendiente")) & "," & pfFechaSQLoNulo(r("feTransito")) & "," & pfFechaSQLoNulo(r("feCompleto")) & "," & pfFechaSQLoNulo(r("fePermisoProv")) & "," & nums("folioAnt") & "," & nums("idRespCF") & "," & nums("idRespC") & ",'" & r("entrega").ToString.Trim.ToUpper.Replace("'", "''") & "')"
             Dim resu As String
             resu = pfExecQuery(query, Nothing)
             If resu.Contains("-") Then
@@ -621,11 +621,6 @@ Partial Public Class frmImportarDB
         End If
         literal = ""
         Return False
-    End Function
-
-    Private Function fechaSQL(ByVal valor As Object) As String
-        If valor Is Nothing OrElse valor.ToString.Trim.Length = 0 Then Return "NULL"
-        Return pfFechaSQL(CDate(valor.ToString.Trim)).ToString
     End Function
 
 End Class

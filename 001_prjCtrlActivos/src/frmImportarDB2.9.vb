@@ -500,7 +500,7 @@ Partial Public Class frmImportarDB2
             ' Flag and entrega columns go in as quoted uppercase text. Numeric columns use the
             ' literals from numSQL, so "NULL" cells stay SQL NULL.
             sqlstr &= "values (" & numeros("Folio") & "," & numeros("idBien") & ",'" & drfila("ispendiente").ToString.Trim.ToUpper.Replace("'", "''") & "','" & drfila("istransito").ToString.Trim.ToUpper.Replace("'", "''") & "','" & drfila("iscompleto").ToString.Trim.ToUpper.Replace("'", "''") & "','" & drfila("isfacturado").ToString.Trim.ToUpper.Replace("'", "''") & "','" & drfila("iscambiofolio").ToString.Trim.ToUpper.Replace("'", "''") & "','" & drfila("iscancelado").ToString.Trim.ToUpper.Replace("'", "''") & "'," & numeros("idPisoS") & "," & numeros("idUNS") & ""
-            sqlstr &= "," & numeros("idUNE") & "," & numeros("idResponsable") & "," & numeros("idTipoSalida") & "," & fechaSQL(drfila("feReg")) & "," & fechaSQL(drfila("fePendiente")) & "," & fechaSQL(drfila("feTransito")) & "," & fechaSQL(drfila("feCompleto")) & "," & fechaSQL(drfila("fePermisoProv")) & "," & numeros("folioAnt") & "," & numeros("idRespCF") & "," & numeros("idRespC") & ",'" & drfila("entrega").ToString.Trim.ToUpper.Replace("'", "''") & "')"
+            sqlstr &= "," & numeros("idUNE") & "," & numeros("idResponsable") & "," & numeros("idTipoSalida") & "," & pfFechaSQLoNulo(drfila("feReg")) & "," & pfFechaSQLoNulo(drfila("fePendiente")) & "," & pfFechaSQLoNulo(drfila("feTransito")) & "," & pfFechaSQLoNulo(drfila("feCompleto")) & "," & pfFechaSQLoNulo(drfila("fePermisoProv")) & "," & numeros("folioAnt") & "," & numeros("idRespCF") & "," & numeros("idRespC") & ",'" & drfila("entrega").ToString.Trim.ToUpper.Replace("'", "''") & "')"
 
             sqlstr = pfExecQuery(sqlstr, Nothing)
             If sqlstr.Contains("-") Then
@@ -557,11 +557,6 @@ Partial Public Class frmImportarDB2
         End If
         literal = ""
         Return False
-    End Function
-
-    Private Function fechaSQL(ByVal valor As Object) As String
-        If valor.ToString.Trim.Length = 0 Then Return "NULL"
-        Return pfFechaSQL(valor.ToString.Trim)
     End Function
 
 End Class

@@ -366,6 +366,12 @@ Module mdlFunciones
         pfFechaSQL = " CONVERT(DATETIME,'" & Format(pdteFecha, "yyyyMMdd HH:mm:ss") & "',20) "
     End Function
 
+    ''' <summary>pfFechaSQL for a sheet cell: an empty cell (Nothing or DBNull included) gives NULL.</summary>
+    Public Function pfFechaSQLoNulo(ByVal valor As Object) As String
+        If valor Is Nothing OrElse valor.ToString.Trim.Length = 0 Then Return "NULL"
+        Return pfFechaSQL(CDate(valor.ToString.Trim))
+    End Function
+
     ''' <summary>
     ''' The connection is returned closed, so callers must Open it. The catalog comes from pfRutaDB,
     ''' which reads the same DB setting as strDB. Only building the object is inside Try; on failure
