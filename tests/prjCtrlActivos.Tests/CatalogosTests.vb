@@ -584,17 +584,22 @@ Public Class CatalogosTests
             Dim fu = UsuarioNuevo()
             Elegir(fu.dgrdLista, "UNIDAD PRINCIPAL")
             fu.tsbModificar.PerformClick()
-            ui.OnForm(Of frmPermisosEx)(Sub(f)
-                                            For Each n As TreeNode In f.trvPermisos.Nodes
-                                                n.Checked = CStr(n.Tag) = "6"
-                                            Next
-                                            f.cmdAceptar.PerformClick()
-                                        End Sub)
-            Clic(fu.cmdPermisos) ' hidden in the designer
-            fu.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(2).Value) = "UNIDAD PRINCIPAL").Cells(0).Value = True
-            fu.tsbGuardar.PerformClick()
-            Assert.Equal("6/7/8/9", Db("SELECT usuPermisos FROM tblUsuarios WHERE usuNombre = @p0", "U" & u))
+            GuardaConLosPermisosDeBienes(ui, fu)
         End Using
+    End Sub
+
+    ''' <summary>Chooses the Bienes section (6) in Permisos, ticks UNIDAD PRINCIPAL, saves, and checks the user got 6/7/8/9.</summary>
+    Private Sub GuardaConLosPermisosDeBienes(ui As Ui, fu As frmUsuariosEx)
+        ui.OnForm(Of frmPermisosEx)(Sub(f)
+                                        For Each n As TreeNode In f.trvPermisos.Nodes
+                                            n.Checked = CStr(n.Tag) = "6"
+                                        Next
+                                        f.cmdAceptar.PerformClick()
+                                    End Sub)
+        Clic(fu.cmdPermisos) ' hidden in the designer
+        fu.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(2).Value) = "UNIDAD PRINCIPAL").Cells(0).Value = True
+        fu.tsbGuardar.PerformClick()
+        Assert.Equal("6/7/8/9", Db("SELECT usuPermisos FROM tblUsuarios WHERE usuNombre = @p0", "U" & u))
     End Sub
 
     ''' <summary>Usuarios: a new user saved after its permissions are chosen gets them in the unit ticked.</summary>
@@ -608,16 +613,7 @@ Public Class CatalogosTests
             fu.cboFuncionario.SelectedIndex = fu.cboFuncionario.FindStringExact("EMP" & u)
             fu.txtNombre.Text = "U" & u
             fu.txtPass.Text = "clave"
-            ui.OnForm(Of frmPermisosEx)(Sub(f)
-                                            For Each n As TreeNode In f.trvPermisos.Nodes
-                                                n.Checked = CStr(n.Tag) = "6"
-                                            Next
-                                            f.cmdAceptar.PerformClick()
-                                        End Sub)
-            Clic(fu.cmdPermisos) ' hidden in the designer
-            fu.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(2).Value) = "UNIDAD PRINCIPAL").Cells(0).Value = True
-            fu.tsbGuardar.PerformClick()
-            Assert.Equal("6/7/8/9", Db("SELECT usuPermisos FROM tblUsuarios WHERE usuNombre = @p0", "U" & u))
+            GuardaConLosPermisosDeBienes(ui, fu)
         End Using
     End Sub
 

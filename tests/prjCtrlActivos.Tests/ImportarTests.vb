@@ -315,13 +315,18 @@ Public Class ImportarTests
         End Using
     End Sub
 
+    ''' <summary>An ALTA sheet of one row with its catalogs on file, without the UnidadNegocio column.</summary>
+    Private Shared Function AltaSinUnidadDeNegocio() As String
+        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
+        Dim sinUN = Function(r As Object()) r.Where(Function(c, i) i <> 12).ToArray()
+        Return Libro("ALTA", {sinUN(Alta), sinUN(FilaAlta(k & "A", Catalogos(k, ids), ""))})
+    End Function
+
     <Fact>
     Public Sub ImportarBienesDeUnaFilaSinUnaColumnaSeDetieneEnElConteo()
-        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
-        Dim sinUN = Function(r As Object()) r.Where(Function(c, i) i <> 12).ToArray() ' no UnidadNegocio
         Using ui As New Ui
             Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
-            Archivo(ui, Libro("ALTA", {sinUN(Alta), sinUN(FilaAlta(k & "A", Catalogos(k, ids), ""))}))
+            Archivo(ui, AltaSinUnidadDeNegocio())
             f.cmdImportar.PerformClick()
             Assert.Contains("No coincide conteo de Unidad de Negocio", ui.Messages)
             Cerrar()
@@ -330,11 +335,9 @@ Public Class ImportarTests
 
     <Fact>
     Public Sub ImportarDesdeBienesUnaFilaSinUnaColumnaSeDetieneEnElConteo()
-        Dim k = Nuevo(), ids As Dictionary(Of String, Integer) = Nothing
-        Dim sinUN = Function(r As Object()) r.Where(Function(c, i) i <> 12).ToArray() ' no UnidadNegocio
         Using ui As New Ui
             Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes).tsbImportar.PerformClick()
-            Archivo(ui, Libro("ALTA", {sinUN(Alta), sinUN(FilaAlta(k & "A", Catalogos(k, ids), ""))}))
+            Archivo(ui, AltaSinUnidadDeNegocio())
             Ui.Find(Of frmImportarDB2)().cmdImportar.PerformClick()
             Assert.Contains("No coincide conteo de Unidad de Negocio", ui.Messages)
             Cerrar()
