@@ -12,9 +12,9 @@ Partial Public Class frmImportarDB
         Dim cnx As System.Data.OleDb.OleDbConnection
         Dim da As System.Data.OleDb.OleDbDataAdapter
         Dim ds As DataSet
-        Dim cceros As Integer = 0
-        Dim cniguales As Integer = 0
-        Dim cdiferentes As Integer = 0
+        Dim errores As Integer = 0
+        Dim nuevos As Integer = 0
+        Dim repetidos As Integer = 0
         Dim cont_tot As Integer = 0
         Dim xcont_tot As Integer = 0
         Try
@@ -112,10 +112,10 @@ Partial Public Class frmImportarDB
                 ' as REPETIDOS, not as an error. In this method "-" also comes from the
                 ' exact-match case, where nothing was executed.
                 If query.Contains("-") Then
-                    cdiferentes = cdiferentes + 1
+                    repetidos = repetidos + 1
                 Else
                     If query.Contains("0") Then
-                        cceros = cceros + 1
+                        errores = errores + 1
                         Try
                             ' A grid row holds table, value, status and a number. For ERROR rows
                             ' the number is the sheet row position. For the summary rows it is a
@@ -126,7 +126,7 @@ Partial Public Class frmImportarDB
 
                         End Try
                     Else
-                        cniguales = cniguales + 1
+                        nuevos = nuevos + 1
                     End If
                 End If
                 ' The branches above append with +=, so the text must be cleared here or it would
@@ -137,19 +137,19 @@ Partial Public Class frmImportarDB
             End Try
         Next
         Try
-            Dim row As String() = New String() {tabla, "", "REPETIDOS", cdiferentes.ToString()}
+            Dim row As String() = New String() {tabla, "", "REPETIDOS", repetidos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "NUEVOS", cniguales.ToString()}
+            Dim row As String() = New String() {tabla, "", "NUEVOS", nuevos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "ERRORES", cceros.ToString()}
+            Dim row As String() = New String() {tabla, "", "ERRORES", errores.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
@@ -168,9 +168,9 @@ Partial Public Class frmImportarDB
         Dim cnx As System.Data.OleDb.OleDbConnection
         Dim da As System.Data.OleDb.OleDbDataAdapter
         Dim ds As DataSet
-        Dim cceros As Integer = 0
-        Dim cniguales As Integer = 0
-        Dim cdiferentes As Integer = 0
+        Dim errores As Integer = 0
+        Dim nuevos As Integer = 0
+        Dim repetidos As Integer = 0
         Dim cont_tot As Integer = 0
         Dim xcont_tot As Integer = 0
         Try
@@ -219,10 +219,10 @@ Partial Public Class frmImportarDB
             query += "END"
             query = CStr(pfExecQuery(query, Nothing))
             If query.Contains("-") Then
-                cdiferentes = cdiferentes + 1
+                repetidos = repetidos + 1
             Else
                 If query.Contains("0") Then
-                    cceros = cceros + 1
+                    errores = errores + 1
                     Try
                         Dim row As String() = New String() {tabla, dr(hoja).ToString().Trim().ToUpper(), "ERROR", cont_tot.ToString()}
                         DataGridView1.Rows.Add(row)
@@ -230,25 +230,25 @@ Partial Public Class frmImportarDB
 
                     End Try
                 Else
-                    cniguales = cniguales + 1
+                    nuevos = nuevos + 1
                 End If
             End If
             query = ""
         Next
         Try
-            Dim row As String() = New String() {tabla, "", "REPETIDOS", cdiferentes.ToString()}
+            Dim row As String() = New String() {tabla, "", "REPETIDOS", repetidos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "NUEVOS", cniguales.ToString()}
+            Dim row As String() = New String() {tabla, "", "NUEVOS", nuevos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "ERRORES", cceros.ToString()}
+            Dim row As String() = New String() {tabla, "", "ERRORES", errores.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
@@ -266,9 +266,9 @@ Partial Public Class frmImportarDB
         Dim cnx As System.Data.OleDb.OleDbConnection
         Dim da As System.Data.OleDb.OleDbDataAdapter
         Dim ds As DataSet
-        Dim cceros As Integer = 0
-        Dim cniguales As Integer = 0
-        Dim cdiferentes As Integer = 0
+        Dim errores As Integer = 0
+        Dim nuevos As Integer = 0
+        Dim repetidos As Integer = 0
         Dim cont_tot As Integer = 0
         Dim xcont_tot As Integer = 0
         Try
@@ -312,10 +312,10 @@ Partial Public Class frmImportarDB
             query += "END"
             query = CStr(pfExecQuery(query, Nothing))
             If query.Contains("-") Then
-                cdiferentes = cdiferentes + 1
+                repetidos = repetidos + 1
             Else
                 If query.Contains("0") Then
-                    cceros = cceros + 1
+                    errores = errores + 1
                     Try
                         Dim row As String() = New String() {tabla, dr(hoja).ToString().Trim().ToUpper(), "ERROR", cont_tot.ToString()}
                         DataGridView1.Rows.Add(row)
@@ -323,25 +323,25 @@ Partial Public Class frmImportarDB
 
                     End Try
                 Else
-                    cniguales = cniguales + 1
+                    nuevos = nuevos + 1
                 End If
             End If
             query = ""
         Next
         Try
-            Dim row As String() = New String() {tabla, "", "REPETIDOS", cdiferentes.ToString()}
+            Dim row As String() = New String() {tabla, "", "REPETIDOS", repetidos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "NUEVOS", cniguales.ToString()}
+            Dim row As String() = New String() {tabla, "", "NUEVOS", nuevos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "ERRORES", cceros.ToString()}
+            Dim row As String() = New String() {tabla, "", "ERRORES", errores.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
@@ -358,9 +358,9 @@ Partial Public Class frmImportarDB
         Dim cnx As System.Data.OleDb.OleDbConnection
         Dim da As System.Data.OleDb.OleDbDataAdapter
         Dim ds As DataSet
-        Dim cceros As Integer = 0
-        Dim cniguales As Integer = 0
-        Dim cdiferentes As Integer = 0
+        Dim errores As Integer = 0
+        Dim nuevos As Integer = 0
+        Dim repetidos As Integer = 0
         Dim cont_tot As Integer = 0
         Dim xcont_tot As Integer = 0
         Try
@@ -402,10 +402,10 @@ Partial Public Class frmImportarDB
             query += "END"
             query = CStr(pfExecQuery(query, Nothing))
             If query.Contains("-") Then
-                cdiferentes = cdiferentes + 1
+                repetidos = repetidos + 1
             Else
                 If query.Contains("0") Then
-                    cceros = cceros + 1
+                    errores = errores + 1
                     Try
                         Dim row As String() = New String() {tabla, dr(hoja).ToString().Trim().ToUpper(), "ERROR", cont_tot.ToString()}
                         DataGridView1.Rows.Add(row)
@@ -413,25 +413,25 @@ Partial Public Class frmImportarDB
 
                     End Try
                 Else
-                    cniguales = cniguales + 1
+                    nuevos = nuevos + 1
                 End If
             End If
             query = ""
         Next
         Try
-            Dim row As String() = New String() {tabla, "", "REPETIDOS", cdiferentes.ToString()}
+            Dim row As String() = New String() {tabla, "", "REPETIDOS", repetidos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "NUEVOS", cniguales.ToString()}
+            Dim row As String() = New String() {tabla, "", "NUEVOS", nuevos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "ERRORES", cceros.ToString()}
+            Dim row As String() = New String() {tabla, "", "ERRORES", errores.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
@@ -449,9 +449,9 @@ Partial Public Class frmImportarDB
         Dim cnx As System.Data.OleDb.OleDbConnection
         Dim da As System.Data.OleDb.OleDbDataAdapter
         Dim ds As DataSet
-        Dim cceros As Integer = 0
-        Dim cniguales As Integer = 0
-        Dim cdiferentes As Integer = 0
+        Dim errores As Integer = 0
+        Dim nuevos As Integer = 0
+        Dim repetidos As Integer = 0
         Dim cont_tot As Integer = 0
         Dim xcont_tot As Integer = 0
         Try
@@ -499,10 +499,10 @@ Partial Public Class frmImportarDB
             query += " END"
             query = CStr(pfExecQuery(query, Nothing))
             If query.Contains("-") Then
-                cdiferentes = cdiferentes + 1
+                repetidos = repetidos + 1
             Else
                 If query.Contains("0") Then
-                    cceros = cceros + 1
+                    errores = errores + 1
                     Try
                         Dim row As String() = New String() {tabla, dr(hoja).ToString().Trim().ToUpper(), "ERROR", cont_tot.ToString()}
                         DataGridView1.Rows.Add(row)
@@ -510,25 +510,25 @@ Partial Public Class frmImportarDB
 
                     End Try
                 Else
-                    cniguales = cniguales + 1
+                    nuevos = nuevos + 1
                 End If
             End If
             query = ""
         Next
         Try
-            Dim row As String() = New String() {tabla, "", "REPETIDOS", cdiferentes.ToString()}
+            Dim row As String() = New String() {tabla, "", "REPETIDOS", repetidos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "NUEVOS", cniguales.ToString()}
+            Dim row As String() = New String() {tabla, "", "NUEVOS", nuevos.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
         End Try
         Try
-            Dim row As String() = New String() {tabla, "", "ERRORES", cceros.ToString()}
+            Dim row As String() = New String() {tabla, "", "ERRORES", errores.ToString()}
             DataGridView1.Rows.Add(row)
         Catch ex As Exception
 
