@@ -104,8 +104,8 @@ Partial Public Class frmImportarDB2
             Dim qEmpresa As String = ""
             Dim insertEmpresa As Integer = 0
             Dim errores2 As Integer = 0
-            Dim layerRepetido As Integer
-            Dim layerNew As Integer
+            Dim repetidos As Integer
+            Dim nuevos As Integer
             Dim errorArray As String()
 
             Dim dsEmpresa As DataSet
@@ -139,8 +139,8 @@ Partial Public Class frmImportarDB2
 
             errores2 = 0
             insertEmpresa = 0
-            layerNew = 0
-            layerRepetido = 0
+            nuevos = 0
+            repetidos = 0
 
             If cem.Checked = True Then
                 For Each dataR As DataRow In dsEmpresa.Tables(0).Rows
@@ -169,7 +169,7 @@ Partial Public Class frmImportarDB2
                     ' neither character counts as new. The same three-way split is used by every
                     ' catalog loop below.
                     If qEmpresa.Contains("-") Then
-                        layerRepetido = layerRepetido + 1
+                        repetidos = repetidos + 1
                     ElseIf qEmpresa.Contains("0") Then
                         errores2 = errores2 + 1
                         Try
@@ -181,7 +181,7 @@ Partial Public Class frmImportarDB2
                         Catch ex As Exception
                         End Try
                     Else
-                        layerNew = layerNew + 1
+                        nuevos = nuevos + 1
                     End If
 
 
@@ -192,12 +192,12 @@ Partial Public Class frmImportarDB2
                 ' One summary row per counter is appended after each catalog. A failure to add a
                 ' grid row is swallowed so that display problems never stop the import.
                 Try
-                    errorArray = New String() {"EMPRESA", "", "REPETIDOS", layerRepetido.ToString}
+                    errorArray = New String() {"EMPRESA", "", "REPETIDOS", repetidos.ToString}
                     Me.DataGridView1.Rows.Add(errorArray)
                 Catch ex As Exception
                 End Try
                 Try
-                    errorArray = New String() {"EMPRESA", "", "NUEVOS", layerNew.ToString}
+                    errorArray = New String() {"EMPRESA", "", "NUEVOS", nuevos.ToString}
                     Me.DataGridView1.Rows.Add(errorArray)
                 Catch ex As Exception
                 End Try
@@ -223,8 +223,8 @@ Partial Public Class frmImportarDB2
             ' counter too, and the row bar is rescaled to this sheet's row count.
             errores2 = 0
             insertEmpresa = 0
-            layerNew = 0
-            layerRepetido = 0
+            nuevos = 0
+            repetidos = 0
             pgb.Maximum = Math.Max(dsClaseactivo.Tables(0).Rows.Count - 1, 1)
             pgb.Minimum = 1
             pgb.Value = 1
@@ -251,7 +251,7 @@ Partial Public Class frmImportarDB2
                     query = query & " END"
                     qEmpresa = pfExecQuery(query, Nothing)
                     If qEmpresa.Contains("-") Then
-                        layerRepetido = layerRepetido + 1
+                        repetidos = repetidos + 1
                     ElseIf qEmpresa.Contains("0") Then
                         errores2 = errores2 + 1
                         Try
@@ -260,7 +260,7 @@ Partial Public Class frmImportarDB2
                         Catch ex As Exception
                         End Try
                     Else
-                        layerNew = layerNew + 1
+                        nuevos = nuevos + 1
                     End If
 
                     If contInsertarEmpresa < 10 Then
@@ -273,12 +273,12 @@ Partial Public Class frmImportarDB2
                 Next
 
                 Try
-                    errorArray = New String() {"CLASE ACTIVO", "", "REPETIDOS", layerRepetido.ToString}
+                    errorArray = New String() {"CLASE ACTIVO", "", "REPETIDOS", repetidos.ToString}
                     Me.DataGridView1.Rows.Add(errorArray)
                 Catch ex As Exception
                 End Try
                 Try
-                    errorArray = New String() {"CLASE ACTIVO", "", "NUEVOS", layerNew.ToString}
+                    errorArray = New String() {"CLASE ACTIVO", "", "NUEVOS", nuevos.ToString}
                     Me.DataGridView1.Rows.Add(errorArray)
                 Catch ex As Exception
                 End Try
@@ -397,8 +397,8 @@ Partial Public Class frmImportarDB2
             pgb.Step = 1
 
             Dim rowFil = 0
-            layerRepetido = 0
-            layerNew = 0
+            repetidos = 0
+            nuevos = 0
             errores2 = 0
 
             If ccc.Checked = True Then
@@ -446,7 +446,7 @@ encontro_producto:
 
                         qEmpresa = pfExecQuery(qEmpresa, Nothing)
                         If qEmpresa.Contains("-") Then
-                            layerRepetido = layerRepetido + 1
+                            repetidos = repetidos + 1
                         ElseIf qEmpresa.Contains("0") Then
                             errores2 = errores2 + 1
                             Try
@@ -455,7 +455,7 @@ encontro_producto:
                             Catch ex As Exception
                             End Try
                         Else
-                            layerNew = layerNew + 1
+                            nuevos = nuevos + 1
                         End If
                     Else
                         ' A cost centre whose column C names no known business unit is never sent
@@ -471,12 +471,12 @@ encontro_producto:
                 Next
 
                 Try
-                    Dim errorArray2 As String() = New String() {"CENTRO DE COSTOS", "", "REPETIDOS", layerRepetido.ToString}
+                    Dim errorArray2 As String() = New String() {"CENTRO DE COSTOS", "", "REPETIDOS", repetidos.ToString}
                     Me.DataGridView1.Rows.Add(errorArray2)
                 Catch ex As Exception
                 End Try
                 Try
-                    Dim errorArray2 As String() = New String() {"CENTRO DE COSTOS", "", "NUEVOS", layerNew.ToString}
+                    Dim errorArray2 As String() = New String() {"CENTRO DE COSTOS", "", "NUEVOS", nuevos.ToString}
                     Me.DataGridView1.Rows.Add(errorArray2)
                 Catch ex As Exception
                 End Try
@@ -498,8 +498,8 @@ encontro_producto:
             pgb.Value = 1
             pgb.Step = 1
 
-            layerNew = 0
-            layerRepetido = 0
+            nuevos = 0
+            repetidos = 0
             errores2 = 0
             rowFil = 0
 
@@ -525,7 +525,7 @@ encontro_producto:
                     qEmpresa = qEmpresa & " END"
                     qEmpresa = pfExecQuery(qEmpresa, Nothing)
                     If qEmpresa.Contains("-") Then
-                        layerRepetido = layerRepetido + 1
+                        repetidos = repetidos + 1
                     ElseIf qEmpresa.Contains("0") Then
                         errores2 = errores2 + 1
                         Try
@@ -534,17 +534,17 @@ encontro_producto:
                         Catch ex As Exception
                         End Try
                     Else
-                        layerNew = layerNew + 1
+                        nuevos = nuevos + 1
                     End If
                 Next
 
                 Try
-                    Dim errorArray2 As String() = New String() {"FUNCIONARIOS", "", "REPETIDOS", layerRepetido.ToString}
+                    Dim errorArray2 As String() = New String() {"FUNCIONARIOS", "", "REPETIDOS", repetidos.ToString}
                     Me.DataGridView1.Rows.Add(errorArray2)
                 Catch ex As Exception
                 End Try
                 Try
-                    Dim errorArray2 As String() = New String() {"FUNCIONARIOS", "", "NUEVOS", layerNew.ToString}
+                    Dim errorArray2 As String() = New String() {"FUNCIONARIOS", "", "NUEVOS", nuevos.ToString}
                     Me.DataGridView1.Rows.Add(errorArray2)
                 Catch ex As Exception
                 End Try
