@@ -182,7 +182,7 @@ Partial Public Class frmImportarDB2
         Application.DoEvents()
         x = 1
         pgb.Step = 1
-        Dim idicereftabla As String
+        Dim idreflocal As String
         For Each reg As DataRow In dtSet.Tables(0).Rows
             pasos = pasos + 1
             If reg(hoja).ToString.Trim.ToUpper.Length > 0 Then
@@ -194,16 +194,16 @@ Partial Public Class frmImportarDB2
                 pgb.PerformStep()
                 ' The found id goes through SqlNumero, so a numeric id is placed in the SQL as is
                 ' and any other text is quoted.
-                idicereftabla = SqlNumero(getdato("select " & idref & " from " & tablaref & " where " & columna_ref & "= '" & SqlTexto(reg(hoja2).ToString.Trim.ToUpper) & "'", idref))
+                idreflocal = SqlNumero(getdato("select " & idref & " from " & tablaref & " where " & columna_ref & "= '" & SqlTexto(reg(hoja2).ToString.Trim.ToUpper) & "'", idref))
                 Application.DoEvents()
                 query = ""
 
                 ' The existence test and the insert are sent as one T-SQL batch, so a value
                 ' already paired with the same id is not inserted twice.
-                query = query & "IF (NOT EXISTS(SELECT * FROM " & tabla & " WHERE " & columna & " = '" & SqlTexto(reg(hoja).ToString.Trim.ToUpper) & "' and " & idreftabla & " = " & idicereftabla & ")) "
+                query = query & "IF (NOT EXISTS(SELECT * FROM " & tabla & " WHERE " & columna & " = '" & SqlTexto(reg(hoja).ToString.Trim.ToUpper) & "' and " & idreftabla & " = " & idreflocal & ")) "
                 query = query & "  BEGIN"
                 query = query & " INSERT INTO " & tabla & "(" & columna & "," & idreftabla & ") "
-                query = query & " VALUES('" & SqlTexto(reg(hoja).ToString.Trim.ToUpper) & "'," & idicereftabla & ") "
+                query = query & " VALUES('" & SqlTexto(reg(hoja).ToString.Trim.ToUpper) & "'," & idreflocal & ") "
                 query = query & "END"
 
                 query = pfExecQuery(query, Nothing)
