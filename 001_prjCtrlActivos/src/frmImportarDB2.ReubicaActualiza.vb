@@ -243,12 +243,12 @@ Partial Public Class frmImportarDB2
                     Dim unidadne_excel As Integer = Val(lfGetDato("select tblUnidadNegocio.idUnidadNegocio as dato from tblBien inner join tblCentroCostos on tblBien.bieF_Centro_Costos = tblCentroCostos.idCentroCostos  inner join tblUnidadNegocio on tblUnidadNegocio.idUnidadNegocio = tblCentroCostos .idUnidadNegocio where bieF_Tag = '" & Tag.Replace("'", "''") & "'", "dato"))
                     Dim idbien_pmp As String = lfGetDato("select bieIdBien as idbien from tblbien where bief_Tag = '" & Tag.Replace("'", "''") & "'", "idbien")
 
-                    Dim consulta_10002 As String
-                    consulta_10002 = "select count(*) as conteo from tbles where idBien =" & idbien_pmp & " and isCancelado =0"
+                    Dim consulta As String
+                    consulta = "select count(*) as conteo from tbles where idBien =" & idbien_pmp & " and isCancelado =0"
 
                     Dim folio As String = getfolio().ToString
 
-                    If Val(lfGetDato(consulta_10002, "conteo")) = 0 Then
+                    If Val(lfGetDato(consulta, "conteo")) = 0 Then
 
                         If unidadne_actual <> unidadne_excel Then
                             Dim mov As String = setmov(idbien_pmp, unidadne_excel, unidadne_actual, folio)
