@@ -56,8 +56,8 @@ Partial Public Class frmImportarDB2
                         valid = 1
                         ' Grid row: table, value, "NUEVO DATO" plus column name, and c. c is the
                         ' 1-based position in sorted order, not the spreadsheet row.
-                        Dim Region() As String = {tabla, Row(0).ToString.Trim.ToUpper, "NUEVO DATO " & colhoja, c.ToString}
-                        DataGridView1.Rows.Add(Region)
+                        Dim NewRowList() As String = {tabla, Row(0).ToString.Trim.ToUpper, "NUEVO DATO " & colhoja, c.ToString}
+                        DataGridView1.Rows.Add(NewRowList)
                     Catch ex As Exception
 
                     End Try
@@ -188,8 +188,8 @@ Siguiente2:
                 If cuenta <> 1 Then
                     Try
                         valid = 1
-                        Dim Region() As String = {tabla, Row(0).ToString.Trim.ToUpper, "NUEVO DATO " & colhoja, c.ToString}
-                        DataGridView1.Rows.Add(Region)
+                        Dim NewRowList() As String = {tabla, Row(0).ToString.Trim.ToUpper, "NUEVO DATO " & colhoja, c.ToString}
+                        DataGridView1.Rows.Add(NewRowList)
                     Catch ex As Exception
 
                     End Try
