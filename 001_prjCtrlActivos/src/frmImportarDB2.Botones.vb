@@ -388,7 +388,7 @@ Partial Public Class frmImportarDB2
                     Dim usuario As String = GetSetting("ControldeActivos", "General", "Usu", "NOUSER")
                     ' Logging failures are swallowed, so a log error cannot turn a finished or
                     ' rejected run into an exception.
-                    Dim strbSQL22 As String = CStr(pfExecQuery("INSERT INTO tblLog(usuario,fecha,tipo) values ('" & Replace(usuario, "'", "''") & "'," & fecha & ",'Restaurar Bienes " & Replace(tipoerror, "'", "''") & ")')", Nothing))
+                    pfExecQuery("INSERT INTO tblLog(usuario,fecha,tipo) values ('" & Replace(usuario, "'", "''") & "'," & fecha & ",'Restaurar Bienes " & Replace(tipoerror, "'", "''") & ")')", Nothing)
                 Catch ex As Exception
                 End Try
 
@@ -397,7 +397,7 @@ Partial Public Class frmImportarDB2
                     Try
                         Dim fecha As String = pfFechaSQL(Date.Now)
                         Dim usuario As String = GetSetting("ControldeActivos", "General", "Usu", "NOUSER")
-                        Dim strbSQL22 As String = CStr(pfExecQuery("INSERT INTO tblLog(usuario,fecha,tipo) values ('" & Replace(usuario, "'", "''") & "'," & fecha & ",'Restaurar Bienes " & Replace(tipoerror, "'", "''") & ")')", Nothing))
+                        pfExecQuery("INSERT INTO tblLog(usuario,fecha,tipo) values ('" & Replace(usuario, "'", "''") & "'," & fecha & ",'Restaurar Bienes " & Replace(tipoerror, "'", "''") & ")')", Nothing)
                     Catch ex As Exception
                     End Try
 
@@ -409,7 +409,7 @@ Partial Public Class frmImportarDB2
                         Dim usuario As String = GetSetting("ControldeActivos", "General", "Usu", "NOUSER")
                         ' This entry is written only after reubica returns. The log therefore
                         ' records a relocation only when that call raised no exception.
-                        Dim strbSQL22 As String = CStr(pfExecQuery("INSERT INTO tblLog(usuario,fecha,tipo) values ('" & Replace(usuario, "'", "''") & "'," & fecha & ",'Reubicar')", Nothing))
+                        pfExecQuery("INSERT INTO tblLog(usuario,fecha,tipo) values ('" & Replace(usuario, "'", "''") & "'," & fecha & ",'Reubicar')", Nothing)
                     Catch ex As Exception
                     End Try
                     lblProgreso.Text = "Finalizado con éxito"
