@@ -17,11 +17,11 @@ Partial Public Class frmImportarDB2
             ' to open or read the workbook is reported, and the catalog is skipped without
             ' touching the database.
             MySQLConn = New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; " & "Data Source='" & fname & " '; Extended Properties=Excel 8.0;")
-            Dim myDataAdapter8 As OleDb.OleDbDataAdapter
-            myDataAdapter8 = New OleDb.OleDbDataAdapter("select * from [" & hoja & "$]", MySQLConn)
-            myDataAdapter8.TableMappings.Add("Table", "Test")
+            Dim myDataAdapter As OleDb.OleDbDataAdapter
+            myDataAdapter = New OleDb.OleDbDataAdapter("select * from [" & hoja & "$]", MySQLConn)
+            myDataAdapter.TableMappings.Add("Table", "Test")
             dsAccess = New DataSet
-            myDataAdapter8.Fill(dsAccess)
+            myDataAdapter.Fill(dsAccess)
         Catch ex As Exception
             MessageBox.Show("El archivo no está disponible: " & ex.Message.ToString())
             Exit Sub
@@ -132,11 +132,11 @@ Partial Public Class frmImportarDB2
             ' Any failure to open or read the workbook is reported, and this catalog is skipped
             ' before any row is written.
             MySQLConn = New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; " & "Data Source='" & fname & " '; Extended Properties=Excel 8.0;")
-            Dim myDataAdapter8 As OleDb.OleDbDataAdapter
-            myDataAdapter8 = New OleDb.OleDbDataAdapter("select * from [" & hoja & "$]", MySQLConn)
-            myDataAdapter8.TableMappings.Add("Table", "Test")
+            Dim myDataAdapter As OleDb.OleDbDataAdapter
+            myDataAdapter = New OleDb.OleDbDataAdapter("select * from [" & hoja & "$]", MySQLConn)
+            myDataAdapter.TableMappings.Add("Table", "Test")
             dsAccess = New DataSet
-            myDataAdapter8.Fill(dsAccess)
+            myDataAdapter.Fill(dsAccess)
         Catch ex As Exception
             MessageBox.Show("El archivo no está disponible: " & ex.Message.ToString())
             Exit Sub
