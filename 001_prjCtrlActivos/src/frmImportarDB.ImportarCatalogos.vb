@@ -337,8 +337,6 @@ Partial Public Class frmImportarDB
                     Application.DoEvents()
                     'verificar si existe la unidad de negocio
                     For Each r_un As DataRow In ds_un.Tables(0).Rows
-                        Dim s_it As String = r_un(1).ToString
-                        Dim s_iu As String = r(2).ToString
                         If r(2).ToString.Trim.ToUpper = r_un(1).ToString.Trim.ToUpper Then
                             'si existe la UNC
                             f_EsUN = True
