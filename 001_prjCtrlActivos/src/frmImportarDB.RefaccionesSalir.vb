@@ -7,9 +7,9 @@ Partial Public Class frmImportarDB
     Private Sub catsimpleref2(ByVal tabla As String, ByVal columna As String, ByVal hoja As String, ByVal fname As String, ByVal hoj As String, ByVal columna2 As String, ByVal columna_tabla As String)
         Dim cn As OleDbConnection
         Dim ds As DataSet
-        Dim j As Integer = 0
-        Dim m As Integer = 0
-        Dim o As Integer = 0
+        Dim nuevos As Integer = 0
+        Dim repetidos As Integer = 0
+        Dim errores As Integer = 0
         Try
             cn = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; Data Source='" & fname & " '; Extended Properties=Excel 8.0;")
             Dim dad As New OleDbDataAdapter("select * from [" & hoj & "$]", cn)
@@ -51,10 +51,10 @@ Partial Public Class frmImportarDB
             query &= " END"
             Dim r As String = mdlFunciones.pfExecQuery(query, Nothing)
             If r.Contains("-") Then
-                m += 1
+                repetidos += 1
             Else
                 If r.Contains("0") Then
-                    o += 1
+                    errores += 1
                     Try
                         Dim rw() As String = {tabla, row(hoja).ToString().Trim().ToUpper(), "ERROR", q.ToString()}
                         DataGridView1.Rows.Add(rw)
@@ -63,22 +63,22 @@ Partial Public Class frmImportarDB
                     Continue For
                 Else
 
-                    j += 1
+                    nuevos += 1
                 End If
             End If
         Next
         Try
-            Dim rw() As String = {tabla, "", "REPETIDOS", m.ToString}
+            Dim rw() As String = {tabla, "", "REPETIDOS", repetidos.ToString}
             DataGridView1.Rows.Add(rw)
         Catch ex As Exception
         End Try
         Try
-            Dim rw() As String = {tabla, "", "NUEVOS", j.ToString}
+            Dim rw() As String = {tabla, "", "NUEVOS", nuevos.ToString}
             DataGridView1.Rows.Add(rw)
         Catch ex As Exception
         End Try
         Try
-            Dim rw() As String = {tabla, "", "ERRORES", o.ToString}
+            Dim rw() As String = {tabla, "", "ERRORES", errores.ToString}
             DataGridView1.Rows.Add(rw)
         Catch ex As Exception
         End Try

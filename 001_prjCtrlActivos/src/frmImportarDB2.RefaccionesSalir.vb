@@ -10,9 +10,9 @@ Partial Public Class frmImportarDB2
     Private Sub catsimpleref2(ByVal tabla As String, ByVal columna As String, ByVal hoja As String, ByVal fname As String, ByVal hoj As String, ByVal columna2 As String, ByVal columna_tabla As String)
 
 
-        Dim n As Integer = 0
-        Dim r As Integer = 0
-        Dim c As Integer = 0
+        Dim nuevos As Integer = 0
+        Dim repetidos As Integer = 0
+        Dim errores As Integer = 0
         Dim cnn As OleDbConnection
         Dim da As OleDbDataAdapter
         Dim ds As DataSet
@@ -78,10 +78,10 @@ Partial Public Class frmImportarDB2
                 ' The "-" test comes first, so a result containing both "-" and "0" counts as
                 ' repeated.
                 If resp.Contains("-") Then
-                    r += 1
+                    repetidos += 1
                 Else
                     If resp.Contains("0") Then
-                        c += 1
+                        errores += 1
                         Try
                             DataGridView1.Rows.Add(New String() {tabla, row.Item(hoja).ToString.Trim.ToUpper, "ERROR", contador.ToString})
                             ' Continue For keeps an error row out of the new count.
@@ -92,7 +92,7 @@ Partial Public Class frmImportarDB2
                         End Try
 
                     Else
-                        n += 1
+                        nuevos += 1
                     End If
                 End If
 
@@ -101,17 +101,17 @@ Partial Public Class frmImportarDB2
         Next
         ' Each summary row has its own Try, so one failed add does not stop the others.
         Try
-            DataGridView1.Rows.Add(New String() {tabla, "", "REPETIDOS", r.ToString})
+            DataGridView1.Rows.Add(New String() {tabla, "", "REPETIDOS", repetidos.ToString})
         Catch ex As Exception
 
         End Try
         Try
-            DataGridView1.Rows.Add(New String() {tabla, "", "NUEVOS", n.ToString})
+            DataGridView1.Rows.Add(New String() {tabla, "", "NUEVOS", nuevos.ToString})
         Catch ex As Exception
 
         End Try
         Try
-            DataGridView1.Rows.Add(New String() {tabla, "", "ERRORES", c.ToString})
+            DataGridView1.Rows.Add(New String() {tabla, "", "ERRORES", errores.ToString})
         Catch ex As Exception
 
         End Try
