@@ -79,9 +79,7 @@ Partial Public Class frmImportarDB
 
     Private Function cadInsertar() As String
         Try
-            Dim str As String
-            str = "INSERT INTO tblBien (bieF_Tipo_Propiedad, bieF_Tipo_Activo, bieF_Centro_Costos, bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Area,bieC_Serie,bieF_Placa_Anterior,bieF_Observ,bieF_Tag, bieF_Fecha_Inventario, bieF_Piso, bieF_Marca, bieF_OrdenCompra)"
-            Return str
+            Return "INSERT INTO tblBien (bieF_Tipo_Propiedad, bieF_Tipo_Activo, bieF_Centro_Costos, bieF_No_Estacion, bieF_Descripcion, bieF_Modelo, bieF_Area,bieC_Serie,bieF_Placa_Anterior,bieF_Observ,bieF_Tag, bieF_Fecha_Inventario, bieF_Piso, bieF_Marca, bieF_OrdenCompra)"
         Catch ex As Exception
             MessageBox.Show("Error en cadena insertar " + ex.Message.ToString)
         End Try
@@ -89,10 +87,7 @@ Partial Public Class frmImportarDB
     End Function
     Private Function cadModificar() As String
 
-        Dim str As String
-
-        str = "UPDATE tblBien "
-        Return str
+        Return "UPDATE tblBien "
     End Function
 
     ''' <summary>
