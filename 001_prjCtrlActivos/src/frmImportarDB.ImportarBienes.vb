@@ -19,7 +19,7 @@ Partial Public Class frmImportarDB
         Dim pintY As Integer
         Dim pvarValor As Object(,)
 
-        Dim pobjAcad As Excel.Application
+        Dim pobjExcel As Excel.Application
         Dim pobjLibro As Excel.Workbook
         Dim pobjHoja As Excel.Worksheet
 
@@ -30,10 +30,10 @@ Partial Public Class frmImportarDB
         Try
 
 
-        pobjAcad = New Excel.Application
+        pobjExcel = New Excel.Application
 
         'Abre Libro y verifica que Exista
-        pobjLibro = pobjAcad.Workbooks.Open(pstrRuta)
+        pobjLibro = pobjExcel.Workbooks.Open(pstrRuta)
         pobjHoja = pobjLibro.Worksheets(1)
 
         Dim pcnConn As SqlConnection
@@ -61,7 +61,7 @@ Partial Public Class frmImportarDB
         If pintRes = System.Windows.Forms.DialogResult.Cancel Then
             pcnConn.Close()
             Call pobjLibro.Close(False)
-            Call pobjAcad.Quit()
+            Call pobjExcel.Quit()
             Exit Sub
         End If
 
@@ -322,7 +322,7 @@ Partial Public Class frmImportarDB
                 MsgBox("Error " + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Tortebex-Track")
                 pcnConn.Close()
                 Call pobjLibro.Close(False)
-                Call pobjAcad.Quit()
+                Call pobjExcel.Quit()
                 Exit Sub
             End Try
 
@@ -520,12 +520,12 @@ Partial Public Class frmImportarDB
         If pcnConn IsNot Nothing Then pcnConn.Close()
         pcnConn = Nothing
         Call pobjLibro.Close(False)
-        Call pobjAcad.Quit()
+        Call pobjExcel.Quit()
 
 
         pobjHoja = Nothing
         pobjLibro = Nothing
-        pobjAcad = Nothing
+        pobjExcel = Nothing
 
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = pobjCultura
