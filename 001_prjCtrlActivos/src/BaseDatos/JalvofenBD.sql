@@ -80,7 +80,7 @@ CREATE TABLE dbo.[tblPiso] (
     [ps_piso] nvarchar(255)
 );
 
--- idArea, NombreArea first: frmCrearCatalogoMobile.7 exports SELECT * by position. areArea is the one-column catalog name frmCatGen and the import use.
+-- idArea, NombreArea first: frmCrearCatalogoMobile.ArchivosTXT exports SELECT * by position. areArea is the one-column catalog name frmCatGen and the import use.
 CREATE TABLE dbo.[tblArea] (
     [idArea] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [NombreArea] nvarchar(255),
@@ -177,7 +177,7 @@ CREATE TABLE dbo.[tblTipoUsuario] (
 );
 
 -- The asset register. Column order matters: tblBienBaja and tblBienDup repeat it exactly (rows are copied with SELECT *), the SELECT * exports read it, and it follows the column lists of the bulk INSERTs.
--- bieIdBien: most INSERTs leave it out; frmBienesNew, frmBienesAltasMasivas, frmCrearCatalogoMobile.2 and frmCancelarFolios (INSERT ... SELECT * FROM tblBienBaja) supply it.
+-- bieIdBien: most INSERTs leave it out; frmBienesNew, frmBienesAltasMasivas, frmCrearCatalogoMobile.Carga and frmCancelarFolios (INSERT ... SELECT * FROM tblBienBaja) supply it.
 CREATE TABLE dbo.[tblBien] (
     [bieIdBien] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [bieC_Cons_Original] nvarchar(50),
@@ -437,7 +437,7 @@ CREATE TABLE dbo.[tblBienDup] (
 
 -- Employees. Column order as the INSERTs list it: the folio printouts read SELECT * by position (2 name, 3 post, 4 extension, 8 mail).
 -- funImagen holds a file path. unpermiso holds the WHERE clause (on NombreUN) of the units the employee may query.
--- funId: frmEmpleados relies on the automatic id; frmCrearCatalogoMobile.3 and the imports supply MAX(funId)+1.
+-- funId: frmEmpleados relies on the automatic id; frmCrearCatalogoMobile.NuevosCatalogos and the imports supply MAX(funId)+1.
 CREATE TABLE dbo.[tblFuncionarios] (
     [funId] int IDENTITY(1,1) NOT NULL PRIMARY KEY,
     [funNo_Empleado] nvarchar(50),
