@@ -312,21 +312,20 @@ Partial Public Class frmConfigDB
         btnConsultar.Enabled = False
         Me.Cursor = Cursors.WaitCursor
 
-        Dim ig As String = ""
-        Dim vv As String = ""
-        Dim DbUnir As String = GetSetting("ControldeActivos", "General", "DB", "").Trim
+        Dim restauracion As String = ""
+        Dim DbRestaurar As String = GetSetting("ControldeActivos", "General", "DB", "").Trim
         ' Restore reads its path from the text box as typed, not from the saved backup path.
         Dim strPath As String = txtrutaserver.Text
         ' This script builds one batch of "kill <spid>; " for every session on the database and
         ' runs it. Afterwards it counts the sessions that remain. @spidstr starts as '', so the
         ' coalesce fallback is never used.
-        Dim disc As String = ig & " SET NOCOUNT ON" & _
+        Dim disc As String = " SET NOCOUNT ON" & _
                             " DECLARE @DBName varchar(50)" & _
                             " DECLARE @spidstr varchar(8000)" & _
                             " DECLARE @ConnKilled smallint" & _
                             " SET @ConnKilled=0" & _
                             " SET @spidstr = ''" & _
-                            " Set @DBName = '" & DbUnir.Replace("'", "''") & "'" & _
+                            " Set @DBName = '" & DbRestaurar.Replace("'", "''") & "'" & _
                             " IF db_id(@DBName) < 4" & _
                             " BEGIN" & _
                             " PRINT 'Connections to system databases cannot be killed'" & _
@@ -342,8 +341,8 @@ Partial Public Class frmConfigDB
                             " END"
         ' A "]" in the name is doubled to stay inside the bracketed identifier. A "'" in the path
         ' is doubled to stay inside the string literal.
-        vv = vv & "RESTORE DATABASE [" & DbUnir.Replace("]", "]]") & "]"
-        vv = vv & " FROM DISK = '" & strPath.Replace("'", "''") & "'"
+        restauracion = restauracion & "RESTORE DATABASE [" & DbRestaurar.Replace("]", "]]") & "]"
+        restauracion = restauracion & " FROM DISK = '" & strPath.Replace("'", "''") & "'"
 
         ' RESTORE runs only if the disconnect step did not report "0". Open connections would
         ' otherwise block it.
@@ -352,11 +351,11 @@ Partial Public Class frmConfigDB
             Me.Cursor = Cursors.Default
             Exit Sub
         Else
-            ' vv now holds the restore result rather than the statement.
-            vv = CStr(pfExecQuery(vv, Nothing))
+            ' restauracion now holds the restore result rather than the statement.
+            restauracion = CStr(pfExecQuery(restauracion, Nothing))
         End If
         'Muestra mensaje en caso de error al realizar la obtencion de los datos
-        If vv.Contains("0") Then
+        If restauracion.Contains("0") Then
             MessageBox.Show("Restauración no realizada.", "TortebexTrack")
         Else
             ProgressBar1.Value = 0
