@@ -160,7 +160,7 @@ Partial Public Class frmConfigDB
     End Function
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGuardarImagen.Click
         SaveSetting("ControldeActivos", "General", "logo", nomImagen)
-        SaveSetting("ControldeActivos", "General", "vallogo", valr)
+        SaveSetting("ControldeActivos", "General", "vallogo", valLogo)
         GuardarImagen()
         If Not File.Exists(lfRutaInventarios() & "images\" & nomImagen) Then
             Exit Sub
@@ -186,12 +186,12 @@ Partial Public Class frmConfigDB
     End Sub
 
     Private Sub cbx_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbx.CheckedChanged
-        If valr = 0 Then
+        If valLogo = 0 Then
             logo.BackgroundImageLayout = ImageLayout.Stretch
-            valr = 1
+            valLogo = 1
         Else
             logo.BackgroundImageLayout = ImageLayout.Center
-            valr = 0
+            valLogo = 0
 
         End If
 

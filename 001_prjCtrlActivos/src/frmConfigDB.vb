@@ -78,7 +78,7 @@ Partial Public Class frmConfigDB
     ''' Starts at 0 for every new instance of the window. It is not carried over from a previous
     ''' one.
     ''' </summary>
-    Dim valr As Integer = 0
+    Dim valLogo As Integer = 0
     ''' <summary>
     ''' Stays Nothing until assigned, so the same check applies.
     ''' </summary>
