@@ -268,11 +268,11 @@ Partial Public Class frmConfigDB
         ' These are last indexes, not counts. For 3 rows and 4 columns the loops run i = 0..2 and
         ' j = 0..3.
         Dim Rows As Integer = DGV.Rows.Count - 1
-        Dim Cellls As Integer = DGV.Columns.Count - 1
+        Dim Cols As Integer = DGV.Columns.Count - 1
         For i As Integer = 0 To Rows
             Application.DoEvents()
             Sw.WriteLine("        <Row ss:StyleID=""ksg"" ss:utoFitHeight =""0"">")
-            For j As Integer = 0 To Cellls
+            For j As Integer = 0 To Cols
                 Application.DoEvents()
                 ' тут можно менять тип значения  
                 ' String, Number, DateTime, Boolean, Error  
