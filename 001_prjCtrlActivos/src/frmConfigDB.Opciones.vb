@@ -381,7 +381,6 @@ Partial Public Class frmConfigDB
 
 
     Private Sub TabControl1_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles TabControl1.Selected
-        Dim index As Integer = e.TabPageIndex
         Button7.Visible = False
     End Sub
 

@@ -355,13 +355,11 @@ Partial Public Class frmCrearCatalogoMobile
     Private Sub GroupBox6_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox6.Enter
 
         conta += 1
-        Dim x As Integer = conta
 
     End Sub
 
     Private Sub DataGridView3_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView3.CellContentClick
         conta += 1
-        Dim x As Integer = conta
 
     End Sub
 

@@ -80,7 +80,6 @@ Partial Public Class frmEntradasRef
         Dim rs As Integer = Grid.Rows.GetRowCount(DataGridViewElementStates.Selected)
 
         If rs > 0 Then
-            Dim claves As New StringBuilder
 
             Dim clave1 As String = ""
             Dim clave2 As String = ""

@@ -186,7 +186,6 @@ Partial Public Class frmEntradasRef
         idselecv = ""
         Dim i As Integer
         If numrows > 0 Then
-            Dim dressing As New System.Text.StringBuilder
             For i = 0 To numrows - 1
                 If i = 0 Then
                     ' The first id opens the clause and later ones are ORed on. For ids 5 and 9
