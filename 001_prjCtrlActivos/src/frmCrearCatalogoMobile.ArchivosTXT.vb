@@ -87,7 +87,7 @@ Partial Public Class frmCrearCatalogoMobile
             Catch ex As Exception
                 ' Transfer errors are shown to the user as well as returned. Query errors above
                 ' are only returned.
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
                 Return (ex.Message)
             End Try
         Catch ex As Exception

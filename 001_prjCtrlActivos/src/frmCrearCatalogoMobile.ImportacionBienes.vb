@@ -505,10 +505,10 @@ Partial Public Class frmCrearCatalogoMobile
 
                     Catch ex As Exception
                         Try
-                            Dim rowtotaldup As String() = {resultados(10).ToUpper, "ERROR", ex.Message.ToString + " consulta: " + depuracion}
+                            Dim rowtotaldup As String() = {resultados(10).ToUpper, "ERROR", ex.Message + " consulta: " + depuracion}
                             DataGridView3.Rows.Add(rowtotaldup)
                         Catch exex As Exception
-                            Dim rowtotaldup As String() = {"LINEA: " + linenumberprueba.ToString, "ERROR tag", exex.Message.ToString + " consulta: " + depuracion}
+                            Dim rowtotaldup As String() = {"LINEA: " + linenumberprueba.ToString, "ERROR tag", exex.Message + " consulta: " + depuracion}
                             DataGridView3.Rows.Add(rowtotaldup)
                         End Try
 

@@ -110,7 +110,7 @@ Partial Public Class frmCrearCatalogoMobile
                 End If
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
                 genTXT = ex.Message
                 Exit Function
             End Try
@@ -659,7 +659,7 @@ Partial Public Class frmCrearCatalogoMobile
                 File.Copy(rutat, RutaOR, True)
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
                 genTXT3 = ex.Message
                 Exit Function
             End Try

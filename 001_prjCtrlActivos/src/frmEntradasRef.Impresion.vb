@@ -160,7 +160,7 @@ Partial Public Class frmEntradasRef
         Try
             xlBooK = xlApp.Workbooks.Add(strRuta)
         Catch ex As Exception
-            MessageBox.Show("Error archivo Excel: " & ex.Message.ToString)
+            MessageBox.Show("Error archivo Excel: " & ex.Message)
             xlApp.Quit()
             Exit Sub
         End Try
@@ -176,11 +176,11 @@ Partial Public Class frmEntradasRef
             xlSheet = xlBooK.Worksheets(contador + 1)
 
             Try
-                xlSheet.Cells(9, "B").value = txtOrigen.Text.ToString.Trim
+                xlSheet.Cells(9, "B").value = txtOrigen.Text.Trim
                 xlSheet.Cells(10, "B").value = lblorigen.Text
                 xlSheet.Cells(11, "B").value = lblempresa.Text
 
-                xlSheet.Cells(4, "J").value = lblfecha.Text.ToString.Replace("Fecha", "Fecha de Entrada")
+                xlSheet.Cells(4, "J").value = lblfecha.Text.Replace("Fecha", "Fecha de Entrada")
             Catch ex As Exception
 
             End Try

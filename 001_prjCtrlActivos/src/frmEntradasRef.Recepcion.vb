@@ -304,7 +304,7 @@ Partial Public Class frmEntradasRef
             xlsadapter.Fill(xlsdata)
 
         Catch ex As Exception
-            MessageBox.Show("The file is not available, " + ex.Message.ToString())
+            MessageBox.Show("The file is not available, " + ex.Message)
             Exit Sub
         End Try
 
