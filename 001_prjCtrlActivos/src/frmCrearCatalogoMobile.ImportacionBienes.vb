@@ -337,11 +337,11 @@ Partial Public Class frmCrearCatalogoMobile
                 sqlconectado.Open()
                 oCmd.Connection = sqlconectado
                 oCmd.CommandType = CommandType.Text
-                Dim linenumberprueba As Integer = 0
+                Dim numLinea As Integer = 0
 
 
                 While NotEOF
-                    linenumberprueba += 1
+                    numLinea += 1
                     Avance += valor
                     Dim avanceTruncado As Integer = Convert.ToInt32(Int(Avance))
                     Try
@@ -508,7 +508,7 @@ Partial Public Class frmCrearCatalogoMobile
                             Dim rowtotaldup As String() = {resultados(10).ToUpper, "ERROR", ex.Message + " consulta: " + depuracion}
                             DataGridView3.Rows.Add(rowtotaldup)
                         Catch exex As Exception
-                            Dim rowtotaldup As String() = {"LINEA: " + linenumberprueba.ToString, "ERROR tag", exex.Message + " consulta: " + depuracion}
+                            Dim rowtotaldup As String() = {"LINEA: " + numLinea.ToString, "ERROR tag", exex.Message + " consulta: " + depuracion}
                             DataGridView3.Rows.Add(rowtotaldup)
                         End Try
 
