@@ -19,7 +19,7 @@ ByVal pstrPassword As String)
         Dim i As Integer
         Dim strTitulo As String
         Dim strMsg As String
-        Dim strFechaHoy As String, Strusu As String, ssi As String, msql As String
+        Dim strFechaHoy As String, strIdUsuario As String, strIdUN As String, msql As String
 
         Try
 
@@ -98,10 +98,10 @@ ByVal pstrPassword As String)
             SaveSetting("ControldeActivos", "General", "UnidadNegocio", comboun.Text)
             SaveSetting("ControldeActivos", "General", "idUnidadNegocio", comboun.SelectedValue.ToString)
             strFechaHoy = pfFechaSQL(Now.ToString)
-            Strusu = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
-            ssi = GetSetting("ControldeActivos", "General", "idUnidadNegocio", "")
+            strIdUsuario = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
+            strIdUN = GetSetting("ControldeActivos", "General", "idUnidadNegocio", "")
 
-            msql = "insert into tblloglogin(iduser,idun,fecha) values (" & Strusu & "," & ssi & "," & strFechaHoy & ")"
+            msql = "insert into tblloglogin(iduser,idun,fecha) values (" & strIdUsuario & "," & strIdUN & "," & strFechaHoy & ")"
 
             If CStr(pfExecQuery(msql, Nothing)).Contains("0") Then
 
