@@ -14,11 +14,11 @@ Partial Public Class frmInventarios
         ' Exactly one of the two boxes must be checked. Neither or both stops the query, so only
         ' one of the filters below ever runs.
         If ((ChkEncontrados.Checked = False And ChkNoEncontrados.Checked = False) Or (ChkEncontrados.Checked = True And ChkNoEncontrados.Checked = True)) Then
-            Dim RESEARCH_CRITERIA_SELECTION As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
+            Dim idioma As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
             Dim MssgBox As String = ""
             ' A language setting other than ESPANOL or INGLES leaves the message empty.
-            If RESEARCH_CRITERIA_SELECTION = "ESPANOL" Then MssgBox = "Debe seleccionar una opción"
-            If RESEARCH_CRITERIA_SELECTION = "INGLES" Then MssgBox = "You must select an option"
+            If idioma = "ESPANOL" Then MssgBox = "Debe seleccionar una opción"
+            If idioma = "INGLES" Then MssgBox = "You must select an option"
             MessageBox.Show(MssgBox)
             Me.Cursor = Cursors.Default
             Return
@@ -124,10 +124,10 @@ Partial Public Class frmInventarios
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
 
         If ((ChkEncontrados.Checked = False And ChkNoEncontrados.Checked = False) Or (ChkEncontrados.Checked = True And ChkNoEncontrados.Checked = True)) Then
-            Dim RESEARCH_CRITERIA_SELECTION As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
+            Dim idioma As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
             Dim MssgBox As String = ""
-            If RESEARCH_CRITERIA_SELECTION = "ESPANOL" Then MssgBox = "Debe seleccionar una opción"
-            If RESEARCH_CRITERIA_SELECTION = "INGLES" Then MssgBox = "You must select an option"
+            If idioma = "ESPANOL" Then MssgBox = "Debe seleccionar una opción"
+            If idioma = "INGLES" Then MssgBox = "You must select an option"
             MessageBox.Show(MssgBox)
             Me.Cursor = Cursors.Default
             Return
@@ -172,18 +172,18 @@ Partial Public Class frmInventarios
 
                 End Try
             Else
-                Dim RESEARCH_CRITERIA_SELECTION As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
+                Dim idioma As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
                 Dim MssgBox As String = ""
-                If RESEARCH_CRITERIA_SELECTION = "ESPANOL" Then MssgBox = "Seleccione la columna búsqueda"
-                If RESEARCH_CRITERIA_SELECTION = "INGLES" Then MssgBox = "You must select a column to search"
+                If idioma = "ESPANOL" Then MssgBox = "Seleccione la columna búsqueda"
+                If idioma = "INGLES" Then MssgBox = "You must select a column to search"
                 MessageBox.Show(MssgBox, "Tortebex-Track")
                 Return
             End If
         Else
-            Dim RESEARCH_CRITERIA_SELECTION As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
+            Dim idioma As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
             Dim MssgBox As String = ""
-            If RESEARCH_CRITERIA_SELECTION = "ESPANOL" Then MssgBox = "No ha ingresado dato para búsqueda"
-            If RESEARCH_CRITERIA_SELECTION = "INGLES" Then MssgBox = "You must write the data to search"
+            If idioma = "ESPANOL" Then MssgBox = "No ha ingresado dato para búsqueda"
+            If idioma = "INGLES" Then MssgBox = "You must write the data to search"
             MessageBox.Show(MssgBox, "Tortebex-Track")
         End If
     End Sub
@@ -570,11 +570,11 @@ Partial Public Class frmInventarios
         dti2.Value = Now
         dtf2.Value = Now
         TabControl1.TabIndex = 4
-        Dim RESEARCH_CRITERIA_SELECTION As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
+        Dim idioma As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
         ' Spanish keeps the designer texts, and so does any unrecognised value; only INGLES
         ' switches the captions.
-        If RESEARCH_CRITERIA_SELECTION = "ESPANOL" Then
-        ElseIf RESEARCH_CRITERIA_SELECTION = "INGLES" Then
+        If idioma = "ESPANOL" Then
+        ElseIf idioma = "INGLES" Then
             ing()
         End If
 
