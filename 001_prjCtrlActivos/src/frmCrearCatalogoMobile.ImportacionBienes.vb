@@ -141,8 +141,8 @@ Partial Public Class frmCrearCatalogoMobile
                                     DataGridView2.Rows.Add(rowdup)
 
 
-                                    Dim circeroant As String = lfGetDato("select [bieF_Centro_Costos] as conteo from tblBien where bief_Tag = '" + resultados(10).ToUpper.Trim + "'", "conteo")
-                                    Dim unidadneg As String = lfGetDato("select idUnidadNegocio as conteo from tblCentroCostos where idCentroCostos = " & circeroant, "conteo")
+                                    Dim centroCostosAnt As String = lfGetDato("select [bieF_Centro_Costos] as conteo from tblBien where bief_Tag = '" + resultados(10).ToUpper.Trim + "'", "conteo")
+                                    Dim unidadneg As String = lfGetDato("select idUnidadNegocio as conteo from tblCentroCostos where idCentroCostos = " & centroCostosAnt, "conteo")
 
                                     Dim req As String
                                     req = pfExecQuery("INSERT INTO tblBienDup SELECT * FROM tblBien where bief_tag = '" + resultados(10).ToUpper + "'", Nothing)
@@ -150,8 +150,8 @@ Partial Public Class frmCrearCatalogoMobile
                                     Dim obtencion As String
                                     obtencion = getdato("select bieidbien from tblbiendup order by bieidbien desc", "bieidbien")
 
-                                    Dim sqlinsertobties As String = "INSERT INTO TBLDUPLICADOS(TAG, idUnidadNegocio, fecha,idUNRegistrado,isatendido,isaplicado,idresponsable,iddup) VALUES ('" & resultados(10).ToUpper & "'," & GetSetting("ControldeActivos", "General", "idUnidadNegocio", "") & ", " & FechaSQL(Now()) & "," & unidadneg & ",0,0,0," & obtencion & ")"
-                                    oCmd.CommandText = sqlinsertobties
+                                    Dim sqlInsertDuplicado As String = "INSERT INTO TBLDUPLICADOS(TAG, idUnidadNegocio, fecha,idUNRegistrado,isatendido,isaplicado,idresponsable,iddup) VALUES ('" & resultados(10).ToUpper & "'," & GetSetting("ControldeActivos", "General", "idUnidadNegocio", "") & ", " & FechaSQL(Now()) & "," & unidadneg & ",0,0,0," & obtencion & ")"
+                                    oCmd.CommandText = sqlInsertDuplicado
                                     oCmd.ExecuteNonQuery()
                                     iddup = 1
 
@@ -467,8 +467,8 @@ Partial Public Class frmCrearCatalogoMobile
                                     DataGridView2.Rows.Add(rowdup)
 
 
-                                    Dim circeroant As String = lfGetDato("select [bieF_Centro_Costos] as conteo from tblBien where bief_Tag = '" + resultados(10).ToUpper.Trim + "'", "conteo")
-                                    Dim unidadneg As String = lfGetDato("select idUnidadNegocio as conteo from tblCentroCostos where idCentroCostos = " & circeroant, "conteo")
+                                    Dim centroCostosAnt As String = lfGetDato("select [bieF_Centro_Costos] as conteo from tblBien where bief_Tag = '" + resultados(10).ToUpper.Trim + "'", "conteo")
+                                    Dim unidadneg As String = lfGetDato("select idUnidadNegocio as conteo from tblCentroCostos where idCentroCostos = " & centroCostosAnt, "conteo")
 
                                     Dim req As String
                                     req = pfExecQuery("INSERT INTO tblBienDup SELECT * FROM tblBien where bief_tag = '" + resultados(10).ToUpper + "'", Nothing)
@@ -476,8 +476,8 @@ Partial Public Class frmCrearCatalogoMobile
                                     Dim obtencion As String
                                     obtencion = getdato("select bieidbien from tblbiendup order by bieidbien desc", "bieidbien")
 
-                                    Dim sqlinsertobties As String = "INSERT INTO TBLDUPLICADOS(TAG, idUnidadNegocio, fecha,idUNRegistrado,isatendido,isaplicado,idresponsable,iddup) VALUES ('" & resultados(10).ToUpper.Trim & "'," & GetSetting("ControldeActivos", "General", "idUnidadNegocio", "") & ", " & FechaSQL(Now()) & "," & unidadneg & ",0,0,0," & obtencion & ")"
-                                    oCmd.CommandText = sqlinsertobties
+                                    Dim sqlInsertDuplicado As String = "INSERT INTO TBLDUPLICADOS(TAG, idUnidadNegocio, fecha,idUNRegistrado,isatendido,isaplicado,idresponsable,iddup) VALUES ('" & resultados(10).ToUpper.Trim & "'," & GetSetting("ControldeActivos", "General", "idUnidadNegocio", "") & ", " & FechaSQL(Now()) & "," & unidadneg & ",0,0,0," & obtencion & ")"
+                                    oCmd.CommandText = sqlInsertDuplicado
                                     oCmd.ExecuteNonQuery()
 
                                 End If
