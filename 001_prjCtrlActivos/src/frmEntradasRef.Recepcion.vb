@@ -167,7 +167,7 @@ Partial Public Class frmEntradasRef
 
 
         Dim de As String = ""
-        Dim nom As String = ""
+        Dim correo As String = ""
         Dim puesto As String = ""
         Try
 
@@ -175,7 +175,7 @@ Partial Public Class frmEntradasRef
             Dim usersys As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
             Dim dt2 As String() = getdatos2("select funNombre_Usuario, fun_mail,funPuesto   from tblFuncionarios where funId = " + usersys, 3).Split("|")
             de = dt2(0)
-            nom = dt2(1)
+            correo = dt2(1)
             puesto = dt2(2)
         Catch ex As Exception
 
@@ -198,7 +198,7 @@ Partial Public Class frmEntradasRef
                 .MdiParent = frmPrincipalEx
                 .Location = Me.Location
                 .de = de
-                .nombre = nom
+                .nombre = correo
                 .puesto = puesto
                 .StartPosition = FormStartPosition.Manual
                 .Show()
