@@ -245,24 +245,24 @@ Partial Public Class frmInventarios
         End Try
         Dim resultado As String = ""
         Dim ors As Integer = 0
-        Dim flor As String = " where (NombreUN = '"
-        Dim flor1 As Integer = 0
+        Dim clausula As String = " where (NombreUN = '"
+        Dim marcados As Integer = 0
 
         For i = 0 To DataGridView1.Rows.Count - 1
             ' Column 0 is the tick box and column 1 the unit name. Single quotes in the name are
             ' doubled to stay inside the SQL literal.
             If CBool(DataGridView1(0, i).Value) Then
-                flor1 = 1
+                marcados = 1
                 If ors = 0 Then
-                    flor += DataGridView1(1, i).Value.ToString.Replace("'", "''") & "'"
+                    clausula += DataGridView1(1, i).Value.ToString.Replace("'", "''") & "'"
                 Else
-                    flor += " or NombreUN = '" & DataGridView1(1, i).Value.ToString.Replace("'", "''") & "'"
+                    clausula += " or NombreUN = '" & DataGridView1(1, i).Value.ToString.Replace("'", "''") & "'"
                 End If
                 ors += 1
             End If
         Next
-        If flor1 = 1 Then
-            resultado = flor + " )"
+        If marcados = 1 Then
+            resultado = clausula + " )"
             Return resultado
         Else
             resultado = "Error"

@@ -91,12 +91,12 @@ Partial Public Class frmInventarios
         consulta = consulta + or_
 
         If ChkNoEncontrados.Checked Then
-            Dim conulta2 As String
+            Dim consulta2 As String
             ' Comparing CONVERT(DATE,...) drops the time of day, so both bounds are whole days and
             ' inclusive. A reading at 18:00 on the end date counts as found. Rows whose date is
             ' NULL fail both comparisons, so they appear in neither list.
-            conulta2 = consulta + " and (CONVERT(DATE,bieF_Fecha_Inventario) < " + FechaSQL(dti.Value) + " or" + " CONVERT(DATE,bieF_Fecha_Inventario) > " + FechaSQL(dtf.Value) + ")"
-            ConsultarbYBIEN(conulta2, dgvReporte2)
+            consulta2 = consulta + " and (CONVERT(DATE,bieF_Fecha_Inventario) < " + FechaSQL(dti.Value) + " or" + " CONVERT(DATE,bieF_Fecha_Inventario) > " + FechaSQL(dtf.Value) + ")"
+            ConsultarbYBIEN(consulta2, dgvReporte2)
         End If
         If ChkEncontrados.Checked Then
             Dim consulta2 As String
