@@ -546,7 +546,6 @@ Partial Public Class frmPrincipalEx
     ''' </summary>
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Cursor = Cursors.WaitCursor
-        Dim xnombre As String = comboun.Text
         Dim frmChildMenu As Form
         For Each frmChildMenu In Me.MdiChildren
             frmChildMenu.Close()
