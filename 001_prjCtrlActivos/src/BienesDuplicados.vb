@@ -15,7 +15,7 @@ Public Class BienesDuplicados
     ''' </summary>
     Dim idselec As String = ""
     Dim movFallido As Boolean = False
-    Private Sub BienesInactivos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub BienesDuplicados_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 

@@ -74,7 +74,7 @@ Public Class Reparadores
 
 
     End Sub
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Reparadores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null")
 

@@ -82,7 +82,7 @@ Public Class erpContactos
         End If
     End Sub
 
-    Private Sub erpgiros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub erpContactos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cargar()
         With Grid
             .DefaultCellStyle.BackColor = Color.White

@@ -86,7 +86,7 @@ Public Class erpDirecciones
         End If
     End Sub
 
-    Private Sub erpgiros_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub erpDirecciones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargar()
         Try
             Consultar("select * from tbl_Direcciones inner join tbl_clientes on idclientes= idcliente where idcliente= " + txtclientes.SelectedValue.ToString)

@@ -77,7 +77,7 @@ Public Class erpEventos
 
     End Sub
 
-    Private Sub erpgiros_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub erpEventos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargar()
         With Grid
             .DefaultCellStyle.BackColor = Color.White

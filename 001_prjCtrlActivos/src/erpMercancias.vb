@@ -117,7 +117,7 @@ Public Class erpMercancias
 
     End Sub
 
-    Private Sub erpgiros_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub erpMercancias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargar()
         With Grid
             .DefaultCellStyle.BackColor = Color.White

@@ -90,7 +90,7 @@ Public Class erpProyectos
         End Try
 
     End Sub
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub erpProyectos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call lfCargarCatalogoIDConsulta(txtclientes, "idclientes", "dato", "select idclientes,Nombre_Comercial as dato from tbl_clientes")
         With Grid
             .DefaultCellStyle.BackColor = System.Drawing.Color.White

@@ -80,7 +80,7 @@ Public Class erpRepositorio
 
     End Sub
 
-    Private Sub erpgiros_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub erpRepositorio_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
 
         With Grid

@@ -106,7 +106,7 @@ Public Class erpSoftwares
         End Try
 
     End Sub
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub erpSoftwares_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
 
             Call Consultar("Select * from tbl_softwares")

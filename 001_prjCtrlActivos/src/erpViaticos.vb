@@ -72,7 +72,7 @@ Public Class erpViaticos
         End If
     End Sub
 
-    Private Sub erpgiros_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub erpViaticos_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 
         cargar()
         With Grid

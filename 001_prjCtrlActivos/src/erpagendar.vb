@@ -80,7 +80,7 @@ Public Class erpagendar
         txttarea.Text = ""
 
     End Sub
-    Private Sub erpgiros_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub erpagendar_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cargar()
 
         With Grid

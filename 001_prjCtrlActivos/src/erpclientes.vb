@@ -76,7 +76,7 @@ Public Class erpclientes
         Return valor.Replace("'", "''")
     End Function
 
-    Private Sub erpgiros_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub erpclientes_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargar()
         With Me.Grid
             .DefaultCellStyle.BackColor = Color.White

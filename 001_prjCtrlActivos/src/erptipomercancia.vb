@@ -98,7 +98,7 @@ Public Class erptipomercancia
 
         End Try
     End Sub
-    Private Sub frmEmpresas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub erptipomercancia_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Consultar("Select * from tbl_tiposmcia")
         Catch ex As Exception
