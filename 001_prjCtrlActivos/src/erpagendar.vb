@@ -120,17 +120,17 @@ Public Class erpagendar
 
         If ismod = True Then
 
-            Dim contblae As Integer = 0
-            Dim tblpro As Integer = 0
-            Dim usuro As Integer = 0
+            Dim intContacto As Integer = 0
+            Dim intProyecto As Integer = 0
+            Dim intUsuario As Integer = 0
             If iscontacto.Checked = True Then
-                contblae = 1
+                intContacto = 1
             End If
             If isproyecto.Checked = True Then
-                tblpro = 1
+                intProyecto = 1
             End If
             If isuser.Checked = True Then
-                usuro = 1
+                intUsuario = 1
             End If
             Dim hor As String = horas.Value.ToString
             If hor.Length = 1 Then
@@ -144,24 +144,24 @@ Public Class erpagendar
 
             fech = " CONVERT(DATETIME,'" & fech & "',20) "
             sSQL += " update tbl_acuerdos set "
-            sSQL = sSQL & " Fecha_Acuerdo=" & fech & ",iscontacto=" & contblae & ",idcontacto=" & txtcontactos.SelectedValue.ToString
+            sSQL = sSQL & " Fecha_Acuerdo=" & fech & ",iscontacto=" & intContacto & ",idcontacto=" & txtcontactos.SelectedValue.ToString
             sSQL = sSQL & " ,Descripcion_Acuerdo='" & txttarea.Text.ToUpper.Trim.Replace("'", "''") & "'"
-            sSQL = sSQL & " ,isproyecto=" & tblpro & ",idproyecto=" & txtproyectos.SelectedValue.ToString
-            sSQL = sSQL & " ,isuser=" & usuro & ",iduser=" & txtuser.SelectedValue.ToString
+            sSQL = sSQL & " ,isproyecto=" & intProyecto & ",idproyecto=" & txtproyectos.SelectedValue.ToString
+            sSQL = sSQL & " ,isuser=" & intUsuario & ",iduser=" & txtuser.SelectedValue.ToString
             sSQL = sSQL & " ,idasigna=" & idusu & ",idcliente=" & txtclientes.SelectedValue.ToString
             sSQL = sSQL & " where idacuerdos= " & idselec
         Else
-            Dim contblae As Integer = 0
-            Dim tblpro As Integer = 0
-            Dim usuro As Integer = 0
+            Dim intContacto As Integer = 0
+            Dim intProyecto As Integer = 0
+            Dim intUsuario As Integer = 0
             If iscontacto.Checked = True Then
-                contblae = 1
+                intContacto = 1
             End If
             If isproyecto.Checked = True Then
-                tblpro = 1
+                intProyecto = 1
             End If
             If isuser.Checked = True Then
-                usuro = 1
+                intUsuario = 1
             End If
             Dim hor As String = horas.Value.ToString
             If hor.Length = 1 Then
@@ -175,10 +175,10 @@ Public Class erpagendar
 
             fech = " CONVERT(DATETIME,'" & fech & "',20) "
             sSQL += "insert into tbl_acuerdos(Fecha_Acuerdo,iscontacto,idcontacto,Descripcion_Acuerdo,isproyecto,idproyecto,isuser,iduser,idasigna,idcliente)values("
-            sSQL = sSQL & fech & "," & contblae & "," & txtcontactos.SelectedValue.ToString
+            sSQL = sSQL & fech & "," & intContacto & "," & txtcontactos.SelectedValue.ToString
             sSQL = sSQL & ",'" & txttarea.Text.ToUpper.Trim.Replace("'", "''") & "'"
-            sSQL = sSQL & "," & tblpro & "," & txtproyectos.SelectedValue.ToString
-            sSQL = sSQL & "," & usuro & "," & txtuser.SelectedValue.ToString
+            sSQL = sSQL & "," & intProyecto & "," & txtproyectos.SelectedValue.ToString
+            sSQL = sSQL & "," & intUsuario & "," & txtuser.SelectedValue.ToString
             sSQL = sSQL & "," & idusu & "," & txtclientes.SelectedValue.ToString
             sSQL += ")"
 
@@ -242,9 +242,9 @@ Public Class erpagendar
 
 
             Dim sSQL As String = ""
-            Dim nx As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
+            Dim idusu As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
 
-            If Val(getdato2("select idacuerdos as dato from tbl_acuerdos where idacuerdos=" & idselec & " and idasigna=" & Val(nx), "dato")) <= 0 Then
+            If Val(getdato2("select idacuerdos as dato from tbl_acuerdos where idacuerdos=" & idselec & " and idasigna=" & Val(idusu), "dato")) <= 0 Then
                 MessageBox.Show("Para cancelar un evento necesita ser la misma persona quien lo dió de alta")
                 Exit Sub
             End If
@@ -271,7 +271,7 @@ Public Class erpagendar
             sSQL = sSQL & " inner join tbl_proyectos on idproyectos= idproyecto"
             sSQL = sSQL & " inner join tblFuncionarios on funId = tbl_acuerdos.iduser"
             sSQL = sSQL & " inner join tbl_clientes on tbl_acuerdos.idcliente = idclientes"
-            sSQL = sSQL & " where iduser=" & txtuser.SelectedValue.ToString & " or idasigna = " & nx
+            sSQL = sSQL & " where iduser=" & txtuser.SelectedValue.ToString & " or idasigna = " & idusu
             sSQL = sSQL & " order by iduser"
             Consultar(sSQL)
 
