@@ -412,12 +412,12 @@ Public Class BienesDuplicados
         sSQL_ = sSQL_ & " UPDATE tblBien SET "
         sSQL_ = sSQL_ & " bieF_Centro_Costos = '" & Replace(ceco, "'", "''") & "'"
 
-        Dim impx As Integer
+        Dim idunActual As Integer
 
         ' The current business unit is read from the asset's cost center before that cost center
-        ' is overwritten at the end. Moving that update earlier would make impx equal idune, and
+        ' is overwritten at the end. Moving that update earlier would make idunActual equal idune, and
         ' no movement would be recorded.
-        impx = Val(lfGetDato("select tblUnidadNegocio.idUnidadNegocio as dato from tblBien" &
+        idunActual = Val(lfGetDato("select tblUnidadNegocio.idUnidadNegocio as dato from tblBien" &
                                 " inner join tblCentroCostos" &
                                  " on tblBien.bieF_Centro_Costos = tblCentroCostos.idCentroCostos" &
                                "  inner join tblUnidadNegocio" &
@@ -425,21 +425,21 @@ Public Class BienesDuplicados
                                     " where bieF_Tag = '" & Replace(Tag, "'", "''") & "'", "dato"))
 
 
-        ' impx is 0 when the tag has no row or its cost center has no business unit. In that case
+        ' idunActual is 0 when the tag has no row or its cost center has no business unit. In that case
         ' no movement is recorded, but the cost center is still updated below.
-        If impx > 0 Then
+        If idunActual > 0 Then
             Dim strQry As String = "select bieIdBien as idbien from tblbien where bief_Tag = '" & Replace(Tag, "'", "''") & "'"
             Dim idb As String = lfGetDato(strQry, "idbien")
             ' Counts movements that are not cancelled and are either not in transit or not
             ' complete. Zero means a single transfer can be inserted directly.
             strQry = "select count(*) as conteo from tbles where idBien =" & idb & " and isCancelado =0 and (isTransito= 0 or isCompleto=0)"
             ' A folio is fetched on every call, even when no movement ends up inserted.
-            Dim datuto As String = getfolio().ToString
+            Dim folio As String = getfolio().ToString
             If Val(lfGetDato(strQry, "conteo")) = 0 Then
 
                 ' No movement is recorded when the asset already belongs to the found unit.
-                If impx <> idune Then
-                    sSQL_ = setmov(idb, idune, impx, datuto)
+                If idunActual <> idune Then
+                    sSQL_ = setmov(idb, idune, idunActual, folio)
                     If sSQL_ = "Error" Then
                         movFallido = True
                         Exit Sub
@@ -473,12 +473,12 @@ Public Class BienesDuplicados
 
                     'hacer el movimiento si es que la penultima entrada es diferente a lo que esta ingresando ahorita
 
-                    Dim entrada As Integer = CInt(lfGetDato("select top 1 Folio, idUNS as conteo  from tblES where idBien = " & idb & " order by Folio desc ", "conteo"))
+                    Dim salida As Integer = CInt(lfGetDato("select top 1 Folio, idUNS as conteo  from tblES where idBien = " & idb & " order by Folio desc ", "conteo"))
 
                     ' The new transfer goes from the latest folio's exit unit (idUNS) to the found
-                    ' unit. The local named entrada is passed as setmov's salida.
+                    ' unit.
                     If CInt(lfGetDato("select top 1 Folio, idUNE as conteo  from tblES where idBien = " & idb & " order by Folio desc ", "conteo")) <> idune Then
-                        sSQL_ = setmov(idb, CStr(idune), CStr(entrada), datuto)
+                        sSQL_ = setmov(idb, CStr(idune), CStr(salida), folio)
                         If sSQL_ = "Error" Then
                             movFallido = True
                             Exit Sub
