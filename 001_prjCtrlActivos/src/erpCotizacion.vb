@@ -161,9 +161,9 @@ Public Class erpCotizacion
 
         Next
         Me.Cursor = Cursors.WaitCursor
-        Dim atencion1 As String = getdato2("select idcontacto as dato from tbl_cotizaciones where folio =" + folio, "dato")
-        If Val(atencion1) > 0 Then
-            Dim info() As String = getdatos2("select nombre,telefono,correo from tbl_contactos where idcontactos=" + atencion1, 3).Split("|"c)
+        Dim idcontacto As String = getdato2("select idcontacto as dato from tbl_cotizaciones where folio =" + folio, "dato")
+        If Val(idcontacto) > 0 Then
+            Dim info() As String = getdatos2("select nombre,telefono,correo from tbl_contactos where idcontactos=" + idcontacto, 3).Split("|"c)
             imprimecot(folio, info(0), info(2), info(1))
         Else
             imprimecot(folio, "SIN CONTACTO DIRECTO", "", "")
@@ -281,8 +281,8 @@ Public Class erpCotizacion
 
                 Dim total As Double = 0
                 Dim ciclo2 As Integer = dtbData.Rows.Count()
-                Dim rand As Object = (c * 10) + c
-                Dim rand2 As Object = ((c * 10) + 10) + c
+                Dim filaInicial As Object = (c * 10) + c
+                Dim filaFinal As Object = ((c * 10) + 10) + c
 
                 For i = 0 To dtbData.Rows.Count - 1
                     Dim cambio As Double
@@ -324,11 +324,10 @@ Public Class erpCotizacion
                 ExcelSheet = Excelwb.Worksheets(c + 1)
                 ExcelSheet.Select()
                 ExcelApp.Visible = False
-                Dim folder As String = folio
                 Try
-                    Dim str2 As String = "C:\ControlActivos\Folios\" + folder + "_" + c.ToString + ".pdf"
-                    If IO.File.Exists(str2) = True Then
-                        IO.File.Delete(str2)
+                    Dim rutaPdf As String = "C:\ControlActivos\Folios\" + folio + "_" + c.ToString + ".pdf"
+                    If IO.File.Exists(rutaPdf) = True Then
+                        IO.File.Delete(rutaPdf)
                     End If
                 Catch ex As Exception
 
