@@ -131,11 +131,11 @@ Public Class erpComponentes
     Private Sub txtcomponente_SelectedValueChanged(sender As System.Object, e As System.EventArgs) Handles txtcomponente.SelectedValueChanged
         If txtcomponente.SelectedValue IsNot Nothing AndAlso txtcomponente.SelectedValue.ToString.Contains(".") = False Then
             Try
-                Dim valorEmbarque() As String
-                valorEmbarque = getdatos("select descripcion,marca,modelo from tbl_mercancias where idmercancias=" & txtcomponente.SelectedValue.ToString(), 3).Split("@")
-                lbldet.Text = "Descripción: " & valorEmbarque(0) & vbNewLine
-                lbldet.Text = lbldet.Text & "Marca: " & valorEmbarque(1) & vbNewLine
-                lbldet.Text = lbldet.Text & "Modelo: " & valorEmbarque(2)
+                Dim datosMercancia() As String
+                datosMercancia = getdatos("select descripcion,marca,modelo from tbl_mercancias where idmercancias=" & txtcomponente.SelectedValue.ToString(), 3).Split("@")
+                lbldet.Text = "Descripción: " & datosMercancia(0) & vbNewLine
+                lbldet.Text = lbldet.Text & "Marca: " & datosMercancia(1) & vbNewLine
+                lbldet.Text = lbldet.Text & "Modelo: " & datosMercancia(2)
             Catch ex As Exception
 
             End Try
