@@ -264,8 +264,8 @@ Public Class cliente
             Stm = tcpClnt.GetStream
 
             ' The reader thread reads Stm, so Stm must be assigned before the thread starts.
-            Dim A As New Threading.Thread(AddressOf LeerSocket)
-            A.Start()
+            Dim hiloLectura As New Threading.Thread(AddressOf LeerSocket)
+            hiloLectura.Start()
         Catch ex As Exception
             ' Failures show a message and are then passed on to the caller, so pfConectar records the error.
             MsgBox("No se puede Conectar")
@@ -371,8 +371,8 @@ Public Class ClienteSerial
         ' Connect errors reach the caller.
         cliente.Connect(IPDelHost, PuertoDelHost)
         Stm = cliente.GetStream
-        Dim A As New Threading.Thread(AddressOf LeerSocket)
-        A.Start()
+        Dim hiloLectura As New Threading.Thread(AddressOf LeerSocket)
+        hiloLectura.Start()
     End Sub
     Public Sub DesConectar()
         salirSocket()

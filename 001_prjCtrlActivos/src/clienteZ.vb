@@ -570,9 +570,9 @@ Public Class clienteZ
 
             ' The reader is a foreground thread. While it is blocked in Read the process cannot
             ' exit until Setcerrar closes the client.
-            Dim T As New System.Threading.Thread(AddressOf LeerSocket1)
+            Dim hiloLectura As New System.Threading.Thread(AddressOf LeerSocket1)
             mcerrar = True
-            T.Start()
+            hiloLectura.Start()
             fun = 1
 
         Catch ex As Exception
