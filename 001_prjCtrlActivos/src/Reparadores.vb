@@ -79,7 +79,7 @@ Public Class Reparadores
             Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null")
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         txtNombre.Enabled = False
         Try
@@ -104,7 +104,7 @@ Public Class Reparadores
                 Sql = Sql + "IF (NOT EXISTS(SELECT * FROM tblreparadores WHERE nombre = '" + Me.txtNombre.Text.Trim.ToUpper.Replace("'", "''") + "')) "
                 Sql += "  BEGIN"
                 Sql = Sql + " INSERT INTO tblreparadores(nombre) "
-                Sql += " VALUES('" + Me.txtNombre.Text.Trim.ToString.ToUpper.Replace("'", "''") + "') "
+                Sql += " VALUES('" + Me.txtNombre.Text.Trim.ToUpper.Replace("'", "''") + "') "
                 Sql += "END"
             End If
             ismod = False
@@ -124,7 +124,7 @@ Public Class Reparadores
                 Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null")
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             lfHabilitarControles(False)
         End If
@@ -158,7 +158,7 @@ Public Class Reparadores
                 Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null")
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
 
@@ -169,7 +169,7 @@ Public Class Reparadores
             Try
                 Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null and nombre like '%" + Me.txtbus.Text.Trim.ToUpper.Replace("'", "''") + "%'")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -178,7 +178,7 @@ Public Class Reparadores
         Try
             Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null and nombre like '%" + Me.txtbus.Text.Trim.ToUpper.Replace("'", "''") + "%'")
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -193,7 +193,7 @@ Public Class Reparadores
             consulta += " where T2.bieF_Area Is null"
             Consultar(consulta)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -202,7 +202,7 @@ Public Class Reparadores
             Consultar("Select idreparador, nombre as nombre from tblreparadores where activo is null")
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class

@@ -14,7 +14,7 @@ Public Class erpComponentes
 
             Consultar(consulta)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         lfCargarCatalogoIDConsulta(txtcomponente, "idmercancias", "Nombre", "select idmercancias,Nombre from tbl_mercancias inner join tbl_tiposmcia on idtiposmcia= idtipomcia where tbl_tiposmcia.ismp =1")
     End Sub
@@ -66,7 +66,7 @@ Public Class erpComponentes
                 consulta = consulta & "IF (NOT EXISTS(SELECT * FROM tbl_componentes WHERE idmercancia_comp = " & txtcomponente.SelectedValue.ToString.Trim.ToUpper & " and idmercancia_master=" & idmcia & ")) "
                 consulta = consulta & "  BEGIN"
                 consulta = consulta & " insert into tbl_componentes(idmercancia_comp,idmercancia_master,cantidad) "
-                consulta = consulta & " VALUES(" & txtcomponente.SelectedValue.ToString.ToString & "," & idmcia & "," & Val(txtcantidad.Text) & ") "
+                consulta = consulta & " VALUES(" & txtcomponente.SelectedValue.ToString & "," & idmcia & "," & Val(txtcantidad.Text) & ") "
                 consulta = consulta & "END"
             End If
             ismod = False

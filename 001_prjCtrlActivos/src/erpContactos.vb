@@ -122,7 +122,7 @@ Public Class erpContactos
                 consulta += "IF (NOT EXISTS(SELECT * FROM tbl_contactos WHERE nombre = '" + lfTextoSql(txtnombre.Text.Trim.ToUpper()) + "' and idcliente=" + txtclientes.SelectedValue.ToString() + ")) "
                 consulta += "  BEGIN"
                 consulta += " insert into tbl_contactos(idCliente,Nombre,Celular,Telefono,Extension,Correo,Empresa,Puesto,Rol_contacto) "
-                consulta += " VALUES(" + txtclientes.SelectedValue.ToString().ToString + ",'" + lfTextoSql(txtnombre.Text.Trim.ToString.ToUpper) + "','" + lfTextoSql(txtcelular.Text.Trim.ToString.ToUpper) + "','" + lfTextoSql(txttelefono.Text.Trim.ToString.ToUpper) + "','" + lfTextoSql(txtextension.Text.Trim.ToString.ToUpper) + "','" + lfTextoSql(txtcorreo.Text.Trim.ToString.ToUpper) + "','" + lfTextoSql(txtempresa.Text.Trim.ToString.ToUpper) + "','" + lfTextoSql(txtpuesto.Text.Trim.ToString.ToUpper) + "','" + lfTextoSql(txtrol.Text.Trim.ToString.ToUpper) + "') "
+                consulta += " VALUES(" + txtclientes.SelectedValue.ToString() + ",'" + lfTextoSql(txtnombre.Text.Trim.ToUpper) + "','" + lfTextoSql(txtcelular.Text.Trim.ToUpper) + "','" + lfTextoSql(txttelefono.Text.Trim.ToUpper) + "','" + lfTextoSql(txtextension.Text.Trim.ToUpper) + "','" + lfTextoSql(txtcorreo.Text.Trim.ToUpper) + "','" + lfTextoSql(txtempresa.Text.Trim.ToUpper) + "','" + lfTextoSql(txtpuesto.Text.Trim.ToUpper) + "','" + lfTextoSql(txtrol.Text.Trim.ToUpper) + "') "
                 consulta += "END"
             End If
             ismod = False

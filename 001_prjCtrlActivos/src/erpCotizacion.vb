@@ -244,7 +244,7 @@ Public Class erpCotizacion
         Try
             Excelwb = ExcelApp.Workbooks.Add(rutaArchivo)
         Catch ex As Exception
-            MessageBox.Show("Error archivo Excel: " & ex.Message.ToString)
+            MessageBox.Show("Error archivo Excel: " & ex.Message)
             Exit Sub
         End Try
 

@@ -129,7 +129,7 @@ Public Class erpDirecciones
                 Sql += "IF (NOT EXISTS(SELECT * FROM tbl_Direcciones WHERE Descripcion = '" + lfSql(txtdescripcion.Text.Trim.ToUpper) + "' or Direccion='" + lfSql(txtdireccion.Text.Trim.ToUpper) + "')) "
                 Sql += "  BEGIN"
                 Sql += " insert into tbl_Direcciones(Pais,Estado,Municipio,Direccion,CP,Telefono,idcliente,Descripcion,Contacto) "
-                Sql += " VALUES('" + lfSql(txtpais.Text.Trim.ToString.ToUpper) + "','" + lfSql(txtestado.Text.Trim.ToString.ToUpper) + "','" + lfSql(txtmunicipio.Text.Trim.ToString.ToUpper) + "','" + lfSql(txtdireccion.Text.Trim.ToString.ToUpper) + "','" + lfSql(txtcp.Text.Trim.ToString.ToUpper) + "','" + lfSql(txttelefono.Text.Trim.ToString.ToUpper) + "','" + lfSql(txtclientes.SelectedValue.ToString) + "','" + lfSql(txtdescripcion.Text.Trim.ToString.ToUpper) + "','" + lfSql(txtnombre.Text.Trim.ToString.ToUpper) + "') "
+                Sql += " VALUES('" + lfSql(txtpais.Text.Trim.ToUpper) + "','" + lfSql(txtestado.Text.Trim.ToUpper) + "','" + lfSql(txtmunicipio.Text.Trim.ToUpper) + "','" + lfSql(txtdireccion.Text.Trim.ToUpper) + "','" + lfSql(txtcp.Text.Trim.ToUpper) + "','" + lfSql(txttelefono.Text.Trim.ToUpper) + "','" + lfSql(txtclientes.SelectedValue.ToString) + "','" + lfSql(txtdescripcion.Text.Trim.ToUpper) + "','" + lfSql(txtnombre.Text.Trim.ToUpper) + "') "
                 Sql += "END"
             End If
             ismod = False
@@ -172,7 +172,7 @@ Public Class erpDirecciones
             Try
                 Consultar("select * from tbl_Direcciones inner join tbl_Direcciones on idDirecciones= idgiro")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub

@@ -133,7 +133,7 @@ Public Class erpMercancias
             consulta = consulta & " inner join tbl_tiposmcia on tbl_tiposmcia.idtiposmcia = tbl_mercancias.idtipomcia"
             Consultar(consulta)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         lfCargarCatalogoIDConsulta(txtdescripcion, "dato", "dato", "select distinct(Descripcion) as dato from tbl_mercancias")
         lfCargarCatalogoIDConsulta(txtmarca, "dato", "dato", "select distinct(Marca) as dato from tbl_mercancias")
@@ -207,7 +207,7 @@ Public Class erpMercancias
                 Sql = Sql & " UPDATE tbl_mercancias SET Nombre='" & lfSqlTexto(txtNombre.Text.ToUpper()) & "',Descripcion='" & lfSqlTexto(txtdescripcion.Text.ToUpper) & "',Marca='" & lfSqlTexto(txtmarca.Text.ToUpper) & "',Modelo='" & lfSqlTexto(txtmodelo.Text.ToUpper) & "',Serie='" & lfSqlTexto(txtserie.Text.ToUpper) & "',Cantidad=" & Val(txtcantidad.Text.ToUpper) & ",Almacen='" & lfSqlTexto(txtalmacen.Text.ToUpper) & "',Posicion='" & lfSqlTexto(txtposicion.Text.ToUpper) & "',Ubicacion='" & lfSqlTexto(txtubicacion.Text.ToUpper) & "',idtipomcia=" & Val(txttipo.SelectedValue.ToString) & ",min_stock=" & Val(txtminstock.Text.ToUpper) & ",Precio_Compra=" & txtpreciocompra.Text.ToUpper & ",Precio_Venta=" & txtprecioventa.Text & " ,Moneda='" & lfSqlTexto(txtmoneda.Text) & "' "
                 Sql = Sql & " WHERE idmercancias = " & idselec
             Else
-                Sql = Sql & "IF (NOT EXISTS(SELECT * FROM tbl_mercancias WHERE (marca = '" & lfSqlTexto(txtmarca.Text.Trim.ToUpper()) & "' and modelo='" & lfSqlTexto(txtmodelo.Text.ToString) & "') or Nombre='" & lfSqlTexto(txtNombre.Text) & "')) "
+                Sql = Sql & "IF (NOT EXISTS(SELECT * FROM tbl_mercancias WHERE (marca = '" & lfSqlTexto(txtmarca.Text.Trim.ToUpper()) & "' and modelo='" & lfSqlTexto(txtmodelo.Text) & "') or Nombre='" & lfSqlTexto(txtNombre.Text) & "')) "
                 Sql = Sql & "  BEGIN"
                 Sql = Sql & " insert into tbl_mercancias(Nombre,Descripcion,Marca,Modelo,Serie,Cantidad,Almacen,Posicion,Ubicacion,idtipomcia,estado,min_stock,Precio_Compra,Precio_Venta,Moneda) "
                 Sql = Sql & " VALUES('" & lfSqlTexto(txtNombre.Text.ToUpper()) & "','" & lfSqlTexto(txtdescripcion.Text) & "','" & lfSqlTexto(txtmarca.Text) & "','" & lfSqlTexto(txtmodelo.Text) & "','" & lfSqlTexto(txtserie.Text) & "'," & Val(txtcantidad.Text) & ",'" & lfSqlTexto(txtalmacen.Text) & "','" & lfSqlTexto(txtposicion.Text) & "','" & lfSqlTexto(txtubicacion.Text) & "'," & Val(txttipo.SelectedValue.ToString) & ",0," & Val(txtminstock.Text) & "," & txtpreciocompra.Text & "," & txtprecioventa.Text & ",'" & lfSqlTexto(txtmoneda.Text) & "')"

@@ -144,7 +144,7 @@ Public Class erpProyectos
             Try
                 Consultar("Select * from tbl_proyectos")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             lfHabilitarControles(False)
 
@@ -184,7 +184,7 @@ Public Class erpProyectos
             Try
                 Consultar("Select * from tbl_proyectos")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
 
@@ -197,7 +197,7 @@ Public Class erpProyectos
             Try
                 Consultar("Select idcondiciones, nombre_condicion as nombre_condicion from tblCondiciones where nombre_condicion like '%" & txtbus.Text.Trim.ToUpper.Replace("'", "''") & "%'")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
         End If
@@ -237,7 +237,7 @@ Public Class erpProyectos
                 Consultar("Select * from tbl_proyectos where idclientes=" & txtclientes.SelectedValue.ToString)
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

@@ -119,7 +119,7 @@ Public Class erpRepositorio
                 SQLQueryActual += ("IF (NOT EXISTS(SELECT * FROM tbl_giros WHERE Giro = '" & txtdescripcionarchivo.Text.Trim.ToUpper.Replace("'", "''") & "')) ")
                 SQLQueryActual += ("  BEGIN")
                 SQLQueryActual += (" INSERT INTO tbl_giros(Giro) ")
-                SQLQueryActual = SQLQueryActual + " VALUES('" & txtdescripcionarchivo.Text.Trim.ToString.ToUpper.Replace("'", "''") & "') "
+                SQLQueryActual = SQLQueryActual + " VALUES('" & txtdescripcionarchivo.Text.Trim.ToUpper.Replace("'", "''") & "') "
                 SQLQueryActual += ("END")
             End If
             ismod = False
@@ -169,7 +169,7 @@ Public Class erpRepositorio
             Try
                 Consultar("Select idgiros, Giro from tbl_giros")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
         End If
@@ -195,7 +195,7 @@ Public Class erpRepositorio
             Dim bytesFile() As Byte = EncodeFile(filename)
             GuardarArchivo(bytesFile, idproy, filename, txtdescripcionarchivo.Text, extension)
         Catch ex As Exception
-            MessageBox.Show("Error decodificando el archivo " & ex.Message.ToString)
+            MessageBox.Show("Error decodificando el archivo " & ex.Message)
         End Try
         Me.Cursor = Cursors.Default
         txtarchivo.Text = ""
@@ -234,7 +234,7 @@ Public Class erpRepositorio
             End If
 
         Catch ex As Exception
-            MessageBox.Show("¡Error al actualizar repositorio! " & ex.Message.ToString, "Tortebex-Track", MessageBoxButtons.OK)
+            MessageBox.Show("¡Error al actualizar repositorio! " & ex.Message, "Tortebex-Track", MessageBoxButtons.OK)
             Return False
 
         Finally

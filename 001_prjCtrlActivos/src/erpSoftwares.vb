@@ -111,7 +111,7 @@ Public Class erpSoftwares
 
             Call Consultar("Select * from tbl_softwares")
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
         Try
@@ -153,7 +153,7 @@ Public Class erpSoftwares
                 StrSQL &= "IF (NOT EXISTS(SELECT * FROM tbl_softwares WHERE Nombre = '" & lfSql(txtNombre.Text.Trim.ToUpper) & "' and Descripcion = '" & lfSql(txtdescripcion.Text.Trim.ToUpper) & "')) "
                 StrSQL &= "  BEGIN"
                 StrSQL &= " INSERT INTO tbl_softwares(Nombre,Descripcion,Precio,moneda) "
-                StrSQL = StrSQL & " VALUES('" & lfSql(txtNombre.Text.Trim.ToString.ToUpper) & "','" & lfSql(txtdescripcion.Text.ToUpper.Trim) & "'," & precioSQL & ",'" & lfSql(txtmoneda.Text.ToUpper.Trim) & "') "
+                StrSQL = StrSQL & " VALUES('" & lfSql(txtNombre.Text.Trim.ToUpper) & "','" & lfSql(txtdescripcion.Text.ToUpper.Trim) & "'," & precioSQL & ",'" & lfSql(txtmoneda.Text.ToUpper.Trim) & "') "
                 StrSQL &= "END"
             End If
             ' This is reset before the query runs, so a failed save still leaves the next save in
@@ -174,7 +174,7 @@ Public Class erpSoftwares
             Try
                 Call Consultar("Select * from tbl_softwares")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             lfHabilitarControles(False)
         Else
@@ -208,7 +208,7 @@ Public Class erpSoftwares
             Try
                 Call Consultar("Select * from tbl_softwares")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -219,7 +219,7 @@ Public Class erpSoftwares
                 ' % and _ typed by the user are not escaped, so they act as LIKE wildcards.
                 Call Consultar("Select * from tbl_softwares where Nombre like '%" & lfSql(txtbus.Text.Trim.ToUpper) & "%'")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub

@@ -138,7 +138,7 @@ Public Class erpViaticos
             Try
                 Consultar("select * from tbl_viaticos")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
             End Try
             lfHabilitarControles(False)
 
@@ -176,7 +176,7 @@ Public Class erpViaticos
             Try
                 Consultar("select * from tbl_viaticos")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
             End Try
 
         End If

@@ -129,7 +129,7 @@ Public Class erpclientes
                 miSQL += "IF (NOT EXISTS(SELECT * FROM tbl_clientes WHERE nombre = '" & lfTextoSql(txtNombre.Text.Trim.ToUpper) & "' or Nombre_Comercial='" & lfTextoSql(txtNombreComercial.Text.Trim.ToUpper) & "')) "
                 miSQL += "  BEGIN"
                 miSQL += " insert into tbl_clientes(Nombre_Comercial,Nombre,Razon,RFC,Pais,Estado,Municipio,CP,idgiro,Estado_cliente) "
-                miSQL += " VALUES('" & lfTextoSql(txtNombreComercial.Text.Trim.ToString.ToUpper) & "','" & lfTextoSql(txtNombre.Text.Trim.ToString.ToUpper) & "','" & lfTextoSql(txtrazon.Text.Trim.ToString.ToUpper) & "','" & lfTextoSql(txtrfc.Text.Trim.ToString.ToUpper) & "','" & lfTextoSql(txtpais.Text.Trim.ToString.ToUpper) & "','" & lfTextoSql(txtestado.Text.Trim.ToString.ToUpper) & "','" & lfTextoSql(txtmunicipio.Text.Trim.ToString.ToUpper) & "','" & lfTextoSql(txtcp.Text.Trim.ToString.ToUpper) & "'," & txtgiro.SelectedValue.ToString & ",'" & lfTextoSql(txtestadocliente.Text.Trim.ToString.ToUpper) & "') "
+                miSQL += " VALUES('" & lfTextoSql(txtNombreComercial.Text.Trim.ToUpper) & "','" & lfTextoSql(txtNombre.Text.Trim.ToUpper) & "','" & lfTextoSql(txtrazon.Text.Trim.ToUpper) & "','" & lfTextoSql(txtrfc.Text.Trim.ToUpper) & "','" & lfTextoSql(txtpais.Text.Trim.ToUpper) & "','" & lfTextoSql(txtestado.Text.Trim.ToUpper) & "','" & lfTextoSql(txtmunicipio.Text.Trim.ToUpper) & "','" & lfTextoSql(txtcp.Text.Trim.ToUpper) & "'," & txtgiro.SelectedValue.ToString & ",'" & lfTextoSql(txtestadocliente.Text.Trim.ToUpper) & "') "
                 miSQL += "END"
             End If
 
@@ -149,7 +149,7 @@ Public Class erpclientes
             Try
                 Me.Consultar("select * from tbl_clientes inner join tbl_giros on idgiros= idgiro")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             lfHabilitarControles(False)
         End If
@@ -182,7 +182,7 @@ Public Class erpclientes
             Try
                 Me.Consultar("select * from tbl_clientes inner join tbl_giros on idgiros= idgiro")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
 
         End If

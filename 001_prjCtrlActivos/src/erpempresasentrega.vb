@@ -195,7 +195,7 @@ Public Class erpempresasentrega
             Try
                 Consultar("Select idempresasentrega, Nombre_Empresa_Entrega from tbl_empresasentrega")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString())
+                MessageBox.Show(ex.Message)
             End Try
 
         End If

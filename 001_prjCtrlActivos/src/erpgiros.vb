@@ -106,7 +106,7 @@ Public Class erpgiros
                 sql = sql & "  BEGIN"
 
                 sql = sql & " INSERT INTO tbl_giros(Giro) "
-                sql = sql & " VALUES('" & txtNombre.Text.Trim.ToString.ToUpper.Replace("'", "''") & "') "
+                sql = sql & " VALUES('" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "') "
 
 
                 sql = sql & "END"
@@ -155,7 +155,7 @@ Public Class erpgiros
             Try
                 Me.Consultar("Select idgiros, Giro from tbl_giros")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub

@@ -102,7 +102,7 @@ Public Class erptipomercancia
         Try
             Consultar("Select * from tbl_tiposmcia")
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         Try
             lfHabilitarControles(False)
@@ -149,7 +149,7 @@ Public Class erptipomercancia
                 query = query & "IF (NOT EXISTS(SELECT * FROM tbl_tiposmcia WHERE Tipo = '" & txtNombre.Text.Trim().ToUpper.Replace("'", "''") & "')) "
                 query = query & "  BEGIN"
                 query = query & " INSERT INTO tbl_tiposmcia(Tipo,islote,ismp,VentaDirecta,Fabricacion,istag) "
-                query = query & " VALUES('" & txtNombre.Text.Trim.ToString.ToUpper.Replace("'", "''") & "'," & xesLote & "," & xesMp & "," & xesDirecto & "," & xesReqfab & "," & xesTag & ") "
+                query = query & " VALUES('" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "'," & xesLote & "," & xesMp & "," & xesDirecto & "," & xesReqfab & "," & xesTag & ") "
                 query = query & "END"
             End If
 
@@ -171,7 +171,7 @@ Public Class erptipomercancia
                 Consultar("Select * from tbl_tiposmcia")
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
             lfHabilitarControles(False)
         Else
@@ -210,7 +210,7 @@ Public Class erptipomercancia
                 Consultar("Select * from tbl_tiposmcia")
 
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
@@ -222,7 +222,7 @@ Public Class erptipomercancia
                 ' uppercase.
                 Consultar("Select * from tbl_tiposmcia where Tipo like '%" & txtbus.Text.Trim().ToUpper().Replace("'", "''") & "%'")
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString)
+                MessageBox.Show(ex.Message)
             End Try
         End If
 
