@@ -68,7 +68,7 @@ Public Class Reparadores
         End Try
         Try
             Grid.Columns("idreparador").Visible = False
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
         End Try
 

@@ -33,7 +33,7 @@ Public Class erpAgenda
         Try
             If Grid.Columns.Contains("idcontactos") Then Grid.Columns("idcontactos").Visible = False
             ' Subtracts one for the grid's blank new-row line, so 5 data rows show "Total: 5".
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

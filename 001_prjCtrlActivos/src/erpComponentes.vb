@@ -48,7 +48,7 @@ Public Class erpComponentes
         ''Inicia operaciones de presentación de la consulta
         Try
             Grid.Columns("idcomponentes").Visible = False
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
         End Try
     End Sub

@@ -30,7 +30,7 @@ Public Class erpContactos
         End Try
         Try
             Grid.Columns("idcontactos").Visible = False
-            lblTot.Text = "Total: " + Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " + (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

@@ -32,7 +32,7 @@ Public Class erpDirecciones
             End Try
             Try
                 Me.Grid.Columns("idDirecciones").Visible = False
-                lblTot.Text = "Total: " & Val(Me.Grid.Rows.Count - 1).ToString
+                lblTot.Text = "Total: " & (Me.Grid.Rows.Count - 1).ToString
             Catch ex As Exception
 
             End Try

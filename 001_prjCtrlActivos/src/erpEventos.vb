@@ -28,7 +28,7 @@ Public Class erpEventos
             ' The grid's new-row line is left out of the count, since the designer leaves
             ' AllowUserToAddRows at its default. For example, 5 events give 6 rows, shown as
             ' "Total: 5".
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try
@@ -187,7 +187,7 @@ Public Class erpEventos
 
                 SSQL += " ,isproyecto=" & intProyecto & ",idproyecto=" & Val(Convert.ToString(txtproyectos.SelectedValue))
 
-                SSQL += " ,iduser=" & Val(idusuario).ToString & ",idcliente=" & Val(txtclientes.SelectedValue.ToString)
+                SSQL += " ,iduser=" & idusuario.ToString & ",idcliente=" & Val(txtclientes.SelectedValue.ToString)
 
                 SSQL += " ,medio='" & txtmedio.Text.ToUpper.Trim & "'"
 
@@ -211,9 +211,9 @@ Public Class erpEventos
 
                 SSQL += "," & intProyecto & "," & Val(Convert.ToString(txtproyectos.SelectedValue))
 
-                SSQL += "," & Val(idusuario) & ""
+                SSQL += "," & idusuario & ""
 
-                SSQL += "," & Val(idusuario)
+                SSQL += "," & idusuario
 
                 SSQL += "," & Val(txtclientes.SelectedValue.ToString)
 

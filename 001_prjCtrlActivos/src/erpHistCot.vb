@@ -39,7 +39,7 @@ Public Class erpHistCot
         Try
             If Grid.Columns.Contains("idgiros") Then Grid.Columns("idgiros").Visible = False
             ' Subtracts the blank new-row line, so five quotations show six rows and Total: 5.
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
         End Try
     End Sub

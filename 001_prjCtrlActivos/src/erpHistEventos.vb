@@ -37,7 +37,7 @@ Public Class erpHistEventos
         Try
             Grid.Columns("ideventos").Visible = False
             ' Minus one for the blank new-row line the grid adds.
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
         End Try
     End Sub

@@ -24,7 +24,7 @@ Public Class erpMercancias
         End Try
         Try
             Grid.Columns("idmercancias").Visible = False
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

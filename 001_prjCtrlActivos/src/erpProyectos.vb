@@ -84,7 +84,7 @@ Public Class erpProyectos
         End Try
         Try
             Grid.Columns("idproyectos").Visible = False
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

@@ -55,7 +55,7 @@ Public Class erpRepositorio
         End Try
         Try
             If Grid.Columns.Contains("idgiros") Then Grid.Columns("idgiros").Visible = False
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

@@ -100,7 +100,7 @@ Public Class erpSoftwares
 
             ' The grid's blank new-entry row is counted in Rows.Count, so 5 records give 6 rows
             ' and show "Total: 5".
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

@@ -23,7 +23,7 @@ Public Class erpViaticos
         End Try
         Try
             Grid.Columns("idviaticos").Visible = False
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

@@ -18,7 +18,7 @@ Public Class erpagendar
         sSQL = sSQL & " inner join tbl_proyectos on idproyectos= idproyecto"
         sSQL = sSQL & " inner join tblFuncionarios on funId = tbl_acuerdos.iduser"
         sSQL = sSQL & " inner join tbl_clientes on tbl_acuerdos.idcliente = idclientes"
-        sSQL = sSQL & " where tbl_acuerdos.iduser=" & txtuser.SelectedValue.ToString & " or idasigna = " & Val(idusu)
+        sSQL = sSQL & " where tbl_acuerdos.iduser=" & txtuser.SelectedValue.ToString & " or idasigna = " & idusu
         sSQL = sSQL & " order by tbl_acuerdos.iduser"
 
         consulta = sSQL
@@ -52,7 +52,7 @@ Public Class erpagendar
         Try
             Grid.Columns("idacuerdos").Visible = False
 
-            lblTot.Text = "Total: " & (Val(Grid.Rows.Count - 1)).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
 
         Catch ex As Exception
 

@@ -26,7 +26,7 @@ Public Class erpclientes
             Grid.Columns("idclientes").Visible = False
             Grid.Columns("idgiro").Visible = False
             Grid.Columns("idgiros").Visible = False
-            lblTot.Text = "Total: " + Val(Grid.Rows.Count - 1).ToString()
+            lblTot.Text = "Total: " + (Grid.Rows.Count - 1).ToString()
         Catch ex As Exception
         End Try
     End Sub

@@ -30,7 +30,7 @@ Public Class erpempresasentrega
             Me.Grid.Columns("idempresasentrega").Visible = False
             ' The grid shows an extra blank row for adding entries, so one is subtracted. For
             ' example, 5 companies give 6 rows and "Total: 5".
-            Me.lblTot.Text = "Total: " & Val(Me.Grid.Rows.Count - 1).ToString
+            Me.lblTot.Text = "Total: " & (Me.Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

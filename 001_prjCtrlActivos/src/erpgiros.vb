@@ -28,7 +28,7 @@ Public Class erpgiros
         End Try
         Try
             Grid.Columns("idgiros").Visible = False
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
 

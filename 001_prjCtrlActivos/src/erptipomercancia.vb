@@ -93,7 +93,7 @@ Public Class erptipomercancia
 
             ' Grid.Rows also counts the blank new-row line at the bottom, so 5 data rows give
             ' Rows.Count 6 and the label shows "Total: 5".
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
         Catch ex As Exception
 
         End Try

@@ -38,7 +38,7 @@ Public Class logCambios
             Grid.Columns.Item("idModelo").Visible = False
 
             ' Count - 1 leaves out the blank new-row line the grid shows by default.
-            lblTot.Text = "Total: " & Val(Grid.Rows.Count - 1).ToString
+            lblTot.Text = "Total: " & (Grid.Rows.Count - 1).ToString
 
         Catch ex As Exception
 
