@@ -19,7 +19,7 @@ Public Class LectoresRFIDS
     Private mvarDescError As String
     Private mvarbolSerial As Boolean
     Private cadenota As String = ""
-    Private find As String = "5507"
+    Private marcaTrama As String = "5507"
 
     ''' <summary>
     ''' Returns the transport chosen by the last pfConectar. The command methods branch on it.
@@ -198,9 +198,9 @@ Public Class LectoresRFIDS
                     Dim crc As String
                     ' The Awid read command is the body followed by CRC_16 of that body.
                     crc = CRC_16("052000")
-                    Dim val As String
-                    val = "052000" & crc
-                    lfEnviarComando(val)
+                    Dim comando As String
+                    comando = "052000" & crc
+                    lfEnviarComando(comando)
 
 
                 Case Antenas.China
@@ -675,7 +675,7 @@ opVPos5D:
     End Sub
 
     ''' <summary>
-    ''' Frames are a fixed 38 hex characters (19 bytes) starting at find, and anything before the
+    ''' Frames are a fixed 38 hex characters (19 bytes) starting at marcaTrama, and anything before the
     ''' marker is discarded. A frame is passed on only once at least one more character follows it.
     ''' </summary>
     Public Sub mdDatosLectorGrande(cad As String)
@@ -688,7 +688,7 @@ opVPos5D:
         Dim trama As Boolean = cadenota.Contains("550101022000D450")
 
         While True
-            inicio = cadenota.IndexOf(find)
+            inicio = cadenota.IndexOf(marcaTrama)
             If (inicio <> -1) Then
 
                 cadenota = cadenota.Substring(inicio)
