@@ -10,7 +10,7 @@ Public Class pruebas
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        rfid.pfConectar(False, "COM1", 9600, CInt("10002"), "192.168.1.150", 2)
+        rfid.pfConectar(False, "COM1", 9600, 10002, "192.168.1.150", LectoresRFIDS.Antenas.China)
 
     End Sub
 
