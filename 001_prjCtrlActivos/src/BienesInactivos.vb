@@ -64,10 +64,10 @@ Public Class BienesInactivos
             ' Columns titled "Restringido" are kept off the search list.
             If _SelectedTitle <> "Restringido" Then
                 'Carga el combo
-                Dim a As Integer = cboFiltroColumna.Items.Add(_SelectedTitle)
+                Dim intComboIndex As Integer = cboFiltroColumna.Items.Add(_SelectedTitle)
 
                 'Carga en el combo la columna
-                VB6.SetItemData(cboFiltroColumna, a, i)
+                VB6.SetItemData(cboFiltroColumna, intComboIndex, i)
             End If
 
         Next i
