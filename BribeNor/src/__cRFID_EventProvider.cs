@@ -16,7 +16,7 @@ namespace BribeNor
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pConnectionPoint = null;
             Guid g = new Guid(new byte[] { 0x71, 0xf6, 0x70, 0x7c, 0x5f, 0x3c, 0x3b, 0x44, 0x8d, 0x7a, 0x70, 0x3d, 0x6f, 0x60, 0xa6, 0xb9 });
 		    this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out pConnectionPoint);
-		    this.m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint) pConnectionPoint;
+		    this.m_ConnectionPoint = pConnectionPoint;
 		    this.m_aEventSinkHelpers = new ArrayList();
         }
 

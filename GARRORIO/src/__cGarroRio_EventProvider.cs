@@ -16,7 +16,7 @@ namespace GARRORIO {
             IConnectionPoint pCP = null;
             System.Guid g = new System.Guid(new System.Byte[] {4,93,124,112,223,69,99,70,183,73,107,130,1,88,228,59});
             m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            m_ConnectionPoint = ((IConnectionPoint)(pCP));
+            m_ConnectionPoint = pCP;
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
