@@ -53,21 +53,21 @@ namespace BribeNor
                 // nothing.
                 if (this.m_aEventSinkHelpers != null)
                 {
-                    int num = this.m_aEventSinkHelpers.Count;
-                    for (int num2 = 0; num2 < num; num2++)
+                    int count = this.m_aEventSinkHelpers.Count;
+                    for (int index = 0; index < count; index++)
                     {
-                        __cRFID_SinkHelper sinkHelper = (__cRFID_SinkHelper)this.m_aEventSinkHelpers[num2];
+                        __cRFID_SinkHelper sinkHelper = (__cRFID_SinkHelper)this.m_aEventSinkHelpers[index];
                         // Only the first matching helper is removed. A handler added twice needs
                         // two removes.
                         if (sinkHelper.m_peRegresaRegistroDelegate != null && sinkHelper.m_peRegresaRegistroDelegate.Equals(peRegresaRegistroDelegate))
                         {
-                            this.m_aEventSinkHelpers.RemoveAt(num2);
+                            this.m_aEventSinkHelpers.RemoveAt(index);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
 
-                            // num is the count before RemoveAt, so this holds when the last
+                            // count was read before RemoveAt, so this holds when the last
                             // listener was just removed. Nulling both fields makes the next add
                             // call Init again.
-                            if (num <= 1)
+                            if (count <= 1)
                             {
                                 Marshal.ReleaseComObject(this.m_ConnectionPoint);
 
