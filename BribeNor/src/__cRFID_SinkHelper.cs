@@ -15,12 +15,12 @@ namespace BribeNor
 
 		public __cRFID_peRegresaRegistroEventHandler m_peRegresaRegistroDelegate;
 
-		public void peRegresaRegistro(ref string a)
+		public void peRegresaRegistro(ref string pstrRegistro)
 		{
 			// With no handler attached the event is dropped silently.
 			if (m_peRegresaRegistroDelegate != null)
 			{
-				m_peRegresaRegistroDelegate(ref a);
+				m_peRegresaRegistroDelegate(ref pstrRegistro);
 			}
 		}
 
