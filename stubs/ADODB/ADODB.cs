@@ -132,8 +132,7 @@ namespace ADODB
             set
             {
                 filter = value ?? "";
-                var text = filter is string ? (string)filter : "";
-                Opened.RowFilter = text;
+                Opened.RowFilter = filter is string ? (string)filter : "";
                 pos = 0;
             }
         }
