@@ -8,7 +8,7 @@ Partial Class frmBienes
     'funciones
     '''' guardar
     Public Sub plGuardar()
-        Dim objCat As New cBien
+        Dim objBien As New cBien
         Dim objEstado As cEstadoBien
         Dim objClaves As frmClavesRFID
         Dim intResp As MsgBoxResult
@@ -67,7 +67,7 @@ Partial Class frmBienes
             If colClaves.Count = 0 Then Exit Sub
         End If
 
-        With objCat
+        With objBien
             .Id = Val(lblId.Text)
             ' Catalog ids are read from the last five characters of the combo item text. An id
             ' with more than five digits would lose its leading digits, so "123456" reads as

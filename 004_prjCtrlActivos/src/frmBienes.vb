@@ -177,8 +177,8 @@ Partial Friend Class frmBienes
     End Sub
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
-        Dim lCot As cBien
-        lCot = New cBien
+        Dim lBien As cBien
+        lBien = New cBien
 
         If grdGrid.Rows <= 1 Then Exit Sub
         ' One highlighted row goes through a single delete with its own confirmation. A range goes
@@ -191,8 +191,8 @@ Partial Friend Class frmBienes
             Else
                 If MsgBox("Esta seguro de que desea eliminar el registro: " & vbCrLf & vbCrLf & "Descripcion: " & vbTab & grdGrid.get_TextMatrix(grdGrid.Row, 1) & vbCrLf & "Marca:       " & vbTab & grdGrid.get_TextMatrix(grdGrid.Row, 2) & vbCrLf & "Modelo:      " & vbTab & grdGrid.get_TextMatrix(grdGrid.Row, 3), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Bienes") = MsgBoxResult.No Then Exit Sub
 
-                lCot.Id = Val(grdGrid.get_TextMatrix(grdGrid.Row, 0))
-                Call lCot.pcfEliminar()
+                lBien.Id = Val(grdGrid.get_TextMatrix(grdGrid.Row, 0))
+                Call lBien.pcfEliminar()
 
                 MsgBox("Se ha eliminado el registro exitosamente.", MsgBoxStyle.Information, "Bienes")
                 Call plCargarGrid()
@@ -230,7 +230,7 @@ Partial Friend Class frmBienes
                 End If
             Next
 
-            Call lCot.pcfEliminarCol(lCol)
+            Call lBien.pcfEliminarCol(lCol)
 
             MsgBox("Se han eliminado " & lCol.Count & " bienes exitosamente.", MsgBoxStyle.Information, "Bienes")
             Call plCargarGrid()

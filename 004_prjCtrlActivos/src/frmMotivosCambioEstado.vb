@@ -12,8 +12,8 @@ Friend Class frmMotivosCambioEstado
 	
 	Public Sub plCargarGrid()
 		Dim lintContRows As Short
-		Dim loFamilias As New cMotivoCambioEstado
-		Dim lrsCategorias As ADODB.Recordset
+		Dim loMotivos As New cMotivoCambioEstado
+		Dim lrsMotivos As ADODB.Recordset
 		Dim lstrCampo As String
 		
 		With grdGrid
@@ -31,22 +31,22 @@ Friend Class frmMotivosCambioEstado
 			.set_ColWidth(1, 5750)
 		End With
 		
-		lrsCategorias = loFamilias.pcfBuscarRS(0)
+		lrsMotivos = loMotivos.pcfBuscarRS(0)
 		' With no recordset the grid keeps only its header row.
-		If lrsCategorias Is Nothing Then
+		If lrsMotivos Is Nothing Then
 			Exit Sub
 		End If
 		
 		' Row 0 is the header, so 3 records need 4 rows; RecordCount must be the real count for
 		' every record to fit.
-		grdGrid.Rows = lrsCategorias.RecordCount + 1
+		grdGrid.Rows = lrsMotivos.RecordCount + 1
 		lintContRows = 1
-		While Not lrsCategorias.EOF
-			grdGrid.set_TextMatrix(lintContRows, 0, Val(pfCampo(lrsCategorias, "motIdMotCambio")))
-			grdGrid.set_TextMatrix(lintContRows, 1, pfCampo(lrsCategorias, "motDescMotCambio"))
+		While Not lrsMotivos.EOF
+			grdGrid.set_TextMatrix(lintContRows, 0, Val(pfCampo(lrsMotivos, "motIdMotCambio")))
+			grdGrid.set_TextMatrix(lintContRows, 1, pfCampo(lrsMotivos, "motDescMotCambio"))
 			
 			lintContRows = lintContRows + 1
-			lrsCategorias.MoveNext()
+			lrsMotivos.MoveNext()
 		End While
 	End Sub
 	
@@ -81,7 +81,7 @@ Friend Class frmMotivosCambioEstado
 	End Sub
 	
 	Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
-		Dim loFamilia As New cMotivoCambioEstado
+		Dim loMotivo As New cMotivoCambioEstado
 		Dim liResp As MsgBoxResult
 		
 		' A zero Id means the header row or an empty cell, so there is nothing to delete.
@@ -95,8 +95,8 @@ Friend Class frmMotivosCambioEstado
 			Exit Sub
 		End If
 		
-		loFamilia.Id = CInt(Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)))
-		loFamilia.pcfEliminar()
+		loMotivo.Id = CInt(Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)))
+		loMotivo.pcfEliminar()
 		
 		MsgBox("Se ha eliminado el registro con exito.", MsgBoxStyle.Information, "Motivos de Cambio de Estado")
 		

@@ -9,7 +9,7 @@ Friend Class frmMotivosCambioModificar
 	''' empty Tag gives Id 0.
 	''' </summary>
 	Public Sub plModificar()
-		Dim loFamilia As New prjNegocios.cMotivoCambioEstado
+		Dim loMotivo As New prjNegocios.cMotivoCambioEstado
 		
 		' Only an empty string is rejected; spaces alone pass.
 		If txtDescripcion.Text = "" Then
@@ -18,7 +18,7 @@ Friend Class frmMotivosCambioModificar
 			Exit Sub
 		End If
 		
-		With loFamilia
+		With loMotivo
 			.Id = CInt(Val(txtDescripcion.Tag))
 			.Descripcion = txtDescripcion.Text
 			.Activo = True

@@ -11,7 +11,7 @@ Public Class frmPuestos
     Sub plCargarGrid()
         Dim rs As ADODB.Recordset
         Dim nRow As Short
-        Dim oCBD As New prjNegocios.cPuestos
+        Dim oPuesto As New prjNegocios.cPuestos
         With grdGrid
             .Cols = 2
             .Rows = 1
@@ -22,7 +22,7 @@ Public Class frmPuestos
             .set_ColWidth(0, 0)
             .set_ColWidth(1, Me.Width * 12)
         End With
-        With oCBD
+        With oPuesto
             rs = .pcfBuscarRS(0)
         End With
         ' With no recordset the grid keeps only its header row.
@@ -65,7 +65,7 @@ Public Class frmPuestos
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
         Dim nRespuesta As Microsoft.VisualBasic.MsgBoxResult
-        Dim oCBD As New prjNegocios.cPuestos
+        Dim oPuesto As New prjNegocios.cPuestos
         ' Val gives 0 for the header text "Id" or an empty cell, so nothing is deleted then.
         If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then
             Exit Sub
@@ -74,8 +74,8 @@ Public Class frmPuestos
         If nRespuesta = MsgBoxResult.No Then
             Exit Sub
         End If
-        oCBD.Id = Val(grdGrid.get_TextMatrix(grdGrid.Row, 0))
-        oCBD.pcfEliminar()
+        oPuesto.Id = Val(grdGrid.get_TextMatrix(grdGrid.Row, 0))
+        oPuesto.pcfEliminar()
         MsgBox("Se ha eliminado el registro con exito.", MsgBoxStyle.Information, "Puestos")
         plCargarGrid()
     End Sub

@@ -4,7 +4,7 @@ Imports prjNegocios.cPuestos
 
 Public Class frmPuestosAgregar
     Public Sub plGuardar()
-        Dim oCBD As New prjNegocios.cPuestos
+        Dim oPuesto As New prjNegocios.cPuestos
         ' A blank description is rejected before anything is saved.
         If txtDescripcion.Text = "" Then
             MsgBox("No indico la descripcion del puesto.", MsgBoxStyle.Exclamation, "Falta Informacion")
@@ -12,11 +12,11 @@ Public Class frmPuestosAgregar
             Exit Sub
         End If
 
-        oCBD.Puesto = txtDescripcion.Text
+        oPuesto.Puesto = txtDescripcion.Text
 
         ' pcfGuardar returns the saved Id; 0 counts as failure and the list is not reloaded.
-        oCBD.Id = oCBD.pcfGuardar
-        If oCBD.Id = 0 Then
+        oPuesto.Id = oPuesto.pcfGuardar
+        If oPuesto.Id = 0 Then
             MsgBox("Error al guardar el registro.", MsgBoxStyle.Exclamation, "Puestos")
             ' cmdAceptar carries DialogResult Cancel, so resetting it to None keeps the dialog open.
             Me.DialogResult = System.Windows.Forms.DialogResult.None

@@ -8,15 +8,15 @@ Partial Public Class frmPuestosModificar
 
     ''' <summary>The Id comes from txtDescripcion.Tag, filled by frmPuestos before showing this dialog.</summary>
     Public Sub plModificar()
-        Dim oCBD As New prjNegocios.cPuestos
+        Dim oPuesto As New prjNegocios.cPuestos
         If txtDescripcion.Text = "" Then
             MsgBox("No indico la descripcion del puesto.", MsgBoxStyle.Exclamation, "Falta Informacion")
             txtDescripcion.Focus()
             Exit Sub
         End If
-        oCBD.Id = CInt(Val(txtDescripcion.Tag))
-        oCBD.Puesto = txtDescripcion.Text
-        oCBD.pcfModificar()
+        oPuesto.Id = CInt(Val(txtDescripcion.Tag))
+        oPuesto.Puesto = txtDescripcion.Text
+        oPuesto.pcfModificar()
         MsgBox("Se ha modificado el registro.", MsgBoxStyle.Information, "Puestos")
         frmPuestos.plCargarGrid()
         Me.Close()

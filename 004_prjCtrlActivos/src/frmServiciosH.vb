@@ -414,7 +414,7 @@ Public Class frmServiciosH
         pctrControl.SendData(Asc("A"))
     End Sub
     Private Sub nWinsock_DataArrival(ByVal sender As Object, ByVal e As AxMSWinsockLib.DMSWinsockControlEvents_DataArrivalEvent)
-        Dim p_Task As String
+        Dim pNombreFuncionario As String
         Dim pID_Nomina As String = " "
         Dim pID_Funcionario As Long
         Dim pID_Lector As Long
@@ -450,7 +450,7 @@ Public Class frmServiciosH
         pID_Funcionario = 0
         pID_Habitacion = 0
         pID_Lector = 0
-        p_Task = ""
+        pNombreFuncionario = ""
 
 
         pctrControl = sender
@@ -501,7 +501,7 @@ Public Class frmServiciosH
         End If
         If Not rsFuncionario.EOF Then
             pID_Funcionario = Val(pfCampo(rsFuncionario, "funIdFuncionario"))
-            p_Task = pfCampo(rsFuncionario, "funNombre") & " " & pfCampo(rsFuncionario, "funApePat") & " " & pfCampo(rsFuncionario, "funApeMat")
+            pNombreFuncionario = pfCampo(rsFuncionario, "funNombre") & " " & pfCampo(rsFuncionario, "funApePat") & " " & pfCampo(rsFuncionario, "funApeMat")
             strCampo = "funIdDepto"
             pid_departament = Val(pfCampo(rsFuncionario, strCampo))
         End If

@@ -68,7 +68,7 @@ Friend Class frmcategoriadebienes
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
         Dim liResp As MsgBoxResult
-        Dim lEmp As New cCategoBienes
+        Dim loCategoria As New cCategoBienes
         ' The header row and an empty Id both give Val 0, so nothing is deleted.
         If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then Exit Sub
 
@@ -76,8 +76,8 @@ Friend Class frmcategoriadebienes
                         MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Eliminar Registro")
 
         If liResp = MsgBoxResult.No Then Exit Sub
-        lEmp.Id = Val(grdGrid.get_TextMatrix(grdGrid.Row, 0))
-        lEmp.pcfEliminar()
+        loCategoria.Id = Val(grdGrid.get_TextMatrix(grdGrid.Row, 0))
+        loCategoria.pcfEliminar()
 
         MsgBox("Se ha eliminado el registro con exito.", MsgBoxStyle.Information, "Categoria de Bienes")
 

@@ -133,7 +133,7 @@ Friend Class frmdepartamentos
 
     Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
         Dim lmsgResponse As VB.MsgBoxResult
-        Dim lobjPuestos As New prjNegocios.cDepartamentos
+        Dim lobjDepartamento As New prjNegocios.cDepartamentos
 
         If Me.grdGrid.Rows <= 1 Then
             Exit Sub
@@ -149,8 +149,8 @@ Friend Class frmdepartamentos
             Exit Sub
         End If
         Try
-            lobjPuestos.Id = Val(Me.grdGrid.get_TextMatrix(Me.grdGrid.Row, 0))
-            lobjPuestos.pcfEliminar()
+            lobjDepartamento.Id = Val(Me.grdGrid.get_TextMatrix(Me.grdGrid.Row, 0))
+            lobjDepartamento.pcfEliminar()
             VB.MsgBox("Se ha eliminado el registro con exito.", MsgBoxStyle.Information, "Departamentos")
         Catch ex As Exception
             ' This error number is reported as an employee still linked to the department, which
