@@ -229,8 +229,7 @@ Friend Class frmAgregarResguardo
     End Sub
 
     Private Sub txtBuscar_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtBuscar.KeyPress
-        '13 = Enter
-        If eventArgs.KeyChar = Chr(13) Then
+        If eventArgs.KeyChar = ChrW(Keys.Enter) Then
             If cboCategoria.SelectedItem = Nothing Then Exit Sub
 
             Me.Cursor = Cursors.WaitCursor

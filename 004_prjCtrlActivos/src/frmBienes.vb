@@ -159,7 +159,7 @@ Partial Friend Class frmBienes
 
     Private Sub txtBusqueda_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBusqueda.KeyPress
         ' Enter in the search box runs the same search as the button.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
             Dim lArgs As New System.EventArgs()
             cmdBusqueda_Click(sender, lArgs)
         End If

@@ -98,7 +98,7 @@ Public Class frmBusquedaBienAdv
     End Sub
 
     Private Sub txtFiltro_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFiltro.KeyPress
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ChrW(Keys.Enter) Then
 
             plCargarGrid(txtFiltro.Text)
 

@@ -197,7 +197,7 @@ Buscar:
     End Sub
 
     Private Sub txtInicial_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtInicial.KeyPress
-        If e.KeyChar <> Chr(13) Then Exit Sub
+        If e.KeyChar <> ChrW(Keys.Enter) Then Exit Sub
         plDimensionarGrid()
         plClavesAutomaticas(txtInicial.Text, 1)
     End Sub

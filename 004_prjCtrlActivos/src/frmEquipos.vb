@@ -82,12 +82,11 @@ Public Class frmEquipos
     End Sub
 
     Private Sub grdGrid_KeyPressEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles grdGrid.KeyPressEvent
-        ' 13 is Enter and 27 is Escape.
-        If e.keyAscii = 13 Then
+        If e.keyAscii = Keys.Enter Then
             plRegresaPrevForm()
         End If
 
-        If e.keyAscii = 27 Then
+        If e.keyAscii = Keys.Escape Then
             Me.Close()
         End If
     End Sub

@@ -230,12 +230,11 @@ Public Class frmLectores
 
 #Region "Eventos del Grid"
     Private Sub grdGrid_KeyPressEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles grdGrid.KeyPressEvent
-        ' Key code 13 is Enter.
-        If e.keyAscii = 13 Then
+        If e.keyAscii = Keys.Enter Then
             plRegresaPrevForm()
         End If
 
-        If e.keyAscii = 27 Then
+        If e.keyAscii = Keys.Escape Then
         End If
 
     End Sub

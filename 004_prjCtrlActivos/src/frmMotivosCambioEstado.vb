@@ -104,10 +104,10 @@ Friend Class frmMotivosCambioEstado
 	End Sub
 	
 	Private Sub grdGrid_KeyPressEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles grdGrid.KeyPressEvent
-		If eventArgs.keyAscii = 13 Then
+		If eventArgs.keyAscii = Keys.Enter Then
 			Call plRegresaPrevForm()
 		End If
-		If eventArgs.keyAscii = 27 Then
+		If eventArgs.keyAscii = Keys.Escape Then
 			Me.Close()
 		End If
 	End Sub

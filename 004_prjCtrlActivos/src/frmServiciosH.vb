@@ -313,11 +313,11 @@ Public Class frmServiciosH
 
     Private Sub grdGrid_KeyPressEvent(ByVal sender As Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles grdGrid.KeyPressEvent
 
-        If e.keyAscii = 13 Then
+        If e.keyAscii = Keys.Enter Then
             plRegresaPrevForm()
 
         End If
-        If e.keyAscii = 27 Then
+        If e.keyAscii = Keys.Escape Then
         End If
 
     End Sub

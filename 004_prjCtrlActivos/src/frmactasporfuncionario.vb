@@ -111,8 +111,8 @@ Friend Class frmactasporfuncionario
     End Sub
 
     Private Sub grdGrid_KeyPressEvent(ByVal sender As System.Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles grdGrid.KeyPressEvent
-        ' Enter (13) opens the report just like a double-click.
-        If e.keyAscii = 13 Then Call grdGrid_DblClick(sender, New System.EventArgs)
+        ' Enter opens the report just like a double-click.
+        If e.keyAscii = Keys.Enter Then Call grdGrid_DblClick(sender, New System.EventArgs)
     End Sub
 
     Private Sub tsbImprimir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbImprimir.Click

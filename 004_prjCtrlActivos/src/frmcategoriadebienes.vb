@@ -85,10 +85,10 @@ Friend Class frmcategoriadebienes
     End Sub
 
     Private Sub grdGrid_KeyPressEvent(ByVal sender As System.Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles grdGrid.KeyPressEvent
-        If e.keyAscii = 13 Then
+        If e.keyAscii = Keys.Enter Then
             plRegresaPrevForm()
         End If
-        If e.keyAscii = 27 Then
+        If e.keyAscii = Keys.Escape Then
             Me.Close()
         End If
     End Sub

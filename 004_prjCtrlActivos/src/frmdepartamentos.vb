@@ -306,11 +306,11 @@ Friend Class frmdepartamentos
     End Sub
 
     Private Sub grdGrid_KeyPressEvent(ByVal sender As System.Object, ByVal e As AxMSFlexGridLib.DMSFlexGridEvents_KeyPressEvent) Handles grdGrid.KeyPressEvent
-        ' Enter (13) on the grid hands the selection back to the calling form.
-        If e.keyAscii = 13 Then
+        ' Enter on the grid hands the selection back to the calling form.
+        If e.keyAscii = Keys.Enter Then
             Call plRegresaPrevForm()
         End If
-        If e.keyAscii = 27 Then
+        If e.keyAscii = Keys.Escape Then
         End If
     End Sub
 
