@@ -186,7 +186,7 @@ Friend Class frmAgregarResguardo
                     grdBusqueda.Col = 8
                     grdBusqueda.CellFontName = "Wingdings"
                     grdBusqueda.CellFontSize = 14
-                    grdBusqueda.CellAlignment = 4
+                    grdBusqueda.CellAlignment = MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter
 
                     .MoveNext()
                     i = i + 1
@@ -303,7 +303,7 @@ Friend Class frmAgregarResguardo
         grdAsignados.Col = 10
         grdAsignados.CellFontName = "Wingdings"
         grdAsignados.CellFontSize = 14
-        grdAsignados.CellAlignment = 4
+        grdAsignados.CellAlignment = MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter
 
         lblActuales.Text = llngIndice
     End Sub
@@ -492,7 +492,7 @@ Friend Class frmAgregarResguardo
             grdAsignados.Col = 10
             grdAsignados.CellFontName = "Wingdings"
             grdAsignados.CellFontSize = 14
-            grdAsignados.CellAlignment = 4
+            grdAsignados.CellAlignment = MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter
 
             llngIndice = llngIndice + 1
 

@@ -258,9 +258,9 @@ Partial Class frmBienes
             End If
             'Mientras haya info
             Me.grdGrid.Rows = lrsTemp.RecordCount + 1
-            Me.grdGrid.set_ColAlignment(4, 1)
-            Me.grdGrid.set_ColAlignment(7, 4)
-            Me.grdGrid.set_ColAlignment(5, 4)
+            Me.grdGrid.set_ColAlignment(4, MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter)
+            Me.grdGrid.set_ColAlignment(7, MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter)
+            Me.grdGrid.set_ColAlignment(5, MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter)
             'Listar los datos
             i = 1
             Do While Not lrsTemp.EOF

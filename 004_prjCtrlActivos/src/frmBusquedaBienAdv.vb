@@ -47,8 +47,8 @@ Public Class frmBusquedaBienAdv
             End If
             With grdGrid
                 .Rows = lrecBienes.RecordCount + 1
-                .set_ColAlignment(4, 1)
-                .set_ColAlignment(7, 4)
+                .set_ColAlignment(4, MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter)
+                .set_ColAlignment(7, MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter)
                 lintFila = 1
                 While Not lrecBienes.EOF
                     .set_TextMatrix(lintFila, 0, Val(pfCampo(lrecBienes, "bieIdBien")))

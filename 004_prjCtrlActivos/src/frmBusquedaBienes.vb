@@ -63,8 +63,8 @@ Friend Class frmBusquedaBienes
         ' Row 0 holds the titles, so data rows start at 1.
         grdGrid.Rows = rs.RecordCount + 1
 
-        grdGrid.set_ColAlignment(4, 1)
-        grdGrid.set_ColAlignment(7, 4)
+        grdGrid.set_ColAlignment(4, MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter)
+        grdGrid.set_ColAlignment(7, MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter)
         i = 1
         While Not rs.EOF
 

@@ -12,7 +12,7 @@ Public Class frmClavesRFID
             .set_TextMatrix(0, 0, "Clave RFID")
             .set_TextMatrix(0, 1, "Verificada")
             .set_ColWidth(0, 2000)
-            .set_ColAlignment(0, 4)
+            .set_ColAlignment(0, MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter)
         End With
     End Sub
 
@@ -41,7 +41,7 @@ Public Class frmClavesRFID
         lstrCeros = StrDup(lintPrimerNumero, "0")
         lstrParteClave = Microsoft.VisualBasic.Left(pstrInicial, I - 1)
 
-        grdGrid.set_ColAlignment(1, 4)
+        grdGrid.set_ColAlignment(1, MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter)
 
         lintCantidad = Val(lblCantidad.Text)
         For I = plngFila To lintCantidad

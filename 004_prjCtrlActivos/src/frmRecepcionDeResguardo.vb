@@ -449,11 +449,11 @@ Class frmRecepcionDeResguardo
         grdGrid.Col = 14
         grdGrid.CellFontName = "Wingdings"
         grdGrid.CellFontSize = 14
-        grdGrid.CellAlignment = 4
+        grdGrid.CellAlignment = MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter
         grdGrid.Col = 15
         grdGrid.CellFontName = "Wingdings"
         grdGrid.CellFontSize = 14
-        grdGrid.CellAlignment = 4
+        grdGrid.CellAlignment = MSFlexGridLib.AlignmentSettings.flexAlignCenterCenter
     End Sub
 
     Sub plColorearItem(ByVal plngIndex As Long, ByVal pColor As System.Drawing.Color)

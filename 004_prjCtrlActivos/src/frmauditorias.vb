@@ -185,8 +185,8 @@ Friend Class frmauditorias
         grdGrid.set_ColWidth(10, 0)
         grdGrid.set_ColWidth(11, 1250)
 
-        grdGrid.set_ColAlignment(9, 1)
-        grdGrid.set_ColAlignment(10, 1)
+        grdGrid.set_ColAlignment(9, MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter)
+        grdGrid.set_ColAlignment(10, MSFlexGridLib.AlignmentSettings.flexAlignLeftCenter)
 
     End Sub
 
