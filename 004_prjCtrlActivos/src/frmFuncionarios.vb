@@ -249,7 +249,7 @@ Friend Class frmFuncionarios
         ' A blank row gives Val("") = 0, so nothing is deleted.
         If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then Exit Sub
 
-        Button = MsgBox("Esta seguro de que desea eliminar el registro: " & Chr(13) & Chr(10) _
+        Button = MsgBox("Esta seguro de que desea eliminar el registro: " & vbCrLf _
                 & grdGrid.get_TextMatrix(grdGrid.Row, 1) & " " & grdGrid.get_TextMatrix(grdGrid.Row, 2) & " " & grdGrid.get_TextMatrix(grdGrid.Row, 3), _
             MsgBoxStyle.Question + MsgBoxStyle.YesNo, _
             "Eliminar Registro")

@@ -174,7 +174,7 @@ Public Class frmHabitacion
 
 
         'Pedimos confirmacion
-        respuesta = MsgBox("Esta seguro de que desea eliminar el registro: " & Chr(13) & Chr(10) & grdGrid.get_TextMatrix(grdGrid.Row, 1), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Registro")
+        respuesta = MsgBox("Esta seguro de que desea eliminar el registro: " & vbCrLf & grdGrid.get_TextMatrix(grdGrid.Row, 1), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Registro")
 
         'Validamos que el usuario desee eliminar el registro
         If respuesta = MsgBoxResult.No Then Exit Sub

@@ -225,7 +225,7 @@ Public Class frmServiciosH
         If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then
             Exit Sub
         End If
-        pintResult = MsgBox("Esta seguro de que desea eliminar el registro: " + Chr(13) + Chr(10) + grdGrid.get_TextMatrix(grdGrid.Row, 1), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Registro")
+        pintResult = MsgBox("Esta seguro de que desea eliminar el registro: " + vbCrLf + grdGrid.get_TextMatrix(grdGrid.Row, 1), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Registro")
         If pintResult = MsgBoxResult.No Then
             Exit Sub
         End If
@@ -352,7 +352,7 @@ Public Class frmServiciosH
         If Val(grdGrid.get_TextMatrix(grdGrid.Row, 0)) = 0 Then
             Exit Sub
         End If
-        pintResult = MsgBox("Esta seguro de que desea cancelar el servicio solicitad en: " + Chr(13) + Chr(10) + grdGrid.get_TextMatrix(grdGrid.Row, 1) + Chr(13) + Chr(10) + "Del departamento: " + grdGrid.get_TextMatrix(grdGrid.Row, 2), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Registro")
+        pintResult = MsgBox("Esta seguro de que desea cancelar el servicio solicitad en: " + vbCrLf + grdGrid.get_TextMatrix(grdGrid.Row, 1) + vbCrLf + "Del departamento: " + grdGrid.get_TextMatrix(grdGrid.Row, 2), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eliminar Registro")
         If pintResult = MsgBoxResult.No Then
             Exit Sub
         End If
