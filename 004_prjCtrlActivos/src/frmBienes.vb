@@ -160,8 +160,7 @@ Partial Friend Class frmBienes
     Private Sub txtBusqueda_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBusqueda.KeyPress
         ' Enter in the search box runs the same search as the button.
         If e.KeyChar = ChrW(Keys.Enter) Then
-            Dim lArgs As New System.EventArgs()
-            cmdBusqueda_Click(sender, lArgs)
+            cmdBusqueda_Click(sender, New System.EventArgs())
         End If
     End Sub
 
