@@ -1,4 +1,0 @@
-Partial Class frmBienes
-    Inherits System.Windows.Forms.Form
-
-End Class
