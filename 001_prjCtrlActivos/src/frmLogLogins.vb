@@ -80,7 +80,7 @@ Public Class frmLogLogins
         End Try
     End Sub
 
-    Public Sub Consultafdsghr(ByVal consulta As String)
+    Public Sub ConsultarConCadena(ByVal consulta As String)
         Dim clase1 As New AccesoBD
         Dim cadenaConexion As String = ""
         Dim consultaSql As String = ""
