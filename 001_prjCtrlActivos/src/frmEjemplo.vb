@@ -203,18 +203,18 @@ Public Class frmEjemplo
                           ByVal FechaAd As String, ByVal Status As String, ByVal fechaRegistro As String, ByVal timeRegistro As String)
 
         Dim iDep As String = GetSetting("ControldeActivos", "General", "10001", " ")
-        Dim xdptid As String
+        Dim sQuery As String
 
         Dim RFIDIP As String
         RFIDIP = GetSetting("ControldeActivos", "General", "RFIDIP", " ")
         ' Values are positional, so their order must match the column order of tblregistro,
         ' including the four ' ' fillers. lfSql doubles quotes because each value goes inside a
         ' single-quoted literal.
-        xdptid = "insert into tblregistro Values ('" & lfSql(tag) & "','" & lfSql(descripcion) & "','" & lfSql(Marca) & "','" & lfSql(Modelo) & "','" & lfSql(NoSerie) & "','" & lfSql(UsuarioAsignado) & "','" & lfSql(Area) & "','" & lfSql(Ubicacion) & "','" & lfSql(CodigoEquipo) & "','" & lfSql(Factura) & "','" & lfSql(NoEdificio) & "','" & lfSql(NoPiso) & "','" & lfSql(FechaAd) & "','" & lfSql(Status) & "','" & lfSql(fechaRegistro) & "','" & lfSql(timeRegistro) & "','" & lfSql(RFIDIP) & "', ' ', ' ', ' ', ' ','" & lfSql(lblNombreEmpleado.Text) & "' )"
+        sQuery = "insert into tblregistro Values ('" & lfSql(tag) & "','" & lfSql(descripcion) & "','" & lfSql(Marca) & "','" & lfSql(Modelo) & "','" & lfSql(NoSerie) & "','" & lfSql(UsuarioAsignado) & "','" & lfSql(Area) & "','" & lfSql(Ubicacion) & "','" & lfSql(CodigoEquipo) & "','" & lfSql(Factura) & "','" & lfSql(NoEdificio) & "','" & lfSql(NoPiso) & "','" & lfSql(FechaAd) & "','" & lfSql(Status) & "','" & lfSql(fechaRegistro) & "','" & lfSql(timeRegistro) & "','" & lfSql(RFIDIP) & "', ' ', ' ', ' ', ' ','" & lfSql(lblNombreEmpleado.Text) & "' )"
         ' Verificar returns True when the same tag was already logged recently today, and then no
         ' row is written.
         If Verificar(tag, 0) = False Then
-            Call pfExecQuery(xdptid, Nothing)
+            Call pfExecQuery(sQuery, Nothing)
         End If
 
 
