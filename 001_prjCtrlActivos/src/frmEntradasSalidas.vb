@@ -55,7 +55,7 @@ Public Class frmEntradasSalidas
     ''' <summary>
     ''' Set to 1 by mdDatosZ when serierefri holds a tag; Timer2 consumes and resets it.
     ''' </summary>
-    Public vaal As Integer = 0
+    Public seriePendiente As Integer = 0
     Private Sub WinSockCliente_DatosRecibidos(ByVal datos As String) Handles RFID.DatosRecibidos
         'Create your private sub to handle the data (since this event handler /delegate is not on the GUI thread
         'you have to invoke the sub, using a delegate. Here I avoid that by simply creating a handler on the GUI thread
@@ -484,9 +484,9 @@ Public Class frmEntradasSalidas
                     serierefri = lfConvertirHexATxt(tag, True)
                     serierefri = serierefri.ToString
                     If serierefri.Trim.Length > 5 Then
-                        ' The UI is not touched here. Timer2 sees vaal = 1 and copies serierefri
+                        ' The UI is not touched here. Timer2 sees seriePendiente = 1 and copies serierefri
                         ' into TextBox1 on the UI thread.
-                        vaal = 1
+                        seriePendiente = 1
 
                         serierefri = serierefri
                     End If
@@ -1040,8 +1040,8 @@ Public Class frmEntradasSalidas
     ''' Picks up tags parsed in mdDatosZ and expires the duplicate list after 31 ticks.
     ''' </summary>
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        If vaal = 1 Then
-            vaal = 0
+        If seriePendiente = 1 Then
+            seriePendiente = 0
             TextBox1.Text = serierefri
         End If
 
