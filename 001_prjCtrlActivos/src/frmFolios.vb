@@ -699,7 +699,7 @@ Public Class frmFolios
             End If
         Next
         conc = conc & consulta
-        Dim red As String = pfExecQuery(conc, Nothing)
+        Dim resultado As String = pfExecQuery(conc, Nothing)
         MessageBox.Show("Facturados con éxito")
         Me.consulta()
     End Sub
@@ -994,9 +994,9 @@ a1:
         Next
         consulta = consulta.Replace("'", "''")
         Try
-            Dim sql33 As String
-            sql33 = "update tblFuncionarios set unpermiso = '" & consulta & "' where funId = " & userid & ""
-            Dim red As String = pfExecQuery(sql33, Nothing)
+            Dim sSqlPermiso As String
+            sSqlPermiso = "update tblFuncionarios set unpermiso = '" & consulta & "' where funId = " & userid & ""
+            Dim resultado As String = pfExecQuery(sSqlPermiso, Nothing)
 
         Catch ex As Exception
             MessageBox.Show("Error al insertar permiso")
