@@ -173,14 +173,14 @@ Public Class frmEntregas
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Try
-            Dim scnsult As String = ""
-            scnsult += " Select idEmpresas_entrega , nombre_empresa_entrega  "
-            scnsult += " From [tblEmpresas_entrega]  T1"
-            scnsult += " Left Outer Join"
-            scnsult += " tblBien T2"
-            scnsult += " ON   T1.idEmpresas_entrega  = T2.bieF_Area "
-            scnsult += " where T2.bieF_Area Is null"
-            Consultar(scnsult)
+            Dim sConsulta As String = ""
+            sConsulta += " Select idEmpresas_entrega , nombre_empresa_entrega  "
+            sConsulta += " From [tblEmpresas_entrega]  T1"
+            sConsulta += " Left Outer Join"
+            sConsulta += " tblBien T2"
+            sConsulta += " ON   T1.idEmpresas_entrega  = T2.bieF_Area "
+            sConsulta += " where T2.bieF_Area Is null"
+            Consultar(sConsulta)
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         End Try
