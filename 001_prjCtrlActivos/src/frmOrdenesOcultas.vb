@@ -170,16 +170,16 @@ Public Class frmOrdenesOcultas
             Try
                 Dim keyref As String = "1"
                 Dim i As Integer = 0
-                Dim flagx As Boolean = False
+                Dim encontrado As Boolean = False
                 For i = 0 To 10
                     keyref = getdato("SELECT idrefacciones as dato from tblRefacciones inner join tblrelacion on idrel=idrelacion where Descripcion = '" & textoSql(descripcioninventario) & "' and Linea = '" & textoSql(lineainventario) & "' and Modelo= '" & textoSql(modeloinventario) & "' and Marca= '" & textoSql(marcainventario) & "' and no_inventario = '" & textoSql(notag) & "'", "dato")
                     If Not keyref.Trim.Equals("-1") AndAlso keyref.Trim.Length > 0 Then
-                        flagx = True
+                        encontrado = True
                         Exit For
                     End If
 
                 Next
-                If Not flagx Then
+                If Not encontrado Then
                     MessageBox.Show("ocurrió un error con el inventario:" & notag & " valide si se encuentra en sus refacciones, en caso contrario vuelva a ingresar la entrada")
                     Continue For
                 End If
