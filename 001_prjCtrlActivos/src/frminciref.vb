@@ -133,11 +133,11 @@ Public Class frminciref
             ' applied stay applied. The new-row placeholder reads as unticked because
             ' CBool(Nothing) is False.
             For CC = 0 To Grid.Rows.Count - 1
-                Dim is1 = CBool(Grid.Item(0, CC).Value)
-                Dim is2 = CStr(Grid.Item(1, CC).Value)
-                Dim is3 = CStr(Grid.Item(2, CC).Value)
-                Dim is4 = CStr(Grid.Item(3, CC).Value)
-                Dim is5 = CStr(Grid.Item(4, CC).Value)
+                Dim marcado = CBool(Grid.Item(0, CC).Value)
+                Dim campo = CStr(Grid.Item(1, CC).Value)
+                Dim tag = CStr(Grid.Item(2, CC).Value)
+                Dim anterior = CStr(Grid.Item(3, CC).Value)
+                Dim nuevo = CStr(Grid.Item(4, CC).Value)
                 Dim isselected As Boolean = CBool(Grid.Item(0, CC).Value)
                 Dim strsql1 As String = ""
                 Dim strsql2 As String = ""
@@ -159,7 +159,7 @@ Public Class frminciref
                     Else
                         ' Runs only after the tblBien update passed. Matches by tag, anterior and
                         ' nuevo, so every row sharing those three values is marked.
-                        strsql1 = strsql1 & "UPDATE tblInsidencias set isrealizado = 1, IDAUTH = " & isUsr & " where tag  = '" & Replace(is3, "'", "''") & "' and anterior = '" & Replace(is4, "'", "''") & "' and nuevo = '" & Replace(is5, "'", "''") & "'"
+                        strsql1 = strsql1 & "UPDATE tblInsidencias set isrealizado = 1, IDAUTH = " & isUsr & " where tag  = '" & Replace(tag, "'", "''") & "' and anterior = '" & Replace(anterior, "'", "''") & "' and nuevo = '" & Replace(nuevo, "'", "''") & "'"
                         strsql1 = pfExecQuery(strsql1, Nothing)
 
                         If strsql1.Contains("0") Then
@@ -200,11 +200,11 @@ Public Class frminciref
         Try
 
             For CC = 0 To Grid.Rows.Count - 1
-                Dim is1 = CBool(Grid.Item(0, CC).Value)
-                Dim is2 = CStr(Grid.Item(1, CC).Value)
-                Dim is3 = CStr(Grid.Item(2, CC).Value)
-                Dim is4 = CStr(Grid.Item(3, CC).Value)
-                Dim is5 = CStr(Grid.Item(4, CC).Value)
+                Dim marcado = CBool(Grid.Item(0, CC).Value)
+                Dim campo = CStr(Grid.Item(1, CC).Value)
+                Dim tag = CStr(Grid.Item(2, CC).Value)
+                Dim anterior = CStr(Grid.Item(3, CC).Value)
+                Dim nuevo = CStr(Grid.Item(4, CC).Value)
                 Dim isselected As Boolean = CBool(Grid.Item(0, CC).Value)
                 Dim strsql1 As String = ""
 
@@ -212,7 +212,7 @@ Public Class frminciref
 
                     ' Same matching rule as Aplicar, but tblBien is left unchanged and IDAUTH is
                     ' not set.
-                    strsql1 = strsql1 & "UPDATE tblInsidencias set isrealizado = 1 where tag  = '" & Replace(is3, "'", "''") & "' and anterior = '" & Replace(is4, "'", "''") & "' and nuevo = '" & Replace(is5, "'", "''") & "'"
+                    strsql1 = strsql1 & "UPDATE tblInsidencias set isrealizado = 1 where tag  = '" & Replace(tag, "'", "''") & "' and anterior = '" & Replace(anterior, "'", "''") & "' and nuevo = '" & Replace(nuevo, "'", "''") & "'"
 
                     strsql1 = pfExecQuery(strsql1, Nothing)
 
