@@ -34,9 +34,8 @@ Public Class frmLogLogins
     End Sub
 
     Public Sub Consultar(ByVal consulta As String)
-        Dim str = consulta
         Dim connection As SqlClient.SqlConnection = mdlFunciones.pfAbrirConexionEx()
-        Dim adaptador1 As New SqlClient.SqlDataAdapter(str, connection)
+        Dim adaptador1 As New SqlClient.SqlDataAdapter(consulta, connection)
 
         'esta clase nos la da vb donde ira toda la informacion
         Dim dataset1 As New DataSet()
