@@ -22,7 +22,7 @@ Public Class frmhistrefa
         Dim conn As String = ""
         Dim sConsult As String = ""
         sConsult = consulta
-        sSQL = CStr(sConsult)
+        sSQL = sConsult
         conn = q.Cadena
         SDA = New SqlClient.SqlDataAdapter(sSQL, conn)
         Try
