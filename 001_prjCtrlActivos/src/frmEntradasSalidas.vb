@@ -482,13 +482,11 @@ Public Class frmEntradasSalidas
 
                     tag = cadenota.Substring(0, a)
                     serierefri = lfConvertirHexATxt(tag, True)
-                    serierefri = serierefri.ToString
                     If serierefri.Trim.Length > 5 Then
                         ' The UI is not touched here. Timer2 sees seriePendiente = 1 and copies serierefri
                         ' into TextBox1 on the UI thread.
                         seriePendiente = 1
 
-                        serierefri = serierefri
                     End If
 
                     cadenota = cadenota.Substring(a)
@@ -515,7 +513,6 @@ Public Class frmEntradasSalidas
                     tag = cadenota.Substring(0, a)
                     serierefri = lfConvertirHexATxt(tag, False)
                     If serierefri.Length > 10 Then
-                        serierefri = serierefri
                         ' The reader event may arrive off the UI thread, so the update is
                         ' marshalled when required.
                         If TextBox1.InvokeRequired Then

@@ -58,7 +58,6 @@ Public Class frmFolios
                 contador = contador + 1
             End If
         Next
-        consulta = consulta
         If flagSeleccion = 1 Then
             Return consulta & " )"
         Else
@@ -393,7 +392,6 @@ Public Class frmFolios
                 contador = contador + 1
             End If
         Next
-        consulta = consulta
         cargagrid(consulta)
         lblTotal.Text = "Total: " & Val(Grid.RowCount - 1).ToString
     End Sub

@@ -71,7 +71,6 @@ Public Class frmHistorialEntradas
                 contadoritems = contadoritems + 1
             End If
         Next
-        laborsales = laborsales
         '   1° si hay almenos 1 elemento seleccionado retorna el valor de laborsale
         '   2° si no hay elementos seleccionados retorna la palabra 'Error'
         Dim os As String 'orden de servicio
@@ -194,7 +193,6 @@ Public Class frmHistorialEntradas
                 contadoritems = contadoritems + 1
             End If
         Next
-        laborsales = laborsales
         If valor = 0 Then
             laborsales = " where guia = '-1'"
         End If
