@@ -47,7 +47,6 @@ Public Class frmFolios
         Dim flagSeleccion As Integer = 0
         For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
-            Dim sd = CBool(DataGridView1(0, i).Value)
             If CBool(DataGridView1(0, i).Value) Then
                 flagSeleccion = 1
                 If contador = 0 Then
@@ -381,7 +380,6 @@ Public Class frmFolios
         Dim flagSeleccion As Integer = 0
         For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
-            Dim sd = CBool(DataGridView1(0, i).Value)
             If CBool(DataGridView1(0, i).Value) Then
                 flagSeleccion = 1
                 If contador = 0 Then
@@ -686,7 +684,6 @@ Public Class frmFolios
         consulta = " where Folio = '"
         For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
-            Dim sd = CBool(DataGridView1(0, i).Value)
             If CBool(DataGridView1(0, i).Value) Then
                 If contador = 0 Then
                     consulta = consulta & DataGridView1(1, i).Value.ToString().Replace("'", "''") & "'"
@@ -1514,7 +1511,6 @@ a1:
         End Try
         For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
-            Dim sd = CBool(DataGridView1(0, i).Value)
             consulta = " where Folio = '"
             If CBool(DataGridView1(0, i).Value) Then
                 consulta = DataGridView1(1, i).Value.ToString
@@ -1797,7 +1793,6 @@ a1:
         End Try
         For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
-            Dim sd = CBool(DataGridView1(0, i).Value)
             consulta = " where Folio = '"
             If CBool(DataGridView1(0, i).Value) Then
                 consulta = DataGridView1(1, i).Value.ToString
