@@ -76,11 +76,11 @@ Public Class frmEdificio
     End Sub
     Public Sub Consultar(ByVal consulta As String)
         Dim catalogos As New AccesoBD()
-        Dim tabla1 As String = ""
+        Dim cadenaConexion As String = ""
         Dim cons1 As String = ""
         cons1 = consulta
-        tabla1 = catalogos.Cadena
-        Dim dat As New SqlDataAdapter(cons1, tabla1)
+        cadenaConexion = catalogos.Cadena
+        Dim dat As New SqlDataAdapter(cons1, cadenaConexion)
         'cargar en el DataGrid por medio de DataSet
         Dim ds As New DataSet
         Try
