@@ -637,7 +637,7 @@ Public Class frmEmpleados
             Me.Cursor = Cursors.WaitCursor
             Dim openDialog As New OpenFileDialog()
             Dim est, vent1, Gas As Integer
-            Dim Cues As String
+            Dim archivo As String
             Dim db As OleDbConnection
             Dim ds As DataSet
             Dim r As DataRow
@@ -653,9 +653,9 @@ Public Class frmEmpleados
             openDialog.Title = "Import data from Excel file"
 
             If openDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Cues = openDialog.FileName
+                archivo = openDialog.FileName
                 Application.DoEvents()
-                db = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; Data Source='" & Cues & " '; Extended Properties=Excel 8.0;")
+                db = New OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0; Data Source='" & archivo & " '; Extended Properties=Excel 8.0;")
 
                 ' The sheet must be named Funcionarios. Columns are used by position: 0 number, 1
                 ' name, 2 job, 3 mail.
