@@ -636,15 +636,15 @@ Public Class frmEmpleados
         Try
             Me.Cursor = Cursors.WaitCursor
             Dim openDialog As New OpenFileDialog()
-            Dim est, vent1, Gas As Integer
+            Dim est, errores, detectados As Integer
             Dim archivo As String
             Dim db As OleDbConnection
             Dim ds As DataSet
             Dim r As DataRow
 
             est = 0
-            vent1 = 0
-            Gas = 0
+            errores = 0
+            detectados = 0
 
             ' The workbook is read through the ACE OLE DB provider. The first sheet row is taken
             ' as column headers.
@@ -691,10 +691,10 @@ Public Class frmEmpleados
                         If strError.Contains("-") Then
                             est = est + 1
                         ElseIf strError.Contains("0") Then
-                            vent1 = vent1 + 1
+                            errores = errores + 1
                             MessageBox.Show("Error con no. empleado: " & r(0).ToString.Trim.ToUpper)
                         Else
-                            Gas = Gas + 1
+                            detectados = detectados + 1
                         End If
                     Else
                         Exit For
@@ -703,7 +703,7 @@ Public Class frmEmpleados
 
             End If
             ' This summary also shows, with zeros, when the file dialog is cancelled.
-            MessageBox.Show("Importación finalizado con éxito." & vbCrLf & "Detectados: " & Gas & vbCrLf & "Errores: " & vent1 & vbCrLf)
+            MessageBox.Show("Importación finalizado con éxito." & vbCrLf & "Detectados: " & detectados & vbCrLf & "Errores: " & errores & vbCrLf)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
             MessageBox.Show("Ha ocurrido un error al importar los datos " + ex.Message.ToString)
