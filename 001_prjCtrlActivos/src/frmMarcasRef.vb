@@ -114,7 +114,7 @@ Public Class frmMarcasRef
             Exit Sub
         End If
 
-        Dim mes As String
+        Dim resultado As String
 
 
         If txtNombre.Text.Trim.Length > 0 Then
@@ -142,10 +142,10 @@ Public Class frmMarcasRef
             End If
             ismod = False
             Try
-                mes = pfExecQuery(strsql2, Nothing)
+                resultado = pfExecQuery(strsql2, Nothing)
 
 
-                If mes.Contains("0") Then
+                If resultado.Contains("0") Then
                     MessageBox.Show("Datos no insertados")
                 Else
                     MessageBox.Show("Datos insertados correctamente!")
@@ -187,7 +187,7 @@ Public Class frmMarcasRef
             Exit Sub
         End If
 
-        Dim mes As String
+        Dim resultado As String
         'Base de datos
 
         If Val(lfGetDato("Select count(marca) as conteo from tblRelacion where marca = '" & Convert.ToString(txtNombre.Tag).Trim.Replace("'", "''") & "'", "conteo")) > 0 Then
@@ -201,10 +201,10 @@ Public Class frmMarcasRef
         strsql2 = "DELETE FROM tblMarcas_Ref where idmarcas_ref = '" & idselec & "'"
 
         Try
-            mes = pfExecQuery(strsql2, Nothing)
+            resultado = pfExecQuery(strsql2, Nothing)
 
 
-            If mes.Contains("0") Then
+            If resultado.Contains("0") Then
                 MessageBox.Show("Operación no realizada")
             Else
                 MessageBox.Show("Dato eliminado correctamente!")
