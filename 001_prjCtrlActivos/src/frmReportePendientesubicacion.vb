@@ -265,15 +265,15 @@ Public Class frmReportePendientesubicacion
         contenidoMsg = "Que tal buen dia, confirmo la recepcion de la siguiente guia: <br>"
 
         Dim total As Integer = 0
-        Dim huno As Integer = 0
+        Dim fila As Integer = 0
 
         total = Grid.RowCount - 1
-        huno = 0
-        ' huno runs from 0 to total, so ProgressBar1.Value never goes past this Maximum.
+        fila = 0
+        ' fila runs from 0 to total, so ProgressBar1.Value never goes past this Maximum.
         ProgressBar1.Maximum = total
         Dim atencion As String = ""
 
-        For huno = 0 To total
+        For fila = 0 To total
             Try
                 contenidoMsg = ""
                 contenidoMsg += "<table border=""2"" bordercolor=""#000000"" cellpadding=""3"" >"
@@ -284,7 +284,7 @@ Public Class frmReportePendientesubicacion
                 contenidoMsg += " <th bgcolor=""#006600"">PENDIENTES DE UBICACION</th>"
                 contenidoMsg += " </tr>"
 
-                idselec = Grid.Rows(huno).Cells("nombreUN").Value
+                idselec = Grid.Rows(fila).Cells("nombreUN").Value
 
 
                 Dim asunto As String = "Buen dia, agradecemos atienda los siguientes pendientes <br>"
@@ -292,14 +292,14 @@ Public Class frmReportePendientesubicacion
                 Dim nombre As String = "TortebexTrack notifica a: " & idselec
 
 
-                Dim asd As String = Grid.Rows(huno).Cells("Autorizacion_de_salida_Gerente").Value
+                Dim autorizacionSalida As String = Grid.Rows(fila).Cells("Autorizacion_de_salida_Gerente").Value
                 ' The mail loop reads columns by the aliases built in ubica():
                 ' Falta_salida_vigilancia_Ejecutivo and Pendientes_ubicacion. ubicat() names them
                 ' differently, so this button is hidden in the filtered mode. Renaming an alias in
                 ' ubica() means renaming it here too.
-                Dim fvd As String = Grid.Rows(huno).Cells("Falta_salida_vigilancia_Ejecutivo").Value
-                Dim ewr As String = Grid.Rows(huno).Cells("Autorizacion_Entrada_Gerente").Value
-                Dim sdfds As String = Grid.Rows(huno).Cells("Pendientes_ubicacion").Value
+                Dim faltaSalidaVigilancia As String = Grid.Rows(fila).Cells("Falta_salida_vigilancia_Ejecutivo").Value
+                Dim autorizacionEntrada As String = Grid.Rows(fila).Cells("Autorizacion_Entrada_Gerente").Value
+                Dim pendientesUbicacion As String = Grid.Rows(fila).Cells("Pendientes_ubicacion").Value
 
                 Dim sql As String = ""
                 sql = " select fun_mail,funNombre_Usuario,Nombre,NombreUN from tblusuarios inner join tblPerfiles on tblPerfiles.idPerfil = tblUsuarios.idperfil inner join tblUnidadNegocio "
@@ -310,10 +310,10 @@ Public Class frmReportePendientesubicacion
 
                 Dim datos As String = ""
                 datos += " <tr>"
-                datos = datos + " <td>" & asd & "</td> "
-                datos = datos + " <td>" & fvd & "</td>"
-                datos = datos + " <td>" & ewr & "</td>"
-                datos = datos + " <td>" & sdfds & "</td>"
+                datos = datos + " <td>" & autorizacionSalida & "</td> "
+                datos = datos + " <td>" & faltaSalidaVigilancia & "</td>"
+                datos = datos + " <td>" & autorizacionEntrada & "</td>"
+                datos = datos + " <td>" & pendientesUbicacion & "</td>"
 
                 datos += " </tr>"
 
@@ -360,7 +360,7 @@ Public Class frmReportePendientesubicacion
 
                 End If
 
-                ProgressBar1.Value = huno
+                ProgressBar1.Value = fila
             Catch exc As Exception
             End Try
 
