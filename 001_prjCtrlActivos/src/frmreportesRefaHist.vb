@@ -357,54 +357,54 @@ Public Class frmreportesRefaHist
         Consultar(sql1)
     End Sub
     Sub entradas()
-        Dim aer1 As String = "  select tblrelacion.clave,linea,tblrelacion.modelo_terminal,tbldetalles_guia.cantidad,descripcion,marca,modelo,serie,nombre_condicion as Condicion_Actual,Condicion_Entrada,estado as observaciones,nombre as posicion,tbldetalles_guia.fecha as fecha_entrada,tblRefacciones.aviso,"
-        aer1 += " (select top 1 nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as origen,"
-        aer1 += " (select top 1 motivo_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Orden,"
-        aer1 += " (select top 1 aviso_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Aviso,"
+        Dim consulta As String = "  select tblrelacion.clave,linea,tblrelacion.modelo_terminal,tbldetalles_guia.cantidad,descripcion,marca,modelo,serie,nombre_condicion as Condicion_Actual,Condicion_Entrada,estado as observaciones,nombre as posicion,tbldetalles_guia.fecha as fecha_entrada,tblRefacciones.aviso,"
+        consulta += " (select top 1 nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as origen,"
+        consulta += " (select top 1 motivo_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Orden,"
+        consulta += " (select top 1 aviso_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Aviso,"
 
-        aer1 += " (select top 1 idnuevaentrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as idnuevaentrada from tblRefacciones"
-        aer1 += " left join tblrelacion on idrelacion = idrel"
-        aer1 += " inner join tblPosiciones on idposiciones = idalmacen"
-        aer1 += " inner join tblCondiciones on idcondiciones = idcondicion"
-        aer1 += " INNER JOIN tbldetalles_guia on idref = idRefacciones"
-        aer1 += " where estado_ref=0"
-        aer1 = ""
+        consulta += " (select top 1 idnuevaentrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as idnuevaentrada from tblRefacciones"
+        consulta += " left join tblrelacion on idrelacion = idrel"
+        consulta += " inner join tblPosiciones on idposiciones = idalmacen"
+        consulta += " inner join tblCondiciones on idcondiciones = idcondicion"
+        consulta += " INNER JOIN tbldetalles_guia on idref = idRefacciones"
+        consulta += " where estado_ref=0"
+        consulta = ""
         Dim aumsql As String = " (select top 1 idnuevaentrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as idnuevaentrada"
-        aer1 = "  select 'ENTRADA GENERAL' AS TIPO ," & aumsql & ", tbldetalles_guia.fecha as fecha_entrada,tblrelacion.clave,linea, tblrelacion.modelo_terminal,No_inventario,tbldetalles_guia.cantidad,"
-        aer1 += " (select top 1 nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as origen,"
-        aer1 += " descripcion,marca,modelo,serie,"
-        aer1 += " motivo_entrada  as Orden,"
-        aer1 += " nombre_condicion as Condicion_Actual,Condicion_Entrada,tblRefacciones.estado as observaciones,nombre as posicion,"
-        aer1 += " (select top 1 aviso_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Aviso"
-        aer1 += " ,(select top 1 tblnuevaentrada.guia from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Guia"
-        aer1 += " ,(select top 1 nombre_empresa_entrega from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Empresa"
-        aer1 += " from tblRefacciones left join tblrelacion on idrelacion = idrel"
-        aer1 += " inner join tblPosiciones on idposiciones = idalmacen"
-        aer1 += " inner join tblCondiciones on idcondiciones = idcondicion"
-        aer1 += " INNER JOIN tbldetalles_guia on idref = idRefacciones"
-        aer1 += " where estado_ref=0"
-        aer1 += " and tbldetalles_guia.fecha>=" & FechaSQLinicio(dti.Value) & " and tbldetalles_guia.fecha<=" & FechaSQLfin(dtf.Value)
-        aer1 += " union all "
-        aer1 += " select 'ENTRADA MANTENIMIENTO' AS TIPO ,folio_registro as Folio_Manto,tblsalidas_manto_ref.fecha_regreso,tblrelacion.clave,linea,tblrelacion.modelo_terminal,no_inventario,'1' as cantidad, "
-        aer1 += " (select top 1 nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as origen, "
-        aer1 += " descripcion,marca,modelo,serie, "
-        aer1 += " (select top 1 motivo_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Orden,"
-        aer1 += " C1.nombre_condicion AS Condicion_Actual,C2.nombre_condicion AS Condicion_Entrada,tblRefacciones.estado as observaciones,nombre as posicion,"
-        aer1 += " (select top 1 aviso_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Aviso"
-        aer1 += " ,(select top 1 tblnuevaentrada.guia from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Guia"
-        aer1 += " ,(select top 1 nombre_empresa_entrega from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Empresa"
-        aer1 += " from tblRefacciones"
-        aer1 += " inner join tblcondiciones c1 on C1.idcondiciones= idcondicion"
-        aer1 += " inner join tblposiciones on idposiciones = idalmacen "
-        aer1 += " left join tblrelacion on idrelacion = idrel "
-        aer1 += " inner join tblsalidas_manto_ref on tblsalidas_manto_ref.idref = idRefacciones "
-        aer1 += " inner join tblorigenes or2 on or2.idorigenes = tblsalidas_manto_ref.iddestino "
-        aer1 += " inner join tblcondiciones c2 on C2.idcondiciones= idcondicion_regreso"
-        aer1 += " where tblsalidas_manto_ref.estado=2 "
-        aer1 += " and tblsalidas_manto_ref.fecha_regreso>=" & FechaSQLinicio(dti.Value) & " and tblsalidas_manto_ref.fecha_regreso<=" & FechaSQLfin(dtf.Value)
+        consulta = "  select 'ENTRADA GENERAL' AS TIPO ," & aumsql & ", tbldetalles_guia.fecha as fecha_entrada,tblrelacion.clave,linea, tblrelacion.modelo_terminal,No_inventario,tbldetalles_guia.cantidad,"
+        consulta += " (select top 1 nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as origen,"
+        consulta += " descripcion,marca,modelo,serie,"
+        consulta += " motivo_entrada  as Orden,"
+        consulta += " nombre_condicion as Condicion_Actual,Condicion_Entrada,tblRefacciones.estado as observaciones,nombre as posicion,"
+        consulta += " (select top 1 aviso_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Aviso"
+        consulta += " ,(select top 1 tblnuevaentrada.guia from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Guia"
+        consulta += " ,(select top 1 nombre_empresa_entrega from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Empresa"
+        consulta += " from tblRefacciones left join tblrelacion on idrelacion = idrel"
+        consulta += " inner join tblPosiciones on idposiciones = idalmacen"
+        consulta += " inner join tblCondiciones on idcondiciones = idcondicion"
+        consulta += " INNER JOIN tbldetalles_guia on idref = idRefacciones"
+        consulta += " where estado_ref=0"
+        consulta += " and tbldetalles_guia.fecha>=" & FechaSQLinicio(dti.Value) & " and tbldetalles_guia.fecha<=" & FechaSQLfin(dtf.Value)
+        consulta += " union all "
+        consulta += " select 'ENTRADA MANTENIMIENTO' AS TIPO ,folio_registro as Folio_Manto,tblsalidas_manto_ref.fecha_regreso,tblrelacion.clave,linea,tblrelacion.modelo_terminal,no_inventario,'1' as cantidad, "
+        consulta += " (select top 1 nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as origen, "
+        consulta += " descripcion,marca,modelo,serie, "
+        consulta += " (select top 1 motivo_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Orden,"
+        consulta += " C1.nombre_condicion AS Condicion_Actual,C2.nombre_condicion AS Condicion_Entrada,tblRefacciones.estado as observaciones,nombre as posicion,"
+        consulta += " (select top 1 aviso_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Aviso"
+        consulta += " ,(select top 1 tblnuevaentrada.guia from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Guia"
+        consulta += " ,(select top 1 nombre_empresa_entrega from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Empresa"
+        consulta += " from tblRefacciones"
+        consulta += " inner join tblcondiciones c1 on C1.idcondiciones= idcondicion"
+        consulta += " inner join tblposiciones on idposiciones = idalmacen "
+        consulta += " left join tblrelacion on idrelacion = idrel "
+        consulta += " inner join tblsalidas_manto_ref on tblsalidas_manto_ref.idref = idRefacciones "
+        consulta += " inner join tblorigenes or2 on or2.idorigenes = tblsalidas_manto_ref.iddestino "
+        consulta += " inner join tblcondiciones c2 on C2.idcondiciones= idcondicion_regreso"
+        consulta += " where tblsalidas_manto_ref.estado=2 "
+        consulta += " and tblsalidas_manto_ref.fecha_regreso>=" & FechaSQLinicio(dti.Value) & " and tblsalidas_manto_ref.fecha_regreso<=" & FechaSQLfin(dtf.Value)
 
 
-        aer1 = ""
+        consulta = ""
 
 
         ' Only this final query is run; it unions general entries (filtered on
@@ -412,31 +412,31 @@ Public Class frmreportesRefaHist
         ' fecha_regreso). Columns line up by position, so for maintenance rows the idnuevaentrada
         ' column holds idsalidas_manto_ref and iddetalles_guia holds ''. Grid_RowEnter reads that
         ' '' into iden, so btnmotivo only acts on general-entry rows.
-        aer1 += " Select 'ENTRADA GENERAL' AS TIPO,idnuevaentrada,tbldetalles_guia.fecha,tblRefacciones.clave,linea,tblrelacion.modelo_terminal,no_inventario,tbldetalles_guia.cantidad,"
-        aer1 += "  descripcion, marca, modelo, serie, tbldetalles_guia.motivo_entrada,or1.nombre_origen,tbldetalles_guia.cerrado as Detalles , tblCondiciones.nombre_condicion As Condicion_Actual,"
-        aer1 += " Condicion_Entrada, tblRefacciones.estado as Observaciones, tblPosiciones.nombre, Aviso, tblnuevaentrada.guia, nombre_empresa_entrega As Empresa_Proveedor,'NA' AS Recibe"
-        aer1 += " ,tblnuevaentrada.fecha as fecha_llegada__Salida_Manto,tblnuevaentrada.fecha_apertura as fecha_Apertura__Entrada_Manto,'' AS Comentarios_Regreso_Manto,iddetalles_guia, '' As Reparador"
-        aer1 += " From [JalvofenBD].[dbo].[tbldetalles_guia]"
-        aer1 += " INNER Join tblnuevaentrada ON idnuevaentrada = identrada "
-        aer1 += "INNER JOIN tblRefacciones on idref = idRefacciones "
-        aer1 += " inner join tblrelacion on idrelacion = idrel "
-        aer1 += " inner join tblPosiciones on idposiciones = idalmacen "
-        aer1 += " inner join tblCondiciones on idcondiciones = tblRefacciones.idcondicion "
-        aer1 += " inner join tblorigenes OR1 on idorigenes = tblnuevaentrada.idorigen inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa"
-        aer1 += " where tbldetalles_guia.fecha >= " & FechaSQLinicio(dti.Value) & "  and tbldetalles_guia.fecha<= " & FechaSQLfin(dtf.Value) & " "
-        aer1 += " union all SELECT"
-        aer1 += " 'ENTRADA MANTENIMIENTO' AS TIPO,idsalidas_manto_ref,fecha_entrada,tblRefacciones.clave,linea,tblrelacion.modelo_terminal,no_inventario,'1',"
-        aer1 += " descripcion,marca,modelo,serie,CONCAT('FOLIO:',tblsalidas_manto_ref.folio_registro),or1.nombre_origen,'',C1.nombre_condicion as Condicion_Actual,"
-        aer1 += " C2.nombre_condicion, tblRefacciones.estado as Observaciones, tblPosiciones.nombre, Aviso, guia, or1.nombre_origen, recibe"
-        aer1 += " ,fecha_entrega as fecha_llegada__Salida_Manto,fecha_regreso as fecha_Apertura__Entrada_Manto, comentarios_recepcion AS Comentarios_Regreso_Manto,'',tblreparadores.nombre AS Reparador"
-        aer1 += " From tblsalidas_manto_ref  INNER Join tblRefacciones On idref = idRefacciones  left Join tblrelacion On idrelacion = idrel  inner Join tblPosiciones On idposiciones = idalmacen  inner Join tblCondiciones C1 on C1.idcondiciones = tblsalidas_manto_ref.idcondicion inner Join tblCondiciones C2 on C2.idcondiciones = tblsalidas_manto_ref.idcondicion_regreso inner Join tblorigenes OR1 on idorigenes = tblsalidas_manto_ref.iddestino left join tblreparadores on tblreparadores.idreparador = tblsalidas_manto_ref.idrepara "
-        aer1 += " Where tblsalidas_manto_ref.estado = 2 And tblsalidas_manto_ref.fecha_regreso >= " & FechaSQLinicio(dti.Value) & "  and tblsalidas_manto_ref.fecha_regreso<= " & FechaSQLfin(dtf.Value)
+        consulta += " Select 'ENTRADA GENERAL' AS TIPO,idnuevaentrada,tbldetalles_guia.fecha,tblRefacciones.clave,linea,tblrelacion.modelo_terminal,no_inventario,tbldetalles_guia.cantidad,"
+        consulta += "  descripcion, marca, modelo, serie, tbldetalles_guia.motivo_entrada,or1.nombre_origen,tbldetalles_guia.cerrado as Detalles , tblCondiciones.nombre_condicion As Condicion_Actual,"
+        consulta += " Condicion_Entrada, tblRefacciones.estado as Observaciones, tblPosiciones.nombre, Aviso, tblnuevaentrada.guia, nombre_empresa_entrega As Empresa_Proveedor,'NA' AS Recibe"
+        consulta += " ,tblnuevaentrada.fecha as fecha_llegada__Salida_Manto,tblnuevaentrada.fecha_apertura as fecha_Apertura__Entrada_Manto,'' AS Comentarios_Regreso_Manto,iddetalles_guia, '' As Reparador"
+        consulta += " From [JalvofenBD].[dbo].[tbldetalles_guia]"
+        consulta += " INNER Join tblnuevaentrada ON idnuevaentrada = identrada "
+        consulta += "INNER JOIN tblRefacciones on idref = idRefacciones "
+        consulta += " inner join tblrelacion on idrelacion = idrel "
+        consulta += " inner join tblPosiciones on idposiciones = idalmacen "
+        consulta += " inner join tblCondiciones on idcondiciones = tblRefacciones.idcondicion "
+        consulta += " inner join tblorigenes OR1 on idorigenes = tblnuevaentrada.idorigen inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa"
+        consulta += " where tbldetalles_guia.fecha >= " & FechaSQLinicio(dti.Value) & "  and tbldetalles_guia.fecha<= " & FechaSQLfin(dtf.Value) & " "
+        consulta += " union all SELECT"
+        consulta += " 'ENTRADA MANTENIMIENTO' AS TIPO,idsalidas_manto_ref,fecha_entrada,tblRefacciones.clave,linea,tblrelacion.modelo_terminal,no_inventario,'1',"
+        consulta += " descripcion,marca,modelo,serie,CONCAT('FOLIO:',tblsalidas_manto_ref.folio_registro),or1.nombre_origen,'',C1.nombre_condicion as Condicion_Actual,"
+        consulta += " C2.nombre_condicion, tblRefacciones.estado as Observaciones, tblPosiciones.nombre, Aviso, guia, or1.nombre_origen, recibe"
+        consulta += " ,fecha_entrega as fecha_llegada__Salida_Manto,fecha_regreso as fecha_Apertura__Entrada_Manto, comentarios_recepcion AS Comentarios_Regreso_Manto,'',tblreparadores.nombre AS Reparador"
+        consulta += " From tblsalidas_manto_ref  INNER Join tblRefacciones On idref = idRefacciones  left Join tblrelacion On idrelacion = idrel  inner Join tblPosiciones On idposiciones = idalmacen  inner Join tblCondiciones C1 on C1.idcondiciones = tblsalidas_manto_ref.idcondicion inner Join tblCondiciones C2 on C2.idcondiciones = tblsalidas_manto_ref.idcondicion_regreso inner Join tblorigenes OR1 on idorigenes = tblsalidas_manto_ref.iddestino left join tblreparadores on tblreparadores.idreparador = tblsalidas_manto_ref.idrepara "
+        consulta += " Where tblsalidas_manto_ref.estado = 2 And tblsalidas_manto_ref.fecha_regreso >= " & FechaSQLinicio(dti.Value) & "  and tblsalidas_manto_ref.fecha_regreso<= " & FechaSQLfin(dtf.Value)
 
 
 
 
 
-        Consultar(aer1)
+        Consultar(consulta)
     End Sub
     ''' <summary>
     ''' Dias_con_proveedor counts day boundaries between fecha_entrega and now. Delivered on the
@@ -524,9 +524,9 @@ Public Class frmreportesRefaHist
     ''' ACTIVA.
     ''' </summary>
     Private Sub salida_salas()
-        Dim ass As String = ""
-        ass = ""
-        ass &= "" & _
+        Dim consulta As String = ""
+        consulta = ""
+        consulta &= "" & _
         "   SELECT" & vbCrLf & _
         "" & vbCrLf & _
         "" & vbCrLf & _
@@ -557,16 +557,16 @@ Public Class frmreportesRefaHist
 "  inner join tblPosiciones on idposiciones = idalmacen   " & vbCrLf & _
 "" & vbCrLf & _
 ""
-        ass &= " where [tblSolicitudes_Ref].fecha_Asignacion>=" & FechaSQLinicio(dti.Value) & " and [tblSolicitudes_Ref].fecha_Asignacion<=" & FechaSQLfin(dtf.Value)
-        ass &= " union all"
-        ass &= " select Folio_n,tblSalidas_salas.fecha as Fecha_Salida,Linea,'','N/A','N/A',CAST(cantidad AS VARCHAR(10)) as cantidad,Descripcion,Marca,Modelo,Serie,'','',"
-        ass &= "  tblEmpresas_entrega.nombre_empresa_entrega as Empresa_Salida,tblSalidas_salas.guia as Guia_salida,'N/A','','','',''"
-        ass &= " from tblnoinv inner join tblSalidas_salas on folio= Folio_n inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa "
-        ass &= " where tblSalidas_salas.fecha>=" & FechaSQLinicio(dti.Value) & " and tblSalidas_salas.fecha<=" & FechaSQLfin(dtf.Value)
+        consulta &= " where [tblSolicitudes_Ref].fecha_Asignacion>=" & FechaSQLinicio(dti.Value) & " and [tblSolicitudes_Ref].fecha_Asignacion<=" & FechaSQLfin(dtf.Value)
+        consulta &= " union all"
+        consulta &= " select Folio_n,tblSalidas_salas.fecha as Fecha_Salida,Linea,'','N/A','N/A',CAST(cantidad AS VARCHAR(10)) as cantidad,Descripcion,Marca,Modelo,Serie,'','',"
+        consulta &= "  tblEmpresas_entrega.nombre_empresa_entrega as Empresa_Salida,tblSalidas_salas.guia as Guia_salida,'N/A','','','',''"
+        consulta &= " from tblnoinv inner join tblSalidas_salas on folio= Folio_n inner join tblEmpresas_entrega on idEmpresas_entrega = idempresa "
+        consulta &= " where tblSalidas_salas.fecha>=" & FechaSQLinicio(dti.Value) & " and tblSalidas_salas.fecha<=" & FechaSQLfin(dtf.Value)
 
 
 
-        Consultar(ass)
+        Consultar(consulta)
     End Sub
 
     ''' <summary>
@@ -574,16 +574,16 @@ Public Class frmreportesRefaHist
     ''' relation do not appear.
     ''' </summary>
     Private Sub cambiosgen()
-        Dim acom As String = ""
-        acom += "    select tblrelacion.modelo_terminal, NO_inventario,[cambio],[dato_anterior],[dato_nuevo],fecha"
-        acom += "   from tblRefacciones"
-        acom += "  inner join tblrelacion on idrelacion = idrel"
-        acom += "  inner join tblPosiciones on idposiciones = idalmacen"
-        acom += "  inner join tblCondiciones on idcondiciones = idcondicion"
-        acom += "  inner join tblLogRefacciones on idrefaccion = idRefacciones"
-        acom += "  where "
-        acom += "  fecha>=" & FechaSQLinicio(dti.Value) & " and fecha<=" & FechaSQLfin(dtf.Value)
-        Consultar(acom)
+        Dim consulta As String = ""
+        consulta += "    select tblrelacion.modelo_terminal, NO_inventario,[cambio],[dato_anterior],[dato_nuevo],fecha"
+        consulta += "   from tblRefacciones"
+        consulta += "  inner join tblrelacion on idrelacion = idrel"
+        consulta += "  inner join tblPosiciones on idposiciones = idalmacen"
+        consulta += "  inner join tblCondiciones on idcondiciones = idcondicion"
+        consulta += "  inner join tblLogRefacciones on idrefaccion = idRefacciones"
+        consulta += "  where "
+        consulta += "  fecha>=" & FechaSQLinicio(dti.Value) & " and fecha<=" & FechaSQLfin(dtf.Value)
+        Consultar(consulta)
     End Sub
     ''' <summary>
     ''' Set by Grid_RowEnter from a "folio" column and cleared on each report run, so printing needs
@@ -674,20 +674,20 @@ Public Class frmreportesRefaHist
 
     End Sub
     Private Sub entradash()
-        Dim acv As String = "  select idRefacciones,tblrelacion.clave,linea, tblrelacion.modelo_terminal,No_inventario,cantidad,descripcion,marca,modelo,serie,nombre_condicion,nombre as posicion,fecha_entrada,"
-        acv += " (select top 1 nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as origen,"
-        acv += " (select top 1 motivo_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Orden,"
-        acv += " (select top 1 aviso_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Aviso,"
-        acv += " (select top 1 iddetalles_guia from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as iddetalles_guia,"
-        acv += " (select top 1 idnuevaentrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as idnuevaentrada from tblRefacciones"
-        acv += " left join tblrelacion on idrelacion = idrel"
-        acv += " inner join tblPosiciones on idposiciones = idalmacen"
-        acv += " inner join tblCondiciones on idcondiciones = idcondicion"
-        acv += " where No_inventario='" & txttag.Text.Trim.ToUpper.Replace("'", "''") & "'"
-        Consultarh(acv)
+        Dim consulta As String = "  select idRefacciones,tblrelacion.clave,linea, tblrelacion.modelo_terminal,No_inventario,cantidad,descripcion,marca,modelo,serie,nombre_condicion,nombre as posicion,fecha_entrada,"
+        consulta += " (select top 1 nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as origen,"
+        consulta += " (select top 1 motivo_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Orden,"
+        consulta += " (select top 1 aviso_entrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as Aviso,"
+        consulta += " (select top 1 iddetalles_guia from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as iddetalles_guia,"
+        consulta += " (select top 1 idnuevaentrada from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones  order by tbldetalles_guia.fecha desc) as idnuevaentrada from tblRefacciones"
+        consulta += " left join tblrelacion on idrelacion = idrel"
+        consulta += " inner join tblPosiciones on idposiciones = idalmacen"
+        consulta += " inner join tblCondiciones on idcondiciones = idcondicion"
+        consulta += " where No_inventario='" & txttag.Text.Trim.ToUpper.Replace("'", "''") & "'"
+        Consultarh(consulta)
     End Sub
     Sub salida_salash()
-        Dim asx As String = "  SELECT" & vbCrLf & _
+        Dim consulta As String = "  SELECT" & vbCrLf & _
 "" & vbCrLf & _
 "" & vbCrLf & _
 "" & vbCrLf & _
@@ -716,8 +716,8 @@ Public Class frmreportesRefaHist
 "    left join tblrelacion on idrelacion = idrel  " & vbCrLf & _
 "  inner join tblPosiciones on idposiciones = idalmacen   "
 
-        asx &= " where No_inventario='" & txttag.Text.Trim.ToUpper.Replace("'", "''") & "'"
-        Consultarh(asx)
+        consulta &= " where No_inventario='" & txttag.Text.Trim.ToUpper.Replace("'", "''") & "'"
+        Consultarh(consulta)
     End Sub
     Private Sub salida_mantosh()
         Dim consulta As String = "  select idrefacciones ,idsalidas_manto_ref,DATEDIFF(day,fecha_entrega," & FechaSQL(Now) & ") as Dias_con_proveedor, or2.nombre_origen destino_mantenimiento,tblorigenes.nombre_origen as Origen,"
@@ -843,12 +843,12 @@ Public Class frmreportesRefaHist
     ''' matching user, leaving Responsable null.
     ''' </summary>
     Sub cambiosol()
-        Dim adasxh As String = "  SELECT  tblsolicitudes_ref.motivo as Orden,tblcambiosol.fecha_registro,funNombre_Usuario as Responsable, tblrelacion.linea,tblrelacion.modelo_terminal,r2.no_inventario as Nuevo,r1.no_inventario as Anterior,tblrelacion.descripcion,tblcambiosol.[motivo_cambio]"
-        adasxh &= " FROM [JalvofenBD].[dbo].[tblcambiosol] left join tblFuncionarios on funId = iduser inner join tblRefacciones r1 on idrefant = r1.idRefacciones"
-        adasxh &= " inner join tblRefacciones r2 on idrefnew  = r2.idRefacciones inner join tblrelacion on r1.idrel = idrelacion INNER JOIN tblsolicitudes_ref on idsolicitudes_ref=idsol"
-        adasxh &= " where tblcambiosol.fecha_registro>=" & FechaSQLinicio(dti.Value) & " and tblcambiosol.fecha_registro<=" & FechaSQLfin(dtf.Value)
+        Dim consulta As String = "  SELECT  tblsolicitudes_ref.motivo as Orden,tblcambiosol.fecha_registro,funNombre_Usuario as Responsable, tblrelacion.linea,tblrelacion.modelo_terminal,r2.no_inventario as Nuevo,r1.no_inventario as Anterior,tblrelacion.descripcion,tblcambiosol.[motivo_cambio]"
+        consulta &= " FROM [JalvofenBD].[dbo].[tblcambiosol] left join tblFuncionarios on funId = iduser inner join tblRefacciones r1 on idrefant = r1.idRefacciones"
+        consulta &= " inner join tblRefacciones r2 on idrefnew  = r2.idRefacciones inner join tblrelacion on r1.idrel = idrelacion INNER JOIN tblsolicitudes_ref on idsolicitudes_ref=idsol"
+        consulta &= " where tblcambiosol.fecha_registro>=" & FechaSQLinicio(dti.Value) & " and tblcambiosol.fecha_registro<=" & FechaSQLfin(dtf.Value)
 
-        Consultar(adasxh)
+        Consultar(consulta)
     End Sub
 
     ''' <summary>
@@ -860,20 +860,20 @@ Public Class frmreportesRefaHist
         Consultarh(conagru)
     End Sub
     Private Sub cambiosh()
-        Dim haction As String = ""
-        haction += "    select (IIF(tblconversion.estado=1,'ATENDIDA','NO ATENDIDA')) AS estado,NO_inventario,linea,descripcion,marca,modelo,serie,nombre_condicion,nombre as posicion,cantidad,fecha_entrada,(select nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones) as origen "
-        haction += "   from tblRefacciones"
-        haction += "  left join tblrelacion on idrelacion = idrel"
-        haction += "  inner join tblPosiciones on idposiciones = idalmacen"
-        haction += "  inner join tblCondiciones on idcondiciones = idcondicion"
-        haction += "  inner join tblconversion on idref = idRefacciones"
-        haction += "  where "
-        haction += "  No_inventario='" & txttag.Text.Trim.ToUpper.Replace("'", "''") & "'"
-        Consultarh(haction)
+        Dim consulta As String = ""
+        consulta += "    select (IIF(tblconversion.estado=1,'ATENDIDA','NO ATENDIDA')) AS estado,NO_inventario,linea,descripcion,marca,modelo,serie,nombre_condicion,nombre as posicion,cantidad,fecha_entrada,(select nombre_origen from [tbldetalles_guia] inner join [tblnuevaentrada] on idnuevaentrada = identrada  inner join tblorigenes on idorigenes = idorigen where idref = idrefacciones) as origen "
+        consulta += "   from tblRefacciones"
+        consulta += "  left join tblrelacion on idrelacion = idrel"
+        consulta += "  inner join tblPosiciones on idposiciones = idalmacen"
+        consulta += "  inner join tblCondiciones on idcondiciones = idcondicion"
+        consulta += "  inner join tblconversion on idref = idRefacciones"
+        consulta += "  where "
+        consulta += "  No_inventario='" & txttag.Text.Trim.ToUpper.Replace("'", "''") & "'"
+        Consultarh(consulta)
     End Sub
     Private Sub hisbaja()
-        Dim chish As String = "    select NO_inventario,'BAJA',detalles_baja ,acta_baja ,fecha_baja"
-        chish &= vbCrLf & _
+        Dim consulta As String = "    select NO_inventario,'BAJA',detalles_baja ,acta_baja ,fecha_baja"
+        consulta &= vbCrLf & _
                 "" & vbCrLf & _
 "          from tblRefacciones" & vbCrLf & _
 "         left join tblrelacion on idrelacion = idrel" & vbCrLf & _
@@ -887,16 +887,16 @@ Public Class frmreportesRefaHist
 
     End Sub
     Private Sub cambiosgenh()
-        Dim acom As String = ""
-        acom += "    select NO_inventario,[cambio],[dato_anterior],[dato_nuevo],fecha"
-        acom += "   from tblRefacciones"
-        acom += "  left join tblrelacion on idrelacion = idrel"
-        acom += "  inner join tblPosiciones on idposiciones = idalmacen"
-        acom += "  inner join tblCondiciones on idcondiciones = idcondicion"
-        acom += "  inner join tblLogRefacciones on idrefaccion = idRefacciones"
-        acom += "  where "
-        acom += "  No_inventario='" & txttag.Text.Trim.ToUpper.Replace("'", "''") & "'"
-        Consultarh(acom)
+        Dim consulta As String = ""
+        consulta += "    select NO_inventario,[cambio],[dato_anterior],[dato_nuevo],fecha"
+        consulta += "   from tblRefacciones"
+        consulta += "  left join tblrelacion on idrelacion = idrel"
+        consulta += "  inner join tblPosiciones on idposiciones = idalmacen"
+        consulta += "  inner join tblCondiciones on idcondiciones = idcondicion"
+        consulta += "  inner join tblLogRefacciones on idrefaccion = idRefacciones"
+        consulta += "  where "
+        consulta += "  No_inventario='" & txttag.Text.Trim.ToUpper.Replace("'", "''") & "'"
+        Consultarh(consulta)
     End Sub
 
     ''' <summary>
