@@ -39,12 +39,12 @@ Public Class frmSolicitar
         Catch ex As Exception
 
         End Try
-        Dim conskl As String
+        Dim consultaSolicitudes As String
         Try
             ' Rows with estado 0 are the requests without a reserved part.
-            conskl = "  select  linea,descripcion,cant,Fecha_Registro,nombre_origen as Destino,motivo,comentarios,Folio_Laboratorio" & _
+            consultaSolicitudes = "  select  linea,descripcion,cant,Fecha_Registro,nombre_origen as Destino,motivo,comentarios,Folio_Laboratorio" & _
             " from tblSolicitudes_Ref inner join tblorigenes on idorigenes = idDestino where estado =0"
-            Consultar(conskl)
+            Consultar(consultaSolicitudes)
         Catch ex As Exception
 
         End Try
@@ -272,14 +272,14 @@ Public Class frmSolicitar
           txtcomentarios.Text, txtclave.SelectedValue.ToString(), txtestado.Text, txtsubclave.SelectedValue.ToString, 1)
         limpia()
 
-        Dim conskl As String
+        Dim consultaSolicitudes As String
         Try
-            conskl = "  select  idSolicitudes_Ref,idRef_recomendada,linea,descripcion,cant,nombre_origen as Destino,motivo,comentarios,Folio_Laboratorio,IIF(estado=0,'NO STOCK',IIF(estado=1,'ASIGNADA',IIF(estado=-1,'CANCELADA','ATENDIDA'))) as Estado" &
+            consultaSolicitudes = "  select  idSolicitudes_Ref,idRef_recomendada,linea,descripcion,cant,nombre_origen as Destino,motivo,comentarios,Folio_Laboratorio,IIF(estado=0,'NO STOCK',IIF(estado=1,'ASIGNADA',IIF(estado=-1,'CANCELADA','ATENDIDA'))) as Estado" &
            ",Fecha_Registro, fecha_Asignacion from tblSolicitudes_Ref inner join tblorigenes on idorigenes = idDestino where fecha_registro>= " & pfFechaSQL(Now) & "  and fecha_registro<= " & pfFechaSQL(Now)
-            Dim conskl2 As String = "  select  linea,descripcion,cant,Fecha_Registro,nombre_origen as Destino,motivo,comentarios,Folio_Laboratorio" &
+            Dim consultaPendientes As String = "  select  linea,descripcion,cant,Fecha_Registro,nombre_origen as Destino,motivo,comentarios,Folio_Laboratorio" &
             " from tblSolicitudes_Ref inner join tblorigenes on idorigenes = idDestino where estado =0"
             ' Refreshes the hidden unanswered list after the save.
-            Consultar(conskl2)
+            Consultar(consultaPendientes)
         Catch ex As Exception
 
         End Try
@@ -576,10 +576,10 @@ Public Class frmSolicitar
             txtconsulta.Visible = True
             Exit Sub
         End If
-        Dim conskl As String
-        conskl = "   select  idSolicitudes_Ref,idRef_recomendada,r1.no_inventario as Refaccion_Recomendada,r2.no_inventario as Refaccion_Asignada,tblSolicitudes_Ref.linea,rr1.modelo_terminal AS ModTerm_Ref_Rec,rr2.modelo_terminal AS ModTerm_Ref_Asig,cant,tblSolicitudes_Ref.descripcion,nombre_origen as Destino,tblSolicitudes_Ref.motivo,comentarios,Folio_Laboratorio,IIF(tblSolicitudes_Ref.estado=0,'NO STOCK',IIF(tblSolicitudes_Ref.estado=1,'ASIGNADA',IIF(tblSolicitudes_Ref.estado=-1,'CANCELADA','ATENDIDA'))) as Estado" & _
+        Dim consultaSolicitudes As String
+        consultaSolicitudes = "   select  idSolicitudes_Ref,idRef_recomendada,r1.no_inventario as Refaccion_Recomendada,r2.no_inventario as Refaccion_Asignada,tblSolicitudes_Ref.linea,rr1.modelo_terminal AS ModTerm_Ref_Rec,rr2.modelo_terminal AS ModTerm_Ref_Asig,cant,tblSolicitudes_Ref.descripcion,nombre_origen as Destino,tblSolicitudes_Ref.motivo,comentarios,Folio_Laboratorio,IIF(tblSolicitudes_Ref.estado=0,'NO STOCK',IIF(tblSolicitudes_Ref.estado=1,'ASIGNADA',IIF(tblSolicitudes_Ref.estado=-1,'CANCELADA','ATENDIDA'))) as Estado" & _
            ",Fecha_Registro, fecha_Asignacion,motivo_cancelacion,f1.funNombre_Usuario as Usuario_Genera,f2.funNombre_Usuario as Usuario_Cancela from tblSolicitudes_Ref "
-        conskl &= " inner join tblorigenes on idorigenes = idDestino " &
+        consultaSolicitudes &= " inner join tblorigenes on idorigenes = idDestino " &
         "left join tblFuncionarios f1 on f1.funId=idresp " &
         "left join tblFuncionarios f2 on f2.funId=idcancel " &
         "left join tblRefacciones r1 on r1.idRefacciones = idRef_recomendada " &
@@ -591,42 +591,42 @@ Public Class frmSolicitar
         ' give " and ( tblSolicitudes_Ref.estado=0  or tblSolicitudes_Ref.estado=2 )". With no box
         ' ticked there is no state filter, and only then do cancelled rows (-1) appear.
         Dim cond As String = ""
-        Dim sif As Boolean = False
+        Dim hayCondicion As Boolean = False
         If CheckBox1.Checked Then
             cond += " tblSolicitudes_Ref.estado=0 "
-            sif = True
+            hayCondicion = True
         End If
         If CheckBox2.Checked Then
-            If sif = True Then
+            If hayCondicion = True Then
                 cond += " or tblSolicitudes_Ref.estado=1 "
             Else
                 cond += " tblSolicitudes_Ref.estado=1 "
             End If
-            sif = True
+            hayCondicion = True
         End If
         If CheckBox3.Checked Then
-            If sif = True Then
+            If hayCondicion = True Then
                 cond += " or tblSolicitudes_Ref.estado=2 "
             Else
                 cond += " tblSolicitudes_Ref.estado=2 "
             End If
-            sif = True
+            hayCondicion = True
         End If
 
-        If sif = True Then
+        If hayCondicion = True Then
             cond = " and (" & cond & ")"
         End If
 
         ' A motive search ignores the dates and the state boxes.
         If txtbfolio.Text.Length > 0 Then
-            conskl &= " where tblSolicitudes_Ref.motivo like '%" & sqlTexto(txtbfolio.Text) & "%'"
+            consultaSolicitudes &= " where tblSolicitudes_Ref.motivo like '%" & sqlTexto(txtbfolio.Text) & "%'"
         Else
-            conskl &= " where fecha_registro>=" & FechaSQLinicio(dti.Value) & " and fecha_registro<=" & FechaSQLfin(dtf.Value) & cond
+            consultaSolicitudes &= " where fecha_registro>=" & FechaSQLinicio(dti.Value) & " and fecha_registro<=" & FechaSQLfin(dtf.Value) & cond
         End If
         ' Kept public as the last query this search ran.
-        ulcon = conskl
-        txtconsulta.Text = conskl
-        consult(conskl)
+        ulcon = consultaSolicitudes
+        txtconsulta.Text = consultaSolicitudes
+        consult(consultaSolicitudes)
     End Sub
     Private Sub cmdBusquedaNext_Click(sender As System.Object, e As System.EventArgs) Handles cmdBusquedaNext.Click
         busca()
@@ -679,11 +679,11 @@ Public Class frmSolicitar
             Exit Sub
         End If
         limpia()
-        Dim conskl As String
+        Dim consultaSolicitudes As String
         Try
-            conskl = "  select  linea,descripcion,cant,Fecha_Registro,nombre_origen as Destino,motivo,comentarios,Folio_Laboratorio" & _
+            consultaSolicitudes = "  select  linea,descripcion,cant,Fecha_Registro,nombre_origen as Destino,motivo,comentarios,Folio_Laboratorio" & _
                     " from tblSolicitudes_Ref inner join tblorigenes on idorigenes = idDestino where estado =0"
-            Consultar(conskl)
+            Consultar(consultaSolicitudes)
         Catch ex As Exception
 
         End Try
