@@ -279,7 +279,7 @@ Public Class frmPermisosES
         consulta = consulta & " where folio = " & Val(txtFolios.Text)
         cargagrid()
         Dim datos As String = getdatos(consulta, 6)
-        Dim fiel() As String = datos.Split("@")
+        Dim campos() As String = datos.Split("@")
         lblorigen.Text = "Origen:"
         lbldestino.Text = "Destino:"
         lblrecibe.Text = "Receptor:"
@@ -290,20 +290,20 @@ Public Class frmPermisosES
         Try
             Dim destino As String = getdato("select Deshabilita  FROM [tblES] inner join tblTipoSalida on tbltiposalida.idTipoSalida = tblES.idTipoSalida where folio = '" & Val(txtFolios.Text) & "'", "Deshabilita")
 
-            lblorigen.Text = "Origen:           " & fiel(0)
+            lblorigen.Text = "Origen:           " & campos(0)
 
-            lblgenera.Text = "Emisor:           " & fiel(1)
+            lblgenera.Text = "Emisor:           " & campos(1)
 
             If destino.Contains("Tru") Then
                 lbldestino.Text = "Destino:          N/A"
                 lblrecibe.Text = "Receptor:         N/A"
             Else
-                lbldestino.Text = "Destino:          " & fiel(2)
-                lblrecibe.Text = "Receptor:        " & fiel(3)
+                lbldestino.Text = "Destino:          " & campos(2)
+                lblrecibe.Text = "Receptor:        " & campos(3)
             End If
 
-            lblfecha.Text = "Fecha:" & fiel(4)
-            lbltipo.Text = "Tipo de salida: " & fiel(5)
+            lblfecha.Text = "Fecha:" & campos(4)
+            lbltipo.Text = "Tipo de salida: " & campos(5)
         Catch ex As Exception
         End Try
         Try
@@ -788,8 +788,8 @@ Public Class frmPermisosES
         Dim folio As String
         folio = txtFolios.Text
 
-        Dim mxui As String
-        mxui = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
+        Dim idUsuario As String
+        idUsuario = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
 
         If perm(folio) Then
             MessageBox.Show("El folio tiene activos que no tiene permiso a mover")
@@ -799,18 +799,18 @@ Public Class frmPermisosES
         Dim consulta As String
         consulta = ""
 
-        Dim mau As New cMd5Hash
+        Dim md5 As New cMd5Hash
         Dim admincadena As String
 
         Dim uid As String
         uid = getdato("select FUNID AS dato from tblFuncionarios where funNombre_Usuario like '%ANA TORRES%'", "dato")
 
-        admincadena = mau.Md5FromString(uid & "_" & folio & "_" & "Adm")
+        admincadena = md5.Md5FromString(uid & "_" & folio & "_" & "Adm")
         admincadena = uid & "_" & admincadena
 
         Dim clave As String
-        clave = mau.Md5FromString(mxui & "_" & folio & "_" & "Pen")
-        clave = mxui & "_" & clave
+        clave = md5.Md5FromString(idUsuario & "_" & folio & "_" & "Pen")
+        clave = idUsuario & "_" & clave
 
         consulta = "Update tblES SET ispendiente = 1, fePendiente = " & pfFechaSQL(Now) & ", firmapen='" & clave & "',firmaadmin='" & admincadena & "' where Folio = " & Val(txtFolios.Text)
 
