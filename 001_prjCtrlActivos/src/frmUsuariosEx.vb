@@ -1074,7 +1074,7 @@ Public Class frmUsuariosEx
                 cmdd.Connection = cn
                 cmdd.CommandType = CommandType.Text
                 Dim dtt As DataTable = pfExecQuerySelect(sqlnoemp, cn).Tables(0)
-                Dim nodtt As Integer = 0
+                Dim filaPerfil As Integer = 0
                 Dim countrow As Integer = dtt.Rows.Count() - 1
                 Dim allusers As String = ""
 
@@ -1116,14 +1116,14 @@ Public Class frmUsuariosEx
                         Continue For
                     End If
                     Dim existperfil As Boolean = False
-                    Dim yyu As Integer = 0
-                    For yyu = 0 To countrow
+                    Dim fila As Integer = 0
+                    For fila = 0 To countrow
                         Dim rowper As String = xrow("PERFIL").ToString().Trim().ToUpper()
-                        Dim fromd As String = dtt.Rows(yyu)("Nombre").ToString.ToUpper
+                        Dim fromd As String = dtt.Rows(fila)("Nombre").ToString.ToUpper
 
                         If rowper = fromd Then
                             existperfil = True
-                            nodtt = yyu
+                            filaPerfil = fila
                             Exit For
                         End If
                     Next
@@ -1140,8 +1140,8 @@ Public Class frmUsuariosEx
                         allusers = allusers & "," & xrow("EMPLEADO").ToString().Trim().ToUpper() & ","
                     End If
 
-                    Dim idperfil As String = dtt.Rows(nodtt)("idPerfil").ToString.ToUpper
-                    Dim perfil As String = dtt.Rows(nodtt)("Perfil").ToString.ToUpper
+                    Dim idperfil As String = dtt.Rows(filaPerfil)("idPerfil").ToString.ToUpper
+                    Dim perfil As String = dtt.Rows(filaPerfil)("Perfil").ToString.ToUpper
 
 
                     Dim newid As Long = pfLastReg("tblUsuarios", "usuId") + 1
