@@ -1139,10 +1139,10 @@ sale:
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
 
-        Dim unan, fun As String
+        Dim usuario, fun As String
         If CheckBox1.Checked = True Then
-            unan = GetSetting("ControldeActivos", "General", "Usu", "NOUSER")
-            fun = getdato("Select funNombre_Usuario from tblUsuarios inner join tblFuncionarios on usuIdFunc = funId  where usuNombre = '" + SqlTexto(unan) + "'", "funNombre_Usuario")
+            usuario = GetSetting("ControldeActivos", "General", "Usu", "NOUSER")
+            fun = getdato("Select funNombre_Usuario from tblUsuarios inner join tblFuncionarios on usuIdFunc = funId  where usuNombre = '" + SqlTexto(usuario) + "'", "funNombre_Usuario")
             usant = frmResguardosEx.lblFuncRecibe.Text
             'quien recibe es quien libera 
             Dim resg As Info_Funcionarios = GetInfoFuncionario(fun)
