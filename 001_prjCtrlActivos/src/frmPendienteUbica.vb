@@ -183,7 +183,6 @@ Public Class frmPendienteUbica
         Catch ex As Exception
         End Try
         For intRow = 0 To intNumRows
-            Dim valy As Boolean = Grid.Item(0, intRow).Value
             If Grid.Item(0, intRow).Value Then
                 If contmarcados = 0 Then
                     idarec = Grid.Item(1, intRow).Value.ToString

@@ -289,7 +289,6 @@ Public Class frmPendienteUbicaMas
         ' totrows includes the new-row line. Its checkbox holds Nothing, which reads as False, so
         ' that line is never picked.
         For i = 0 To totrows
-            Dim iii As Boolean = Grid(0, i).Value
             If Grid(0, i).Value Then
                 ' This builds the tail of the WHERE clause. For ticked ids 5, 9 and 12 it gives
                 ' "Where bieIdBien = 5 or bieIdBien = 9 or bieIdBien = 12".
