@@ -96,12 +96,12 @@ Public Class frmReporteInventarios
         strm.WriteLine("            <Column ss:Width=""100""/>")
 
         strm.WriteLine("            <Row ss:StyleID=""ksg"">")
-        For hdr_Renamed As Integer = 0 To DGV.Columns.Count - 1
+        For colCont As Integer = 0 To DGV.Columns.Count - 1
             ' DoEvents keeps the window painting during long exports, but it also lets other
             ' clicks run in the middle of the export.
             Application.DoEvents()
             strm.WriteLine("            <Cell ss:StyleID=""hdr"">")
-            strm.WriteLine("                <Data ss:Type=""String"">{0}</Data>", DGV.Columns(hdr_Renamed).HeaderText)
+            strm.WriteLine("                <Data ss:Type=""String"">{0}</Data>", DGV.Columns(colCont).HeaderText)
             strm.WriteLine("            </Cell>")
         Next
         strm.WriteLine("            </Row>")
