@@ -111,7 +111,7 @@ Public Class frmPasillos
 
                 sConsultaSQL = ""
                 sConsultaSQL += " UPDATE tblPasillos SET nombre_pasillo = '" & Me.txtNombre.Text.Trim().ToUpper.Replace("'", "''") & "' "
-                sConsultaSQL += " WHERE idpasillos = " & CStr(idselec)
+                sConsultaSQL += " WHERE idpasillos = " & idselec
               
 
 

@@ -347,7 +347,7 @@ Public Class frmResguardosEx
 
         dtsDatos = pfExecQuerySelect(strCadena, Nothing)
 
-        For intRowCount = 0 To CInt(dtsDatos.Tables(0).Rows.Count - 1)
+        For intRowCount = 0 To dtsDatos.Tables(0).Rows.Count - 1
             pxlSheet.Cells.Item(9, "D").Value = pfValidaStr(dtsDatos.Tables.Item(0).Rows(intRowCount).Item("bieF_Nombre_Usuario"), True)
             pxlSheet.Cells.Item(10, "D").Value = pfValidaStr(dtsDatos.Tables.Item(0).Rows(intRowCount).Item("bieF_Puesto"), True)
             pxlSheet.Cells.Item(12, "D").Value = pfValidaStr(dtsDatos.Tables.Item(0).Rows(intRowCount).Item("bieF_Area"), True)
