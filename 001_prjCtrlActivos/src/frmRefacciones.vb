@@ -900,7 +900,7 @@ count(*) as cantidad,
             End Try
         End If
         If Not observaciones = txtobservaciones.Text Then
-            Dim qrymod As String = "update tblrefacciones set estado='" & txtobservaciones.Text.ToString.ToUpper & "' where idrefacciones=" & idselec
+            Dim qrymod As String = "update tblrefacciones set estado='" & txtobservaciones.Text.ToUpper & "' where idrefacciones=" & idselec
             Try
                 str = " insert into tblLogRefacciones(idrefaccion,identrada,iddetalles,fecha,cambio,dato_anterior,dato_nuevo,campo,valor,aplicada)"
                 str = str & " values (" & idselec & ",0,0," & pfFechaSQL(Now) & ",'Observaciones','" & sqltxt(observaciones) & "','" & sqltxt(txtobservaciones.Text.ToUpper) & "','estado','" & sqltxt(txtobservaciones.Text) & "',0)"
@@ -1057,7 +1057,7 @@ count(*) as cantidad,
             End Try
         End If
         If Not observaciones = txtobservaciones.Text Then
-            qrymod = "update tblrefacciones set estado='" & sqltxt(txtobservaciones.Text.ToString.ToUpper) & "' where idrefacciones=" & idselec
+            qrymod = "update tblrefacciones set estado='" & sqltxt(txtobservaciones.Text.ToUpper) & "' where idrefacciones=" & idselec
             Try
                 qrymod = pfExecQuery(qrymod, Nothing)
                 If qrymod.Contains("0") Then

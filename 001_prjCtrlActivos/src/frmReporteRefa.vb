@@ -30,7 +30,7 @@ estado_ref=1 OR estado_ref=2) and tblrelacion.llevaserie=1 and (
 
 
 "
-        Dim tokens() As String = TextBox1.Text.ToString().Split(" ")
+        Dim tokens() As String = TextBox1.Text.Split(" ")
         Dim text As String
         Dim I, N As Integer
         Dim parametros As New Dictionary(Of String, String)
@@ -194,7 +194,7 @@ estado_ref=1 OR estado_ref=2) and tblrelacion.llevaserie=1 and (
 
 
 "
-            Dim tokens() As String = TextBox1.Text.ToString().Split(" ")
+            Dim tokens() As String = TextBox1.Text.Split(" ")
             Dim text As String
 
 

@@ -57,7 +57,7 @@ Public Class frmSolicitar
     ''' </summary>
     Private Sub txtlinea_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles txtlinea.SelectedValueChanged
         Dim consulta As String
-        consulta = "SELECT distinct(descripcion) as dato from tblrelacion where linea = '" & sqlTexto(txtlinea.Text.ToString.Trim) & "' order by descripcion asc"
+        consulta = "SELECT distinct(descripcion) as dato from tblrelacion where linea = '" & sqlTexto(txtlinea.Text.Trim) & "' order by descripcion asc"
         lfCargarCatalogoIDConsulta(txtDescripcion, "dato", "dato", consulta)
 
     End Sub

@@ -153,7 +153,7 @@ Public Class frmUnidadNegocio
 
         If Me.txtNombre.Text.Trim.Length > 0 Then
             Dim nombre As String = Me.txtNombre.Text.Trim.ToUpper.Replace("'", "''")
-            Dim cb As String = Me.txtcb.Text.ToString.Trim.ToUpper.Replace("'", "''")
+            Dim cb As String = Me.txtcb.Text.Trim.ToUpper.Replace("'", "''")
             Dim cad As String = ""
             If ismod Then
                 cad &= "IF (NOT EXISTS(SELECT * FROM tblUnidadNegocio WHERE NombreUN = '" & nombre & "')) "
