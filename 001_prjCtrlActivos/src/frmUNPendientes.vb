@@ -176,9 +176,9 @@ Public Class frmUNPendientes
             tipo = Convert.ToString(dgrdBienes(4, i).Value)
             If Not tipo.Contains("UBICACION") AndAlso dgrdBienes(0, i).Value = True Then
                 seleccionados = 1
-                Dim LP As New cMd5Hash
+                Dim md5 As New cMd5Hash
                 Dim IDENT As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu"))
-                Dim FIRM As String = LP.Md5FromString(IDENT & "_" & dgrdBienes(1, i).Value.ToString & "_Vige")
+                Dim FIRM As String = md5.Md5FromString(IDENT & "_" & dgrdBienes(1, i).Value.ToString & "_Vige")
                 FIRM = IDENT & "_" & FIRM
 
                 Dim actualizaastr As String

@@ -71,11 +71,11 @@ Public Class frmUNS
         'todos los registros ahora obtener registros seleccionados
         Dim cuenta As Integer = 0
         ors = " where (NombreUN = '"
-        Dim vbleer As Integer = 0
+        Dim seleccionado As Integer = 0
         For i = 0 To DataGridView1.Rows.Count - 1
             Dim check As Boolean = DataGridView1.Item(0, i).Value
             If CBool(DataGridView1.Item(0, i).Value) Then
-                vbleer = 1
+                seleccionado = 1
                 Dim nombre As String = DataGridView1.Item(1, i).Value.ToString().Replace("'", "''")
                 If cuenta = 0 Then
                     ors = ors & nombre & "'"
@@ -88,7 +88,7 @@ Public Class frmUNS
             End If
         Next
         ors = ors
-        If vbleer = 1 Then
+        If seleccionado = 1 Then
             getors = ors & " )"
         Else
             getors = "Error"
