@@ -28,9 +28,8 @@ Public Class frmUNS
         setors()
     End Sub
     Public Sub lfCargarGrid(ByVal consulta As String)
-        Dim Cs As String = consulta
         Dim cn As SqlConnection = pfAbrirConexionEx()
-        Dim adaptador As New SqlDataAdapter(Cs, cn)
+        Dim adaptador As New SqlDataAdapter(consulta, cn)
 
         ' CREACIÓN DEL DATASET SIN FORMA FISICA
         Dim dstBienCon As New DataSet
@@ -73,7 +72,6 @@ Public Class frmUNS
         ors = " where (NombreUN = '"
         Dim seleccionado As Integer = 0
         For i = 0 To DataGridView1.Rows.Count - 1
-            Dim check As Boolean = DataGridView1.Item(0, i).Value
             If CBool(DataGridView1.Item(0, i).Value) Then
                 seleccionado = 1
                 Dim nombre As String = DataGridView1.Item(1, i).Value.ToString().Replace("'", "''")
@@ -87,7 +85,6 @@ Public Class frmUNS
 
             End If
         Next
-        ors = ors
         If seleccionado = 1 Then
             getors = ors & " )"
         Else

@@ -81,7 +81,6 @@ Public Class frmperfilesUN
             End If
 
         Next
-        strComp = strComp
         If seleccionado = 1 Then
             getors = strComp & " )"
         Else
