@@ -50,14 +50,12 @@ Public Class frmPasillos
     Public Overloads Sub Consultar(ByVal consulta As String)
         Dim micone As New AccesoBD
         Dim sCadenaConexion As String = ""
-        Dim sSQL As String = ""
 
-        sSQL = consulta
 
         sCadenaConexion = micone.Cadena()
 
 
-        Dim dtrConsult As New SqlClient.SqlDataAdapter(sSQL, sCadenaConexion)
+        Dim dtrConsult As New SqlClient.SqlDataAdapter(consulta, sCadenaConexion)
         Dim dstResultado As New DataSet
 
         Try

@@ -15,14 +15,12 @@ Public Class frmPendienteUbicaMas
     ''' </summary>
     Public Sub lfCargarGrid(ByVal consulta As String) 'Carga de Datos en Grid principal
 
-        Dim lwSQL As String
 
-        lwSQL = consulta
 
         Dim lwCnx As SqlClient.SqlConnection
         lwCnx = pfAbrirConexionEx()
 
-        Dim lwAdapter As New SqlClient.SqlDataAdapter(lwSQL, lwCnx)
+        Dim lwAdapter As New SqlClient.SqlDataAdapter(consulta, lwCnx)
         Dim lwDataSet As New DataSet
 
         Try

@@ -123,15 +123,13 @@ Public Class frmPermisos
 
         Dim obj As New AccesoBD
         Dim ConexionSTR As String = ""
-        Dim SelectSQL As String = ""
 
-        SelectSQL = consulta
 
         ' Abriendo conexion 
 
         ConexionSTR = obj.Cadena()
 
-        Dim Da As New SqlClient.SqlDataAdapter(SelectSQL, ConexionSTR)
+        Dim Da As New SqlClient.SqlDataAdapter(consulta, ConexionSTR)
         Dim Ds As New DataSet
         Try
 

@@ -180,11 +180,10 @@ Public Class frmPermisosES
     End Sub
 
     Public Sub lfCargarGrid(ByVal consulta As String)
-        Dim sSQL As String = consulta
         'Abrir conexión a la BD de SQL Server.
         Dim objConExSQL As SqlConnection = pfAbrirConexionEx()
         'Crear objeto DataAdapter de SQL Server.
-        Dim objDataAdapter As SqlDataAdapter = New SqlDataAdapter(sSQL, objConExSQL)
+        Dim objDataAdapter As SqlDataAdapter = New SqlDataAdapter(consulta, objConExSQL)
         'Crear objeto Dataset.
         Dim objDataSet As DataSet = New DataSet
         Try

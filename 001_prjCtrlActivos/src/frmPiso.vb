@@ -91,10 +91,8 @@ Public Class frmPiso
     Public Sub Consultar(ByVal consulta As String)
         Dim cadbase As New AccesoBD
         Dim strconex As String = ""
-        Dim strquery As String = ""
-        strquery = consulta
         strconex = cadbase.Cadena
-        Dim Adaptador As New SqlClient.SqlDataAdapter(strquery, strconex)
+        Dim Adaptador As New SqlClient.SqlDataAdapter(consulta, strconex)
         Dim Ds As New DataSet
         Try
             Adaptador.Fill(Ds, "tabla1")

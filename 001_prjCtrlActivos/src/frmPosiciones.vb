@@ -55,12 +55,10 @@ Public Class frmPosiciones
 
     Dim accesobd As New AccesoBD()
     Dim coneccion As String = ""
-    Dim consult As String = ""
 
 
-    consult = consulta
     coneccion = accesobd.Cadena
-    Dim dataAdaptador As New SqlClient.SqlDataAdapter(consult, coneccion)
+    Dim dataAdaptador As New SqlClient.SqlDataAdapter(consulta, coneccion)
     Dim dataTabla As New DataSet()
     Try
 

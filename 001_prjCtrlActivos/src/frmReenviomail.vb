@@ -16,10 +16,8 @@ Public Class frmReenviomail
     Sub Consultar(consulta As String)
         Dim conx As New AccesoBD
         Dim cnn As String = ""
-        Dim qry As String = ""
-        qry = consulta
         cnn = conx.Cadena
-        Dim cmd As New SqlDataAdapter(qry, cnn)
+        Dim cmd As New SqlDataAdapter(consulta, cnn)
         Dim ds As New DataSet
         Try
             cmd.Fill(ds, "tabla1")

@@ -118,18 +118,15 @@ count(*) as cantidad,
     Sub Consultar(ByVal consulta As String)
         Dim acceso As New AccesoBD
         Dim conexion As String = ""
-        Dim comando As String = ""
-        Dim grids As DataGridView = Grid
-        comando = consulta
 
         conexion = acceso.Cadena
-        Dim adaptador As New SqlClient.SqlDataAdapter(comando, conexion)
+        Dim adaptador As New SqlClient.SqlDataAdapter(consulta, conexion)
         Dim DBDataSet As New DataSet
         Try
             adaptador.Fill(DBDataSet, "tabla1")
             adaptador.Dispose()
 
-            grids.DataSource = DBDataSet.Tables(0)
+            Grid.DataSource = DBDataSet.Tables(0)
             busca.DataSource = DBDataSet.Tables(0)
 
         Catch ex As Exception

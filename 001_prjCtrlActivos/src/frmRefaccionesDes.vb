@@ -26,13 +26,11 @@ Public Class frmRefaccionesDes
     Sub Consultar(ByVal consulta As String)
         Dim Datos As New AccesoBD
         Dim Cadena As String = ""
-        Dim consult As String = ""
 
 
-        consult = consulta
         Cadena = Datos.Cadena
 
-        Dim resultado As New SqlClient.SqlDataAdapter(consult, Cadena)
+        Dim resultado As New SqlClient.SqlDataAdapter(consulta, Cadena)
         Dim ds As New DataSet
         Try
             resultado.Fill(ds, "tabla1")

@@ -31,11 +31,9 @@ Public Class frmRefaccionessalas
 
         Dim obtbd As New AccesoBD
         Dim cadena As String = ""
-        Dim strConsulta As String = ""
 
-        strConsulta = consulta
         cadena = obtbd.Cadena()
-        Dim da As New SqlClient.SqlDataAdapter(strConsulta, cadena)
+        Dim da As New SqlClient.SqlDataAdapter(consulta, cadena)
         Dim ds As New DataSet
 
         Try
