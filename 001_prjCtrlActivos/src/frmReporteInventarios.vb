@@ -537,12 +537,12 @@ Public Class frmReporteInventarios
                 'datos encargados
                 Dim pftabla As String = mdlFunciones.lfGetColumnsMail(sSQl, 3)
                 Dim acont As Integer = 0
-                Dim snumero As String
+                Dim correos As String
                 ' Records are split on '\' and fields on '|', in the order of the select: mail,
                 ' user name, profile name.
                 Dim adata() As String = pftabla.Split("\")
-                Dim autorizapermisos As Integer = 0
-                snumero = ""
+                Dim destinatarios As Integer = 0
+                correos = ""
                 msgbody = "Atencion a: <br>"
 
                 For acont = 0 To adata.Length - 1
@@ -554,12 +554,12 @@ Public Class frmReporteInventarios
                         msgbody = msgbody & "Perfil: " & aregistro(2) & ", Nombre: " & aregistro(1) & "<br>"
 
                         ' Builds a comma-separated recipient list with no leading comma.
-                        If autorizapermisos = 0 Then
-                            snumero = aregistro(0)
+                        If destinatarios = 0 Then
+                            correos = aregistro(0)
                         Else
-                            snumero = snumero + "," + aregistro(0)
+                            correos = correos + "," + aregistro(0)
                         End If
-                        autorizapermisos = autorizapermisos + 1
+                        destinatarios = destinatarios + 1
                     End If
 
                 Next acont
@@ -568,8 +568,8 @@ Public Class frmReporteInventarios
 
                 ' Mail is sent only when the unit has at least one recipient. A failed send ends
                 ' the loop, so later units get nothing.
-                If autorizapermisos > 0 Then
-                    If Not (mdlFunciones.enviacorreocodere(sNotfica, snumero, asubject, asubject, "JPEREZ@EMPRESA.EXAMPLE", "JUAN PEREZ", "GERENTE", sMensaje, "")) Then
+                If destinatarios > 0 Then
+                    If Not (mdlFunciones.enviacorreocodere(sNotfica, correos, asubject, asubject, "JPEREZ@EMPRESA.EXAMPLE", "JUAN PEREZ", "GERENTE", sMensaje, "")) Then
                         Exit For
                     End If
                 End If
