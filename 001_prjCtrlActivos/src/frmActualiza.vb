@@ -174,13 +174,13 @@ Public Class frmActualiza
             fname2 = openFileDialog1.FileName
             Application.DoEvents()
             'PASO prev insertar los tags
-            Dim snombr2 As String = ""
+            Dim condicionTags As String = ""
 
-            snombr2 = catsimple("TAGS", fname2) 'tag insertado
+            condicionTags = catsimple("TAGS", fname2) 'tag insertado
             Try
                 ' Any real predicate is far longer than three characters, so this rejects a file
                 ' whose first row had no tag.
-                If snombr2.Length <= 3 Then
+                If condicionTags.Length <= 3 Then
 
                     MessageBox.Show("No es el formato esperado")
 
@@ -334,7 +334,7 @@ Public Class frmActualiza
             ' One statement updates every matching tag at once. Building the SET part needs at
             ' least one checked box and the WHERE part needs at least one tag, or the SQL is
             ' incomplete.
-            txt = txt & "Update tblBien " & qSQL & " where " & snombr2
+            txt = txt & "Update tblBien " & qSQL & " where " & condicionTags
             ' The generated statement is kept in the hidden TextBox1. It becomes visible after
             ' chob is toggled more than 15 times.
             TextBox1.Text = txt
