@@ -42,14 +42,14 @@ Public Class frmAsignarGuiaSalida
         ' the first folio is 1. Every row closed in this click gets the same value.
         Dim folio As Integer = Val(getdato("select MAX(folio) as dato from tblsalidas_manto_ref", "dato")) + 1
         If multiple = True Then
-            Dim peds() As String = multref.Split(",")
-            Dim peds2() As String = multcond.Split(",")
+            Dim idsRef() As String = multref.Split(",")
+            Dim idsCond() As String = multcond.Split(",")
 
             Dim cont As Integer = 0
             ' multref and multcond are expected to end with a comma, and Split then yields a
             ' trailing empty entry that is skipped: "5,8," gives 3 parts and max 1. multcond needs
             ' at least as many entries, paired with multref by position.
-            Dim max As Integer = peds.Length - 2
+            Dim max As Integer = idsRef.Length - 2
             ' Value is cleared before and after Maximum changes, so the bar starts at the
             ' beginning of the new range.
             pb.Value = 0
@@ -60,14 +60,14 @@ Public Class frmAsignarGuiaSalida
             Dim params As String = " idrefacciones = "
             For cont = 0 To max
                 If cont = 0 Then
-                    params = params & peds(cont)
+                    params = params & idsRef(cont)
                 Else
-                    params = params & " or idrefacciones = " & peds(cont)
+                    params = params & " or idrefacciones = " & idsRef(cont)
                 End If
             Next
             For cont = 0 To max
-                idref = peds(cont)
-                idcond = peds2(cont)
+                idref = idsRef(cont)
+                idcond = idsCond(cont)
                 pb.Value = cont
 
                 ' For each item, the part is set to estado_ref 2 and its exit row is closed with
@@ -79,7 +79,7 @@ Public Class frmAsignarGuiaSalida
 
             ' The folio is read back from the first exit row. This string, not the local counter,
             ' names the printed document.
-            folrealentrega = getdato2("select folio from tblsalidas_manto_ref where idsalidas_manto_ref = " & peds2(0), "folio")
+            folrealentrega = getdato2("select folio from tblsalidas_manto_ref where idsalidas_manto_ref = " & idsCond(0), "folio")
 
             Try
                 ' imprimemanto runs inside this Try, so any failure while building the e-mail is
@@ -286,23 +286,23 @@ Public Class frmAsignarGuiaSalida
         Next
         appExcel = New Excel.Application
         Dim RNombreArchivo As String
-        Dim RNombreArchivoO0 As String
+        Dim RNombreArchivoLABORM As String
         'precarga plantilla
         Dim laplantilla As String
         ' The test is case-sensitive. LABO destinations use the LABORM template, with header cells
         ' in column K and signatures on row 180. All others use LABOM, column J and row 179.
         If hacias.Contains("LABO") Then
             laplantilla = GetSetting("ControldeActivos", "General", "PBAJAS", "")
-            RNombreArchivoO0 = System.IO.Path.GetFileNameWithoutExtension("LABORM.xlsx")
+            RNombreArchivoLABORM = System.IO.Path.GetFileNameWithoutExtension("LABORM.xlsx")
             laplantilla = "c:\ControlActivos\Plantillas\LABORM.xlsx"
             Try
-                RNombreArchivoO0 = System.IO.Path.GetFileNameWithoutExtension("LABORM.xlsx")
+                RNombreArchivoLABORM = System.IO.Path.GetFileNameWithoutExtension("LABORM.xlsx")
             Catch exAchivo As Exception
-                RNombreArchivoO0 = System.IO.Path.GetFileNameWithoutExtension("LABORM.xlsx")
+                RNombreArchivoLABORM = System.IO.Path.GetFileNameWithoutExtension("LABORM.xlsx")
             End Try
             ' The template file is rewritten from the embedded resource on every print, so a copy
             ' edited on disk is replaced.
-            System.IO.File.WriteAllBytes("c:\ControlActivos\Plantillas\LABORM.xlsx", My.Resources.ResourceManager.GetObject(RNombreArchivoO0))
+            System.IO.File.WriteAllBytes("c:\ControlActivos\Plantillas\LABORM.xlsx", My.Resources.ResourceManager.GetObject(RNombreArchivoLABORM))
         Else
             laplantilla = GetSetting("ControldeActivos", "General", "PMANTOS", "")
             RNombreArchivo = System.IO.Path.GetFileNameWithoutExtension("LABOM.xlsx")
