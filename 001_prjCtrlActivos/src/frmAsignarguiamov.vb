@@ -198,7 +198,7 @@ Public Class frmAsignarguiamov
         & "  union all" _
         & "  select CAST(cantidad AS VARCHAR(10)) as cantidad,Linea,Descripcion,Marca,Modelo,Serie,'' as fecha,'' as destino," & vbNewLine & _
             "'1' as isnoinv,'' as nombre_empresa_entrega,motivo as orden,inventario as NI  from tblnoinv where Folio_n = " & folio
-        Dim a9 = getdato(sql, "Empresa_Salida")
+        Dim empresaSalida = getdato(sql, "Empresa_Salida")
         Dim cmd As New SqlClient.SqlCommand
         Dim conn As SqlClient.SqlConnection = pfAbrirConexionEx()
         conn.Open()
