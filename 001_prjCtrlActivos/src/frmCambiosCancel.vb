@@ -371,8 +371,8 @@ Public Class frmCambiosCancel
             listacorreos = lfGetColumnsMail(carta, 5).Split(New Char() {"\"c})
             Dim numcorreos As Integer = 0
             fila = 0
-            Dim corestoxd As String
-            corestoxd = ""
+            Dim destinatarios As String
+            destinatarios = ""
 
             While fila <= listacorreos.Length - 1
                 Dim columnas() As String
@@ -387,9 +387,9 @@ Public Class frmCambiosCancel
                 If (columnas(0).Length > 2 AndAlso (tipoactivo.Contains("," + tidact + ",") Or Val(tidact) <= 0)) Then
 
                     If (numcorreos = 0) Then
-                        corestoxd = columnas(0)
+                        destinatarios = columnas(0)
                     Else
-                        corestoxd = corestoxd + "," + columnas(0)
+                        destinatarios = destinatarios + "," + columnas(0)
                     End If
                     numcorreos += 1
                 End If
@@ -399,7 +399,7 @@ Public Class frmCambiosCancel
 
             If (numcorreos > 0) Then
                 st = ""
-                correos = st + corestoxd
+                correos = st + destinatarios
 
                 Dim mypath As String = "<br><br>Este correo es informativo, no es necesario que lo responda.<br>"
                 mypath &= "Reporte de incidencias con la Mesa de ayuda de Control de Bienes.<br>"
