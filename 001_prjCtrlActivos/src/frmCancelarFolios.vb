@@ -300,7 +300,7 @@ Public Class frmCancelarFolios
             ' Any exception before the id is appended drops that row from both updates with no
             ' message.
             Try
-                Dim prueba As Boolean = Grid.Item(0, contando).Value
+                Dim marcado As Boolean = Grid.Item(0, contando).Value
                 If regresa.Contains("Tru") Then
                     ' The copy must come before the delete; reversed, the row would be gone before
                     ' it could be copied. SELECT * relies on tblBien and tblBienBaja having the
@@ -371,8 +371,8 @@ Public Class frmCancelarFolios
 
     End Sub
     Private Sub cancelar2()
-        Dim error3 As String = ""
-        error3 = txtFolios.Text.Trim()
+        Dim folio As String = ""
+        folio = txtFolios.Text.Trim()
 
         If txtdetalles.Text.Length <= 1 Then
             MessageBox.Show("Debe ingresar los detalles de la cancelación")
@@ -393,7 +393,7 @@ Public Class frmCancelarFolios
             End Try
             frmacceso.pendientes()
             CheckBox1.Checked = False
-            enviacancel(error3)
+            enviacancel(folio)
             txtdetalles.Text = ""
 
         End If
@@ -525,13 +525,13 @@ Public Class frmCancelarFolios
         Dim contador As Integer = 0
 
         ' The folio goes into the header as typed, while the query used its numeric form.
-        Dim mju As String = "NOTIFICACION CANCELACION DEL FOLIO: " + folio + "<br>"
-        mju = mju + "Motivo: " + detalles + "<br>"
-        mju = mju + "Origen: " + unidadneg + "<br>"
-        mju = mju + "Destino: " + unidadneg2 + "<br>"
-        mju = mju + "Tipo Salida: " + salida + "<br>"
-        mju = mju + "Responsable de movimiento: " + nombrefun + "<br>"
-        mju = mju + "Responsable de cancelacion: " + idfuncre + "<br>"
+        Dim encabezado As String = "NOTIFICACION CANCELACION DEL FOLIO: " + folio + "<br>"
+        encabezado = encabezado + "Motivo: " + detalles + "<br>"
+        encabezado = encabezado + "Origen: " + unidadneg + "<br>"
+        encabezado = encabezado + "Destino: " + unidadneg2 + "<br>"
+        encabezado = encabezado + "Tipo Salida: " + salida + "<br>"
+        encabezado = encabezado + "Responsable de movimiento: " + nombrefun + "<br>"
+        encabezado = encabezado + "Responsable de cancelacion: " + idfuncre + "<br>"
 
         Try
             mensaje = ""
@@ -632,8 +632,8 @@ Public Class frmCancelarFolios
                 adicional += "Reporte de incidencias con la Mesa de ayuda de Control de Bienes.<br>"
                 ' Only uppercase Ñ is replaced in the header; lowercase ñ and accented letters
                 ' pass through.
-                mju = mju.Replace("Ñ", "N")
-                enviacorreocoderesala(app, cadenausucorreos, mensajeb, mensajeb, "controldebienes@empresa.example", "ADMINISTRACION Y FINANZAS", "CONTROL DE BIENES", mensaje, mju, adicional)
+                encabezado = encabezado.Replace("Ñ", "N")
+                enviacorreocoderesala(app, cadenausucorreos, mensajeb, mensajeb, "controldebienes@empresa.example", "ADMINISTRACION Y FINANZAS", "CONTROL DE BIENES", mensaje, encabezado, adicional)
             End If
 
 
