@@ -101,11 +101,11 @@ Public Class frmcancelarsalida
 
         Dim da = pfExecQuerySelect(sql, cn)
         Dim dt As DataTable = da.Tables(0)
-        Dim titn0 As String
-        titn0 = ""
+        Dim folioManto As String
+        folioManto = ""
         Try
-            titn0 = dt.Rows(0)(9).ToString().Trim()
-            titn0 = "MANTO-" + titn0
+            folioManto = dt.Rows(0)(9).ToString().Trim()
+            folioManto = "MANTO-" + folioManto
         Catch ex As Exception
         End Try
 
@@ -115,11 +115,11 @@ Public Class frmcancelarsalida
         Catch ex As Exception
         End Try
 
-        Dim tit = "Que tal buen dia, confirmo el envío del folio: " & titn0 & "<br>"
+        Dim tit = "Que tal buen dia, confirmo el envío del folio: " & folioManto & "<br>"
         Dim saludo = "Se envio el siguiente equipo <br>"
         saludo = saludo & "Persona quien recibe: " & txtpersona.Text & "<br>"
         Dim mailremite = getdato("select correo as dato from tblorigenes where nombre_origen ='" + lugar.Replace("'", "''") + "'", "dato")
-        Dim asunto = "Envio a" & lugar & " " + titn0
+        Dim asunto = "Envio a" & lugar & " " + folioManto
 
 
         tit = ""
@@ -210,9 +210,9 @@ Public Class frmcancelarsalida
                     Dim maximo = dt.Rows.Count
 
 
-                    Dim indhel As Integer = (z * 10) + z
-                    Dim ite1 = ((z * 10) + 10) + z
-                    For ind = indhel To ite1 Step 1
+                    Dim filaDesde As Integer = (z * 10) + z
+                    Dim filaHasta = ((z * 10) + 10) + z
+                    For ind = filaDesde To filaHasta Step 1
 
 
 
