@@ -269,8 +269,7 @@ Public Class frmBajaRefacciones
     Private Sub Grid_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.CellClick
         Try
 
-            Dim kkbd As String = CType(sender.columns(e.ColumnIndex).headercell.value, String)
-            colsel = kkbd
+            colsel = CType(sender.columns(e.ColumnIndex).headercell.value, String)
             cboFiltroColumna.Text = colsel
 
         Catch ex As Exception

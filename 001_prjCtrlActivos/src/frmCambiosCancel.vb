@@ -207,7 +207,7 @@ Public Class frmCambiosCancel
         If (System.Windows.Forms.MessageBox.Show("Se eliminará el folio completo, desea continuar?.", "Tortebex-Track", System.Windows.Forms.MessageBoxButtons.YesNo) = DialogResult.Yes) Then
             Dim sSQL As String = "Update tblES set iscancelado = 1, idRespC= " & idfunc & ", detalles = '" & txtdetalles.Text.ToUpper.Trim.Replace("'", "''") & "' where Folio = " & txtFolios.Text
             Me.Cursor = Cursors.WaitCursor
-            Dim x As String = pfExecQuery(sSQL, Nothing)
+            pfExecQuery(sSQL, Nothing)
             MessageBox.Show("Se ha cancelado el Folio de Salida")
             Try
                 consultalimpia()
@@ -644,11 +644,11 @@ Public Class frmCambiosCancel
         Try
 
 
-            Dim x As String = pfExecQuery(sSQL + IdEquipos + ") and Folio = " & txtFolios2.Text, Nothing)
-            Dim y As String = pfExecQuery(sSQL2 + IdEquipos2 + ") and Folio = " & txtFolios3.Text, Nothing)
+            pfExecQuery(sSQL + IdEquipos + ") and Folio = " & txtFolios2.Text, Nothing)
+            pfExecQuery(sSQL2 + IdEquipos2 + ") and Folio = " & txtFolios3.Text, Nothing)
             MessageBox.Show("Se ha cambiado el Folio de Salida")
-            Dim xx As String = pfExecQuery(sSQL22 + IdEquipos4, Nothing)
-            Dim yy As String = pfExecQuery(sSQL23 + IdEquipos3, Nothing)
+            pfExecQuery(sSQL22 + IdEquipos4, Nothing)
+            pfExecQuery(sSQL23 + IdEquipos3, Nothing)
             MessageBox.Show("Se actualizaron los bienes")
 
             lfCargarCatalogoCon(txtFolios, "  select distinct Folio from tblES where istransito = 0 and iscompleto =0 and iscancelado =0 and idUNS = " & GetSetting("ControldeActivos", "General", "idUnidadNegocio", ""), "Folio")

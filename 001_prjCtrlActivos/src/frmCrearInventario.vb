@@ -238,8 +238,7 @@ Public Class frmCrearInventario
             where estado_ref = 0 and idcondiciones like '" + Replace(cboEstados.SelectedValue.ToString(), "'", "''") + "' and (nombre_condicion not like '%BAJA%');"
         End If
 
-        Dim v As Integer = Consultar(cadena)
-        Return v
+        Return Consultar(cadena)
     End Function
     Function Consultar(ByVal consulta As String)
         Dim acceso As New AccesoBD

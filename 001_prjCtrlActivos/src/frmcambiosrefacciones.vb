@@ -121,8 +121,7 @@ Public Class frmcambiosrefacciones
             ' The unbound checkbox column is added before binding, so it is always column 0 and
             ' the query's columns start at 1. The index reads in the apply and skip handlers
             ' depend on this order. Its ticks do not survive a reload.
-            Dim ichacek As New DataGridViewCheckBoxColumn
-            Me.Grid.Columns.Add(ichacek)
+            Me.Grid.Columns.Add(New DataGridViewCheckBoxColumn)
             Me.Grid.DataSource = myDataSet.Tables("BienCon")
 
         Catch ex As Exception

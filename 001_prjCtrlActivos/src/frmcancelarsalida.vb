@@ -279,8 +279,7 @@ Public Class frmcancelarsalida
             frmFolios.Pdf(libros, folio, "0")
 
 
-            Dim aaa = "C:\ControlActivos\Folios\Folios-" + folio + "_0.pdf"
-            Process.Start(aaa)
+            Process.Start("C:\ControlActivos\Folios\Folios-" + folio + "_0.pdf")
         Catch ex As Exception
             MessageBox.Show("Se ha detectado un error al intentar abrir el PDF")
         End Try
