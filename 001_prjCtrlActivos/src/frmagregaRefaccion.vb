@@ -12,10 +12,10 @@ Public Class frmagregaRefaccion
     End Sub
     Private Sub addnoserie()
         Dim aviso As String = "0"
-        Dim as2 As String = ""
-        If rbsi.Checked = True Then as2 = "SI"
-        If rbno.Checked = True Then as2 = "NO"
-        If rbna.Checked = True Then as2 = "NA"
+        Dim llegoAviso As String = ""
+        If rbsi.Checked = True Then llegoAviso = "SI"
+        If rbno.Checked = True Then llegoAviso = "NO"
+        If rbna.Checked = True Then llegoAviso = "NA"
         If txtDescripcion.Text.Length > 0 And txtlinea.Text.Length > 0 And txtMarca.Text.Length > 0 And txtModelo.Text.Length > 0 Then
             Dim serie As String = "," & txtserie.Text & ","
             Dim Inventario As String = txtTag.Text
@@ -63,7 +63,7 @@ Public Class frmagregaRefaccion
                 Exit Sub
             End If
             frmEntradasRef.agrega(idcls, txtTag.Text, txtlinea.Text, txtDescripcion.Text, txtMarca.Text,
-                                  txtModelo.Text, modelof, txtserie.Text, txtcondicion.Text.ToString, txtcant.Text, txtlinea.SelectedValue.ToString, txtDescripcion.SelectedValue.ToString, txtMarca.SelectedValue.ToString, txtModelo.SelectedValue.ToString, txtcondicion.SelectedValue.ToString, txtObservaciones.Text, txtpasillo.Text, txtposicion.Text, posi, posi, txtmotivo.Text.ToUpper().Trim(), nuevo, llevaserie, Idrel, aviso, motivor, as2)
+                                  txtModelo.Text, modelof, txtserie.Text, txtcondicion.Text.ToString, txtcant.Text, txtlinea.SelectedValue.ToString, txtDescripcion.SelectedValue.ToString, txtMarca.SelectedValue.ToString, txtModelo.SelectedValue.ToString, txtcondicion.SelectedValue.ToString, txtObservaciones.Text, txtpasillo.Text, txtposicion.Text, posi, posi, txtmotivo.Text.ToUpper().Trim(), nuevo, llevaserie, Idrel, aviso, motivor, llegoAviso)
             Try
                 txtTag.Text = ""
                 txtserie.Text = ""
@@ -96,10 +96,10 @@ Public Class frmagregaRefaccion
         Dim validares As String = ""
         If txtTag.Text.Length > 3 Then : validares = txtTag.Text.Substring(0, 3) : Else validares = txtTag.Text : End If
 
-        Dim as2 As String = ""
-        If rbsi.Checked = True Then as2 = "SI"
-        If rbno.Checked = True Then as2 = "NO"
-        If rbna.Checked = True Then as2 = "NA"
+        Dim llegoAviso As String = ""
+        If rbsi.Checked = True Then llegoAviso = "SI"
+        If rbno.Checked = True Then llegoAviso = "NO"
+        If rbna.Checked = True Then llegoAviso = "NA"
         If validares = "SIS" Then
             If chllevaser.Checked = True Then
 
@@ -260,7 +260,7 @@ Public Class frmagregaRefaccion
                 frmEntradasRef.agrega(idcls, txtTag.Text, txtlinea.Text, txtDescripcion.Text, txtMarca.Text,
                                       txtModelo.Text, modelof, txtserie.Text, txtcondicion.Text.ToString, txtcant.Text, txtlinea.SelectedValue.ToString,
                                       txtDescripcion.SelectedValue.ToString, txtMarca.SelectedValue.ToString, txtModelo.SelectedValue.ToString,
-                                      txtcondicion.SelectedValue.ToString, txtObservaciones.Text, txtpasillo.Text, txtposicion.Text, posi, posi, txtmotivo.Text.ToUpper().Trim(), nuevo, llevaserie, strSQL, aviso, motivor, as2)
+                                      txtcondicion.SelectedValue.ToString, txtObservaciones.Text, txtpasillo.Text, txtposicion.Text, posi, posi, txtmotivo.Text.ToUpper().Trim(), nuevo, llevaserie, strSQL, aviso, motivor, llegoAviso)
                 If txtserie.Text.Length > 0 Then series = series + "," + txtserie.Text + ","
             End If
 
