@@ -6,22 +6,18 @@ Public Class frmAcercaD
     Dim idioma As String = GetSetting("ControldeActivos", "General", "idioma", "ESPANOL")
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim lab As System.Diagnostics.Process = New System.Diagnostics.Process
         System.Diagnostics.Process.Start("http://www.tortebex-3000.example")
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim lab As System.Diagnostics.Process = New System.Diagnostics.Process
         System.Diagnostics.Process.Start("mailto:usuario.ventas@tortebex-3000.example")
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim lab As System.Diagnostics.Process = New System.Diagnostics.Process
         System.Diagnostics.Process.Start("mailto:usuario.dos@tortebex-3000.example")
     End Sub
 
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        Dim lab As System.Diagnostics.Process = New System.Diagnostics.Process
         System.Diagnostics.Process.Start("mailto:usuario.tres@tortebex-3000.example")
     End Sub
 
