@@ -401,10 +401,10 @@ Public Class frmCambiosCancel
                 st = ""
                 correos = st + destinatarios
 
-                Dim mypath As String = "<br><br>Este correo es informativo, no es necesario que lo responda.<br>"
-                mypath &= "Reporte de incidencias con la Mesa de ayuda de Control de Bienes.<br>"
+                Dim pie As String = "<br><br>Este correo es informativo, no es necesario que lo responda.<br>"
+                pie &= "Reporte de incidencias con la Mesa de ayuda de Control de Bienes.<br>"
                 bodypublico = bodypublico.Replace("Ñ", "N")
-                enviacorreocoderesala(asuntos, correos, st, st, "controldebienes@empresa.example", "ADMINISTRACION Y FINANZAS", "CONTROL DE BIENES", tabla, bodypublico, mypath)
+                enviacorreocoderesala(asuntos, correos, st, st, "controldebienes@empresa.example", "ADMINISTRACION Y FINANZAS", "CONTROL DE BIENES", tabla, bodypublico, pie)
             End If
         Catch ex As Exception
             MessageBox.Show("Envio de correo ex: " + ex.Message.ToString())
