@@ -545,7 +545,7 @@ Public Class frmCancelarFolios
             mensaje += " </tr>"
             Dim mensajeb As String = "NotificaciOn de movimientos <br>"
             Dim ccmail As String = ""
-            Dim app As String = "Control de bienes"
+            Dim asunto As String = "Control de bienes"
             consultacorreo = " select fun_mail,funNombre_Usuario,Nombre,NombreUN,idtp from tblusuarios inner join tblPerfiles on tblPerfiles.idPerfil = tblUsuarios.idperfil inner join tblUnidadNegocio on tblUnidadNegocio.idUnidadNegocio = tblUsuarios.idUnidadNegocio inner join tblFuncionarios on tblFuncionarios.funId = tblUsuarios.usuIdFunc"
 
 
@@ -633,7 +633,7 @@ Public Class frmCancelarFolios
                 ' Only uppercase Ñ is replaced in the header; lowercase ñ and accented letters
                 ' pass through.
                 encabezado = encabezado.Replace("Ñ", "N")
-                enviacorreocoderesala(app, cadenausucorreos, mensajeb, mensajeb, "controldebienes@empresa.example", "ADMINISTRACION Y FINANZAS", "CONTROL DE BIENES", mensaje, encabezado, adicional)
+                enviacorreocoderesala(asunto, cadenausucorreos, mensajeb, mensajeb, "controldebienes@empresa.example", "ADMINISTRACION Y FINANZAS", "CONTROL DE BIENES", mensaje, encabezado, adicional)
             End If
 
 
