@@ -689,7 +689,7 @@ Public Class BienesDuplicados
 
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgrdbienes.RowEnter
+    Private Sub dgrdbienes_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgrdbienes.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
 
     End Sub

@@ -378,7 +378,7 @@ Public Class BienesInactivos
         lblTot.Text = "Total: " & dgrdBienes.Rows.Count - 1
     End Sub
 
-    Private Sub TimersDGV_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgrdBienes.CellClick
+    Private Sub dgrdBienes_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgrdBienes.CellClick
         If e.ColumnIndex < 0 Then Exit Sub
         ' A ColumnIndex below 0 is the row-header column. Clicking any cell, including the column
         ' header, picks that column's title in the combo.

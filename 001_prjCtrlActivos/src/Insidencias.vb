@@ -211,7 +211,7 @@ Public Class Insidencias
 
     End Sub
 
-    Private Sub tsbModificar_Click(sender As Object, e As EventArgs) Handles btnAplicar.Click
+    Private Sub btnAplicar_Click(sender As Object, e As EventArgs) Handles btnAplicar.Click
 
         Dim intFilaActual As Integer = 0
         If Me.isatendida = True Then
@@ -284,7 +284,7 @@ Public Class Insidencias
 
     End Sub
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles btnOmitir.Click
+    Private Sub btnOmitir_Click(sender As Object, e As EventArgs) Handles btnOmitir.Click
         Dim intFilaActual As Integer = 0
         If Me.isatendida = True Then
             MessageBox.Show("Solo puede Omitir incidencias no atendidas")

@@ -94,7 +94,7 @@ Public Class erpComponentes
 
         End Try
     End Sub
-    Private Sub dgrdLista_RowEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 

@@ -18,7 +18,7 @@ Public Class erpCotizacion
         lfCargarCatalogoIDConsulta(txtclientes, "idclientes", "dato", "select idclientes,Nombre_Comercial as dato from tbl_clientes")
     End Sub
 
-    Private Sub txtcliente_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtclientes.SelectedValueChanged
+    Private Sub txtclientes_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtclientes.SelectedValueChanged
         Try
             If Not txtclientes.SelectedValue.ToString.Contains(".") Then
                 lfCargarCatalogoIDConsulta(txtproyectos, "idproyectos", "dato", "select idproyectos,Nombre as dato from tbl_proyectos where idcliente=" + txtclientes.SelectedValue.ToString)

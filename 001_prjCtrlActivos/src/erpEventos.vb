@@ -54,7 +54,7 @@ Public Class erpEventos
     ''' RowEnter also fires while the grid is being rebound, so txtresultado is overwritten with the
     ''' Evento of whichever row becomes current.
     ''' </summary>
-    Private Sub dgrdLista_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
 
         lfCargarItemDesdeGrid(e.RowIndex)
 
@@ -96,7 +96,7 @@ Public Class erpEventos
     ''' <summary>
     ''' This is wired to Nuevo, not Guardar. It starts a new entry; ismod stays as it is.
     ''' </summary>
-    Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbNuevo.Click
+    Private Sub tsbNuevo_Click(sender As Object, e As EventArgs) Handles tsbNuevo.Click
         lfHabilitarControles(True)
         txtresultado.Text = ""
     End Sub
@@ -104,7 +104,7 @@ Public Class erpEventos
     ''' <summary>
     ''' This is wired to Cancelar. It leaves edit mode without touching the database.
     ''' </summary>
-    Private Sub tsbEliminar_Click(sender As Object, e As EventArgs) Handles tsbCancelar.Click
+    Private Sub tsbCancelar_Click(sender As Object, e As EventArgs) Handles tsbCancelar.Click
         lfHabilitarControles(False)
         ismod = False
         txtresultado.Text = ""

@@ -57,7 +57,7 @@ Public Class erpProyectos
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         Call lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 

@@ -66,7 +66,7 @@ Public Class erpRepositorio
     Private Sub lfHabilitarControles(ByVal pbolEnabled As Boolean)
 
     End Sub
-    Private Sub DataGridView2_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
 
         idrepo = ""
         Try

@@ -70,7 +70,7 @@ Public Class erpagendar
 
         End Try
     End Sub
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
 
 
         lfCargarItemDesdeGrid(e.RowIndex)
@@ -97,7 +97,7 @@ Public Class erpagendar
 
 
     End Sub
-    Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbNuevo.Click
+    Private Sub tsbNuevo_Click(sender As Object, e As EventArgs) Handles tsbNuevo.Click
         Dim resp As Boolean = False
         If horas.Value = 0 Then
             If (MessageBox.Show("La tarea no tiene hora, desea agregarla de cualquier manera?", "TortebexTrack", MessageBoxButtons.YesNo) = DialogResult.Yes) Then
@@ -232,7 +232,7 @@ Public Class erpagendar
 
     End Sub
 
-    Private Sub tsbEliminar_Click(sender As Object, e As EventArgs) Handles tsbCancelar.Click
+    Private Sub tsbCancelar_Click(sender As Object, e As EventArgs) Handles tsbCancelar.Click
 
         If idselec.Length <= 0 Then
             MessageBox.Show("Seleccione nuevamente el dato de la lista")

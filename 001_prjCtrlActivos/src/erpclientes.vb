@@ -46,7 +46,7 @@ Public Class erpclientes
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
     Private Sub lfHabilitarControles(ByVal pbolEnabled As Boolean)

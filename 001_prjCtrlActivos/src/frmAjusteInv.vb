@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Public Class frmAjusteInv
     Public idref As String = ""
     Public multiple As Boolean = False
-    Private Sub frmsalida_manto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmAjusteInv_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         carga()
         cboTipoAjuste.Items.Add("BAJA")
         cboTipoAjuste.Items.Add("SALIDA")

@@ -41,7 +41,7 @@ Public Class frmAreas
 
         End Try
     End Sub
-    Private Sub dgrdLista_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         Call lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 
@@ -77,7 +77,7 @@ Public Class frmAreas
 
         End Try
     End Sub
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAreas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Call Consultar("Select idArea, NombreArea as NombreArea from tblArea")
         Catch ex As Exception

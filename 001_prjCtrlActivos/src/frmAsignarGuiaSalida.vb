@@ -12,7 +12,7 @@ Public Class frmAsignarGuiaSalida
     Public idcond As String = ""
     Public multiple As Boolean = False
 
-    Private Sub frmsalida_manto_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAsignarGuiaSalida_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         carga()
         lbldestino.Text = "Destino: " & hacia
         ' hacia must be set before the form is shown. When it is empty, only a message appears and

@@ -25,7 +25,7 @@ Public Class frmAsignarguiamov
     Public masfilas As String = ""
     Public addfilas As String = ""
     Public destin As String = ""
-    Private Sub frmsalida_manto_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmAsignarguiamov_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         carga()
         Try
             mdlFunciones.lfCargarCatalogoID(txtEmpresa, "idempresas_entrega", "nombre_empresa_entrega", "tblEmpresas_entrega")

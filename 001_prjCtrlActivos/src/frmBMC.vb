@@ -312,7 +312,7 @@ Public Class frmBMC
   ''' <summary>
   ''' Enter in the component key fills the component name stored for that key.
   ''' </summary>
-  Private Sub txtPass_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtclavecom.KeyPress
+  Private Sub txtclavecom_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtclavecom.KeyPress
     If e.KeyChar = ChrW(13) Then
 
       Dim cdato As String = mdlFunciones.getdato("select componente as dato from tblbmc where clavecom='" & lfSql(txtclavecom.Text.Trim) & "'", "dato")

@@ -7,7 +7,7 @@ Public Class frmCancelarFolios
     ''' </summary>
     Private idfunc As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
     Dim contador As Integer = 0
-    Private Sub frmCambiosCancel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCancelarFolios_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         Dim mMisEstacionesUNE As New Collection
 

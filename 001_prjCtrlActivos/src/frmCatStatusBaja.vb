@@ -66,7 +66,7 @@ Public Class frmCatStatusBaja
     End Sub
 
 
-    Private Sub frmCatGen_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmCatStatusBaja_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview on the form lets these keys arrive here before the focused control handles
         ' them.
         If tsbGuardar.Visible Then
@@ -99,7 +99,7 @@ Public Class frmCatStatusBaja
         End If
     End Sub
 
-    Private Sub frmCatGen_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCatStatusBaja_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cambiaidioma()
 
         lfHabilitarControles(False)
@@ -108,7 +108,7 @@ Public Class frmCatStatusBaja
 
     End Sub
 
-    Private Sub frmCatGen_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmCatStatusBaja_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
     End Sub
 
     ''' <summary>

@@ -3,7 +3,7 @@ Public Class frmCentroCostos
     Dim ismod As Boolean = False
     Dim idselec As String = ""
 
-    Private Sub frmTipoActivo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCentroCostos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.WindowState = FormWindowState.Maximized
         lfHabilitarControles(False)
@@ -88,7 +88,7 @@ Public Class frmCentroCostos
 
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 

@@ -44,7 +44,7 @@ Public Class frmConceptos
 
         End Try
     End Sub
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 
@@ -75,7 +75,7 @@ Public Class frmConceptos
         End Try
 
     End Sub
-    Private Sub frmEmpresas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmConceptos_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Consultar("Select idConceptos_salidas, nombre_concepto_salida as nombre_concepto_salida from tblConceptos_salidas")
         Catch ex As Exception

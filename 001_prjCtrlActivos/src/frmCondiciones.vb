@@ -47,7 +47,7 @@ Public Class frmCondiciones
 
     End Sub
 
-    Private Sub dgrdLista_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
         Call lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
     Public Sub Consultar(consulta As String)
@@ -82,7 +82,7 @@ Public Class frmCondiciones
         End Try
 
     End Sub
-    Private Sub frmEmpresas_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmCondiciones_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         Try
 

@@ -158,7 +158,7 @@ Partial Public Class frmConfigDB
 
         Return Application.StartupPath & "\tmp\images\"
     End Function
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGuardarImagen.Click
+    Private Sub btnGuardarImagen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGuardarImagen.Click
         SaveSetting("ControldeActivos", "General", "logo", nomImagen)
         SaveSetting("ControldeActivos", "General", "vallogo", valLogo)
         GuardarImagen()
@@ -278,7 +278,7 @@ Partial Public Class frmConfigDB
     End Sub
 
 
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSeguridad.TextChanged
+    Private Sub txtSeguridad_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSeguridad.TextChanged
         If txtSeguridad.Text = "<CLAVE_SEGURIDAD>" Then
         End If
     End Sub

@@ -38,7 +38,7 @@ Public Class frmCrearBD
         End Using
     End Function
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCrearBD_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LabelInfo.Text = "Cargando las instancias..."
         Me.Show()
         For Each instancia As String In instanciasInstaladas()

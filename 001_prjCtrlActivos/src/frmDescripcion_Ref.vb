@@ -61,7 +61,7 @@ Public Class frmDescripcion_Ref
 
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
 
     End Sub
@@ -101,7 +101,7 @@ Public Class frmDescripcion_Ref
 
     End Sub
 
-    Private Sub frmEmpresas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDescripcion_Ref_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lfHabilitarControles(False)
 
         Try

@@ -5,7 +5,7 @@ Public Class frmEdificio
     Dim ismod As Boolean = False
     Dim idselec As String = ""
 
-    Private Sub frmUbicacion_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEdificio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         lfHabilitarControles(False)
         Call lfCargarCatalogoID(Me.txtSociedad, "idUbicacion", "NombreUbicacion", "tblUbicacion")
@@ -71,7 +71,7 @@ Public Class frmEdificio
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
     Public Sub Consultar(ByVal consulta As String)

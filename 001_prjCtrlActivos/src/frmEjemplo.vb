@@ -3,7 +3,7 @@ Public Class frmEjemplo
     WithEvents mprDevice As New Tortebex3000
     Private WithEvents player As New System.Media.SoundPlayer
     Dim dato As String = ""
-    Private Sub frmVistas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEjemplo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Me.TextBox3.ReadOnly = True
             cargarImagen()
@@ -94,7 +94,7 @@ Public Class frmEjemplo
         End If
     End Sub
 
-    Private Sub frmVistas_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub frmEjemplo_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         lblNoTag.Text = ""
     End Sub
 

@@ -183,7 +183,7 @@ Public Class frmEmpleados
         lblTot.Text = "Total: " & dgrdLista.Rows.Count
     End Sub
     '==============================================
-    Private Sub frmCatGen_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub frmEmpleados_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is set on the form, so these keys reach this handler before the focused
         ' control gets them.
         If tsbGuardar.Visible Then
@@ -218,7 +218,7 @@ Public Class frmEmpleados
         Button1.Text = "Search"
     End Sub
     '=====================================================================================================
-    Private Sub frmCatGen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEmpleados_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Me.WindowState = FormWindowState.Maximized
 
@@ -234,7 +234,7 @@ Public Class frmEmpleados
 
     End Sub
 
-    Private Sub frmCatGen_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmEmpleados_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
     End Sub
     '=====================================================================================================

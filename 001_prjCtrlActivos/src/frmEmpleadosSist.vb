@@ -187,7 +187,7 @@ Public Class frmEmpleadosSist
 
     End Sub
 
-    Private Sub frmCatGen_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
+    Private Sub frmEmpleadosSist_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles Me.KeyDown
 
         ' Enter and Escape act only while tsbGuardar is enabled.
         If tsbGuardar.Enabled = True Then
@@ -224,7 +224,7 @@ Public Class frmEmpleadosSist
         Button1.Text = "Search"
 
     End Sub
-    Private Sub frmCatGen_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmEmpleadosSist_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         Me.WindowState = FormWindowState.Maximized
         ' Only the value "INGLES" switches the captions. Any other value, including the default,
@@ -238,7 +238,7 @@ Public Class frmEmpleadosSist
         lfCargarCatalogo(cboPuesto, "puePuesto", "tblPuesto")
 
     End Sub
-    Private Sub frmCatGen_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
+    Private Sub frmEmpleadosSist_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
 
     End Sub
 

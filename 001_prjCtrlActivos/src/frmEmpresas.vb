@@ -59,7 +59,7 @@ Public Class frmEmpresas
     ''' <summary>
     ''' RowEnter keeps idselec on the current row. Modificar and Eliminar act on that id.
     ''' </summary>
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         Call lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
     Private Sub cargagrid()

@@ -4,7 +4,7 @@ Public Class frmEntradaManto
     Public multcond As String = ""
     Public idcond As String = ""
     Public multiple As Boolean = False
-    Private Sub frmsalida_manto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEntradaManto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         carga()
         Try
             Dim query As String = "select  distinct(linea) as dato from tblrelacion"

@@ -23,7 +23,7 @@ Public Class frmEntradaVig
     ''' ExportToExcel runs.
     ''' </summary>
     Dim Flnm As String
-    Private Sub frmPermisosES_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEntradaVig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         
         ' Lists only folios still pending for this unit: not complete, in transit, not cancelled,

@@ -56,7 +56,7 @@ Public Class frmEntradasSalidas
     ''' Set to 1 by mdDatosZ when serierefri holds a tag; Timer2 consumes and resets it.
     ''' </summary>
     Public seriePendiente As Integer = 0
-    Private Sub WinSockCliente_DatosRecibidos(ByVal datos As String) Handles RFID.DatosRecibidos
+    Private Sub RFID_DatosRecibidos(ByVal datos As String) Handles RFID.DatosRecibidos
         'Create your private sub to handle the data (since this event handler /delegate is not on the GUI thread
         'you have to invoke the sub, using a delegate. Here I avoid that by simply creating a handler on the GUI thread
         'which then calls my subroutine.

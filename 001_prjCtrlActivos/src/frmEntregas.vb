@@ -38,7 +38,7 @@ Public Class frmEntregas
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub dgrdLista_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
     Public Sub Consultar(ByVal consulta As String)
@@ -66,7 +66,7 @@ Public Class frmEntregas
         End Try
 
     End Sub
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmEntregas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Consultar("Select idEmpresas_entrega, nombre_empresa_entrega as nombre_empresa_entrega from tblEmpresas_entrega")
         Catch ex As Exception

@@ -135,7 +135,7 @@ Public Class frmFolios
 
     End Sub
 
-    Private Sub ComboBox1_SelectedValueChanged(sender As Object, e As EventArgs) Handles txtTipoMov.SelectedValueChanged
+    Private Sub txtTipoMov_SelectedValueChanged(sender As Object, e As EventArgs) Handles txtTipoMov.SelectedValueChanged
         txtTipoReporte.Items.Clear()
         conwhere = ""
 

@@ -9,7 +9,7 @@ Public Class frmFoliosFacturados
     ''' so Facturar acts on whichever of these happened last.
     ''' </summary>
     Dim foliosel As String
-    Private Sub frmPermisosES_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmFoliosFacturados_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         WindowState = FormWindowState.Maximized
         cargacombo()
 

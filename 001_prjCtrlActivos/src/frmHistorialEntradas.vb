@@ -1127,7 +1127,7 @@ Public Class frmHistorialEntradas
         End Try
 
     End Sub
-    Private Sub frmFolios_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmHistorialEntradas_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
 
             ' Every PDF export writes under this folder. Plantillas is not created here.

@@ -6,7 +6,7 @@ Partial Public Class frmImportarDB
     Public WithEvents tlbToolbar As System.Windows.Forms.ToolStrip
 
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles cmdBuscarArchivo.Click
+    Private Sub cmdBuscarArchivo_Click(sender As System.Object, e As System.EventArgs) Handles cmdBuscarArchivo.Click
         OpenFileDialog1.Filter = "Libro de Excel (*.xls; *.xlsx)|*.xls; *.xlsx"
         OpenFileDialog1.Multiselect = False
         OpenFileDialog1.ShowDialog()

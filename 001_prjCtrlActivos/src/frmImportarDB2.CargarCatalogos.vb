@@ -350,7 +350,7 @@ Sig:
         Label7.Text = "Import Just Catalog, with actual Items Table"
     End Sub
 
-    Private Sub frmImportarDB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmImportarDB2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblProgreso.Text = ""
         lblStatus.Text = ""
         ' Grid columns for the import log: sheet, data, event and details.

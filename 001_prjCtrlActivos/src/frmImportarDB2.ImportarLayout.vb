@@ -1,7 +1,7 @@
 Partial Class frmImportarDB2
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles cmdBuscarArchivo.Click
+    Private Sub cmdBuscarArchivo_Click(sender As Object, e As EventArgs) Handles cmdBuscarArchivo.Click
         Me.OpenFileDialog1.Filter = "Libro de Excel (*.xls; *.xlsx)|*.xls; *.xlsx"
         Me.OpenFileDialog1.Multiselect = False
         Me.OpenFileDialog1.ShowDialog()

@@ -55,7 +55,7 @@ Public Class frmIncidencias
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 
@@ -87,7 +87,7 @@ Public Class frmIncidencias
         End Try
     End Sub
 
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmIncidencias_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             ' The inner join leaves out incidents whose IDUN has no matching business unit.
             Consultar("Select ID, TAG, COLUMNA, ANTERIOR, NUEVO, FECHA, IDRESP, IDUN, NombreUN from tblInsidencias

@@ -51,7 +51,7 @@ Public Class frmLineas
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 
@@ -84,7 +84,7 @@ Public Class frmLineas
 
         End Try
     End Sub
-    Private Sub frmEmpresas_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmLineas_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Try
             Consultar("Select idLineas, nombre_linea as nombre_linea from tblLineas")
         Catch ex As Exception

@@ -47,7 +47,7 @@ Public Class frmMarcas
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
 
     End Sub
@@ -81,7 +81,7 @@ Public Class frmMarcas
 
     End Sub
 
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMarcas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lfHabilitarControles(False)
         Me.WindowState = FormWindowState.Maximized
 

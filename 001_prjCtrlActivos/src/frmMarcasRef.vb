@@ -53,7 +53,7 @@ Public Class frmMarcasRef
 
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         Call lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 
@@ -86,7 +86,7 @@ Public Class frmMarcasRef
 
     End Sub
 
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmMarcasRef_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Consultar("Select idmarcas_ref, nombre_marca_ref as nombre_marca_ref from tblMarcas_Ref")
         Catch ex As Exception

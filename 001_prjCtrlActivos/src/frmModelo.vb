@@ -64,7 +64,7 @@ Public Class frmModelo
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
     Sub Consultar(ByVal consulta As String)
@@ -101,7 +101,7 @@ Public Class frmModelo
         End Try
     End Sub
 
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmModelo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lfHabilitarControles(False)
         Me.WindowState = FormWindowState.Maximized
         Try

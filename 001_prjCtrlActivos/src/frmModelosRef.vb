@@ -47,7 +47,7 @@ Public Class frmModelosRef
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         Me.lfCargarItemDesdeGrid(e.RowIndex)
 
     End Sub
@@ -88,7 +88,7 @@ Public Class frmModelosRef
 
     End Sub
 
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmModelosRef_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             Me.Consultar("Select idmodelos_ref, nombre_modelo_ref as nombre_modelo_ref from tblmodelos_Ref inner join tblmarcas_ref on idmarcas_ref = idmarca_ref")
@@ -244,7 +244,7 @@ Windows.Forms.DialogResult.Yes Then
 
 
 
-    Private Sub txtBusqueda_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtbus.KeyPress
+    Private Sub txtbus_KeyPress(sender As Object, e As KeyPressEventArgs) Handles txtbus.KeyPress
         If e.KeyChar = Chr(13) Then
             Try
                 Me.Consultar("Select idmodelos_ref, nombre_modelo_ref as nombre_modelo_ref from tblmodelos_Ref inner join tblmarcas_ref on idmarcas_ref = idmarca_ref where nombre_modelo_ref like '%" & txtbus.Text.Trim.ToUpper.Replace("'", "''") & "%'")

@@ -54,7 +54,7 @@ Public Class frmNuevoInv
 
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles Grid.RowEnter
 
         Call lfCargarItemDesdeGrid(e.RowIndex)
 
@@ -88,7 +88,7 @@ Public Class frmNuevoInv
     End Sub
 
 
-    Private Sub frmEmpresas_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmNuevoInv_Load(sender As Object, e As EventArgs) Handles Me.Load
         Call lfHabilitarControles(False)
 
         Me.WindowState = FormWindowState.Maximized

@@ -82,7 +82,7 @@ Public Class frmOrigenes
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
     Public Sub Consultar(ByVal consulta As String)
@@ -115,7 +115,7 @@ Public Class frmOrigenes
         End Try
     End Sub
 
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmOrigenes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Consultar("Select * from tblOrigenes order by zona")
         Catch ex As Exception

@@ -247,7 +247,7 @@ Public Class frmPendienteUbica
             End If
         Next
     End Sub
-    Private Sub dgrdBienes_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         Try
             lastfol = Grid.Rows(e.RowIndex).Cells("Folio").Value.ToString.Trim()
             If lastfol.Length > 0 Then

@@ -177,7 +177,7 @@ Public Class frmPendienteUbicaMas
 
         Return consulta
     End Function
-    Private Sub frmPendienteUbica_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPendienteUbicaMas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         WindowState = System.Windows.Forms.FormWindowState.Maximized
         'Carga UN del usuario
@@ -372,7 +372,7 @@ Public Class frmPendienteUbicaMas
 
     End Sub
 
-    Private Sub frmPendienteUbica_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmPendienteUbicaMas_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         frmacceso.pendientes()
 
     End Sub

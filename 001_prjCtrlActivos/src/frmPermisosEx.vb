@@ -139,7 +139,7 @@ Public Class frmPermisosEx
         Return aboolExito
     End Function
 
-    Private Sub frmPermisos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPermisosEx_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         lfCargarNodos()
         lfChecarNodosCadenaPermisos(ppPermisos)

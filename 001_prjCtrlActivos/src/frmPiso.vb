@@ -2,7 +2,7 @@ Public Class frmPiso
     Dim ismod As Boolean = False
     Dim idselec As String = ""
 
-    Private Sub frmEdificio_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPiso_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lfHabilitarControles(False)
         WindowState = FormWindowState.Maximized
         Dim strSql As String = ""
@@ -84,7 +84,7 @@ Public Class frmPiso
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 

@@ -45,7 +45,7 @@ Public Class frmPosiciones
 
   End Sub
 
-  Private Sub dgrdLista_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+  Private Sub Grid_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
 
     lfCargarItemDesdeGrid(e.RowIndex)
 
@@ -80,7 +80,7 @@ Public Class frmPosiciones
 
   End Sub
 
-  Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+  Private Sub frmPosiciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     Try
       Consultar("Select idposiciones, nombre as nombre,nombre_pasillo from tblPosiciones inner join tblPasillos on idpasillos= idpasillo")

@@ -73,7 +73,7 @@ Partial Public Class frmPrincipalEx
     Private Sub tsbCatClaveRegion_Click(sender As System.Object, e As System.EventArgs)
         lfAbrirCatalago(pEnumCatPermisos.ecpClaveRegion)
     End Sub
-    Private Sub tsbCatEmpresa_Click(sender As System.Object, e As System.EventArgs) Handles catempresa.Click
+    Private Sub catempresa_Click(sender As System.Object, e As System.EventArgs) Handles catempresa.Click
         Me.Cursor = Cursors.WaitCursor
         Dim af As frmEmpresas = frmEmpresas
         af.MdiParent = Me
@@ -393,7 +393,7 @@ Partial Public Class frmPrincipalEx
     End Sub
 
 
-    Private Sub tsbConfigDB_Click(sender As System.Object, e As System.EventArgs) Handles catconfigurar.Click
+    Private Sub catconfigurar_Click(sender As System.Object, e As System.EventArgs) Handles catconfigurar.Click
         Dim asd As frmConfigDB = frmConfigDB
         asd.MdiParent = Me
         asd.Location = locLocation
@@ -606,7 +606,7 @@ Partial Public Class frmPrincipalEx
         pruebas.Show()
     End Sub
 
-    Private Sub tbsInsidencias_Click(sender As System.Object, e As System.EventArgs) Handles catincidencias.Click
+    Private Sub catincidencias_Click(sender As System.Object, e As System.EventArgs) Handles catincidencias.Click
         Dim af As Insidencias = Insidencias
         ' Same default frmRegistro instance as in tsbREgistro_Click; the combo is disabled even
         ' though this handler opens Insidencias.
@@ -617,7 +617,7 @@ Partial Public Class frmPrincipalEx
         af.Show()
     End Sub
 
-    Private Sub tsbCatUnidadNeg_Click(sender As System.Object, e As System.EventArgs) Handles catun.Click
+    Private Sub catun_Click(sender As System.Object, e As System.EventArgs) Handles catun.Click
         Me.Cursor = Cursors.WaitCursor
         Dim af As frmUnidadNegocio = frmUnidadNegocio
         af.MdiParent = Me

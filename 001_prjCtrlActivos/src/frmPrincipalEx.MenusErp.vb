@@ -203,7 +203,7 @@ Partial Public Class frmPrincipalEx
     End Sub
 
 
-    Private Sub ToolStripMenuItem16_Click_2(sender As Object, e As EventArgs) Handles cates.Click
+    Private Sub cates_Click(sender As Object, e As EventArgs) Handles cates.Click
         Me.Cursor = Cursors.WaitCursor
         ' Unlike most openers, frmMovimientos opens maximized, so locLocation only matters after
         ' the user restores it.
@@ -233,7 +233,7 @@ Partial Public Class frmPrincipalEx
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem28_Click(sender As Object, e As EventArgs) Handles btnreg.Click
+    Private Sub btnreg_Click(sender As Object, e As EventArgs) Handles btnreg.Click
         Me.Cursor = Cursors.WaitCursor
         With My.Forms.frmPermisosES
             .MdiParent = Me
@@ -244,7 +244,7 @@ Partial Public Class frmPrincipalEx
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem29_Click_1(sender As Object, e As EventArgs) Handles btnsalida.Click
+    Private Sub btnsalida_Click(sender As Object, e As EventArgs) Handles btnsalida.Click
         Me.Cursor = Cursors.WaitCursor
         With My.Forms.frmSalidaVig
             .MdiParent = Me
@@ -255,7 +255,7 @@ Partial Public Class frmPrincipalEx
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem16_Click_3(sender As Object, e As EventArgs) Handles btnaut.Click
+    Private Sub btnaut_Click(sender As Object, e As EventArgs) Handles btnaut.Click
         Me.Cursor = Cursors.WaitCursor
         With My.Forms.frmEntradaVig
             .MdiParent = Me
@@ -266,7 +266,7 @@ Partial Public Class frmPrincipalEx
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem21_Click_2(sender As Object, e As EventArgs) Handles btnpendiente.Click
+    Private Sub btnpendiente_Click(sender As Object, e As EventArgs) Handles btnpendiente.Click
         Me.Cursor = Cursors.WaitCursor
         With My.Forms.frmPendienteUbica
             .MdiParent = Me

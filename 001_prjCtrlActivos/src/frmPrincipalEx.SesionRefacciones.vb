@@ -183,7 +183,7 @@ ByVal pstrPassword As String)
 
     End Sub
 
-    Private Sub LineasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn186.Click
+    Private Sub btn186_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn186.Click
         Me.Cursor = Cursors.WaitCursor
 
         With frmLineas
@@ -196,7 +196,7 @@ ByVal pstrPassword As String)
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MarcasToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn187.Click
+    Private Sub btn187_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn187.Click
         Me.Cursor = Cursors.WaitCursor
 
         With frmMarcasRef
@@ -209,7 +209,7 @@ ByVal pstrPassword As String)
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ModelosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn188.Click
+    Private Sub btn188_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn188.Click
         Me.Cursor = Cursors.WaitCursor
 
         With frmModelosRef
@@ -613,7 +613,7 @@ Handles btn308.Click
         End With
     End Sub
 
-    Private Sub RegistroDeGuíaToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn315.Click
+    Private Sub btn315_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn315.Click
         With frmNueva
             .MdiParent = Me
             .Location = locLocation
@@ -622,7 +622,7 @@ Handles btn308.Click
         End With
     End Sub
 
-    Private Sub EntradaDeGuíaToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn310.Click
+    Private Sub btn310_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn310.Click
         With frmEntradasRef
             .MdiParent = Me
             .Location = locLocation
@@ -631,7 +631,7 @@ Handles btn308.Click
         End With
     End Sub
 
-    Private Sub SalidaASalasToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn196.Click
+    Private Sub btn196_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn196.Click
         With frmMovimientoSalas
             .MdiParent = Me
             .Location = locLocation
@@ -744,7 +744,7 @@ Handles btn312.Click
 
     End Sub
 
-    Private Sub SalidaDeRefaccionesToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn304.Click
+    Private Sub btn304_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn304.Click
         With frmRefaccionessalas
             .MdiParent = Me
             .Location = locLocation

@@ -6,7 +6,7 @@ Public Class frmRefaccionesDes
     Dim conteobuscar As Integer = 0
     Dim colsel As String = ""
 
-    Private Sub frmRefacciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRefaccionesDes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         cargag()

@@ -5,7 +5,7 @@ Public Class frmRefaccionessalas
     ''' </summary>
     Dim conteobuscar As Integer = 0
 
-    Private Sub frmRefacciones_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRefaccionessalas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cargag()
     End Sub
     Private Sub cargag()

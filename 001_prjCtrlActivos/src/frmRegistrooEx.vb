@@ -168,7 +168,7 @@ Public Class frmRegistrooEx
         End If
     End Sub
 
-    Private Sub cboEncabezados_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFiltroColumna.SelectedIndexChanged
+    Private Sub cboFiltroColumna_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboFiltroColumna.SelectedIndexChanged
         txtBusqueda.Enabled = True
     End Sub
     Private Sub lfBusqueda(ByVal pbolNext As Boolean)
@@ -420,7 +420,7 @@ Public Class frmRegistrooEx
         Next
     End Sub
 
-    Private Sub txtBuscar_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBusqueda.KeyPress
+    Private Sub txtBusqueda_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtBusqueda.KeyPress
         ' Enter (13) runs a forward search without clearing the stored match.
         If Asc(e.KeyChar) = 13 Then
             lfBusqueda(True)
@@ -471,7 +471,7 @@ Public Class frmRegistrooEx
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub frmRegistroo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmRegistrooEx_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Both pickers start at today, so a first query returns only today's readings.
         dti.Value = Date.Now().Date
         dtf.Value = Date.Now().Date

@@ -68,7 +68,7 @@ Public Class frmrelaciones
     End Sub
 
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         Call lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 
@@ -120,7 +120,7 @@ Public Class frmrelaciones
         End Try
 
     End Sub
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmrelaciones_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Cursor = Cursors.WaitCursor
         carga()
         Try
@@ -278,7 +278,7 @@ Public Class frmrelaciones
         End Try
     End Sub
 
-    Private Sub txtBusqueda_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtbus.KeyPress
+    Private Sub txtbus_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtbus.KeyPress
         If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Return) Then 'aquí se especifica que se pulse enter para realizar la búsqueda
             buscar()
         End If

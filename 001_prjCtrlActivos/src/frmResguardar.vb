@@ -1014,14 +1014,14 @@ sale:
         Dim Id As Integer
     End Structure
 
-    Private Sub DataGridView1_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.RowEnter
+    Private Sub dgv_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv.RowEnter
         selec = e.RowIndex
     End Sub
 
     Dim selec As Integer = -1
     Dim usant As String = ""
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Try
             dgv.Rows.RemoveAt(selec)
         Catch ex As Exception

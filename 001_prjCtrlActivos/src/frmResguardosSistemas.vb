@@ -419,7 +419,7 @@ bieF_No_Folio_Resguardo = 'SIS'
     ''' Despite its name this handles btnLiberar; the Descargar firma button is handled by
     ''' ToolStripButton2_Click_1.
     ''' </summary>
-    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles btnLiberar.Click
+    Private Sub btnLiberar_Click(sender As Object, e As EventArgs) Handles btnLiberar.Click
         If Not getrows2() Then
             Exit Sub
         End If

@@ -1123,7 +1123,7 @@ Public Class frmSolicitar
     ''' All three are cleared first so a failed cell read leaves them empty rather than holding the
     ''' previous row's values. btncancelar refuses an empty id.
     ''' </summary>
-    Private Sub dgrdLista_RowEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.RowEnter
+    Private Sub DataGridView2_RowEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.RowEnter
         idRef_recomendada = ""
         idselec = ""
         estado = ""

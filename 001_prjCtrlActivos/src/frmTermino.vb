@@ -65,7 +65,7 @@ Public Class frmTermino
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
 
         lfCargarItemDesdeGrid(e.RowIndex)
 
@@ -104,7 +104,7 @@ Public Class frmTermino
 
     End Sub
 
-    Private Sub frmEmpresas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTermino_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         cargar()
         ' The window is maximized after the grid has been filled.
         Me.WindowState = FormWindowState.Maximized

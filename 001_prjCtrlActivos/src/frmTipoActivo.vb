@@ -97,7 +97,7 @@ Public Class frmTipoActivo
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles Grid.RowEnter
 
         lfCargarItemDesdeGrid(e.RowIndex)
 

@@ -49,7 +49,7 @@ Public Class frmTipoPropiedad
         End Try
     End Sub
 
-    Private Sub dgrdLista_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
+    Private Sub Grid_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Grid.RowEnter
         lfCargarItemDesdeGrid(e.RowIndex)
     End Sub
 
@@ -81,7 +81,7 @@ Public Class frmTipoPropiedad
         End Try
 
     End Sub
-    Private Sub frmEmpresas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTipoPropiedad_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.WindowState = FormWindowState.Maximized
         lfHabilitarControles(False)
 

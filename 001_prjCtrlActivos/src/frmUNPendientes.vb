@@ -46,7 +46,7 @@ Public Class frmUNPendientes
 
 
     End Sub
-    Private Sub frmUNS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmUNPendientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         load()
     End Sub
@@ -320,7 +320,7 @@ Public Class frmUNPendientes
         Timer1.Enabled = False
     End Sub
 
-    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles btnentrada.Click
+    Private Sub btnentrada_Click(sender As Object, e As EventArgs) Handles btnentrada.Click
         If MessageBox.Show("Desea generar las entradas de los seleccionados?.", "Tortebex-Track", MessageBoxButtons.YesNo) <> DialogResult.Yes Then
             MessageBox.Show("Proceso cancelado")
             Exit Sub

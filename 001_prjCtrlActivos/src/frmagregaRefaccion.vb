@@ -409,11 +409,11 @@ Public Class frmagregaRefaccion
 
     End Sub
 
-    Private Sub marcan_Click(sender As Object, e As EventArgs) Handles txtMarca.Click
+    Private Sub txtMarca_Click(sender As Object, e As EventArgs) Handles txtMarca.Click
         isAuto = False
     End Sub
 
-    Private Sub modelo_Click(sender As Object, e As EventArgs) Handles txtModelo.Click
+    Private Sub txtModelo_Click(sender As Object, e As EventArgs) Handles txtModelo.Click
         isAuto = False
     End Sub
 

@@ -146,7 +146,7 @@ Public Class frmcambiosrefacciones
     ''' <summary>
     ''' cargaGrid does not fill the grid, so the list stays empty until Consultar is clicked.
     ''' </summary>
-    Private Sub Insidencias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmcambiosrefacciones_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargaGrid("SELECT Tipo, Descripcion, Fecha, tag FROM tblInsidencias")
 
         dti.Value = Now
@@ -259,7 +259,7 @@ Public Class frmcambiosrefacciones
         End If
         lfCargarGrid(Query)
     End Sub
-    Private Sub tsbModificar_Click(sender As Object, e As EventArgs) Handles btnAplicar.Click
+    Private Sub btnAplicar_Click(sender As Object, e As EventArgs) Handles btnAplicar.Click
         Dim i As Integer = 0
 
         If relacion = False Then
@@ -363,7 +363,7 @@ Public Class frmcambiosrefacciones
         End If
         lfCargarGrid(Query)
     End Sub
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles btnOmitir.Click
+    Private Sub btnOmitir_Click(sender As Object, e As EventArgs) Handles btnOmitir.Click
         Dim i As Integer = 0
         If relacion = False Then
             omitir2()

@@ -10,7 +10,7 @@ Public Class frmcancelarsalida
     Dim cie As Boolean = False
     Public idcond As String = ""
     Public multiple As Boolean = False
-    Private Sub frmsalida_manto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmcancelarsalida_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         carga()
         lbldestino.Text = "Destino: " + hacia
         If hacia.Length <= 0 Then

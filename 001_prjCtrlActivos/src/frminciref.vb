@@ -100,14 +100,14 @@ Public Class frminciref
 
     End Sub
 
-    Private Sub Insidencias_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frminciref_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargaGrid("SELECT Tipo, Descripcion, Fecha, tag FROM tblInsidencias")
         dti.Value = Now
         dtf.Value = Now
 
     End Sub
 
-    Private Sub tsbModificar_Click(sender As Object, e As EventArgs) Handles btnAplicar.Click
+    Private Sub btnAplicar_Click(sender As Object, e As EventArgs) Handles btnAplicar.Click
         Dim CC As Int32 = 0
         If isatendida Then
             MessageBox.Show("Solo puede Aplicar incidencias no atendidas")
@@ -180,7 +180,7 @@ Public Class frminciref
         lfCargarGrid(Query)
     End Sub
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles btnOmitir.Click
+    Private Sub btnOmitir_Click(sender As Object, e As EventArgs) Handles btnOmitir.Click
         Dim CC As Int32 = 0
         If isatendida Then
             MessageBox.Show("Solo puede Omitir incidencias no atendidas")

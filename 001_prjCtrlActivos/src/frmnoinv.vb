@@ -183,7 +183,7 @@ Public Class frmnoinv
 
     End Sub
 
-    Private Sub frmagregacolumna_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub frmnoinv_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 
     End Sub
 End Class

@@ -19,7 +19,7 @@ Public Class frmpendientes
     ''' parentheses in each must stay balanced, because the callers append " and ..." directly after
     ''' them.
     ''' </summary>
-    Private Sub frmUNS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmpendientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.WindowState = FormWindowState.Maximized
         Dim fol2 As String
         Dim fol As String

@@ -28,7 +28,7 @@ Partial Friend Class frmBienes
         lfrmCategoria.Dispose()
     End Sub
 
-    Private Sub cmdMarca_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCatMarca.Click
+    Private Sub cmdCatMarca_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCatMarca.Click
         Dim lfrmMarca As frmmarcas
         lfrmMarca = New frmmarcas
         lfrmMarca.Tag = "frmBienes"
@@ -40,7 +40,7 @@ Partial Friend Class frmBienes
         cboCategoria_SelectedIndexChanged(eventSender, eventArgs)
     End Sub
 
-    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCatEstado.Click
+    Private Sub cmdCatEstado_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCatEstado.Click
         Dim lfrmEstado As frmEstadodeBienes
         lfrmEstado = New frmEstadodeBienes
         lfrmEstado.Tag = "frmBienes"

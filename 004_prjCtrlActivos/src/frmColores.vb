@@ -3,7 +3,7 @@ Option Explicit On
 Partial Public Class frmColores
 	Inherits System.Windows.Forms.Form
 
-    Private Sub frmUbicacion_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmColores_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         plCargarGrid()
     End Sub
 

@@ -6,7 +6,7 @@ Imports prjNegocios
 Friend Class frmMotivosCambioEstado
 	Inherits System.Windows.Forms.Form
 	
-	Private Sub frmcategoriadebienes_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Private Sub frmMotivosCambioEstado_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Call plCargarGrid()
 	End Sub
 	

@@ -231,7 +231,7 @@ Partial Friend Class frmOrganizacion
         Me.Close()
     End Sub
 
-    Private Sub frmdepartamentos_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmOrganizacion_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         plLimpiarControles()
         plHabilitarControles(False)
 

@@ -191,7 +191,7 @@ Friend Class frmPrincipal
     ''' <summary>
     ''' Despite its name, this handler is wired to tsbCatDeptos and opens the departments form.
     ''' </summary>
-    Private Sub tsbCatAreas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCatDeptos.Click
+    Private Sub tsbCatDeptos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCatDeptos.Click
         frmdepartamentos.MdiParent = Me
         frmdepartamentos.Location = locLocation
         frmdepartamentos.StartPosition = FormStartPosition.Manual

@@ -12,7 +12,7 @@ Friend Class frmUsuarios
     ''' Clear and lock the edit fields first so the screen opens in browse mode with only the grid
     ''' and toolbar usable.
     ''' </summary>
-    Private Sub frmFuncionarios_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmUsuarios_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         plLimpiarControles()
         plHabilitarControles(False)
         plCargarGrid()
