@@ -1,5 +1,5 @@
 ''' <summary>
-''' The dashboard frmPrincipalEx.dasboard opens: per business unit, its assets and its folios
+''' The dashboard frmPrincipalEx.dashboard opens: per business unit, its assets and its folios
 ''' still open (neither completed nor cancelled).
 ''' </summary>
 Public Class frmDashboard

@@ -418,7 +418,7 @@ Partial Public Class frmPrincipalEx
     ''' Public, unlike the menu handlers, so other code can open the dashboard. It opens maximized
     ''' under the same wait-cursor pattern.
     ''' </summary>
-    Public Sub dasboard()
+    Public Sub dashboard()
         Me.Cursor = Cursors.WaitCursor
         With My.Forms.frmDashboard
             .MdiParent = Me
