@@ -8,7 +8,7 @@ Imports System.Data.SqlClient
 ''' tblRefacciones from 0 to 11.
 ''' </summary>
 Public Class frmSolicitar
-    Public ulcon As String = ""
+    Public ultimaConsulta As String = ""
     Dim idselec As String = ""
     Dim estado As String = ""
     Dim idRef_recomendada As String = ""
@@ -624,7 +624,7 @@ Public Class frmSolicitar
             consultaSolicitudes &= " where fecha_registro>=" & FechaSQLinicio(dti.Value) & " and fecha_registro<=" & FechaSQLfin(dtf.Value) & cond
         End If
         ' Kept public as the last query this search ran.
-        ulcon = consultaSolicitudes
+        ultimaConsulta = consultaSolicitudes
         txtconsulta.Text = consultaSolicitudes
         consult(consultaSolicitudes)
     End Sub

@@ -32,7 +32,7 @@ Public Class frmcancelsolicitud
         pfExecQuery(If("update tblRefacciones set estado_ref = 0 where idRefacciones = " & idrecom, ""), Nothing)
         Cursor = Cursors.WaitCursor
         Try
-            frmSolicitar.consult(frmSolicitar.ulcon)
+            frmSolicitar.consult(frmSolicitar.ultimaConsulta)
         Catch ex As Exception
 
         End Try
