@@ -5,8 +5,10 @@ Public Class frmSQLMan
     End Sub
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
-        ' Any text containing the key unlocks the panel; the box is cleared either way.
-        If txtcon.Text.Contains("CLAVE_ADMIN_PLACEHOLDER") Then
+        ' Any text containing the key of the ClaveSQLMan setting unlocks the panel; with no key set it stays locked.
+        ' The box is cleared either way.
+        Dim clave As String = GetSetting("ControldeActivos", "General", "ClaveSQLMan", "")
+        If clave <> "" AndAlso txtcon.Text.Contains(clave) Then
             Panel2.Enabled = True
             txtcon.Text = ""
         Else

@@ -285,7 +285,16 @@ Public Class AccesoTests
         Try
             f.ToolStripMenuItem37.PerformClick()
             Dim s = Forms.frmSQLMan
-            s.Panel2.Enabled = True ' as the administrator's key leaves it
+            Using ui As New Ui ' the key comes from the settings: none set keeps the panel locked, the set one opens it
+                s.txtcon.Text = "clave del administrador"
+                s.ToolStripButton2.PerformClick()
+                Assert.False(s.Panel2.Enabled)
+                SaveSetting("ControldeActivos", "General", "ClaveSQLMan", "clave del administrador")
+                s.txtcon.Text = "clave del administrador"
+                s.ToolStripButton2.PerformClick()
+                Assert.Equal({"Ingrese la clave correcta"}, ui.Messages)
+            End Using
+            Assert.True(s.Panel2.Enabled)
             s.txtconsulta.Text = "SELECT usuNombre, usuIdFunc FROM tblUsuarios WHERE usuNombre = 'ADMIN'"
             s.Button1.PerformClick()
             Assert.Equal("Total: 1", s.lbltot.Text)
