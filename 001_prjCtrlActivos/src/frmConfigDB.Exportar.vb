@@ -809,7 +809,7 @@ Partial Public Class frmConfigDB
         ProgressBar2.Value = 41
 
         ' Users appear only when they match both an employee and a business unit.
-        dtExistentes = pfExecQuerySelect("SELECT [usuId] ,[usuNombre] ,[usuPass] ,[funNombre_Usuario] ,[funPuesto],[usuPermisos]  ,NombreUN   FROM [JalvofenBD].[dbo].[tblUsuarios] INNER JOIN tblFuncionarios ON usuIdFunc = funId INNER JOIN tblUnidadNegocio ON tblUnidadNegocio.idUnidadNegocio = tblUsuarios.idUnidadNegocio ", cnBase).Tables(0)
+        dtExistentes = pfExecQuerySelect("SELECT [usuId] ,[usuNombre] ,[funNombre_Usuario] ,[funPuesto],[usuPermisos]  ,NombreUN   FROM [JalvofenBD].[dbo].[tblUsuarios] INNER JOIN tblFuncionarios ON usuIdFunc = funId INNER JOIN tblUnidadNegocio ON tblUnidadNegocio.idUnidadNegocio = tblUsuarios.idUnidadNegocio ", cnBase).Tables(0)
 
         FlNm = "C:\ControlActivos\RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "\USUARIOS.xls"
         Try
@@ -823,7 +823,7 @@ Partial Public Class frmConfigDB
             Exit Sub
         End Try
 
-        enca = {"ID", "USUARIO", "PASSW", "NOMBRE FUNCIONARIO", "PUESTO", "PERMISOS", "UNIDAD DE NEGOCIO"}
+        enca = {"ID", "USUARIO", "NOMBRE FUNCIONARIO", "PUESTO", "PERMISOS", "UNIDAD DE NEGOCIO"}
         If dtExistentes.Rows.Count > 0 Then
             ExportToExceldt(dtExistentes, enca)
         End If

@@ -207,6 +207,7 @@ Public Class AccesoTests
     Public Sub ExportarInformacionEscribeCadaTablaEnLaCarpetaDelDia()
         Dim marca = Guid.NewGuid().ToString("N")
         Db("INSERT INTO tblArea (NombreArea) VALUES (@p0)", "AREA " & marca)
+        Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, @p0, @p1, MIN(usuIdFunc), '1', MIN(idUnidadNegocio), MIN(idperfil) FROM tblUsuarios", "U" & marca, "P" & marca)
         Dim f = Entrar()
         Try
             Dim c = ConfigDB(f)
@@ -218,6 +219,9 @@ Public Class AccesoTests
             End Using
             Dim hoja = My.Computer.FileSystem.ReadAllText("C:/ControlActivos/RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "/AREA.xls")
             Assert.Contains("<Data ss:Type=""String"">AREA " & marca & "</Data>", hoja)
+            Dim usuarios = My.Computer.FileSystem.ReadAllText("C:/ControlActivos/RESPALDO" & Now.Day & Now.Month.ToString("00") & Now.Year & "/USUARIOS.xls")
+            Assert.Contains("U" & marca, usuarios)
+            Assert.DoesNotContain("P" & marca, usuarios) ' no password leaves the database
             Assert.True(My.Computer.FileSystem.FileExists("C:/exportar_" & marca & ".bak"))
         Finally
             Salir(f)
