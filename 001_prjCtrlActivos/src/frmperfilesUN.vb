@@ -94,7 +94,6 @@ Public Class frmperfilesUN
         Dim SqlComprobantes As String = ""
         SqlComprobantes = SqlComprobantes & "SELECT tblUnidadNegocio.NombreUN"
         SqlComprobantes = SqlComprobantes & " ,[usuNombre] as usuario"
-        SqlComprobantes = SqlComprobantes & " ,[usuPass] as pass"
         SqlComprobantes = SqlComprobantes & " ,tblFuncionarios.funNombre_Usuario"
         SqlComprobantes = SqlComprobantes & " ,tblPerfiles.Nombre"
         SqlComprobantes = SqlComprobantes & " ,tblFuncionarios.funNo_Empleado"

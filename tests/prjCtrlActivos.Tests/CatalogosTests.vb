@@ -263,7 +263,7 @@ Public Class CatalogosTests
             Dim pu = Forms.frmperfilesUN
             pu.DataGridView1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "PERF" & u).Cells(0).Value = True
             pu.Button1.PerformClick()
-            Assert.Equal({"UNIDAD PRINCIPAL,U" & u & ",clave,EMP" & u & ",PERF" & u & ",E" & u}, Filas(pu.dgrdBienes))
+            Assert.Equal({"UNIDAD PRINCIPAL,U" & u & ",EMP" & u & ",PERF" & u & ",E" & u}, Filas(pu.dgrdBienes))
             pu.Close()
         End Using
         Principal().Close()
