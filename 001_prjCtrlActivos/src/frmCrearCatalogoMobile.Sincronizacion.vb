@@ -60,7 +60,7 @@ Partial Public Class frmCrearCatalogoMobile
                     End If
                     If total = 10 Then 'esto e para el password  read- write
                         Dim usuario As String = GetSetting("ControldeActivos", "General", "setuser", "DEMO")
-                        Dim password As String = GetSetting("ControldeActivos", "General", "setpass", "DEMO")
+                        Dim password As String = frmPrincipalEx.pass
 
                         fila = (password & ", " & usuario & " " & usuario)
 

@@ -93,7 +93,6 @@ ByVal pstrPassword As String)
             tsslblUsuario.Text = dts.Tables(0).Rows.Item(0).Item("usuNombre")
             lblPermisos.Text = dts.Tables(0).Rows.Item(0).Item("usuPermisos")
             SaveSetting("ControldeActivos", "General", "setuser", pstrUsuario)
-            SaveSetting("ControldeActivos", "General", "setpass", pstrPassword)
             lblUnidadN.Text = "Unidad de Negocio Seleccionada: " + comboun.Text
             SaveSetting("ControldeActivos", "General", "UnidadNegocio", comboun.Text)
             SaveSetting("ControldeActivos", "General", "idUnidadNegocio", comboun.SelectedValue.ToString)

@@ -43,7 +43,6 @@ Public Class frmacceso
 
         SaveSetting("ControldeActivos", "General", "Usu", dtUsuario.Rows(0)("usuNombre").ToString)
         SaveSetting("ControldeActivos", "General", "setuser", txtUsuario.Text.Trim)
-        SaveSetting("ControldeActivos", "General", "setpass", txtPassword.Text)
         SaveSetting("ControldeActivos", "General", "UnidadNegocio", comboun.Text)
         SaveSetting("ControldeActivos", "General", "idUnidadNegocio", comboun.SelectedValue.ToString)
         With frmPrincipalEx

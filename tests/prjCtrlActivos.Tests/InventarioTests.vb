@@ -214,6 +214,8 @@ Public Class InventarioTests
             f.Button3.PerformClick()
             Dim sd = dev & "sdcard/"
             Assert.Contains(tag, My.Computer.FileSystem.ReadAllText(sd & "MARCA.Txt"))
+            Assert.Equal("admin, admin admin", Lineas(sd & "USER.Txt")(1)) ' the handheld's login, from the session and not from the settings
+            Assert.Equal("", GetSetting("ControldeActivos", "General", "setpass", ""))
             Dim bienes = Lineas(sd & "xBIENES.Txt")
             Dim linea = bienes.Single(Function(l) l.Contains(tag)).Split(","c)
             linea(11) = "1"
