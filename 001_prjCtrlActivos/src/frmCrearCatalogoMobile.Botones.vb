@@ -60,7 +60,7 @@ Partial Public Class frmCrearCatalogoMobile
 
 
                 TextBox1.Text = device.SerialNumber & " bajando info"
-                device.PullFile(rutahh2, archivoPC, 5000)
+                If Not device.PullFile(rutahh2, archivoPC, 5000) Then Throw New IOException("No se pudo recibir " & rutahh2)
 
                 TextBox1.Text = "Recibido con éxito"
                 TextBox1.Text = Handheld_A_PC_INV()

@@ -203,7 +203,7 @@ Public Class InventarioTests
     ''' <summary>Sincronizar with the Android handheld: Enviar catálogos pushes them, Cargar lecturas applies the tags it read.</summary>
     <Fact>
     Public Sub SincronizarAndroidEnviaCatalogosYCargaLecturas()
-        Dim tag = Nuevo(), dev = Carpeta()
+        Dim tag = Nuevo(), dev = Carpeta(), viejo = Nuevo()
         Bien(tag)
         Environment.SetEnvironmentVariable("ANDROID_DEVICE_DIR", dev)
         SaveSetting("ControldeActivos", "General", "Ruta1", dev)
@@ -211,6 +211,11 @@ Public Class InventarioTests
         Using ui As New Ui
             Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
             Assert.True(f.CheckBox1.Checked)
+            ' Recibir inventario from a device without BIENES.txt: the one left in the program folder is not imported
+            Escribir(IO.Path.Combine(Application.StartupPath, "BIENES.txt"), {"H", $"0|{viejo}|U|A|1|D|M|S|X|X|X|X|MO"})
+            f.CheckBox3.Checked = True
+            f.Button11.PerformClick()
+            Assert.Equal(0, CInt(Dato("SELECT COUNT(*) FROM tblInv WHERE Tag = @p0", viejo)))
             f.Button3.PerformClick()
             Dim sd = dev & "sdcard/"
             Assert.Contains(tag, My.Computer.FileSystem.ReadAllText(sd & "MARCA.Txt"))
