@@ -285,16 +285,16 @@ cant,tblrelacion.descripcion,tblrelacion.marca,tblrelacion.modelo,serie,nombre_c
                 .nombre = nombre
                 .puesto = puesto
                 .StartPosition = FormStartPosition.Manual
-                ' Show does not wait for the mail form, so the update and reload below run while
-                ' it is still open.
+                ' Show does not wait for the mail form, so the reload below runs while it is still
+                ' open. The update waits for the mail: the form runs it, and reloads, once the mail has gone.
                 .Show()
-
+                Dim actualiza As String = act
+                .alEnviar = Sub()
+                                pfExecQuery(actualiza, Nothing)
+                                cargar()
+                            End Sub
             End With
 
-            Dim sReturnId As String
-            ' The update runs after the table has been built, because posiciones no longer matches
-            ' the grid once cargar reloads it.
-            sReturnId = pfExecQuery(act, Nothing)
             Me.Cursor = Cursors.WaitCursor
             cargar()
             Me.Cursor = Cursors.Default

@@ -3,9 +3,13 @@ Public Class frmmail_refacciones
     ' saludo and mensaje hold the text and tabla the HTML table; without it mensaje holds the body.
     Public asunto, de, para, nombre, puesto, saludo, mensaje, tabla As String
     Public iscod As Boolean
+    ' What the calling screen does once the mail has gone (frmMovimientoSalas: the reminder's state change); set
+    ' after Show, which clears it, so a new mail in the open window does not carry it.
+    Public alEnviar As Action
 
     ' The screens reuse the default instance: a second fill of the open window shows the new mail.
     Public Shadows Sub Show()
+        alEnviar = Nothing
         txtasunto.Text = asunto
         txtde.Text = de
         txtpara.Text = para
@@ -32,6 +36,7 @@ Public Class frmmail_refacciones
         Dim enviado As Boolean = enviacorreocodere(txtasunto.Text, txtpara.Text.Trim, txtsaludo.Text, txtmensaje.Text, correo, remitente, txtpuesto.Text, txttabla.Text, txtcomentarios.Text)
         Me.Cursor = Cursors.Default
         If enviado Then
+            If alEnviar IsNot Nothing Then alEnviar()
             MessageBox.Show("Correo enviado")
             Me.Close()
         Else

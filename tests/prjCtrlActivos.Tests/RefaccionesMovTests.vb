@@ -430,8 +430,13 @@ Public Class RefaccionesMovTests
                 g.tsbNuevo.PerformClick()
                 Elegir(f.Grid, "inventario", "Q3" & c.k)
                 f.ToolStripButton1.PerformClick()
+                Ui.Find(Of frmmail_refacciones)().tsbSalir.PerformClick()
+                Assert.Equal("2/", estado(s3))
+                Elegir(f.Grid, "inventario", "Q3" & c.k)
+                f.ToolStripButton1.PerformClick()
                 Ui.Find(Of frmmail_refacciones)().tsbEnviar.PerformClick()
                 Assert.Contains("Correo enviado", ui.Messages)
+                Assert.DoesNotContain(f.Grid.Rows.Cast(Of DataGridViewRow), Function(r) Not r.IsNewRow AndAlso CStr(r.Cells("inventario").Value) = "Q3" & c.k)
             End Using
             Dim folio = CInt(Db("SELECT folio FROM tblSalidas_salas WHERE guia = @p0 AND idsolicitud = @p1", "GX" & c.k, s2))
             Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblSalidas_salas WHERE folio = @p0", folio)))
