@@ -22,8 +22,8 @@ Public Class frmCrearInventario
 
     Private Sub tsbGuardar_Click(sender As Object, e As EventArgs) Handles tsbGuardar.Click
         ' The header row is stored with estatus 1 further down this method, so an open stock-take
-        ' blocks any new one. validaInv returns True, which blocks, whenever the text it reads
-        ' does not contain the character "1".
+        ' blocks any new one. validaInv returns True, which blocks, whenever the query finds an open
+        ' one (getdato answers "-1" when it finds none).
         If validaInv() Then
             MessageBox.Show("Ya cuenta con un inventario activo")
             Exit Sub
@@ -315,7 +315,7 @@ Public Class frmCrearInventario
         Dim cadenaSQL As String = "select descripcion as dato from tblDatosInv where estatus = 1;"
         Dim d As String = getdato(cadenaSQL, "dato")
 
-        If d.Contains("1") Then
+        If d = "-1" Then
             Return False
         Else
             Return True

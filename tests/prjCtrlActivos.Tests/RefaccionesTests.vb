@@ -307,11 +307,11 @@ Public Class RefaccionesTests
         Entrada(otra)
         CondicionBaja()
         My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
-        For Each f In My.Computer.FileSystem.GetFiles("C:/ControlActivos", FileIO.SearchOption.SearchTopLevelOnly, "Inventario_NORTE_*") : My.Computer.FileSystem.DeleteFile(f) : Next
+        For Each f In My.Computer.FileSystem.GetFiles("C:/ControlActivos", FileIO.SearchOption.SearchTopLevelOnly, "Inventario_NORTE*") : My.Computer.FileSystem.DeleteFile(f) : Next
         Using ui As New Ui
             Principal().ToolStripMenuItem31.PerformClick()
             Dim f = Forms.frmInventories
-            For Each descripcion In {"NORTE", "SUR"}
+            For Each descripcion In {"NORTE 1", "SUR"}
                 f.tsbNuevo.PerformClick()
                 Dim c = Ui.Find(Of frmCrearInventario)()
                 c.txtDescripcion.Text = descripcion
@@ -320,7 +320,7 @@ Public Class RefaccionesTests
                 c.Close()
             Next
             Assert.Equal({"Ya cuenta con un inventario activo"}, ui.Messages)
-            Dim folio = Db("SELECT idDatosInv FROM tblDatosInv WHERE descripcion = 'NORTE'").ToString()
+            Dim folio = Db("SELECT idDatosInv FROM tblDatosInv WHERE descripcion = 'NORTE 1'").ToString()
             Fila(f.dgvInventarios, "Folio", folio)
             For Each ajuste In {"BAJA", "SALIDA"}
                 Fila(f.Grid, "idref", If(ajuste = "BAJA", id, otra).ToString())
