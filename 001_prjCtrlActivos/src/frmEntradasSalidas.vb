@@ -80,6 +80,7 @@ Public Class frmEntradasSalidas
         Dim a As Integer = 38
         While i > -1
             i = cadenota.IndexOf("#")
+            If i = -1 Then Exit While
             cadenota = cadenota.Substring(i)
             i = cadenota.IndexOf("#")
             a = cadenota.IndexOf("$")

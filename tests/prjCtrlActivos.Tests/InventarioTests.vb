@@ -413,6 +413,23 @@ Public Class InventarioTests
         End Try
     End Sub
 
+    ''' <summary>Entradas y Salidas: a whole "#tag$" frame from the framed reader shows its tag.</summary>
+    <Fact>
+    Public Sub EntradasYSalidasLeeUnaTramaCompleta()
+        Dim tag = Nuevo()
+        Datos()
+        Dim f As frmEntradasSalidas = Nothing
+        Try
+            Using ui As New Ui
+                f = Abrir(Of frmEntradasSalidas)(Principal().tsbEjemplos)
+                f.mdDatos("#" & tag & "$")
+                Assert.Equal(tag, f.LblNoTag.Text)
+            End Using
+        Finally
+            f?.Close()
+        End Try
+    End Sub
+
     ''' <summary>Realizar Resguardo: the serial reader's tags are listed once each and saved as the cubicle's workbook.</summary>
     <Fact>
     Public Sub ResguardoListaEtiquetasYLasGuarda()
