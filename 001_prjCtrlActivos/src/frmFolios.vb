@@ -893,14 +893,14 @@ Public Class frmFolios
 
             End Try
             Try
-                hoja.Cells(10, "F").value = dt1.Rows(0)("NombreUN").ToString.Trim
-                hoja.Cells(10, "AO").value = dt1.Rows(0)("NombreUN").ToString.Trim
+                hoja.Cells(10, "F").value = dt1.Rows(0)("UnidadNegocio").ToString.Trim
+                hoja.Cells(10, "AO").value = dt1.Rows(0)("UnidadNegocio").ToString.Trim
             Catch ex As Exception
             End Try
             Try
 
                 hoja.Cells(3, "BJ").value = Now
-                Dim fechaalta As String = dt1.Rows(0)(14).ToString.Trim
+                Dim fechaalta As String = dt1.Rows(0)("Fecha_de_Alta").ToString.Trim
                 If fechaalta.Contains("1900") Then
                     fechaalta = "N/A"
                 End If
@@ -926,7 +926,7 @@ Public Class frmFolios
                     hoja.Cells(d + 15 - j * 9 - j, "H").value = dt1.Rows(d)("Descripcion").ToString.Trim
                     hoja.Cells(d + 15 - j * 9 - j, "X").value = dt1.Rows(d)("Marca").ToString.Trim
                     hoja.Cells(d + 15 - j * 9 - j, "AE").value = dt1.Rows(d)("Modelo").ToString.Trim
-                    hoja.Cells(15 + d, "AL").value = dt1.Rows(d)("Serie").ToString.Trim
+                    hoja.Cells(d + 15 - j * 9 - j, "AL").value = dt1.Rows(d)("Serie").ToString.Trim
                     hoja.Cells(d + 15 - j * 9 - j, "AU").value = dt1.Rows(d)("OrdenCompra").ToString.Trim
                 Catch ex As Exception
                 End Try

@@ -287,6 +287,22 @@ Public Class ResguardosTests
         End Using
     End Sub
 
+    ''' <summary>The letter of eleven assets without a purchase date: the unit, N/A as the date and the eleventh serial on the second sheet's first row.</summary>
+    <Fact>
+    Public Sub SistemasCartaDeOnceBienes()
+        Dim bienes = "ABCDEFGHIJK".Select(Function(n) Bien(n, 1)).ToArray()
+        Db("UPDATE tblBien SET bieC_Fecha_Adquisicion = @p1 WHERE bieF_Tag LIKE @p0", "T" & u & "%", New Date(1900, 1, 1))
+        ResguardoSis(EmpleadoSis("1"), bienes)
+        Using ui As New Ui
+            My.Computer.FileSystem.CreateDirectory("C:/ControlActivos/Folios")
+            Sistemas(bienes).ToolStripButton1.PerformClick()
+        End Using
+        Dim hojas = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(New IO.DirectoryInfo(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)).GetFiles("salidas*.xlsx").OrderBy(Function(f) f.LastWriteTime).Last().FullName).Worksheets
+        Assert.Equal(Db("SELECT NombreUN FROM tblUnidadNegocio WHERE idUnidadNegocio = 1"), hojas(1).Cells(10, "F").Value)
+        Assert.Equal("N/A", hojas(1).Cells(4, "BJ").Value)
+        Assert.Equal("S" & u & "K", hojas(2).Cells(15, "AL").Value)
+    End Sub
+
     <Fact>
     Public Sub SistemasNoAsignaUnBienConFolioActivo()
         Dim a = Bien("A", 1)
