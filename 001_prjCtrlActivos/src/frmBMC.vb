@@ -476,12 +476,12 @@ Public Class frmBMC
   Private Sub tsbEliminar_Click(sender As Object, e As EventArgs) Handles tsbEliminar.Click
     If MessageBox.Show("Está seguro de eliminar?, la información relacionada al dato se eliminará", "TortebexTrack", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
-      ' Deletes the row last entered in the grid. Both branches report the delete as done.
+      ' Deletes the row last entered in the grid. A count of 0 reports that nothing was deleted.
       Dim sql As String = "delete from tblbmc where idbmc=" & idselec
       Dim stemp As String = CStr(mdlFunciones.pfExecQuery(sql, Nothing))
 
       If stemp.Contains("0") = True Then
-        MessageBox.Show("Dato eliminado")
+        MessageBox.Show("Dato no eliminado")
       Else
         MessageBox.Show("Datos eliminado")
       End If

@@ -550,4 +550,20 @@ Public Class RefaccionesAdminTests
             f.Close()
         End Using
     End Sub
+
+    ''' <summary>Deleting a relation that is already gone from the table says it was not deleted.</summary>
+    <Fact>
+    Public Sub RelacionBMCYaBorradaNoSeDaPorEliminada()
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', 'L');" &
+             $"INSERT INTO tblbmc (clavecom, componente, clavesub, subcomponente, clave1, clave2) VALUES ('9', 'C{k}', '1', 'N/A', '{k}', '')")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBMC)("btn303")
+            Fila(DirectCast(C(f, "Grid"), DataGridView), "componente", "C" & k)
+            Db($"DELETE FROM tblbmc WHERE componente = 'C{k}'")
+            C(f, "tsbEliminar").PerformClick()
+            Assert.Contains("Dato no eliminado", ui.Messages)
+            f.Close()
+        End Using
+    End Sub
 End Class
