@@ -172,8 +172,8 @@ Public Class frmCondiciones
 
             Dim Sql = ""
 
-            If Val(lfGetDato("Select count(bieF_Area) as conteo from tblBien where bieF_Area = '" & idselec & "'", "conteo")) > 0 Then
-                MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de bienes", "TortebexTrack")
+            If Val(lfGetDato("Select count(idcondicion) as conteo from tblRefacciones where idcondicion = '" & idselec & "'", "conteo")) > 0 Then
+                MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de refacciones", "TortebexTrack")
                 Exit Sub
             End If
 
@@ -236,9 +236,9 @@ Public Class frmCondiciones
             Sql = Sql & " Select idcondiciones , nombre_condicion  "
             Sql = Sql & " From [tblCondiciones]  T1"
             Sql = Sql & " Left Outer Join"
-            Sql = Sql & " tblBien T2"
-            Sql = Sql & " ON   T1.idcondiciones  = T2.bieF_Area "
-            Sql = Sql & " where T2.bieF_Area Is null"
+            Sql = Sql & " tblRefacciones T2"
+            Sql = Sql & " ON   T1.idcondiciones  = T2.idcondicion "
+            Sql = Sql & " where T2.idcondicion Is null"
 
             Consultar(Sql)
 

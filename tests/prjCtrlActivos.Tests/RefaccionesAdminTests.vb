@@ -177,7 +177,28 @@ Public Class RefaccionesAdminTests
 
     <Fact>
     Public Sub Condiciones()
-        Catalogo(Of frmCondiciones)("btn191", "tblCondiciones", "nombre_condicion", idArea:="idcondiciones")
+        Catalogo(Of frmCondiciones)("btn191", "tblCondiciones", "nombre_condicion")
+    End Sub
+
+    ''' <summary>A condition a spare part holds stays and is not listed as unused; one whose id is only an asset's area goes.</summary>
+    <Fact>
+    Public Sub CondicionEnUsoNoSeBorra()
+        Dim k = Nuevo()
+        Dim usada = CInt(Db($"INSERT INTO tblCondiciones (nombre_condicion) OUTPUT inserted.idcondiciones VALUES ('A{k}')"))
+        Dim libre = CInt(Db($"INSERT INTO tblCondiciones (nombre_condicion) OUTPUT inserted.idcondiciones VALUES ('B{k}')"))
+        Db($"INSERT INTO tblRefacciones (clave, idcondicion) VALUES ('{k}', {usada}); INSERT INTO tblBien (bieF_Area) VALUES ({libre})")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmCondiciones)("btn191")
+            Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+            Fila(grid, "nombre_condicion", "A" & k)
+            C(f, "tsbEliminar").PerformClick()
+            Fila(grid, "nombre_condicion", "B" & k)
+            C(f, "tsbEliminar").PerformClick()
+            Assert.Equal({1, 0}, {CInt(Db($"SELECT COUNT(*) FROM tblCondiciones WHERE nombre_condicion = 'A{k}'")), CInt(Db($"SELECT COUNT(*) FROM tblCondiciones WHERE nombre_condicion = 'B{k}'"))})
+            C(f, "ToolStripButton1").PerformClick()
+            Assert.DoesNotContain("A" & k, grid.Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("nombre_condicion").Value)))
+            f.Close()
+        End Using
     End Sub
 
     <Fact>
