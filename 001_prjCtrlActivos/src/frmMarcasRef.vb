@@ -242,9 +242,9 @@ Public Class frmMarcasRef
             stmsql &= " Select idmarcas_ref , nombre_marca_ref  "
             stmsql &= " From [tblMarcas_Ref]  T1"
             stmsql &= " Left Outer Join"
-            stmsql &= " tblBien T2"
-            stmsql &= " ON   T1.idmarcas_ref  = T2.bieF_Area "
-            stmsql &= " where T2.bieF_Area Is null"
+            stmsql &= " tblRelacion T2"
+            stmsql &= " ON   T1.nombre_marca_ref  = T2.marca "
+            stmsql &= " where T2.marca Is null"
             Consultar(stmsql)
         Catch ex As Exception
 
