@@ -474,6 +474,7 @@ Public Class frmBMC
   End Sub
 
   Private Sub tsbEliminar_Click(sender As Object, e As EventArgs) Handles tsbEliminar.Click
+    If idselec Is Nothing Then Exit Sub
     If MessageBox.Show("Está seguro de eliminar?, la información relacionada al dato se eliminará", "TortebexTrack", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
 
       ' Deletes the row last entered in the grid. A count of 0 reports that nothing was deleted.

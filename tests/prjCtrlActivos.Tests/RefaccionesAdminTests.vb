@@ -602,4 +602,21 @@ Public Class RefaccionesAdminTests
             f.Close()
         End Using
     End Sub
+
+    ''' <summary>Delete with the grid's empty new-row line current deletes no relation and raises no error.</summary>
+    <Fact>
+    Public Sub RelacionBMCEliminarEnLaFilaNuevaNoBorraNada()
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', 'L');" &
+             $"INSERT INTO tblbmc (clavecom, componente, clavesub, subcomponente, clave1, clave2) VALUES ('9', 'C{k}', '1', 'N/A', '{k}', '')")
+        Dim antes = CInt(Db("SELECT COUNT(*) FROM tblbmc"))
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBMC)("btn303")
+            Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+            grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells("componente")
+            C(f, "tsbEliminar").PerformClick()
+            f.Close()
+        End Using
+        Assert.Equal(antes, CInt(Db("SELECT COUNT(*) FROM tblbmc")))
+    End Sub
 End Class
