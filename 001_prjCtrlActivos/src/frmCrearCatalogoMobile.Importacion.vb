@@ -180,7 +180,7 @@ Partial Public Class frmCrearCatalogoMobile
 
                         ' Only the first connected device is used, and the pull waits at most 5000
                         ' ms.
-                        device.PullFile(androidFileName, archivoDES, 5000)
+                        If Not device.PullFile(androidFileName, archivoDES, 5000) Then Throw New IOException("No se pudo recibir " & androidFileName)
                     Else
                         ' Nothing is pulled here and no error is returned. The read below uses
                         ' whatever copy already sits in the startup folder, or fails if there is
@@ -424,7 +424,7 @@ Partial Public Class frmCrearCatalogoMobile
 
                         TextBox1.Text = device.SerialNumber & " " & "bajando info"
 
-                        device.PullFile(androidFileName, archivoDES, 5000)
+                        If Not device.PullFile(androidFileName, archivoDES, 5000) Then Throw New IOException("No se pudo recibir " & androidFileName)
                     Else
                         TextBox1.Text = "Error - No Devices Connected"
                         Return TextBox1.Text

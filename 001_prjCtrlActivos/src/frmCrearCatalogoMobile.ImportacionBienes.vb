@@ -26,7 +26,7 @@ Partial Public Class frmCrearCatalogoMobile
                         Dim serial As String = android.ConnectedDevices(0)
                         device = android.GetConnectedDevice(serial)
                         TextBox1.Text = device.SerialNumber + " bajando info"
-                        device.PullFile(sdc, ruta, 5000)
+                        If Not device.PullFile(sdc, ruta, 5000) Then Throw New IOException("No se pudo recibir " & sdc)
 
                     Else
                         TextBox1.Text = "Error - No Devices Connected"
@@ -281,7 +281,7 @@ Partial Public Class frmCrearCatalogoMobile
                         Dim serial As String = android.ConnectedDevices(0)
                         device = android.GetConnectedDevice(serial)
                         TextBox1.Text = device.SerialNumber + " bajando info"
-                        device.PullFile(sdc, ruta, 5000)
+                        If Not device.PullFile(sdc, ruta, 5000) Then Throw New IOException("No se pudo recibir " & sdc)
 
                     Else
                         TextBox1.Text = "Error - No Devices Connected"

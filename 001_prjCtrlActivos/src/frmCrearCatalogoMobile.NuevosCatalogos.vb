@@ -304,7 +304,7 @@ Partial Public Class frmCrearCatalogoMobile
                         deviceSerialNumber = android.ConnectedDevices(0) 'Gets the serial number for the first connected device
                         device = android.GetConnectedDevice(deviceSerialNumber) 'Gets an object that references the first connected device
                         TextBox1.Text = device.SerialNumber + " bajando info"
-                        device.PullFile(appDataPathOnHH, strDestinoPC, 5000)
+                        If Not device.PullFile(appDataPathOnHH, strDestinoPC, 5000) Then Throw New IOException("No se pudo recibir " & appDataPathOnHH)
                     Else
                         ' With no device nothing is pulled, yet the method goes on and reads
                         ' whatever NEWCAT.TXT already sits in the program folder. If there is
@@ -615,7 +615,7 @@ Partial Public Class frmCrearCatalogoMobile
                     deviceSerialNumber = android.ConnectedDevices(0) 'Gets the serial number for the first connected device
                     device = android.GetConnectedDevice(deviceSerialNumber) 'Gets an object that references the first connected device
                     TextBox1.Text = device.SerialNumber + " bajando info"
-                    device.PullFile(appDataPathOnHH, strDestinoPC, 5000)
+                    If Not device.PullFile(appDataPathOnHH, strDestinoPC, 5000) Then Throw New IOException("No se pudo recibir " & appDataPathOnHH)
                 Else
                     TextBox1.Text = "Error - No Devices Connected"
                 End If

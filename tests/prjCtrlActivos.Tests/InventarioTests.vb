@@ -227,6 +227,10 @@ Public Class InventarioTests
             linea(12) = "2018-05-04 10:00:00"
             Escribir(sd & "xBIENES.txt", {bienes(0), String.Join(",", linea)})
             Escribir(sd & "UNIDADNEGOCIO.txt", Lineas(sd & "UNIDADNEGOCIO.Txt"))
+            ' Cargar lecturas from a device without NEWCAT.Txt: the one left in the program folder adds no catalog
+            Escribir(IO.Path.Combine(Application.StartupPath, "NEWCAT.Txt"), {"ID,DATO,CATALOGO,RELACION", $"1,{viejo},tblClaseActivo,0"})
+            f.Button4.PerformClick()
+            Assert.Equal(0, CInt(Dato("SELECT COUNT(*) FROM tblClaseActivo WHERE NombreCA = @p0", viejo)))
             Escribir(sd & "NEWCAT.Txt", {"ID,DATO,CATALOGO"})
             f.Button4.PerformClick()
             Assert.Equal(New Date(2018, 5, 4, 10, 0, 0), CDate(Dato("SELECT bieF_Fecha_Inventario FROM tblBien WHERE bieF_Tag = @p0", tag)))
