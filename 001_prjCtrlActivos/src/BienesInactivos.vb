@@ -333,28 +333,28 @@ Public Class BienesInactivos
         _sql = _sql & " on tblBienBaja.bieF_Tipo_Propiedad = tblTipoPropiedad.idTipoPropiedad"
 
 
-        ' Exact search compares only the chosen column. The unit and asset-type conditions are
-        ' added only in the partial branch below.
+        ' Exact search compares the chosen column with =, partial search with LIKE; both then get
+        ' the unit and asset-type conditions below.
         If checkexacto.Checked = True Then
             _sql = _sql & " WHERE " & _colToSearch & "=@busqueda"
 
         Else
-            Dim Unidad As String = GetSetting("ControldeActivos", "General", "idUnidadNegocio", "")
-            Dim idUser As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
+            ' @busqueda is passed as a parameter, but % and _ typed by the user still act as
+            ' LIKE wildcards. An empty search box matches every non-null value.
+            _sql = _sql & " WHERE " & _colToSearch & " LIKE '%' + @busqueda + '%'"
+        End If
+        Dim Unidad As String = GetSetting("ControldeActivos", "General", "idUnidadNegocio", "")
+        Dim idUser As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
 
-            Dim _rstemp As String = lfDatoUsuario("select count(tblTipoActivo.idperfil) as dato from tblTipoActivo inner join tblPerfiles on idtp = idTipoActivo inner join tblUsuarios on tblUsuarios.idperfil = tblPerfiles.idperfil where usuIdFunc = @idUser and idUnidadNegocio=@unidad", idUser, Unidad)
-            If Val(_rstemp) > 0 Then
+        Dim _rstemp As String = lfDatoUsuario("select count(tblTipoActivo.idperfil) as dato from tblTipoActivo inner join tblPerfiles on idtp = idTipoActivo inner join tblUsuarios on tblUsuarios.idperfil = tblPerfiles.idperfil where usuIdFunc = @idUser and idUnidadNegocio=@unidad", idUser, Unidad)
+        If Val(_rstemp) > 0 Then
 
-                Dim idsok As String = frmBienesEx.getids
+            Dim idsok As String = frmBienesEx.getids
 
-                ' @busqueda is passed as a parameter, but % and _ typed by the user still act as
-                ' LIKE wildcards. An empty search box matches every non-null value.
-                _sql = _sql & " WHERE " & _colToSearch & " LIKE '%' + @busqueda + '%' and NombreUN = @un and (" & idsok & ")"
+            _sql = _sql & " and NombreUN = @un and (" & idsok & ")"
 
-            Else
-                _sql = _sql & " WHERE " & _colToSearch & " LIKE '%' + @busqueda + '%' and NombreUN = @un"
-            End If
-
+        Else
+            _sql = _sql & " and NombreUN = @un"
         End If
 
         Dim cnAccesoSQL As SqlClient.SqlConnection = AccesoSQL.CadenaSQL()

@@ -152,10 +152,11 @@ Public Class BienesTests
 
     <Fact>
     Public Sub BienesInactivosListaExportaYOfreceElFolio()
-        Dim tag = Nuevo()
+        Dim tag = Nuevo(), otro = Nuevo()
         Dim id = Bien(tag)
         Dim folio = Movimiento(id, "BAJA " & tag)
         Db("INSERT INTO tblBienBaja SELECT * FROM tblBien WHERE bieIdBien = @p0; DELETE FROM tblBien WHERE bieIdBien = @p0", id)
+        Db("INSERT INTO tblBienBaja SELECT * FROM tblBien WHERE bieIdBien = @p0", Bien(otro, Fila("tblUnidadNegocio", "NombreUN, idEmpresa", "ZUN" & otro, 1)))
         My.Computer.FileSystem.CreateDirectory("C:/ControlActivos")
         Using ui As New Ui
             Dim f = Abrir(Of BienesInactivos)(Function(p) p.tsbCatBienesBaja)
@@ -163,6 +164,13 @@ Public Class BienesTests
             Assert.Equal("Imprimir Folio: " & folio, f.btnimprimir.Text)
             f.tsbExportarListado.PerformClick()
             Assert.Contains(tag, Celdas("C:/ControlActivos/CONSULTA.xls"))
+            f.cboFiltroColumna.Text = "TAG"
+            f.checkexacto.Checked = True
+            For Each t In {tag, otro}
+                f.txtBusqueda.Text = t
+                f.cmdBusquedaNext.PerformClick()
+                Assert.Equal(If(t = tag, {tag}, New String() {}), Columna(f.dgrdBienes, "TAG"))
+            Next
             Cerrar()
         End Using
     End Sub
