@@ -82,7 +82,7 @@ Public Class frmagregaRefaccion
 
     End Sub
     Public Function validainve(cad2 As String) As Boolean
-        If (Val(getdato2("SELECT count(inventario) as dato FROM tblprovisional WHERE inventario='" & cad2 & "' and status = 0", "dato")) > 0) Then
+        If (Val(getdato2("SELECT count(inventario) as dato FROM tblprovisional WHERE inventario=@p0 and status = 0", "dato", cad2)) > 0) Then
             validainve = True
         Else
             validainve = False
@@ -111,19 +111,19 @@ Public Class frmagregaRefaccion
             Dim Inventario As String = txtTag.Text.Trim
             Dim validaTReg As String = "  select entrada.guia as dato from [tblProvisional]
   inner join [tblnuevaentrada] entrada on idnuevaentrada = CAST(tblProvisional.guia AS int)
-  where inventario = '" & Inventario & "' and (status is null or status = 0)"
-            validaTReg = getdato(validaTReg, "dato")
+  where inventario = @p0 and (status is null or status = 0)"
+            validaTReg = getdato(validaTReg, "dato", Inventario)
             If (Val(validaTReg.Length > 2 And chllevaser.Checked) = 0) Then
             Else : MessageBox.Show("Ese número de inventario (" & Inventario & ") ha sido registrado en la guía: " + validaTReg) : Exit Sub
             End If
 
             ''cuando el no.inventario ya esta dado de alta con otra serie se crea un componente
             If Inventario.Length > 0 Then
-                Dim strSQLInventario = "SELECT count(no_inventario) as dato FROM tblrefacciones WHERE no_inventario='" + Inventario + "'"
-                strSQLInventario = getdato(strSQLInventario, "dato")
+                Dim strSQLInventario = "SELECT count(no_inventario) as dato FROM tblrefacciones WHERE no_inventario=@p0"
+                strSQLInventario = getdato(strSQLInventario, "dato", Inventario)
                 If Val(strSQLInventario) > 0 And chllevaser.Checked = True Then
-                    strSQLInventario = "SELECT count(no_inventario) as dato FROM tblrefacciones WHERE no_inventario='" + Inventario + "' and estado_ref=6"
-                    strSQLInventario = getdato(strSQLInventario, "dato")
+                    strSQLInventario = "SELECT count(no_inventario) as dato FROM tblrefacciones WHERE no_inventario=@p0 and estado_ref=6"
+                    strSQLInventario = getdato(strSQLInventario, "dato", Inventario)
                     If Val(strSQLInventario) > 0 And chllevaser.Checked = True Then
                         aviso = "3"
                     Else
@@ -131,7 +131,7 @@ Public Class frmagregaRefaccion
                         Exit Sub
                     End If
 
-                    Dim id1 As String = getdato("SELECT count(idrefacciones) as dato from tblRefacciones inner join tblrelacion on idrel=idrelacion where Descripcion = '" & txtDescripcion.Text & "' and Linea = '" & txtlinea.Text & "' and Modelo= '" & txtModelo.Text & "' and Marca= '" & txtMarca.Text & "' and no_inventario = '" & Inventario & "'", "dato")
+                    Dim id1 As String = getdato("SELECT count(idrefacciones) as dato from tblRefacciones inner join tblrelacion on idrel=idrelacion where Descripcion = @p0 and Linea = @p1 and Modelo= @p2 and Marca= @p3 and no_inventario = @p4", "dato", txtDescripcion.Text, txtlinea.Text, txtModelo.Text, txtMarca.Text, Inventario)
                     If Val(id1) > 0 Then
                     Else
                         MessageBox.Show("Ese número de inventario (" & Inventario & ") está registrado con otra clave, favor de corregir y reintentar")
@@ -147,7 +147,7 @@ Public Class frmagregaRefaccion
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     End If
-                    Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQLInventario & " and no_inventario= '" & Inventario & "'", "dato")
+                    Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQLInventario & " and no_inventario= @p0", "dato", Inventario)
                     If Val(id1) > 0 Then
 
                     Else
@@ -196,7 +196,7 @@ Public Class frmagregaRefaccion
                             End If
                         End If
                         aviso = "3"
-                        Dim idserie As String = getdato2("select count(serie) as dato FROM tblrefacciones where no_inventario='" & txtTag.Text & "' and serie= '" & txtserie.Text & "'", "dato")
+                        Dim idserie As String = getdato2("select count(serie) as dato FROM tblrefacciones where no_inventario=@p0 and serie= @p1", "dato", txtTag.Text, txtserie.Text)
                         If Val(idserie) > 1 Then
                             MessageBox.Show("La serie tiene mas de un articulo registrado, consulte al administrador del sistema")
                             Exit Sub
@@ -788,8 +788,8 @@ Public Class frmagregaRefaccion
             Dim noInventario As String = INVENTARIO
             ''cuando el inventario ya existe con otra serie
             If noInventario.Length > 0 Then
-                strSQL = "SELECT count(no_inventario) as dato FROM tblrefacciones WHERE no_inventario='" + noInventario + "'"
-                strSQL = getdato(strSQL, "dato")
+                strSQL = "SELECT count(no_inventario) as dato FROM tblrefacciones WHERE no_inventario=@p0"
+                strSQL = getdato(strSQL, "dato", noInventario)
                 If Val(strSQL) > 0 And llevaserie.Contains("1") Then
                     MessageBox.Show("Ese número de inventario(" & noInventario & ") ha sido asignado a otra refacción, asigne uno nuevo")
                     Exit Sub
@@ -797,7 +797,7 @@ Public Class frmagregaRefaccion
                 If (Val(strSQL) > 0) Then
                     strSQL = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "'"
                     strSQL = getdato(strSQL, "dato")
-                    Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and no_inventario= '" & noInventario & "'", "dato")
+                    Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and no_inventario= @p0", "dato", noInventario)
                     If Val(id1) > 0 Then
 
                     Else

@@ -706,8 +706,8 @@ Module mdlFunciones
     ''' The first pintColumnas columns of each row, trimmed, joined by pstrSepColumna; rows joined
     ''' by pstrSepFila. Only the first row unless pbolTodas. No rows give "".
     ''' </summary>
-    Private Function lfUnir(ByVal pstrSQL As String, ByVal pintColumnas As Integer, ByVal pstrSepColumna As String, ByVal pstrSepFila As String, ByVal pbolTodas As Boolean) As String
-        Dim oTabla As DataTable = lfTabla(pstrSQL)
+    Private Function lfUnir(ByVal pstrSQL As String, ByVal pintColumnas As Integer, ByVal pstrSepColumna As String, ByVal pstrSepFila As String, ByVal pbolTodas As Boolean, ByVal ParamArray pValores() As Object) As String
+        Dim oTabla As DataTable = lfTabla(pstrSQL, pValores)
         Dim colFilas As New List(Of String)
         For Each oFila As DataRow In oTabla.Rows
             Dim colValores As New List(Of String)
@@ -724,26 +724,26 @@ Module mdlFunciones
     ''' The named field of the first row, "" when it is null. "-1" when no row comes back or the
     ''' query fails, which callers test for.
     ''' </summary>
-    Public Function getdato(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
-        Return lfPrimerDato(pstrSQL, pstrCampo, "-1")
+    Public Function getdato(ByVal pstrSQL As String, ByVal pstrCampo As String, ByVal ParamArray pValores() As Object) As String
+        Return lfPrimerDato(pstrSQL, pstrCampo, "-1", pValores)
     End Function
 
-    Public Function getdato2(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
-        Return lfGetDato(pstrSQL, pstrCampo)
+    Public Function getdato2(ByVal pstrSQL As String, ByVal pstrCampo As String, ByVal ParamArray pValores() As Object) As String
+        Return lfGetDato(pstrSQL, pstrCampo, pValores)
     End Function
 
     ''' <summary>
     ''' The named field of the first row; "" when there is no row, the value is null or the query
     ''' fails (as getdatos and lfGetColumn).
     ''' </summary>
-    Public Function lfGetDato(ByVal pstrSQL As String, ByVal pstrCampo As String) As String
-        Return lfPrimerDato(pstrSQL, pstrCampo, "")
+    Public Function lfGetDato(ByVal pstrSQL As String, ByVal pstrCampo As String, ByVal ParamArray pValores() As Object) As String
+        Return lfPrimerDato(pstrSQL, pstrCampo, "", pValores)
     End Function
 
     ''' <summary>The named field of the first row (a null reads ""); pstrSinDato when there is no row or the query fails.</summary>
-    Private Function lfPrimerDato(ByVal pstrSQL As String, ByVal pstrCampo As String, ByVal pstrSinDato As String) As String
+    Private Function lfPrimerDato(ByVal pstrSQL As String, ByVal pstrCampo As String, ByVal pstrSinDato As String, ByVal ParamArray pValores() As Object) As String
         Try
-            Dim oTabla As DataTable = lfTabla(pstrSQL)
+            Dim oTabla As DataTable = lfTabla(pstrSQL, pValores)
             If oTabla.Rows.Count = 0 Then Return pstrSinDato
             Return oTabla.Rows(0)(pstrCampo).ToString
         Catch ex As Exception
@@ -755,9 +755,9 @@ Module mdlFunciones
     ''' The first pintColumnas fields of the first row joined by "@"; "" when there is no row or the
     ''' query fails.
     ''' </summary>
-    Public Function getdatos(ByVal pstrSQL As String, ByVal pintColumnas As Integer) As String
+    Public Function getdatos(ByVal pstrSQL As String, ByVal pintColumnas As Integer, ByVal ParamArray pValores() As Object) As String
         Try
-            Return lfUnir(pstrSQL, pintColumnas, "@", "", False)
+            Return lfUnir(pstrSQL, pintColumnas, "@", "", False, pValores)
         Catch ex As Exception
             Return ""
         End Try
@@ -844,8 +844,8 @@ Module mdlFunciones
     ''' Binds the combo to the query, showing pstrNombre and keeping pstrId as SelectedValue. A
     ''' sorted combo can't be bound, so its order is kept by sorting the rows instead.
     ''' </summary>
-    Private Sub lfLlenarCombo(ByVal pcboCombo As ComboBox, ByVal pstrId As String, ByVal pstrNombre As String, ByVal pstrSQL As String)
-        Dim oTabla As DataTable = lfTabla(pstrSQL)
+    Private Sub lfLlenarCombo(ByVal pcboCombo As ComboBox, ByVal pstrId As String, ByVal pstrNombre As String, ByVal pstrSQL As String, ByVal ParamArray pValores() As Object)
+        Dim oTabla As DataTable = lfTabla(pstrSQL, pValores)
         If pcboCombo.Sorted Then
             pcboCombo.Sorted = False
             oTabla.DefaultView.Sort = pstrNombre
@@ -867,8 +867,8 @@ Module mdlFunciones
         lfLlenarCombo(pcboCombo, pstrSourceFldId, pstrSourceFldName, pstrConsulta)
     End Sub
 
-    Public Sub lfCargarCatalogoIDConsulta(ByVal pcboCombo As ComboBox, ByVal pstrSourceFldId As String, ByVal pstrSourceFldName As String, ByVal pstrConsulta As String)
-        lfLlenarCombo(pcboCombo, pstrSourceFldId, pstrSourceFldName, pstrConsulta)
+    Public Sub lfCargarCatalogoIDConsulta(ByVal pcboCombo As ComboBox, ByVal pstrSourceFldId As String, ByVal pstrSourceFldName As String, ByVal pstrConsulta As String, ByVal ParamArray pValores() As Object)
+        lfLlenarCombo(pcboCombo, pstrSourceFldId, pstrSourceFldName, pstrConsulta, pValores)
     End Sub
 
     ''' <summary>
