@@ -29,8 +29,8 @@ Public Class frmagregaRefaccion
             If chisnew.Checked = True Then nuevo = "1"
             Dim llevaserie As String = "0"
             If chllevaser.Checked = True Then llevaserie = "1"
-            Dim strSQL As String = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'"
-            Dim Idrel As String = getdato(strSQL, "dato")
+            Dim strSQL As String = "SELECT idrelacion as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+            Dim Idrel As String = getdato(strSQL, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
             If Idrel.Contains("-") Then
                 MessageBox.Show("Ingrese nuevamente la clave, error en la relación seleccionada")
                 Me.Cursor = Cursors.Default
@@ -42,7 +42,7 @@ Public Class frmagregaRefaccion
             Else
                 motivor = txtdet.Text
             End If
-            Dim posi As String = getdato("Select idposiciones as dato FROM tblposiciones where nombre= '" & txtposicion.Text & "'", "dato")
+            Dim posi As String = getdato("Select idposiciones as dato FROM tblposiciones where nombre= @p0", "dato", txtposicion.Text)
 
             If Val(posi) > 0 Then
 
@@ -51,11 +51,11 @@ Public Class frmagregaRefaccion
                 Exit Sub
             End If
 
-            Dim idcls As String = "SELECT clave as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'"
-            idcls = getdato2(idcls, "dato")
-            Dim modelof As String = "SELECT modelo_terminal as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "';"
-            modelof = getdato2(modelof, "dato")
-            Dim id1 As String = (getdato2("select count(*) as dato from tblProvisional where clave='" & idcls & "' and motivo = '" & txtmotivo.Text.ToUpper().Trim() & "' and status = 0", "dato"))
+            Dim idcls As String = "SELECT clave as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+            idcls = getdato2(idcls, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
+            Dim modelof As String = "SELECT modelo_terminal as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3;"
+            modelof = getdato2(modelof, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
+            Dim id1 As String = (getdato2("select count(*) as dato from tblProvisional where clave=@p0 and motivo = @p1 and status = 0", "dato", idcls, txtmotivo.Text.ToUpper().Trim()))
             If id1.Contains("0") Then
 
             Else
@@ -140,8 +140,8 @@ Public Class frmagregaRefaccion
                     End If
                 ElseIf Val(strSQLInventario) > 0 Then
                     'valida que sea la misma refaccion (no deben ser 2 registros con mismo no inventario y diferente clave)
-                    strSQLInventario = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'"
-                    strSQLInventario = getdato(strSQLInventario, "dato")
+                    strSQLInventario = "SELECT idrelacion as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+                    strSQLInventario = getdato(strSQLInventario, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
                     If strSQLInventario.Contains("-") Then
                         MessageBox.Show("Ingrese nuevamente la clave, error en la relación seleccionada")
                         Me.Cursor = Cursors.Default
@@ -169,17 +169,17 @@ Public Class frmagregaRefaccion
 
             If chllevaser.Checked = True And validainventario = True Then
                 If txtserie.Text.Length > 1 And chllevaser.Checked = True Then
-                    Dim strSQL As String = "SELECT count(serie) as dato FROM tblrefacciones WHERE serie='" + txtserie.Text.Trim() + "'"
-                    strSQL = getdato(strSQL, "dato")
+                    Dim strSQL As String = "SELECT count(serie) as dato FROM tblrefacciones WHERE serie=@p0"
+                    strSQL = getdato(strSQL, "dato", txtserie.Text.Trim())
                     If Val(strSQL) > 0 Then
-                        strSQL = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'"
-                        strSQL = getdato(strSQL, "dato")
+                        strSQL = "SELECT idrelacion as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+                        strSQL = getdato(strSQL, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
                         If strSQL.Contains("-") Then
                             MessageBox.Show("Ingrese nuevamente la clave, error en la relación seleccionada")
                             Me.Cursor = Cursors.Default
                             Exit Sub
                         End If
-                        Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and serie= '" & txtserie.Text.Trim() & "'", "dato")
+                        Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and serie= @p0", "dato", txtserie.Text.Trim())
                         If Val(id1) > 0 Then
                             'refaccion existente.
                             Dim ans As MsgBoxResult
@@ -230,8 +230,8 @@ Public Class frmagregaRefaccion
                 Dim llevaserie As String = "0"
                 If chllevaser.Checked = True Then llevaserie = "1"
 
-                Dim strSQL As String = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'"
-                strSQL = getdato(strSQL, "dato")
+                Dim strSQL As String = "SELECT idrelacion as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+                strSQL = getdato(strSQL, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
                 If strSQL.Contains("-") Then
                     MessageBox.Show("Ingrese nuevamente la clave, error en la relación seleccionada")
                     Me.Cursor = Cursors.Default
@@ -243,7 +243,7 @@ Public Class frmagregaRefaccion
                 Else
                     motivor = txtdet.Text
                 End If
-                Dim posi As String = getdato("Select idposiciones as dato FROM tblposiciones where nombre= '" & txtposicion.Text & "'", "dato")
+                Dim posi As String = getdato("Select idposiciones as dato FROM tblposiciones where nombre= @p0", "dato", txtposicion.Text)
 
                 If Val(posi) > 0 Then
 
@@ -252,11 +252,11 @@ Public Class frmagregaRefaccion
                     Exit Sub
                 End If
 
-                Dim idcls As String = "SELECT clave as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'"
-                idcls = getdato2(idcls, "dato")
+                Dim idcls As String = "SELECT clave as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+                idcls = getdato2(idcls, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
 
-                Dim modelof As String = "SELECT modelo_terminal as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "';"
-                modelof = getdato2(modelof, "dato")
+                Dim modelof As String = "SELECT modelo_terminal as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3;"
+                modelof = getdato2(modelof, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
                 frmEntradasRef.agrega(idcls, txtTag.Text, txtlinea.Text, txtDescripcion.Text, txtMarca.Text,
                                       txtModelo.Text, modelof, txtserie.Text, txtcondicion.Text.ToString, txtcant.Text, txtlinea.SelectedValue.ToString,
                                       txtDescripcion.SelectedValue.ToString, txtMarca.SelectedValue.ToString, txtModelo.SelectedValue.ToString,
@@ -358,8 +358,8 @@ Public Class frmagregaRefaccion
     End Sub
     Private Sub buscar()
         txtclave.Text = txtclave.Text.ToUpper
-        If getdato("select * from [tblrelacion] where clave= '" & txtclave.Text & "'", "clave").Trim = txtclave.Text.Trim Then
-            Dim strSQL As String = getdatos("select * from [tblrelacion] where clave= '" & txtclave.Text & "'", 8)
+        If getdato("select * from [tblrelacion] where clave= @p0", "clave", txtclave.Text).Trim = txtclave.Text.Trim Then
+            Dim strSQL As String = getdatos("select * from [tblrelacion] where clave= @p0", 8, txtclave.Text)
 
             isAuto = True
             res = strSQL.Split("@")
@@ -420,17 +420,17 @@ Public Class frmagregaRefaccion
     Private Sub auto()
 
         txtlinea.Text = res(1)
-        Dim sqlSelect = "SELECT distinct(descripcion) as dato from tblrelacion where linea = '" & res(1) & "' order by descripcion asc"
-        lfCargarCatalogoIDConsulta(txtDescripcion, "dato", "dato", sqlSelect)
+        Dim sqlSelect = "SELECT distinct(descripcion) as dato from tblrelacion where linea = @p0 order by descripcion asc"
+        lfCargarCatalogoIDConsulta(txtDescripcion, "dato", "dato", sqlSelect, res(1))
 
-        sqlSelect = "SELECT distinct(marca) as dato from tblrelacion where descripcion = '" & res(2) & "' and linea = '" & res(1) & "' order by marca asc"
-        lfCargarCatalogoIDConsulta(txtMarca, "dato", "dato", sqlSelect)
+        sqlSelect = "SELECT distinct(marca) as dato from tblrelacion where descripcion = @p0 and linea = @p1 order by marca asc"
+        lfCargarCatalogoIDConsulta(txtMarca, "dato", "dato", sqlSelect, res(2), res(1))
 
-        sqlSelect = "SELECT distinct(modelo) as dato from tblrelacion where marca = '" & res(3) & "' and descripcion = '" & res(2) & "' and linea = '" & res(1) & "' order by modelo asc"
-        lfCargarCatalogoIDConsulta(txtModelo, "dato", "dato", sqlSelect)
+        sqlSelect = "SELECT distinct(modelo) as dato from tblrelacion where marca = @p0 and descripcion = @p1 and linea = @p2 order by modelo asc"
+        lfCargarCatalogoIDConsulta(txtModelo, "dato", "dato", sqlSelect, res(3), res(2), res(1))
         txtModelo.Text = res(4)
 
-        Dim llevaSerie As String = getdato("SELECT llevaserie as dato FROM tblrelacion WHERE linea='" & res(1) & "' and descripcion='" & res(2) & "' and marca='" & res(3) & "' and modelo='" & res(4) & "'", "dato")
+        Dim llevaSerie As String = getdato("SELECT llevaserie as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3", "dato", res(1), res(2), res(3), res(4))
         If llevaSerie.Contains("rue") Then
             chllevaser.Checked = True
             txtcant.Text = 1
@@ -450,8 +450,8 @@ Public Class frmagregaRefaccion
     Private Sub txtlinea_SelectedValueChanged(sender As Object, e As EventArgs) Handles txtlinea.SelectedValueChanged
         If Not isAuto Then
             Try
-                Dim sqlSelect = "SELECT distinct(descripcion) as dato from tblrelacion where linea = '" & txtlinea.Text.ToString.Trim & "' order by descripcion asc"
-                lfCargarCatalogoIDConsulta(txtDescripcion, "dato", "dato", sqlSelect)
+                Dim sqlSelect = "SELECT distinct(descripcion) as dato from tblrelacion where linea = @p0 order by descripcion asc"
+                lfCargarCatalogoIDConsulta(txtDescripcion, "dato", "dato", sqlSelect, txtlinea.Text.ToString.Trim)
                 If isAuto Then
                     txtDescripcion.Text = res(2)
                     txtMarca.Text = res(3)
@@ -469,8 +469,8 @@ Public Class frmagregaRefaccion
 
         If Not isAuto Then
             Try
-                Dim sqlSelect = "SELECT distinct(marca) as dato from tblrelacion where descripcion = '" & txtDescripcion.Text.ToString.Trim & "' and linea = '" & txtlinea.Text.ToString.Trim & "' order by marca asc"
-                lfCargarCatalogoIDConsulta(txtMarca, "dato", "dato", sqlSelect)
+                Dim sqlSelect = "SELECT distinct(marca) as dato from tblrelacion where descripcion = @p0 and linea = @p1 order by marca asc"
+                lfCargarCatalogoIDConsulta(txtMarca, "dato", "dato", sqlSelect, txtDescripcion.Text.ToString.Trim, txtlinea.Text.ToString.Trim)
                 If isAuto Then
                     txtDescripcion.Text = res(2)
                     txtMarca.Text = res(3)
@@ -488,8 +488,8 @@ Public Class frmagregaRefaccion
 
         If Not isAuto Then
             Try
-                Dim sqlSelect = "SELECT distinct(modelo) as dato from tblrelacion where marca = '" & txtMarca.Text.ToString.Trim & "' and descripcion = '" & txtDescripcion.Text.ToString.Trim & "' and linea = '" & txtlinea.Text.ToString.Trim & "' order by modelo asc"
-                lfCargarCatalogoIDConsulta(txtModelo, "dato", "dato", sqlSelect)
+                Dim sqlSelect = "SELECT distinct(modelo) as dato from tblrelacion where marca = @p0 and descripcion = @p1 and linea = @p2 order by modelo asc"
+                lfCargarCatalogoIDConsulta(txtModelo, "dato", "dato", sqlSelect, txtMarca.Text.ToString.Trim, txtDescripcion.Text.ToString.Trim, txtlinea.Text.ToString.Trim)
                 If isAuto Then
                     txtlinea.Text = res(1)
                     txtDescripcion.Text = res(2)
@@ -507,8 +507,8 @@ Public Class frmagregaRefaccion
     Private Sub txtModelo_SelectedValueChanged(sender As Object, e As EventArgs) Handles txtModelo.SelectedValueChanged
         If Not isAuto Then
             Try
-                Dim llevaSerie As String = getdato("SELECT llevaserie as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'", "dato")
-                Dim modelo_terminal As String = getdato("SELECT modelo_terminal as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'", "dato")
+                Dim llevaSerie As String = getdato("SELECT llevaserie as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3", "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
+                Dim modelo_terminal As String = getdato("SELECT modelo_terminal as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3", "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
                 If llevaSerie.Contains("rue") Then
                     chllevaser.Checked = True
                     txtcant.Text = 1
@@ -529,8 +529,8 @@ Public Class frmagregaRefaccion
 
             End Try
             Try
-                Dim strSQL As String = "SELECT clave as dato FROM tblrelacion WHERE linea='" & txtlinea.Text & "' and descripcion='" & txtDescripcion.Text & "' and marca='" & txtMarca.Text & "' and modelo='" & txtModelo.Text & "'"
-                strSQL = getdato2(strSQL, "dato")
+                Dim strSQL As String = "SELECT clave as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+                strSQL = getdato2(strSQL, "dato", txtlinea.Text, txtDescripcion.Text, txtMarca.Text, txtModelo.Text)
 
                 txtclave.Text = strSQL
             Catch ex As Exception
@@ -624,7 +624,7 @@ Public Class frmagregaRefaccion
                 insertTab = insertTab & "  BEGIN"
                 Dim CLAVE As String = (renglon2("CLAVE").ToString.Trim.ToUpper)
                 If CLAVE.Length > 0 Then
-                    Dim repuesto = getdatos("select linea, descripcion,marca,modelo,llevaserie, modelo_terminal from tblrelacion where clave  ='" & CLAVE & "'", 6).Split("@")
+                    Dim repuesto = getdatos("select linea, descripcion,marca,modelo,llevaserie, modelo_terminal from tblrelacion where clave  =@p0", 6, CLAVE).Split("@")
 
                     If repuesto.Length <= 2 Then
                         MessageBox.Show("No existe la relación con clave = " & CLAVE & ", el proceso se cancelará")
@@ -683,8 +683,8 @@ Public Class frmagregaRefaccion
         Dim tipoAviso As String = "0"
 
 
-        Dim strSQL As String = "SELECT llevaserie as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "'"
-        strSQL = getdato(strSQL, "dato")
+        Dim strSQL As String = "SELECT llevaserie as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+        strSQL = getdato(strSQL, "dato", LINEA, DESCRIPCION, MARCA, MODELO)
         ''cuando no existe la relación
         If strSQL.Contains("-1") Then
             MessageBox.Show("No existe relación linea:" & LINEA & ",marca:" & MARCA & ", modelo:" & MODELO & ",desc:" & DESCRIPCION & "")
@@ -710,22 +710,22 @@ Public Class frmagregaRefaccion
                 Exit Sub
 
             End If
-            Dim nuevo As String = getdato("select nuevo from tblcondiciones where nombre_condicion ='" & CONDICION & "'", "nuevo")
+            Dim nuevo As String = getdato("select nuevo from tblcondiciones where nombre_condicion =@p0", "nuevo", CONDICION)
             If nuevo.Contains("rue") Then
                 nuevo = "1"
             Else
                 nuevo = "0"
             End If
 
-            Dim strSQLe As String = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "'"
-            Dim Idrel As String = getdato(strSQLe, "dato")
+            Dim strSQLe As String = "SELECT idrelacion as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+            Dim Idrel As String = getdato(strSQLe, "dato", LINEA, DESCRIPCION, MARCA, MODELO)
             Dim motivor As String = ""
             If CERRA.Contains("SI") Then
                 motivor = MOTIVO
             Else
                 motivor = DETALLES
             End If
-            Dim condicionID = getdato("select count(idcondiciones) as dato from tblCondiciones where [nombre_condicion] = '" & CONDICION & "'", "dato")
+            Dim condicionID = getdato("select count(idcondiciones) as dato from tblCondiciones where [nombre_condicion] = @p0", "dato", CONDICION)
             If Val(condicionID) > 0 Then
 
             Else
@@ -733,10 +733,10 @@ Public Class frmagregaRefaccion
                 Exit Sub
 
             End If
-            condicionID = getdato("select idcondiciones as dato from tblCondiciones where [nombre_condicion] = '" & CONDICION & "'", "dato")
+            condicionID = getdato("select idcondiciones as dato from tblCondiciones where [nombre_condicion] = @p0", "dato", CONDICION)
 
 
-            Dim counte = getdato("SELECT count(idposiciones) as dato from tblposiciones WHERE nombre = '" & POSICION & "'", "dato")
+            Dim counte = getdato("SELECT count(idposiciones) as dato from tblposiciones WHERE nombre = @p0", "dato", POSICION)
             If (Val(counte) > 0) Then
 
             Else
@@ -744,7 +744,7 @@ Public Class frmagregaRefaccion
                 Exit Sub
 
             End If
-            Dim idPosicion = getdato("SELECT idposiciones as dato from tblposiciones WHERE  nombre = '" & POSICION & "'", "dato")
+            Dim idPosicion = getdato("SELECT idposiciones as dato from tblposiciones WHERE  nombre = @p0", "dato", POSICION)
 
 
 
@@ -764,8 +764,8 @@ Public Class frmagregaRefaccion
         Dim tipoAviso As String = "0"
 
 
-        Dim strSQL As String = "SELECT llevaserie as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "'"
-        strSQL = getdato(strSQL, "dato")
+        Dim strSQL As String = "SELECT llevaserie as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+        strSQL = getdato(strSQL, "dato", LINEA, DESCRIPCION, MARCA, MODELO)
         ''cuando no existe la relación
         If strSQL.Contains("-1") Then
             MessageBox.Show("No existe relación linea:" & LINEA & ",marca:" & MARCA & ", modelo:" & MODELO & ",desc:" & DESCRIPCION & "")
@@ -795,8 +795,8 @@ Public Class frmagregaRefaccion
                     Exit Sub
                 End If
                 If (Val(strSQL) > 0) Then
-                    strSQL = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "'"
-                    strSQL = getdato(strSQL, "dato")
+                    strSQL = "SELECT idrelacion as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+                    strSQL = getdato(strSQL, "dato", LINEA, DESCRIPCION, MARCA, MODELO)
                     Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and no_inventario= @p0", "dato", noInventario)
                     If Val(id1) > 0 Then
 
@@ -818,12 +818,12 @@ Public Class frmagregaRefaccion
 
             If llevaserie.Contains("1") Then
                 If SERIE.Length > 1 And llevaserie.Contains("1") Then
-                    strSQL = "SELECT count(serie) as dato FROM tblrefacciones WHERE serie='" + SERIE + "'"
-                    strSQL = getdato(strSQL, "dato")
+                    strSQL = "SELECT count(serie) as dato FROM tblrefacciones WHERE serie=@p0"
+                    strSQL = getdato(strSQL, "dato", SERIE)
                     If Val(strSQL) > 0 Then
-                        strSQL = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "'"
-                        strSQL = getdato(strSQL, "dato")
-                        Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and serie= '" & SERIE & "'", "dato")
+                        strSQL = "SELECT idrelacion as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+                        strSQL = getdato(strSQL, "dato", LINEA, DESCRIPCION, MARCA, MODELO)
+                        Dim id1 As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and serie= @p0", "dato", SERIE)
                         If Val(id1) > 0 Then
                             Dim ans As MsgBoxResult
                             ans = MessageBox.Show("Desea agregar el equipo como seminuevo, ya que actualmente esta dado de alta como refacción?", "TortebexTrack Entrada de refacción", MessageBoxButtons.YesNo)
@@ -849,7 +849,7 @@ Public Class frmagregaRefaccion
                             End If
 
                             tipoAviso = "3"
-                            Dim idserie As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and serie= '" & SERIE & "'", "dato")
+                            Dim idserie As String = getdato("select count(serie) as dato FROM tblrefacciones where idrel=" & strSQL & " and serie= @p0", "dato", SERIE)
                             If Val(idserie) > 1 Then
                                 MessageBox.Show("La serie tiene mas de un articulo registrado, consulte al administrador del sistema")
                                 Exit Sub
@@ -884,22 +884,22 @@ Public Class frmagregaRefaccion
 
                 End If
             End If
-            Dim nuevo As String = getdato("select nuevo from tblcondiciones where nombre_condicion ='" & CONDICION & "'", "nuevo")
+            Dim nuevo As String = getdato("select nuevo from tblcondiciones where nombre_condicion =@p0", "nuevo", CONDICION)
             If nuevo.Contains("rue") Then
                 nuevo = "1"
             Else
                 nuevo = "0"
             End If
 
-            Dim strSQLe As String = "SELECT idrelacion as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "'"
-            Dim Idrel As String = getdato(strSQLe, "dato")
+            Dim strSQLe As String = "SELECT idrelacion as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+            Dim Idrel As String = getdato(strSQLe, "dato", LINEA, DESCRIPCION, MARCA, MODELO)
             Dim motivor As String = ""
             If CERRA.Contains("SI") Then
                 motivor = MOTIVO
             Else
                 motivor = DETALLES
             End If
-            Dim condicionID = getdato("select count(idcondiciones) as dato from tblCondiciones where [nombre_condicion] = '" & CONDICION & "'", "dato")
+            Dim condicionID = getdato("select count(idcondiciones) as dato from tblCondiciones where [nombre_condicion] = @p0", "dato", CONDICION)
             If Val(condicionID) > 0 Then
 
             Else
@@ -907,10 +907,10 @@ Public Class frmagregaRefaccion
                 Exit Sub
 
             End If
-            condicionID = getdato("select idcondiciones as dato from tblCondiciones where [nombre_condicion] = '" & CONDICION & "'", "dato")
+            condicionID = getdato("select idcondiciones as dato from tblCondiciones where [nombre_condicion] = @p0", "dato", CONDICION)
 
 
-            Dim counte = getdato("SELECT count(idposiciones) as dato from tblposiciones WHERE nombre = '" & POSICION & "'", "dato")
+            Dim counte = getdato("SELECT count(idposiciones) as dato from tblposiciones WHERE nombre = @p0", "dato", POSICION)
             If (Val(counte) > 0) Then
 
             Else
@@ -918,13 +918,13 @@ Public Class frmagregaRefaccion
                 Exit Sub
 
             End If
-            Dim idPosicion = getdato("SELECT idposiciones as dato from tblposiciones WHERE  nombre = '" & POSICION & "'", "dato")
+            Dim idPosicion = getdato("SELECT idposiciones as dato from tblposiciones WHERE  nombre = @p0", "dato", POSICION)
 
-            Dim idcls As String = "SELECT clave as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "'"
-            idcls = getdato2(idcls, "dato")
+            Dim idcls As String = "SELECT clave as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3"
+            idcls = getdato2(idcls, "dato", LINEA, DESCRIPCION, MARCA, MODELO)
 
-            Dim modelof As String = "SELECT modelo_terminal as dato FROM tblrelacion WHERE linea='" & LINEA & "' and descripcion='" & DESCRIPCION & "' and marca='" & MARCA & "' and modelo='" & MODELO & "';"
-            modelof = getdato2(modelof, "dato")
+            Dim modelof As String = "SELECT modelo_terminal as dato FROM tblrelacion WHERE linea=@p0 and descripcion=@p1 and marca=@p2 and modelo=@p3;"
+            modelof = getdato2(modelof, "dato", LINEA, DESCRIPCION, MARCA, MODELO)
 
             frmEntradasRef.agrega(idcls, INVENTARIO, LINEA, DESCRIPCION, MARCA, MODELO, modelof, SERIE, CONDICION, CANTIDAD, "0", "0", "0", "0", condicionID, OBSERVACIONES, PASILLO, POSICION, idPosicion, idPosicion, MOTIVO, nuevo, llevaserie, Idrel, tipoAviso, motivor, AVISO)
             series = series + "," + SERIE + ","

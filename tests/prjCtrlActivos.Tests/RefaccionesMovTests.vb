@@ -219,6 +219,9 @@ Public Class RefaccionesMovTests
                 f.txtOrigen.SelectedValue = idEntrada
                 Agregar(f, c, c.clave, "1", "", "", "OR" & c.k)
                 Agregar(f, c, "S" & c.clave, "", "T" & c.k, "SER" & c.k, "OS" & c.k)
+                Fila("tblrelacion", "idrelacion", "clave, linea, descripcion, marca, modelo, llevaserie", "Q" & c.clave, "LIN" & c.k, "DESC" & c.k, "MAR" & c.k, "MOD'" & c.k, 0)
+                Agregar(f, c, "Q" & c.clave, "1", "", "", "OQ" & c.k)
+                Assert.Equal(1, CInt(Db("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND motivo = @p1", idEntrada.ToString, "OQ" & c.k)))
                 f.Button4.PerformClick()
                 Elegir(f.Grid, "Inventario", "T" & c.k)
                 f.Button5.PerformClick()
