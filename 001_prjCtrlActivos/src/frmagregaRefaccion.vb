@@ -639,7 +639,7 @@ Public Class frmagregaRefaccion
                     Dim MODELO_TERMINAL As String = repuesto(5)
                     Dim INVENTARIO As String = renglon2("INVENTARIO").ToString.Trim.ToUpper
                     If LLEVASERIE.Contains("rue") = True Then
-                        If INVENTARIO.Substring(0, 3) = "SIS" Then
+                        If INVENTARIO.StartsWith("SIS") Then
 
                         End If
 

@@ -653,8 +653,10 @@ Public Class RefaccionesMovTests
                 f.tsbModificar.PerformClick()
                 Libro(ui, "ENTRADAS", {"CLAVE", "INVENTARIO", "SERIE", "OBSERVACIONES", "POSICION", "CONDICION", "CERRADO", "MOTIVO", "CANTIDAD", "AVISO", "DETALLES"},
                       {c.clave, "", "", "CAJA", c.posicion, "NUEVA " & c.k, "SI", "OX" & c.k, "4", "NA", ""},
-                      {"S" & c.clave, "X" & c.k, "SX" & c.k, "", c.posicion, "NUEVA " & c.k, "NO", "OY" & c.k, "1", "SI", "PENDIENTE"})
+                      {"S" & c.clave, "X" & c.k, "SX" & c.k, "", c.posicion, "NUEVA " & c.k, "NO", "OY" & c.k, "1", "SI", "PENDIENTE"},
+                      {"S" & c.clave, "", "SZ" & c.k, "", c.posicion, "NUEVA " & c.k, "SI", "OZ" & c.k, "1", "NA", ""})
                 Ui.Find(Of frmagregaRefaccion)().tsbExportarListado.PerformClick()
+                Assert.Contains("Ingrese un no. de inventario", ui.Messages)
                 Assert.Equal({"/4/OX" & c.k, "X" & c.k & "/1/PENDIENTE"}, f.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) $"{r.Cells("Inventario").Value}/{r.Cells("Cantidad").Value}/{r.Cells("Cerrado").Value}"))
             End Using
             Assert.Equal("SX" & c.k, Db("SELECT serie FROM tblProvisional WHERE guia = @p0 AND inventario = @p1 AND cerrado = 'PENDIENTE' AND llevaserie = '1'", idEntrada.ToString, "X" & c.k))
