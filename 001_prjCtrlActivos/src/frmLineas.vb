@@ -214,10 +214,10 @@ Public Class frmLineas
             sqlstr += " Select idLineas , nombre_linea  "
             sqlstr += " From [tblLineas]  T1"
             sqlstr += " Left Outer Join"
-            sqlstr += " tblBien T2"
-            ' Lists only lines with no tblBien row whose bieF_Area equals the line's idLineas.
-            sqlstr += " ON   T1.idLineas  = T2.bieF_Area "
-            sqlstr += " where T2.bieF_Area Is null"
+            sqlstr += " tblRelacion T2"
+            ' Lists only lines that no tblRelacion row names, matched by name as Eliminar checks.
+            sqlstr += " ON   T1.nombre_linea  = T2.linea "
+            sqlstr += " where T2.linea Is null"
 
             Consultar(sqlstr)
         Catch ex As Exception

@@ -81,9 +81,32 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' On an open screen listing entry "A" + k, which the spare-parts data uses, and "B" + k, which it doesn't: Eliminar
+    ''' keeps the first (when the table is given) and Sin Utilizar lists the second but not the first.
+    ''' </summary>
+    Private Shared Sub EnUso(f As Form, columna As String, k As String, Optional tabla As String = Nothing)
+        Dim grid = DirectCast(C(f, "Grid"), DataGridView)
+        If tabla IsNot Nothing Then
+            Fila(grid, columna, "A" & k)
+            C(f, "tsbEliminar").PerformClick()
+            Assert.Equal(1, CInt(Db($"SELECT COUNT(*) FROM {tabla} WHERE {columna} = 'A{k}'")))
+        End If
+        C(f, "ToolStripButton1").PerformClick()
+        Dim nombres = grid.Rows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).Select(Function(x) CStr(x.Cells(columna).Value)).ToList()
+        Assert.Contains("B" & k, nombres)
+        Assert.DoesNotContain("A" & k, nombres)
+        f.Close()
+    End Sub
+
     <Fact>
     Public Sub Lineas()
         Catalogo(Of frmLineas)("btn186", "tblLineas", "nombre_linea")
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblLineas (nombre_linea) VALUES ('A{k}'); INSERT INTO tblLineas (nombre_linea) VALUES ('B{k}'); INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', 'A{k}')")
+        Using ui As New Ui
+            EnUso(Abrir(Of frmLineas)("btn186"), "nombre_linea", k, "tblLineas")
+        End Using
     End Sub
 
     ''' <summary>A line some relation names stays when it is deleted after Nuevo and Cancelar left the name box empty.</summary>
