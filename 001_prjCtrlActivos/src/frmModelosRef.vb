@@ -268,9 +268,9 @@ Windows.Forms.DialogResult.Yes Then
             cadena &= " Select idmodelos_ref , nombre_modelo_ref  "
             cadena &= " From [tblmodelos_Ref]  T1"
             cadena &= " Left Outer Join"
-            cadena &= " tblBien T2"
-            cadena &= " ON   T1.idmodelos_ref  = T2.bieF_Area "
-            cadena &= " where T2.bieF_Area Is null"
+            cadena &= " tblRelacion T2"
+            cadena &= " ON   T1.nombre_modelo_ref  = T2.modelo "
+            cadena &= " where T2.modelo Is null"
 
             Consultar(cadena)
         Catch ex As Exception

@@ -154,6 +154,11 @@ Public Class RefaccionesAdminTests
     Public Sub Modelos()
         Dim marca = CInt(Db($"INSERT INTO tblMarcas_Ref (nombre_marca_ref) OUTPUT inserted.idmarcas_ref VALUES ('{Nuevo()}')"))
         Catalogo(Of frmModelosRef)("btn188", "tblmodelos_Ref", "nombre_modelo_ref", "txtmarca", marca)
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblmodelos_Ref (nombre_modelo_ref, idmarca_ref) VALUES ('A{k}', {marca}); INSERT INTO tblmodelos_Ref (nombre_modelo_ref, idmarca_ref) VALUES ('B{k}', {marca}); INSERT INTO tblrelacion (clave, modelo) VALUES ('{k}', 'A{k}')")
+        Using ui As New Ui
+            EnUso(Abrir(Of frmModelosRef)("btn188"), "nombre_modelo_ref", k, "tblmodelos_Ref")
+        End Using
     End Sub
 
     ''' <summary>A model keeps its name and moves to another brand.</summary>
