@@ -136,9 +136,9 @@ Public Class frmEntregas
         Dim squery As String = ""
         '************************VALIDACION **********************************
         Dim rn As Double = 0
-        rn = Val(lfGetDato("Select count(bieF_Area) as conteo from tblBien where bieF_Area = '" & idselec & "'", "conteo"))
+        rn = Val(lfGetDato("Select count(idempresa) as conteo from (select idempresa from tblnuevaentrada union all select idempresa from tblSalidas_salas) T where idempresa = '" & idselec & "'", "conteo"))
         If rn > 0 Then
-            MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de bienes", "TortebexTrack")
+            MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de entradas o salidas", "TortebexTrack")
             Exit Sub
         End If
 
@@ -177,9 +177,9 @@ Public Class frmEntregas
             sConsulta += " Select idEmpresas_entrega , nombre_empresa_entrega  "
             sConsulta += " From [tblEmpresas_entrega]  T1"
             sConsulta += " Left Outer Join"
-            sConsulta += " tblBien T2"
-            sConsulta += " ON   T1.idEmpresas_entrega  = T2.bieF_Area "
-            sConsulta += " where T2.bieF_Area Is null"
+            sConsulta += " (select idempresa from tblnuevaentrada union select idempresa from tblSalidas_salas) T2"
+            sConsulta += " ON   T1.idEmpresas_entrega  = T2.idempresa "
+            sConsulta += " where T2.idempresa Is null"
             Consultar(sConsulta)
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)

@@ -215,7 +215,12 @@ Public Class RefaccionesAdminTests
 
     <Fact>
     Public Sub EmpresasDeEntrega()
-        Catalogo(Of frmEntregas)("btn190", "tblEmpresas_entrega", "nombre_empresa_entrega", idArea:="idEmpresas_entrega")
+        Catalogo(Of frmEntregas)("btn190", "tblEmpresas_entrega", "nombre_empresa_entrega")
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblEmpresas_entrega (nombre_empresa_entrega) VALUES ('A{k}'); INSERT INTO tblEmpresas_entrega (nombre_empresa_entrega) VALUES ('B{k}'); INSERT INTO tblSalidas_salas (idempresa) SELECT idEmpresas_entrega FROM tblEmpresas_entrega WHERE nombre_empresa_entrega = 'A{k}'")
+        Using ui As New Ui
+            EnUso(Abrir(Of frmEntregas)("btn190"), "nombre_empresa_entrega", k, "tblEmpresas_entrega")
+        End Using
     End Sub
 
     <Fact>
