@@ -160,8 +160,8 @@ Public Class frmPasillos
         If MessageBox.Show("Está seguro de eliminar?, la información relacionada al dato se eliminará", "TortebexTrack", MessageBoxButtons.YesNo) = System.Windows.Forms.DialogResult.Yes Then
             Dim strsql As String = ""
 
-            If Val(lfGetDato("Select count(bieF_Area) as conteo from tblBien where bieF_Area = '" & idselec & "'", "conteo")) > 0 Then
-                MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de bienes", "TortebexTrack")
+            If Val(lfGetDato("Select count(idpasillo) as conteo from tblPosiciones where idpasillo = '" & idselec & "'", "conteo")) > 0 Then
+                MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de posiciones", "TortebexTrack")
                 Return
 
             End If
@@ -214,9 +214,9 @@ Public Class frmPasillos
             subcad += " Select idpasillos , nombre_pasillo  "
             subcad += " From [tblPasillos]  T1"
             subcad += " Left Outer Join"
-            subcad += " tblBien T2"
-            subcad += " ON   T1.idpasillos  = T2.bieF_Area "
-            subcad += " where T2.bieF_Area Is null"
+            subcad += " tblPosiciones T2"
+            subcad += " ON   T1.idpasillos  = T2.idpasillo "
+            subcad += " where T2.idpasillo Is null"
 
             Consultar(subcad)
 

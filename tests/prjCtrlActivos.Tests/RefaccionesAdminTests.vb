@@ -256,7 +256,12 @@ Public Class RefaccionesAdminTests
 
     <Fact>
     Public Sub Pasillos()
-        Catalogo(Of frmPasillos)("btn198", "tblPasillos", "nombre_pasillo", idArea:="idpasillos")
+        Catalogo(Of frmPasillos)("btn198", "tblPasillos", "nombre_pasillo")
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblPasillos (nombre_pasillo) VALUES ('A{k}'); INSERT INTO tblPasillos (nombre_pasillo) VALUES ('B{k}'); INSERT INTO tblPosiciones (nombre, idpasillo) SELECT '{k}', idpasillos FROM tblPasillos WHERE nombre_pasillo = 'A{k}'")
+        Using ui As New Ui
+            EnUso(Abrir(Of frmPasillos)("btn198"), "nombre_pasillo", k, "tblPasillos")
+        End Using
     End Sub
 
     <Fact>
