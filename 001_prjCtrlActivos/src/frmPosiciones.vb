@@ -167,8 +167,8 @@ Public Class frmPosiciones
     If MessageBox.Show("Está seguro de eliminar?, la información relacionada al dato se eliminará", "TortebexTrack", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
       query = ""
 
-      If Val(lfGetDato("Select count(bieF_Area) as conteo from tblBien where bieF_Area = '" & idselec.Replace("'", "''") & "'", "conteo")) > 0 Then
-        MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de bienes", "TortebexTrack")
+      If Val(lfGetDato("Select count(idalmacen) as conteo from tblRefacciones where idalmacen = '" & idselec.Replace("'", "''") & "'", "conteo")) > 0 Then
+        MessageBox.Show("Esta Dato lo contiene algún elemento de la tabla de refacciones", "TortebexTrack")
         Exit Sub
       End If
 
@@ -221,9 +221,9 @@ Public Class frmPosiciones
       consulta = consulta & " Select idposiciones , nombre  "
       consulta = consulta & " From [tblPosiciones]  T1"
       consulta = consulta & " Left Outer Join"
-      consulta = consulta & " tblBien T2"
-      consulta = consulta & " ON   T1.idposiciones  = T2.bieF_Area "
-      consulta = consulta & " where T2.bieF_Area Is null"
+      consulta = consulta & " tblRefacciones T2"
+      consulta = consulta & " ON   T1.idposiciones  = T2.idalmacen "
+      consulta = consulta & " where T2.idalmacen Is null"
 
       Consultar(consulta)
     Catch ex As Exception

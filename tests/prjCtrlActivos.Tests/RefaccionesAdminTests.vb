@@ -267,7 +267,12 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub Posiciones()
         Dim pasillo = CInt(Db($"INSERT INTO tblPasillos (nombre_pasillo) OUTPUT inserted.idpasillos VALUES ('{Nuevo()}')"))
-        Catalogo(Of frmPosiciones)("btn199", "tblPosiciones", "nombre", "txtmarca", pasillo, idArea:="idposiciones")
+        Catalogo(Of frmPosiciones)("btn199", "tblPosiciones", "nombre", "txtmarca", pasillo)
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblPosiciones (nombre, idpasillo) VALUES ('A{k}', {pasillo}); INSERT INTO tblPosiciones (nombre, idpasillo) VALUES ('B{k}', {pasillo}); INSERT INTO tblRefacciones (clave, idalmacen) SELECT '{k}', idposiciones FROM tblPosiciones WHERE nombre = 'A{k}'")
+        Using ui As New Ui
+            EnUso(Abrir(Of frmPosiciones)("btn199"), "nombre", k, "tblPosiciones")
+        End Using
     End Sub
 
     <Fact>
