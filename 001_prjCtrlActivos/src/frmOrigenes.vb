@@ -241,10 +241,10 @@ Public Class frmOrigenes
             strSQL &= " Select idorigenes , nombre_origen  "
             strSQL &= " From [tblOrigenes]  T1"
             strSQL &= " Left Outer Join"
-            strSQL &= " tblBien T2"
-            strSQL &= " ON   T1.idorigenes  = T2.bieF_Area "
-            ' Keeps only origins that no tblBien row references through bieF_Area.
-            strSQL &= " where T2.bieF_Area Is null"
+            strSQL &= " (select idorigen as id from tblnuevaentrada union select iddestino from tblSalidas_salas union select iddestino from tblsalidas_manto_ref union select idDestino from tblSolicitudes_Ref) T2"
+            strSQL &= " ON   T1.idorigenes  = T2.id "
+            ' Keeps only origins that no entry names as its origin and no exit, maintenance exit or request as its destination.
+            strSQL &= " where T2.id Is null"
             Consultar(strSQL)
 
         Catch ex As Exception

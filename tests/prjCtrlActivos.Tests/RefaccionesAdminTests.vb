@@ -278,6 +278,11 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub Origenes()
         Catalogo(Of frmOrigenes)("btn305", "tblOrigenes", "nombre_origen")
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblOrigenes (nombre_origen) VALUES ('A{k}'); INSERT INTO tblOrigenes (nombre_origen) VALUES ('B{k}'); INSERT INTO tblSolicitudes_Ref (idDestino) SELECT idorigenes FROM tblOrigenes WHERE nombre_origen = 'A{k}'")
+        Using ui As New Ui
+            EnUso(Abrir(Of frmOrigenes)("btn305"), "nombre_origen", k)
+        End Using
     End Sub
 
     <Fact>
