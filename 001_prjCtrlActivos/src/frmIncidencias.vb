@@ -219,7 +219,7 @@ Public Class frmIncidencias
     End Sub
 
     ''' <summary>
-    ''' Lists lines that no tblBien row references through bieF_Area.
+    ''' Lists lines that no tblRelacion row names, matched by name as Eliminar checks.
     ''' </summary>
     Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Try
@@ -227,9 +227,9 @@ Public Class frmIncidencias
             consulta &= " Select idLineas , nombre_linea  "
             consulta &= " From [tblLineas]  T1"
             consulta &= " Left Outer Join"
-            consulta &= " tblBien T2"
-            consulta &= " ON   T1.idLineas  = T2.bieF_Area "
-            consulta &= " where T2.bieF_Area Is null"
+            consulta &= " tblRelacion T2"
+            consulta &= " ON   T1.nombre_linea  = T2.linea "
+            consulta &= " where T2.linea Is null"
             Consultar(consulta)
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)

@@ -106,6 +106,9 @@ Public Class RefaccionesAdminTests
         Db($"INSERT INTO tblLineas (nombre_linea) VALUES ('A{k}'); INSERT INTO tblLineas (nombre_linea) VALUES ('B{k}'); INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', 'A{k}')")
         Using ui As New Ui
             EnUso(Abrir(Of frmLineas)("btn186"), "nombre_linea", k, "tblLineas")
+            Dim g As New frmIncidencias
+            g.Show()
+            EnUso(g, "nombre_linea", k)
         End Using
     End Sub
 
