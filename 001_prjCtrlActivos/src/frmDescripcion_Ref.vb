@@ -189,8 +189,8 @@ Public Class frmDescripcion_Ref
         strSQL = "DELETE FROM tblDescripcion_Ref where idDescripcion = '" & Me.idselec.Replace("'", "''") & "'"
 
         'Valida
-        If Val(lfGetDato("Select count(bieF_Descripcion) as conteo from tblBien where bieF_Descripcion = '" & idselec.Replace("'", "''") & "'", "conteo")) > 0 Then
-            MessageBox.Show("Este Dato lo contiene algún elemento de la tabla de bienes", "TortebexTrack")
+        If Val(lfGetDato("Select count(descripcion) as conteo from tblRelacion where descripcion = '" & Convert.ToString(txtNombre.Tag).Trim.Replace("'", "''") & "'", "conteo")) > 0 Then
+            MessageBox.Show("Este Dato lo contiene algún elemento de la tabla de relación", "TortebexTrack")
             Exit Sub
         End If
 
@@ -232,11 +232,11 @@ Public Class frmDescripcion_Ref
             strSQL += " Select idDescripcion , NombreDescripcion  "
             strSQL += " From [tblDescripcion_Ref]  T1"
             strSQL += " Left Outer Join"
-            strSQL += " tblBien T2"
-            strSQL += " ON   T1.idDescripcion  = T2.bieF_Descripcion "
-            ' The left join keeps descriptions with no matching asset, so only unused entries are
+            strSQL += " tblRelacion T2"
+            strSQL += " ON   T1.NombreDescripcion  = T2.descripcion "
+            ' The left join keeps descriptions that no relation names, so only unused entries are
             ' listed.
-            strSQL += " where T2.bieF_Descripcion Is null"
+            strSQL += " where T2.descripcion Is null"
 
             Consultar(strSQL)
 

@@ -131,6 +131,11 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub Descripciones()
         Catalogo(Of frmDescripcion_Ref)("btn300", "tblDescripcion_Ref", "NombreDescripcion")
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblDescripcion_Ref (NombreDescripcion) VALUES ('A{k}'); INSERT INTO tblDescripcion_Ref (NombreDescripcion) VALUES ('B{k}'); INSERT INTO tblrelacion (clave, descripcion) VALUES ('{k}', 'A{k}')")
+        Using ui As New Ui
+            EnUso(Abrir(Of frmDescripcion_Ref)("btn300"), "NombreDescripcion", k, "tblDescripcion_Ref")
+        End Using
     End Sub
 
     <Fact>
