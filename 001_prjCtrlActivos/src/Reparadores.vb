@@ -188,9 +188,9 @@ Public Class Reparadores
             consulta += " Select idreparador , nombre  "
             consulta += " From [tblreparadores]  T1"
             consulta += " Left Outer Join"
-            consulta += " tblBien T2"
-            consulta += " ON   T1.idreparador  = T2.bieF_Area "
-            consulta += " where T2.bieF_Area Is null"
+            consulta += " tblsalidas_manto_ref T2"
+            consulta += " ON   T1.idreparador  = T2.idrepara "
+            consulta += " where T2.idrepara Is null"
             Consultar(consulta)
         Catch ex As Exception
             MessageBox.Show(ex.Message)

@@ -189,6 +189,11 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub Reparadores()
         Catalogo(Of Reparadores)("ToolStripMenuItem39", "tblreparadores", "nombre", vivos:="AND activo IS NULL")
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblreparadores (nombre) VALUES ('A{k}'); INSERT INTO tblreparadores (nombre) VALUES ('B{k}'); INSERT INTO tblsalidas_manto_ref (idrepara) SELECT idreparador FROM tblreparadores WHERE nombre = 'A{k}'")
+        Using ui As New Ui
+            EnUso(Abrir(Of Reparadores)("ToolStripMenuItem39"), "nombre", k)
+        End Using
     End Sub
 
     ''' <summary>A deleted repairer (activo -1) is not found by the search.</summary>
