@@ -141,20 +141,10 @@ Public Class RefaccionesAdminTests
     <Fact>
     Public Sub Marcas()
         Catalogo(Of frmMarcasRef)("btn187", "tblMarcas_Ref", "nombre_marca_ref")
-    End Sub
-
-    ''' <summary>Sin Utilizar lists a brand no relation names and leaves out one a relation names.</summary>
-    <Fact>
-    Public Sub MarcasSinUtilizar()
         Dim k = Nuevo()
         Db($"INSERT INTO tblMarcas_Ref (nombre_marca_ref) VALUES ('A{k}'); INSERT INTO tblMarcas_Ref (nombre_marca_ref) VALUES ('B{k}'); INSERT INTO tblrelacion (clave, marca) VALUES ('{k}', 'A{k}')")
         Using ui As New Ui
-            Dim f = Abrir(Of frmMarcasRef)("btn187")
-            C(f, "ToolStripButton1").PerformClick()
-            Dim nombres = DirectCast(C(f, "Grid"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(x) CStr(x.Cells("nombre_marca_ref").Value)).ToList()
-            Assert.Contains("B" & k, nombres)
-            Assert.DoesNotContain("A" & k, nombres)
-            f.Close()
+            EnUso(Abrir(Of frmMarcasRef)("btn187"), "nombre_marca_ref", k, "tblMarcas_Ref")
         End Using
     End Sub
 
