@@ -445,12 +445,15 @@ Public Class InventarioTests
         Try
             Using ui As New Ui
                 f = Abrir(Of frmNuevoResguardo)(Principal().tsbRealizarResguardo)
+                Dim ajenas = 0 ' rows added off the UI thread
+                AddHandler f.dgvResguardos.RowsAdded, Sub() If f.InvokeRequired Then ajenas += 1
                 f.btnConectar.PerformClick()
                 f.btnLeer.PerformClick()
                 Dim tags = Function() f.dgvResguardos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Tag").Value)).ToList()
                 Assert.True(Esperar(Function() tags().Count = 2))
                 Esperar(Function() False, 1)
                 Assert.Equal({tag, otro}, tags())
+                Assert.Equal(0, ajenas)
                 f.btnDetener.PerformClick()
                 f.txtCubiculo.Text = tag
                 f.btnGuardarDirecto.PerformClick()
