@@ -875,9 +875,9 @@ Public Class frmEntradasSalidas
                         dsBien = pfExecQuerySelect(Cmd, Nothing)
 
                         If LblNoTag.Text <> "" Then
-                            ' ImgBn1.Tag equals TAG only if the image load above succeeded;
-                            ' otherwise it still holds the previous tag.
-                            LblNoTag.Text = ImgBn1.Tag
+                            ' TAG, not ImgBn1.Tag: that one still holds the previous tag when the
+                            ' image load above failed.
+                            LblNoTag.Text = TAG
                             Dim Inventario As String
                             Dim Restringido1 As String
                             Inventario = dsBien.Tables(0).Rows(0).Item("Placa").ToString()

@@ -417,10 +417,11 @@ Public Class InventarioTests
         End Try
     End Sub
 
-    ''' <summary>Entradas y Salidas: a whole "#tag$" frame from the framed reader shows its tag.</summary>
+    ''' <summary>Entradas y Salidas: a whole "#tag$" frame from the framed reader shows its tag; an asset whose image file is missing is shown and logged under its own tag.</summary>
     <Fact>
     Public Sub EntradasYSalidasLeeUnaTramaCompleta()
-        Dim tag = Nuevo()
+        Dim tag = Nuevo(), sinImagen = Nuevo()
+        Dato("UPDATE tblBien SET bienImagen = 'falta.jpg' WHERE bieIdBien = @p0", Bien(sinImagen))
         Datos()
         Dim f As frmEntradasSalidas = Nothing
         Try
@@ -428,6 +429,9 @@ Public Class InventarioTests
                 f = Abrir(Of frmEntradasSalidas)(Principal().tsbEjemplos)
                 f.mdDatos("#" & tag & "$")
                 Assert.Equal(tag, f.LblNoTag.Text)
+                f.mdDatos("#" & sinImagen & "$")
+                Assert.Equal(sinImagen, f.LblNoTag.Text)
+                Assert.Equal("0", Registros(sinImagen))
             End Using
         Finally
             f?.Close()
