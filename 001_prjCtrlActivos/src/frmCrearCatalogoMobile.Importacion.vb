@@ -6,7 +6,7 @@ Imports RegawMOD.Android
 Partial Public Class frmCrearCatalogoMobile
     Inherits System.Windows.Forms.Form
 
-    Private idfunc As String
+    Private idfunc As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
     Dim IDUSERHH As String
 
 

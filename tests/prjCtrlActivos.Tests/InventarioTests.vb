@@ -200,6 +200,21 @@ Public Class InventarioTests
         End Using
     End Sub
 
+    ''' <summary>Sincronizar through the Ruta1 folder: the incidents of INCI.txt are recorded.</summary>
+    <Fact>
+    Public Sub SincronizarCarpetaRegistraIncidencias()
+        Dim tag = Nuevo(), dev = Carpeta()
+        SaveSetting("ControldeActivos", "General", "Ruta1", dev)
+        SaveSetting("ControldeActivos", "General", "av2", "NO")
+        Escribir(dev & "INCI.txt", {"ID,TAG,COLUMNA,ANTERIOR,NUEVO,FECHA", $"1,{tag},bieC_Serie,S1,S2,2018-05-04"})
+        Using ui As New Ui
+            Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
+            f.Button9.PerformClick()
+            Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblInsidencias WHERE TAG = @p0", tag)))
+            f.Close()
+        End Using
+    End Sub
+
     ''' <summary>Sincronizar with the Android handheld: Enviar catálogos pushes them, Cargar lecturas applies the tags it read.</summary>
     <Fact>
     Public Sub SincronizarAndroidEnviaCatalogosYCargaLecturas()
