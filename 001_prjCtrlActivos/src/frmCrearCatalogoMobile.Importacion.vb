@@ -431,10 +431,6 @@ Partial Public Class frmCrearCatalogoMobile
                     End If
                 Else
                     File.Copy(archivoORG, archivoDES, True)
-                    ' The handheld copy is removed after a successful copy, so a later run finds
-                    ' no source file and returns the copy error instead of inserting the same
-                    ' incidents again. The Android path leaves the phone file in place.
-                    File.Delete(archivoORG)
                 End If
                 '*********************************************EOF ANDROID
 
@@ -539,6 +535,11 @@ Partial Public Class frmCrearCatalogoMobile
                 End While
                 cn.Close()
                 inReaderP.Close()
+                ' The handheld copy is removed once all its rows are inserted, so a later run
+                ' finds no source file and returns the copy error instead of inserting the same
+                ' incidents again, while a failed run leaves it to be taken again. The Android
+                ' path leaves the phone file in place.
+                If Not CheckBox1.Checked Then File.Delete(archivoORG)
             Catch ex As Exception
                 If cn IsNot Nothing Then cn.Close()
                 inReaderP.Close()

@@ -200,15 +200,21 @@ Public Class InventarioTests
         End Using
     End Sub
 
-    ''' <summary>Sincronizar through the Ruta1 folder: the incidents of INCI.txt are recorded.</summary>
+    ''' <summary>Sincronizar through the Ruta1 folder: the incidents of INCI.txt are recorded; a run that cannot reach the database leaves the file for the next one.</summary>
     <Fact>
     Public Sub SincronizarCarpetaRegistraIncidencias()
-        Dim tag = Nuevo(), dev = Carpeta()
+        Dim tag = Nuevo(), dev = Carpeta(), servidor = GetSetting("ControldeActivos", "General", "Server")
         SaveSetting("ControldeActivos", "General", "Ruta1", dev)
         SaveSetting("ControldeActivos", "General", "av2", "NO")
         Escribir(dev & "INCI.txt", {"ID,TAG,COLUMNA,ANTERIOR,NUEVO,FECHA", $"1,{tag},bieC_Serie,S1,S2,2018-05-04"})
         Using ui As New Ui
             Dim f = Abrir(Of frmCrearCatalogoMobile)(Principal().catsincronizar)
+            SaveSetting("ControldeActivos", "General", "Server", "127.0.0.1,1")
+            Try
+                f.Button9.PerformClick()
+            Finally
+                SaveSetting("ControldeActivos", "General", "Server", servidor)
+            End Try
             f.Button9.PerformClick()
             Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblInsidencias WHERE TAG = @p0", tag)))
             f.Close()
