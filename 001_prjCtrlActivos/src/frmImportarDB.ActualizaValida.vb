@@ -233,7 +233,7 @@ Partial Public Class frmImportarDB
 
         MessageBox.Show("Bienes actualizados: " + Fila.ToString)
 
-        Return CuentaCambios
+        Return erroresI
     End Function
 
     Private Shared Function NumeroSQL(ByVal valor As String) As String
