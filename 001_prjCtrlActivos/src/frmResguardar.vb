@@ -1042,6 +1042,7 @@ sale:
         " RTRIM(NombreMarca) AS 'Marca', " &
         " RTRIM(NombreModelo) AS 'Modelo', " &
         " RTRIM(dbo.tblBien.bieF_Ubicacion) AS 'Ubicacion',  " &
+        " NombreUN,  " &
         " RTRIM(dbo.tblBien.bieF_No_Folio_Resguardo) AS 'Folio Resguardo' " &
         " FROM dbo.tblBien" &
         " INNER JOIN tblModelo on idModelo = bieF_Modelo" &
@@ -1067,7 +1068,8 @@ sale:
                                      ds.Rows(i).Item("Marca"),
                                      ds.Rows(i).Item("Modelo"),
                                      ds.Rows(i).Item("Ubicacion"),
-                                     ds.Rows(i).Item("Folio Resguardo"))
+                                     ds.Rows(i).Item("Folio Resguardo"),
+                                     ds.Rows(i).Item("NombreUN"))
             Next
         Catch ex As Exception
         End Try

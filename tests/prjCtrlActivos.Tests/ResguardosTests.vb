@@ -177,6 +177,22 @@ Public Class ResguardosTests
     End Sub
 
     <Fact>
+    Public Sub AgregarTodosYAceptarResguardaLosBienesDeLaUnidad()
+        Dim a = Bien("A")
+        Dim e1 = Empleado("1")
+        Using ui As New Ui
+            Principal().catresguardos.PerformClick()
+            Recibe(ui, e1)
+            ui.OnForm(Of frmResguardar)(Sub(f)
+                                            f.Button2.PerformClick()
+                                            f.BeginInvoke(New Action(AddressOf f.btnAceptar.PerformClick))
+                                        End Sub)
+            Forms.frmResguardosEx.ToolStripButton1.PerformClick()
+        End Using
+        Assert.Equal(e1, Db("SELECT bieF_Nombre_Usuario FROM tblBien WHERE bieIdBien = @p0", a))
+    End Sub
+
+    <Fact>
     Public Sub BuscarNoOfreceUnBienQueYaTieneResguardo()
         Dim e1 = Empleado("1")
         Resguardo(e1, Bien("A"))
