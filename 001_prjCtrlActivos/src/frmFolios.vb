@@ -983,10 +983,10 @@ a1:
             If cont2 = 0 Then
                 consulta = consulta & dtFunc.Rows(cont2)(0).ToString.Trim.Replace("'", "''") & "'"
             Else
-                consulta = consulta & ",'" & dtFunc.Rows(cont2)(0).ToString.Trim.Replace("'", "''") & "'"
+                consulta = consulta & " or NombreUN = '" & dtFunc.Rows(cont2)(0).ToString.Trim.Replace("'", "''") & "'"
             End If
-            consulta = consulta & ")"
         Next
+        consulta = consulta & ")"
         consulta = consulta.Replace("'", "''")
         Try
             Dim sSqlPermiso As String

@@ -457,6 +457,17 @@ Public Class MovimientosTests
             End Try
         End Using
     End Sub
+    ''' <summary>todas stores the units the user signs in to (two after Preparar) as one filter the unit queries can use.</summary>
+    <Fact>
+    Public Sub AllSignInUnitsBecomeOnePermissionFilter()
+        Preparar()
+        Sesion.Entrar().Close()
+        Dim antes = Db("SELECT unpermiso FROM tblFuncionarios WHERE funId = 1")
+        Forms.frmFolios.todas("")
+        Dim filtro = CStr(Db("SELECT unpermiso FROM tblFuncionarios WHERE funId = 1"))
+        Db("UPDATE tblFuncionarios SET unpermiso = @p0 WHERE funId = 1", antes)
+        Assert.Equal(Db("SELECT COUNT(DISTINCT idUnidadNegocio) FROM tblUsuarios WHERE usuIdFunc = 1"), Db("SELECT COUNT(*) FROM tblUnidadNegocio " & filtro))
+    End Sub
     <Fact>
     Public Sub SignedFolioUploadIsKeptWithTheFolio()
         Dim d = Preparar()
