@@ -391,10 +391,10 @@ Public Class frmResguardosEx
             strClipRow = Split(strClipText(intRowIndex), vbTab)
             pxlSheet.Cells.Item(intRowIndex + 22, "R").Value = strClipRow(1)
             pxlSheet.Cells.Item(intRowIndex + 22, "B").Value = "0"
-            pxlSheet.Cells.Item(intRowIndex + 22, "D").Value = strClipRow(40)
-            pxlSheet.Cells.Item(intRowIndex + 22, "J").Value = strClipRow(41)
-            pxlSheet.Cells.Item(intRowIndex + 22, "L").Value = strClipRow(42)
-            pxlSheet.Cells.Item(intRowIndex + 22, "N").Value = strClipRow(7)
+            pxlSheet.Cells.Item(intRowIndex + 22, "D").Value = strClipRow(16)
+            pxlSheet.Cells.Item(intRowIndex + 22, "J").Value = strClipRow(18)
+            pxlSheet.Cells.Item(intRowIndex + 22, "L").Value = strClipRow(17)
+            pxlSheet.Cells.Item(intRowIndex + 22, "N").Value = strClipRow(1)
         Next
 
         ' Every sheet gets the folio in Q2.
