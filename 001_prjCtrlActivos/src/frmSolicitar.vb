@@ -163,7 +163,7 @@ Public Class frmSolicitar
             ' (tblrelacion.clave = 'AB1' or tblrelacion.clave = 'CD2')".
             If querys(i).Length > 2 Then
                 ok = True
-                If i = 0 Then
+                If ids = "" Then
                     ids = " (tblrelacion.clave = '" & sqlTexto(querys(i)) & "'"
                 Else
                     ids += " or tblrelacion.clave = '" & sqlTexto(querys(i)) & "'"

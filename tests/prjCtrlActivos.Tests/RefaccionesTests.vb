@@ -164,6 +164,17 @@ Public Class RefaccionesTests
     End Sub
 
     <Fact>
+    Public Sub SolicitudConClavesQueEmpiezanConDiagonalSurteLaSegundaParte()
+        Componente()
+        Db("UPDATE tblbmc SET clave2 = @p1 WHERE clavecom = @p0", "C" & u, "\K" & u & "B")
+        Dim idb = Parte("B")
+        Using ui As New Ui
+            Solicitar()
+        End Using
+        Assert.Equal(idb, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 2 AND estado = 1", "M" & u))
+    End Sub
+
+    <Fact>
     Public Sub SinStockSeAsignaCuandoLlegaLaParteYSeSurte()
         Componente()
         Using ui As New Ui
