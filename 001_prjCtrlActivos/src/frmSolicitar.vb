@@ -853,16 +853,18 @@ Public Class frmSolicitar
                             End If
                         End If
                     Else
-                        Dim linea As String = newdt.Rows(cant2).Item("linea").ToString
-                        Dim desc As String = newdt.Rows(cant2).Item("descripcion").ToString
-                        Dim cantsol As String = newdt.Rows(cant2).Item("cant").ToString
-                        Dim idsol As String = newdt.Rows(cant2).Item("idSolicitudes_Ref").ToString
-                        Dim c1 As String = newdt.Rows(cant2).Item("c1").ToString
-                        Dim c2 As String = newdt.Rows(cant2).Item("c2").ToString
-                        Dim cu As String = newdt.Rows(cant2).Item("cual").ToString
-                        Dim idsc As String = valida2(c1, c2, cu, Val(cantsol))
-                        If Val(idsc) > 0 Then
-                            pfExecQuery("update tblSolicitudes_Ref set idRef_recomendada=" & idsc & ",estado=1 where idSolicitudes_Ref=" & idsol, Nothing)
+                        If Not might.Contains("FUERA") Then
+                            Dim linea As String = newdt.Rows(cant2).Item("linea").ToString
+                            Dim desc As String = newdt.Rows(cant2).Item("descripcion").ToString
+                            Dim cantsol As String = newdt.Rows(cant2).Item("cant").ToString
+                            Dim idsol As String = newdt.Rows(cant2).Item("idSolicitudes_Ref").ToString
+                            Dim c1 As String = newdt.Rows(cant2).Item("c1").ToString
+                            Dim c2 As String = newdt.Rows(cant2).Item("c2").ToString
+                            Dim cu As String = newdt.Rows(cant2).Item("cual").ToString
+                            Dim idsc As String = valida2(c1, c2, cu, Val(cantsol))
+                            If Val(idsc) > 0 Then
+                                pfExecQuery("update tblSolicitudes_Ref set idRef_recomendada=" & idsc & ",estado=1 where idSolicitudes_Ref=" & idsol, Nothing)
+                            End If
                         End If
                     End If
                 Catch ex As Exception

@@ -175,6 +175,16 @@ Public Class RefaccionesTests
     End Sub
 
     <Fact>
+    Public Sub ReintentoDeUnaOrdenSurteUnaVezLaMaquinaFueraDeServicio()
+        Componente()
+        Parte("A")
+        Db("INSERT INTO tblSolicitudes_Ref (motivo, idDestino, estado, idRef_recomendada, estado_maquina, clave1, clave2, cual, cant) SELECT @p0, idorigenes, 0, -1, 'FUERA DE SERVICIO', @p1, @p2, 1, 1 FROM tblorigenes WHERE nombre_origen = @p3", "M" & u, "C" & u, "S" & u, "D" & u)
+        Principal()
+        Forms.frmSolicitar.validaUno2("M" & u)
+        Assert.Equal(1, Db("SELECT COUNT(*) FROM tblRefacciones WHERE no_inventario = @p0 AND estado_ref = 11", "T" & u & "A"))
+    End Sub
+
+    <Fact>
     Public Sub SinStockSeAsignaCuandoLlegaLaParteYSeSurte()
         Componente()
         Using ui As New Ui
