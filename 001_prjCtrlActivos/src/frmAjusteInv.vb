@@ -45,9 +45,9 @@ Public Class frmAjusteInv
 
     Private Sub tsbNuevo_Click(sender As Object, e As EventArgs) Handles tsbNuevo.Click
 
-        If cboTipoAjuste.SelectedText = "BAJA" Then
+        If cboTipoAjuste.Text = "BAJA" Then
             Baja()
-        ElseIf cboTipoAjuste.SelectedText = "SALIDA" Then
+        ElseIf cboTipoAjuste.Text = "SALIDA" Then
             Salida()
         End If
 
@@ -87,7 +87,7 @@ Public Class frmAjusteInv
     End Sub
 
     Private Sub cboTipoAjuste_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboTipoAjuste.SelectedIndexChanged
-        If cboTipoAjuste.SelectedText.Contains("BAJA") Then
+        If cboTipoAjuste.Text.Contains("BAJA") Then
             cboDestino.Enabled = False
             cboDestino.Enabled = False
             cboCondicion.Enabled = False
@@ -97,7 +97,7 @@ Public Class frmAjusteInv
             txtComentarios.Enabled = False
             CheckBox1.Enabled = False
             txtObservaciones.Enabled = True
-        ElseIf cboTipoAjuste.SelectedText.Contains("SALIDA") Then
+        ElseIf cboTipoAjuste.Text.Contains("SALIDA") Then
             cboDestino.Enabled = True
             cboDestino.Enabled = True
             cboCondicion.Enabled = True

@@ -347,8 +347,7 @@ Public Class RefaccionesTests
                 Fila(f.Grid, "idref", If(ajuste = "BAJA", id, otra).ToString())
                 f.tsbAjuste.PerformClick()
                 Dim a = Ui.Find(Of frmAjusteInv)()
-                a.cboTipoAjuste.SelectedItem = ajuste
-                a.cboTipoAjuste.SelectAll()
+                If ajuste = "SALIDA" Then a.cboTipoAjuste.SelectedItem = ajuste
                 a.txtObservaciones.Text = "NO SE ENCONTRÓ"
                 a.txtGuia.Text = "G" & u
                 a.tsbNuevo.PerformClick()
