@@ -147,19 +147,19 @@ Public Class frminciref
 
 
                 If isselected Then
-                    ' Index 1 names the tblBien column, index 4 gives the value and index 2 the
-                    ' bieF_Tag to match. QuoteIdentifier brackets the name and lfLiteral quotes
-                    ' the value.
-                    strsql2 = "UPDATE tblBien  SET " & New SqlCommandBuilder().QuoteIdentifier(Grid.Item(1, CC).Value.ToString()) & " = " & lfLiteral(Grid.Item(4, CC).Value.ToString()) & " where bieF_Tag = '" & Replace(Grid.Item(2, CC).Value.ToString(), "'", "''") & "'"
+                    ' Index 1 names the tblRefacciones column, index 2 (Datonuevo) gives the value
+                    ' and index 7 (idref) the part to change. QuoteIdentifier brackets the name
+                    ' and lfLiteral quotes the value.
+                    strsql2 = "UPDATE tblRefacciones  SET " & New SqlCommandBuilder().QuoteIdentifier(Grid.Item(1, CC).Value.ToString()) & " = " & lfLiteral(Grid.Item(2, CC).Value.ToString()) & " where idrefacciones = " & Grid.Item(7, CC).Value.ToString()
                     strsql2 = pfExecQuery(strsql2, Nothing)
-                    ' Any result text containing the digit 0 counts as failure; the tblInsidencias
-                    ' row is then left unmarked and not counted.
+                    ' Any result text containing the digit 0 counts as failure; the tblrefinci
+                    ' row is then left unattended and not counted.
                     If strsql2.Contains("0") Then
                         MessageBox.Show("Datos no insertados")
                     Else
-                        ' Runs only after the tblBien update passed. Matches by tag, anterior and
-                        ' nuevo, so every row sharing those three values is marked.
-                        strsql1 = strsql1 & "UPDATE tblInsidencias set isrealizado = 1, IDAUTH = " & isUsr & " where tag  = '" & Replace(tag, "'", "''") & "' and anterior = '" & Replace(anterior, "'", "''") & "' and nuevo = '" & Replace(nuevo, "'", "''") & "'"
+                        ' Runs only after the tblRefacciones update passed. Marks this incident
+                        ' (index 6, idrefinci) attended by the user, so it leaves the unattended list.
+                        strsql1 = strsql1 & "UPDATE tblrefinci set idusa = " & isUsr & " where idrefinci = " & Grid.Item(6, CC).Value.ToString()
                         strsql1 = pfExecQuery(strsql1, Nothing)
 
                         If strsql1.Contains("0") Then
@@ -210,8 +210,8 @@ Public Class frminciref
 
                 If isselected Then
 
-                    ' Same matching rule as Aplicar, but tblBien is left unchanged and IDAUTH is
-                    ' not set.
+                    ' Marks tblInsidencias by tag, anterior and nuevo; tblRefacciones is left
+                    ' unchanged and IDAUTH is not set.
                     strsql1 = strsql1 & "UPDATE tblInsidencias set isrealizado = 1 where tag  = '" & Replace(tag, "'", "''") & "' and anterior = '" & Replace(anterior, "'", "''") & "' and nuevo = '" & Replace(nuevo, "'", "''") & "'"
 
                     strsql1 = pfExecQuery(strsql1, Nothing)

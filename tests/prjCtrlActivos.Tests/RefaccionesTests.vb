@@ -522,10 +522,15 @@ Public Class RefaccionesTests
             f.rbnatendida.Checked = True
             f.btnConsultar.PerformClick()
             Assert.Contains("N" & u, Columna(f.Grid, "Datonuevo"))
+            Fila(f.Grid, "Datonuevo", "N" & u)
+            f.Grid.CurrentRow.Cells(0).Value = True
+            f.btnAplicar.PerformClick()
             f.rbatendida.Checked = True
             f.btnConsultar.PerformClick()
             f.btnAplicar.PerformClick()
-            Assert.Equal({"Solo puede Aplicar incidencias no atendidas"}, ui.Messages)
+            Assert.Equal({"Incidencias aplicadas : 1", "Solo puede Aplicar incidencias no atendidas"}, ui.Messages)
         End Using
+        Assert.Equal("N" & u, Db("SELECT serie FROM tblRefacciones WHERE idrefacciones = @p0", id))
+        Assert.Equal(1, Db("SELECT COUNT(*) FROM tblrefinci WHERE idref = @p0 AND idusa IS NOT NULL", id))
     End Sub
 End Class
