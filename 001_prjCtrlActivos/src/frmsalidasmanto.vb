@@ -613,6 +613,24 @@ Public Class frmsalidasmanto
         strSQL = strSQL & " ,feReg as fecha_Registro"
         strSQL = strSQL & " ,fePermisoProv as fecha_PermisoProveedor"
         strSQL = strSQL & " ,TipoSalida" 'Campo de salida 0 - Prestamo a proveedor 1 - Prestamo a laboratorio 2 - Mantenimiento 3 - Baja por traslado 4 - (Otro tipo de salida)
+        strSQL = strSQL & " FROM [tblBien]"
+        strSQL = strSQL & " INNER JOIN tblDescripcion"
+        strSQL = strSQL & " on tblBien.bieF_Descripcion = tblDescripcion.idDescripcion"
+        strSQL = strSQL & " INNER JOIN tblModelo"
+        strSQL = strSQL & " on tblBien.bieF_Modelo = tblModelo.idModelo"
+        strSQL = strSQL & " INNER JOIN tblMarca"
+        strSQL = strSQL & " on tblMarca.idMarca = tblBien.bieF_Marca"
+        strSQL = strSQL & " INNER JOIN tblES"
+        strSQL = strSQL & " on tblBien.bieIdBien = tblES.idBien"
+        strSQL = strSQL & " INNER JOIN tblFuncionarios"
+        strSQL = strSQL & " on tblFuncionarios.funid = tblES.idResponsable"
+        strSQL = strSQL & " INNER JOIN tblUnidadNegocio as UNS"
+        strSQL = strSQL & " on UNS.idUnidadNegocio = tblES.idUNS"
+        strSQL = strSQL & " INNER JOIN tblUnidadNegocio as UNE"
+        strSQL = strSQL & " on UNE.idUnidadNegocio = tblES.idUNE"
+        strSQL = strSQL & " INNER JOIN tblTipoSalida "
+        strSQL = strSQL & " on tblTipoSalida.idTipoSalida = tblES.idTipoSalida"
+        strSQL = strSQL & " where Folio = @p0"
 
         Dim strSQL_b As String = ""
 
@@ -630,7 +648,7 @@ Public Class frmsalidasmanto
         cmd.CommandType = CommandType.Text
 
 
-        data = pfExecQuerySelect(strSQL, Conx).Tables(0)
+        data = lfTabla(strSQL, folio)
         Try
             ' Quotes are doubled so the name stays inside the SQL literal. If this lookup fails,
             ' including when the main query returned no rows, the slip is abandoned.

@@ -556,6 +556,24 @@ Public Class RefaccionesMovTests
     End Sub
 
     <Fact>
+    Public Sub MantenimientoReimprimeLaSalidaDeUnBienPorSuFolio()
+        Dim c As New Cat, tag = "B" & c.k
+        Dim bien = Fila("tblBien", "bieIdBien", "bieF_Tag, bieC_Serie, bieF_Descripcion, bieF_Modelo, bieF_Marca", tag, "SER" & tag,
+                        Fila("tblDescripcion", "idDescripcion", "NombreDescripcion", "BIEN " & c.k), Fila("tblModelo", "idModelo", "NombreModelo", "MOD" & c.k), Fila("tblMarca", "idMarca", "NombreMarca", "MAR" & c.k))
+        Fila("tblES", "Folio", "Folio, idBien, idUNS, idUNE, idResponsable, idTipoSalida, feReg, iscancelado", CInt(c.k), bien, 1, 1,
+             Fila("tblFuncionarios", "funId", "funNombre_Usuario", "RESP " & c.k), Fila("tblTipoSalida", "idTipoSalida", "TipoSalida", "MANTENIMIENTO"), Now, 0)
+        Try
+            Using ui As New Ui
+                Sesion.Entrar()
+                Forms.frmsalidasmanto.reimpreime2(c.k)
+            End Using
+            Assert.Contains(tag, TextoPdf($"Folios-{c.k}_0.pdf"))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MantenimientoPideFolioDeLaboratorioYCancelaLaSalida()
         Dim c As New Cat, tag = "L" & c.k
         Dim idRef = Refaccion(c, c.idDanada, tag)
