@@ -206,12 +206,13 @@ Public Class frmrelaciones
                     strsql = strsql & "END"
 
                 End If
-                ismod = False
                 Try
 
                     strsql = pfExecQuery(strsql, Nothing) 'Ejecutamos la consulta,primero la cadena SQL y segundo los parametros
                     If strsql.Contains("0") Then
                         MessageBox.Show("Datos no insertados")
+                    ElseIf ismod = True Then
+                        MessageBox.Show("Datos actualizados correctamente!")
                     Else
                         MessageBox.Show("Datos insertados correctamente!")
                         strsql = pfExecQuery("insert into tblbmc(clavecom,componente,clavesub,subcomponente,clave1,clave2)values('" & lfSqlTexto(txtclave.Text) & "','" & lfSqlTexto(cbdescripcion.Text.Trim().ToString().ToUpper) & "',1,'N/A','" & lfSqlTexto(txtclave.Text) & "','');", Nothing)
@@ -225,6 +226,7 @@ Public Class frmrelaciones
                 Catch
                     MessageBox.Show("Error al insertar")
                 End Try
+                ismod = False
                 Try
                     Consultar("Select * from tblrelacion")
                 Catch ex As Exception

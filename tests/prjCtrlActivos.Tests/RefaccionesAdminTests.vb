@@ -327,6 +327,8 @@ Public Class RefaccionesAdminTests
             C(f, "txtModeloTerminal").Text = "T2"
             C(f, "tsbGuardar").PerformClick()
             Assert.Equal("T2", campo("modelo_terminal"))
+            Assert.Equal(1, CInt(Db($"SELECT COUNT(*) FROM tblbmc WHERE clavecom = '{k}'")))
+            Assert.Contains("Datos actualizados correctamente!", ui.Messages)
             C(f, "txtcolumna").Text = "Clave"
             C(f, "txtbus").Text = k
             C(f, "cmdBusquedaNext").PerformClick()
