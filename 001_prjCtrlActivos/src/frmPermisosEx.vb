@@ -199,8 +199,8 @@ Public Class frmPermisosEx
     End Sub
 
     ''' <summary>
-    ''' The database update runs before the profile name is checked against the known names, and any
-    ''' error from it is ignored. pp only controls which message is shown.
+    ''' The database update runs before the profile name is checked against the known names; an error
+    ''' from it is shown and stops the save. pp only controls which message is shown.
     ''' </summary>
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         Dim pp As Integer = 0
@@ -220,7 +220,8 @@ Public Class frmPermisosEx
             strResult = pfExecQuery("UPDATE tblPerfiles set Perfil  = '" & Replace(ppPermisos, "'", "''") & "' where Nombre = '" & Replace(cboperfil.Text, "'", "''") & "'", Nothing)
 
         Catch ex As Exception
-
+            MessageBox.Show("Perfil no guardado: " & ex.Message)
+            Exit Sub
         End Try
 
         ' These tests are not exclusive, so a name matching several keys is saved under each of

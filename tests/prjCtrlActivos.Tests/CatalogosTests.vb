@@ -311,6 +311,31 @@ Public Class CatalogosTests
         End Using
     End Sub
 
+    ''' <summary>"Guardar perfil" with the database out of reach says the profile was not saved.</summary>
+    <Fact>
+    Public Sub PerfilSinBaseNoSeDaPorGuardado()
+        Dim servidor = GetSetting("ControldeActivos", "General", "Server", "")
+        Using ui As New Ui
+            Try
+                Principal().catusuarios.PerformClick()
+                ui.OnForm(Of frmPermisosEx)(Sub(f)
+                                                f.cboperfil.Text = "JEFE" & u
+                                                SaveSetting("ControldeActivos", "General", "Server", "127.0.0.1,1")
+                                                f.BeginInvoke(New MethodInvoker(AddressOf f.Button3.PerformClick))
+                                            End Sub)
+                ui.Then_(Function() ui.Messages.Count > 0)
+                ui.OnForm(Of frmPermisosEx)(Sub(f)
+                                                SaveSetting("ControldeActivos", "General", "Server", servidor)
+                                                f.cmdCancelar.PerformClick()
+                                            End Sub)
+                Clic(Forms.frmUsuariosEx.cmdPermisos)
+            Finally
+                SaveSetting("ControldeActivos", "General", "Server", servidor)
+            End Try
+            Assert.DoesNotContain("Perfil Guardado", ui.Messages)
+        End Using
+    End Sub
+
     ''' <summary>The row of the employee's number in the employees' grid, clicked as the user picks it.</summary>
     Private Shared Sub ElegirEmpleado(f As frmEmpleados, clave As String)
         Elegir(f.dgrdLista, clave)
