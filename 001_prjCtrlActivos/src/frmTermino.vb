@@ -146,8 +146,8 @@ Public Class frmTermino
 
             Dim sql As String = ""
 
-            sql = sql & " UPDATE tbltermino SET fecha_inicio = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "'"
-            sql = sql & " WHERE idArea = " & idselec
+            sql = sql & " UPDATE tblUnidadNegocio SET NombreUN = '" & txtNombre.Text.Trim.ToUpper.Replace("'", "''") & "'"
+            sql = sql & " WHERE idUnidadNegocio = " & idselec
 
             Try
                 sql = pfExecQuery(sql, Nothing)
@@ -161,7 +161,7 @@ Public Class frmTermino
             End Try
 
             Try
-                Consultar("Select idArea, NombreArea as NombreArea from tblArea")
+                cargar()
             Catch ex As Exception
                 MessageBox.Show(ex.Message.ToString)
             End Try
