@@ -6,7 +6,7 @@ Imports RegawMOD.Android
 Partial Public Class frmCrearCatalogoMobile
     Inherits System.Windows.Forms.Form
 
-    Private idfunc As String = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
+    Private idfunc As String
     Dim IDUSERHH As String
 
 
@@ -479,6 +479,7 @@ Partial Public Class frmCrearCatalogoMobile
 
                 cn = pfAbrirConexionEx()
                 cn.Open()
+                idfunc = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
 
                 cmdreader.Connection = cn
                 cmdreader.CommandType = CommandType.Text
