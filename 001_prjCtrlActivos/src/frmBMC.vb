@@ -245,9 +245,9 @@ Public Class frmBMC
       Try
         ' A NULL clave2 from the left join becomes "" here and clears checkclave.
         Dim cvalor As String = Grid.Rows(e.RowIndex).Cells("clave2").Value.ToString
-        ' Any value containing a capital N counts as no second key. In that case txtclave2 keeps
-        ' its previous text.
-        If cvalor.Contains("N") = True Or cvalor.Length <= 0 Then
+        ' Only an empty value counts as no second key. In that case txtclave2 keeps its previous
+        ' text.
+        If cvalor.Length <= 0 Then
           checkclave.Checked = False
         Else
           checkclave.Checked = True

@@ -640,6 +640,23 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
+    ''' <summary>Modifying a relation whose second key holds an N keeps that key.</summary>
+    <Fact>
+    Public Sub RelacionBMCModificadaConservaLaClave2()
+        Dim k = Nuevo()
+        Db($"INSERT INTO tblrelacion (clave, linea) VALUES ('{k}', 'L'); INSERT INTO tblrelacion (clave, linea) VALUES ('N{k}', 'L');" &
+             $"INSERT INTO tblbmc (clavecom, componente, clavesub, subcomponente, clave1, clave2) VALUES ('9', 'C{k}', '1', 'N/A', '{k}', 'N{k}')")
+        Using ui As New Ui
+            Dim f = Abrir(Of frmBMC)("btn303")
+            Fila(DirectCast(C(f, "Grid"), DataGridView), "componente", "C" & k)
+            C(f, "tsbModificar").PerformClick()
+            C(f, "txtcomponente").Text = "E" & k
+            C(f, "tsbGuardar").PerformClick()
+            Assert.Equal($"E{k}|N{k}", Db($"SELECT componente + '|' + clave2 FROM tblbmc WHERE clave1 = '{k}'"))
+            f.Close()
+        End Using
+    End Sub
+
     ''' <summary>Deleting a relation that is already gone from the table says it was not deleted.</summary>
     <Fact>
     Public Sub RelacionBMCYaBorradaNoSeDaPorEliminada()
