@@ -14,8 +14,9 @@ Public Class frmcambiosrefacciones
     ''' </summary>
     Public relacion As Boolean = False
     ''' <summary>
-    ''' Filled by lfCargarItemDesdeGrid for the current row. The apply loops declare locals with the
-    ''' same names that hide these fields.
+    ''' Filled by lfCargarItemDesdeGrid for the current row of the conversion list: the part, the column
+    ''' a conversion changes and its new relation. The apply loops declare locals with the same names that
+    ''' hide these fields.
     ''' </summary>
     Dim campo As String = ""
     Dim valor As String = ""
@@ -427,9 +428,9 @@ Public Class frmcambiosrefacciones
         ' Any failure, including a column name missing from the current grid layout or fewer than
         ' four parts, leaves both labels with their previous text.
         Try
-            idrefaccion = Grid.Rows(pintRowIndex).Cells("idrefaccion").Value
-            valor = Grid.Rows(pintRowIndex).Cells("valor").Value
-            campo = Grid.Rows(pintRowIndex).Cells("campo").Value
+            idrefaccion = Grid.Rows(pintRowIndex).Cells("idrefacciones").Value
+            valor = Grid.Rows(pintRowIndex).Cells("idnewrel").Value
+            campo = "idrel"
             idselec = Grid.Rows(pintRowIndex).Cells("idconversion").Value
             Dim resultado As String = ""
             Dim arreglos As String()

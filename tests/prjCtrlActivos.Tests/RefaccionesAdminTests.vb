@@ -519,10 +519,10 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
-    ''' <summary>Pending maintenance-relation changes: the applied one moves the part to the new relation, the omitted one leaves it.</summary>
+    ''' <summary>Pending maintenance-relation changes: the row entered shows its new and old relation, the applied one moves the part to the new relation, the omitted one leaves it.</summary>
     <Fact>
     Public Sub CambiosDeRelacionAplicadosYOmitidos()
-        Dim k = Nuevo(), nueva = Db($"INSERT INTO tblrelacion (clave, linea) OUTPUT inserted.idrelacion VALUES ('N{k}', 'L')")
+        Dim k = Nuevo(), nueva = Db($"INSERT INTO tblrelacion (clave, linea, descripcion) OUTPUT inserted.idrelacion VALUES ('N{k}', 'L', 'D{k}')")
         Dim a = Pieza(k & "A"), b = Pieza(k & "B")
         Dim conversion = Function(id As Integer) Db($"INSERT INTO tblconversion (idref, idrel, idrelant, fecha, estado) OUTPUT inserted.idconversion SELECT {id}, {nueva}, idrel, GETDATE(), 0 FROM tblRefacciones WHERE idrefacciones = {id}")
         Dim convA = conversion(a), convB = conversion(b)
@@ -531,6 +531,9 @@ Public Class RefaccionesAdminTests
             Dim grid = DirectCast(C(f, "Grid"), DataGridView)
             C(f, "rbnatendida").Checked = True
             C(f, "btnConsultar").PerformClick()
+            Fila(grid, "idconversion", CStr(convB))
+            Fila(grid, "idconversion", CStr(convA))
+            Assert.Equal({$"L{vbCrLf}D{k}{vbCrLf}{vbCrLf}", $"L{vbCrLf}{vbCrLf}{vbCrLf}"}, {C(f, "lblNew").Text, C(f, "lblant").Text})
             Marcar(grid, 12, convA)
             C(f, "btnAplicar").PerformClick()
             Marcar(grid, 12, convB)
