@@ -216,8 +216,8 @@ Public Class BienesInactivos
         End If
 
         ' Aliases cannot be used in WHERE, so these display names are mapped back to their source
-        ' columns. Any other combo text is used unchanged as a column name. Contains is
-        ' case-sensitive, so "TagAnterior" does not match the "TAG" test.
+        ' columns. Any other combo text (SOC_SAP, or a column name) is used unchanged as a column
+        ' name. Contains is case-sensitive, so "TagAnterior" does not match the "TAG" test.
         If cboFiltroColumna.Text.Contains("Serie") Then
             _colToSearch = "bieC_Serie"
         End If
@@ -242,6 +242,21 @@ Public Class BienesInactivos
         If cboFiltroColumna.Text.Contains("TipoPropiedad") Then
             _colToSearch = "NombreTP"
         End If
+        If cboFiltroColumna.Text.Contains("No_Activo_SAP") Then _colToSearch = "bieC_No_Activo_SOLOMON"
+        If cboFiltroColumna.Text.Contains("FECHA_ADQUISICION") Then _colToSearch = "bieC_Fecha_Adquisicion"
+        If cboFiltroColumna.Text.Contains("MOI") Then _colToSearch = "bieC_MOI"
+        If cboFiltroColumna.Text.Contains("Descripcion") Then _colToSearch = "NombreDescripcion"
+        If cboFiltroColumna.Text.Contains("Marca") Then _colToSearch = "NombreMarca"
+        If cboFiltroColumna.Text.Contains("Modelo") Then _colToSearch = "NombreModelo"
+        If cboFiltroColumna.Text.Contains("OrdenCompra") Then _colToSearch = "bieF_OrdenCompra"
+        If cboFiltroColumna.Text.Contains("Empresa") Then _colToSearch = "NombreEmpresa"
+        If cboFiltroColumna.Text.Contains("Edificio") Then _colToSearch = "NombreEdificio"
+        If cboFiltroColumna.Text.Contains("Piso") Then _colToSearch = "NombrePiso"
+        If cboFiltroColumna.Text.Contains("Area") Then _colToSearch = "NombreArea"
+        If cboFiltroColumna.Text.Contains("Ubicacion") Then _colToSearch = "NombreUbicacion"
+        If cboFiltroColumna.Text.Contains("Region") Then _colToSearch = "NombreRegion"
+        If cboFiltroColumna.Text.Contains("Estacion") Then _colToSearch = "NombreEstacion"
+        If cboFiltroColumna.Text.Contains("FechaInventario") Then _colToSearch = "bieF_Fecha_Inventario"
         If cboFiltroColumna.Text.Contains("TAG") Then
             _colToSearch = "bieF_Tag"
         End If
@@ -249,6 +264,9 @@ Public Class BienesInactivos
         ' The name is bracket-quoted and any "]" is doubled, so the text stays one identifier. For
         ' example, a]b becomes [a]]b].
         _colToSearch = "[" & _colToSearch.Replace("]", "]]") & "]"
+        ' Estatus and Folio are computed in the query, not columns: their expressions are searched.
+        If cboFiltroColumna.Text = "Estatus" Then _colToSearch = "'BAJA'"
+        If cboFiltroColumna.Text = "Folio" Then _colToSearch = "(SELECT TOP 1 [Folio] FROM [tblES] inner join tblTipoSalida on tblTipoSalida .idTipoSalida = tblES.idTipoSalida where idBien = bieIdBien order by Folio Desc)"
 
         _sql = ""
         _sql = _sql & " SELECT "

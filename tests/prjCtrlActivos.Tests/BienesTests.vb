@@ -171,6 +171,11 @@ Public Class BienesTests
                 f.cmdBusquedaNext.PerformClick()
                 Assert.Equal(If(t = tag, {tag}, New String() {}), Columna(f.dgrdBienes, "TAG"))
             Next
+            f.cboFiltroColumna.Text = "Descripcion"
+            f.checkexacto.Checked = False
+            f.txtBusqueda.Text = "DE" & tag
+            f.cmdBusquedaNext.PerformClick()
+            Assert.Equal({tag}, Columna(f.dgrdBienes, "TAG"))
             Cerrar()
         End Using
     End Sub
