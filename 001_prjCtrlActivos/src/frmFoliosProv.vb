@@ -268,9 +268,8 @@ Public Class frmFoliosProv
         Dim criterio As String
         criterio = "  select Folio, fecompleto, fepermisoprov, iscompleto from tblES "
         criterio += " INNER JOIN tblTipoSalida on tblES.idTipoSalida = tblTipoSalida.idTipoSalida "
-        ' The picker value is sent as the current culture's date text. It must be at least 19
-        ' characters or Substring throws, and SQL Server must be able to parse it.
-        criterio = criterio & " where fepermisoprov >= '2010-01-01' and fereg >= '" & DateTimePicker1.Value.ToString.Substring(0, 19).Trim & "'"
+        ' The picker's date and time go as pfFechaSQL writes them, whatever the culture.
+        criterio = criterio & " where fepermisoprov >= '2010-01-01' and fereg >= " & pfFechaSQL(DateTimePicker1.Value)
 
 
         lfCargarGrid2(criterio)

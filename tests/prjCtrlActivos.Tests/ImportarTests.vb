@@ -284,6 +284,32 @@ Public Class ImportarTests
     End Sub
 
     <Fact>
+    Public Sub FoliosDeProveedorDesdeUnaFechaDeLaTardeListaLosRegistradosDespues()
+        Dim desde = New Date(2090, 3, 13, 14, 30, 0)
+        Dim ts = Fila("tblTipoSalida", "TipoSalida, Proveedor", "PROV" & Nuevo(), 1)
+        Dim folios As New List(Of Integer)
+        For Each h In {-1, -5, 1}
+            folios.Add(CInt(Db("SELECT COALESCE(MAX(Folio), 0) + 1 FROM tblES")))
+            Db("INSERT INTO tblES (Folio, idBien, iscompleto, idTipoSalida, feReg, fePermisoProv, feCompleto) VALUES (@p0, 0, 0, @p1, @p2, @p2, @p2)",
+                folios.Last, ts, desde.AddHours(h))
+        Next
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-MX")
+        Try
+            Using ui As New Ui
+                Dim f = Abrir(Of frmFoliosProv)(Function(p) p.tsbSalidasProv)
+                f.DateTimePicker1.Value = desde
+                f.Button2.PerformClick()
+                Assert.Empty(ui.Messages)
+                Assert.Equal({folios(2)}, f.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CInt(r.Cells("Folio").Value)))
+                Cerrar()
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ImportarCatalogosTipoActivoAgregaUnNombreRepetidoEnOtraClase()
         Dim k = Nuevo()
         Fila("tblTipoActivo", "NombreTA, idClaseActivo", "TA" & k, Fila("tblClaseActivo", "NombreCA", "CA" & k))
