@@ -10,8 +10,8 @@ Imports System.Windows.Forms.DataVisualization.Charting
 
 Public Class frmEntradaVig
     ''' <summary>
-    ''' Number of distinct values read for the current folio. aceptar and aceptar2 reset it to 0
-    ''' after authorization.
+    ''' Number of distinct values read for the current folio. Choosing a folio resets it to 0,
+    ''' and aceptar and aceptar2 reset it after authorization.
     ''' </summary>
     Dim contador As Integer = 0
     ''' <summary>
@@ -190,8 +190,9 @@ Public Class frmEntradaVig
         ' either way.
         If Me.txtFolios.Text.Length > 0 Then
 
-
-
+            contador = 0
+            cadena = ""
+            lblLeidos.Text = "0"
             cargagrid()
 
 

@@ -199,6 +199,36 @@ Public Class MovimientosTests
         End Using
     End Sub
 
+    ''' <summary>Reads taken on one folio do not count for another folio chosen before authorizing.</summary>
+    <Fact>
+    Public Sub GuardReadsCountOnlyForTheChosenFolio()
+        Dim d = Preparar()
+        Dim uno = Folio(d, "1, 1, 0"), otro = Folio(d, "1, 1, 0")
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                Unidad(p, d.Une)
+                p.btnaut.PerformClick()
+                Dim v = Forms.frmEntradaVig
+                For Each f In {uno, otro}
+                    v.txtFolios.SelectedItem = f.ToString
+                    v.tsbModificar.PerformClick()
+                    For Each t In d.Tags
+                        v.txtTag.Text = t
+                        v.Button2.PerformClick()
+                    Next
+                Next
+                v.tsbModificar.PerformClick()
+                v.Close()
+                Assert.Equal({"Debe ingresar el total de bienes para continuar", "Debe ingresar el total de bienes para continuar", "El folio de Entrada esta completo, tiene autorización para entrar!", "Permiso asignado"}, ui.Messages)
+                Assert.Equal({0, 2}, {uno, otro}.Select(Function(f) CInt(Db("SELECT COUNT(*) FROM tblES WHERE Folio = @p0 AND iscompleto = 1", f))))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub FolioQueryListsAndExportsItsAssets()
         Dim d = Preparar()
