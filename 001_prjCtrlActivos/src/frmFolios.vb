@@ -376,7 +376,7 @@ Public Class frmFolios
 
         End Try
         contador = 0
-        consulta = " where Folio = '"
+        consulta = " where (Folio = '"
         Dim flagSeleccion As Integer = 0
         For i = 0 To DataGridView1.Rows.Count - 1 Step 1
 
@@ -390,7 +390,7 @@ Public Class frmFolios
                 contador = contador + 1
             End If
         Next
-        cargagrid(consulta)
+        cargagrid(consulta & ")")
         lblTotal.Text = "Total: " & Val(Grid.RowCount - 1).ToString
     End Sub
     Private Sub consulta2()

@@ -250,6 +250,35 @@ Public Class MovimientosTests
             End Try
         End Using
     End Sub
+    ''' <summary>The detail of several ticked folios leaves out the cancelled rows of each.</summary>
+    <Fact>
+    Public Sub TickedFoliosDetailLeavesOutCancelledRows()
+        Dim d = Preparar()
+        Dim uno = Folio(d), otro = Folio(d)
+        Db("UPDATE tblES SET iscancelado = 1 WHERE Folio = @p0 AND idBien = @p1", uno, d.Ids(0))
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                p.ToolStripMenuItem16.PerformClick()
+                Dim c = Forms.frmFolios
+                c.txtTipoMov.Text = "REQUIEREN FACTURAR"
+                c.txtTipoReporte.Text = "PENDIENTES DE FACTURAR"
+                c.dti.Value = Today
+                c.dtf.Value = Today
+                c.Button7.PerformClick()
+                For Each r In c.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(x) {uno.ToString, otro.ToString}.Contains(Convert.ToString(x.Cells("Folio").Value)))
+                    r.Cells(0).Value = True
+                Next
+                c.Button2.PerformClick()
+                Dim filas = c.Grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) Convert.ToString(r.Cells("Folio").Value) & " " & CStr(r.Cells("TAG").Value)).ToList()
+                c.Close()
+                Assert.Equal({uno & " " & d.Tags(1), otro & " " & d.Tags(0), otro & " " & d.Tags(1)}.OrderBy(Function(x) x), filas.OrderBy(Function(x) x))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
     <Fact>
     Public Sub FolioPrintsAsPdfWithItsAssets()
         Dim d = Preparar()
