@@ -321,7 +321,7 @@ Public Class frmPendienteUbica
         StrAns.WriteLine("            <Column ss:Width=""100""/>")
         ' headings start
         StrAns.WriteLine("            <Row ss:StyleID=""ksg"">")
-        For i = 0 To DGV.Columns.Count - 1
+        For i = 3 To DGV.Columns.Count - 1
             Application.DoEvents()
             StrAns.WriteLine("            <Cell ss:StyleID=""hdr"">")
             StrAns.WriteLine("                <Data ss:Type=""String"">{0}</Data>", System.Security.SecurityElement.Escape(DGV.Columns.Item(i).HeaderText))

@@ -307,6 +307,29 @@ Public Class MovimientosTests
             End Try
         End Using
     End Sub
+    ''' <summary>The exported list of assets pending placement has each heading over its values.</summary>
+    <Fact>
+    Public Sub PendingPlacementExportHeadsEachColumn()
+        Dim d = Preparar()
+        Folio(d, "1, 1, 1")
+        Db("UPDATE tblBien SET bieF_Centro_Costos = @p0 WHERE bieF_Tag LIKE @p1", d.CcPendiente, "%" & d.S)
+        Dim p = Sesion.Entrar()
+        Using ui As New Ui
+            Try
+                Unidad(p, d.Une)
+                p.btnpendiente.PerformClick()
+                Dim u = Forms.frmPendienteUbica
+                u.tsbExportarListado.PerformClick()
+                u.Close()
+                Dim filas = Celdas("C:/ControlActivos/CONSULTA.xls").Split(CChar(vbLf))
+                Assert.StartsWith("TAG,TagAnterior,Descripcion,", filas(0))
+                Assert.Contains(filas, Function(f) f.StartsWith(d.Tags(0) & ",,MONITOR " & d.S & ","))
+            Finally
+                Console.WriteLine(String.Join(" | ", ui.Messages))
+                p.Close()
+            End Try
+        End Using
+    End Sub
     <Fact>
     Public Sub CancelledFolioRestoresItsAssets()
         Dim d = Preparar()
