@@ -56,6 +56,10 @@ Public Class frmpreasignar
         ' Only requests with estado 1 whose part has estado_ref 11 are listed. Confirming or
         ' releasing changes these values, so those rows drop out on reload.
         consulta += " from tblSolicitudes_Ref  inner join tblorigenes on idorigenes = idDestino inner join tblrefacciones on idRefacciones = idRef_recomendada inner join tblrelacion on idrel = idrelacion inner join tblPosiciones on idposiciones = idalmacen    where tblSolicitudes_Ref.estado =1 and estado_ref=11"
+        ' Cleared so change and release never act on a row the reload dropped; the row entered
+        ' while binding sets them again.
+        idSolicitudes_Ref = ""
+        idRef_recomendada = ""
         Try
             Consultar(consulta)
         Catch ex As Exception
@@ -250,6 +254,11 @@ Public Class frmpreasignar
     End Sub
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
+        ' No row entered since the list was loaded (or it is empty): nothing to release.
+        If Len(idRef_recomendada) <= 0 Then
+            MessageBox.Show("Seleccione el dato de la lista nuevamente")
+            Exit Sub
+        End If
         ' The request is reset to idRef_recomendada -1 and estado 0, and the part to estado_ref 0.
         pfExecQuery("update tblSolicitudes_Ref set idRef_recomendada=-1,estado=0 where idSolicitudes_Ref=" & idSolicitudes_Ref, Nothing)
         pfExecQuery("update tblRefacciones set estado_ref = 0 where idRefacciones = " & idRef_recomendada & "", Nothing)

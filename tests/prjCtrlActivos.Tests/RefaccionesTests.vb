@@ -208,6 +208,26 @@ Public Class RefaccionesTests
     End Sub
 
     <Fact>
+    Public Sub LiberarTrasConfirmarLaUltimaFilaNoReiniciaLaSolicitud()
+        Dim id = Componente()
+        Using ui As New Ui
+            Solicitar()
+            ui.Messages.Clear()
+            Db("UPDATE tblSolicitudes_Ref SET estado = 0 WHERE estado = 1 AND motivo <> @p0", "M" & u)
+            Principal().btn308.PerformClick()
+            Dim s = Forms.frmpreasignar
+            Fila(s.Grid, "Orden", "M" & u)
+            s.Grid.Rows(0).Selected = True
+            s.tsbNuevo.PerformClick()
+            Assert.Empty(Columna(s.Grid, "Orden"))
+            s.ToolStripButton3.PerformClick()
+            Assert.Equal({"Seleccione el dato de la lista nuevamente"}, ui.Messages)
+        End Using
+        Assert.Equal(id, Db("SELECT idRef_recomendada FROM tblSolicitudes_Ref WHERE motivo = @p0 AND cual = 1 AND estado = 2", "M" & u))
+        Assert.Equal(5, Db("SELECT estado_ref FROM tblRefacciones WHERE idrefacciones = @p0", id))
+    End Sub
+
+    <Fact>
     Public Sub CancelarUnaSolicitudAsignadaDevuelveLaParteAlAlmacen()
         Dim id = Componente()
         Using ui As New Ui
