@@ -24,7 +24,9 @@ Public Class frmModificarRefaccion
     Private Sub llenaForm()
 
         Dim sql As String
-        sql = "Select idrefacciones, no_inventario, tblrelacion.clave, serie, Observaciones, idcondicion, idalmacen, idrel, nombre, nombre_condicion from tblRefacciones "
+        ' The part's observations live in estado (the list shows and saves them there, as guardar does);
+        ' the Observaciones column holds those of its entry.
+        sql = "Select idrefacciones, no_inventario, tblrelacion.clave, serie, estado as Observaciones, idcondicion, idalmacen, idrel, nombre, nombre_condicion from tblRefacciones "
         sql += "inner join tblrelacion on idrelacion = idrel "
         sql += "inner join tblCondiciones on idcondiciones = idcondicion "
         sql += "inner join tblPosiciones on idposiciones = idalmacen "

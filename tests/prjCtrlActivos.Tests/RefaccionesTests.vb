@@ -135,6 +135,7 @@ Public Class RefaccionesTests
     <Fact>
     Public Sub DobleClicAbreModificarRefaccionQueAplicaYRegistra()
         Dim id = Parte("N")
+        Db("UPDATE tblRefacciones SET Observaciones = @p1 WHERE idrefacciones = @p0", id, "ENTRADA " & u)
         Dim pos = Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id)
         Using ui As New Ui
             Dim r = Lista()
@@ -143,8 +144,13 @@ Public Class RefaccionesTests
             Dim f = Forms.frmModificarRefaccion
             Assert.Equal("T" & u & "N", f.txtTag1.Text)
             f.txtSerie1.Text = "NUEVA" & u
+            f.txtObservaciones1.Text = "rayada " & u
             f.tsbGuardar.PerformClick()
             Assert.Equal("NUEVA" & u, Db("SELECT serie FROM tblRefacciones WHERE idrefacciones = @p0", id))
+            Protegido(r.Grid, "OnCellDoubleClick", New DataGridViewCellEventArgs(2, 0))
+            Assert.Equal("RAYADA " & u, Forms.frmModificarRefaccion.txtObservaciones1.Text)
+            Forms.frmModificarRefaccion.Close()
+            Assert.Equal("ENTRADA " & u, Db("SELECT Observaciones FROM tblRefacciones WHERE idrefacciones = @p0", id))
             Assert.Equal(pos, Db("SELECT idalmacen FROM tblRefacciones WHERE idrefacciones = @p0", id))
             Assert.Equal("S" & u & "N", Db("SELECT dato_anterior FROM tblLogRefacciones WHERE idrefaccion = @p0 AND cambio = 'Serie'", id))
             Assert.Empty(ui.Messages)
