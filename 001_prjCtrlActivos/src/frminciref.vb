@@ -250,9 +250,9 @@ Public Class frminciref
     Private Sub lfCargarItemDesdeGrid(ByVal pintRowIndex As Integer)
         Dim ValorN, ValorA, Columna As String
         Try
-            ValorA = Grid.Rows(pintRowIndex).Cells("ANTERIOR").Value
-            ValorN = Grid.Rows(pintRowIndex).Cells("NUEVO").Value
-            Columna = Grid.Rows(pintRowIndex).Cells("COLUMNA").Value
+            ValorA = Grid.Rows(pintRowIndex).Cells("DatoAnterior").Value
+            ValorN = Grid.Rows(pintRowIndex).Cells("Datonuevo").Value
+            Columna = Grid.Rows(pintRowIndex).Cells("Campo").Value
             Dim Dato As String = ""
             If Columna.Contains("iso") Then
                 Dato = "Select NombrePiso from tblPiso where idPiso = " & lfLiteral(ValorA)

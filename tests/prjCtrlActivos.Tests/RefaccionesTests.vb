@@ -559,4 +559,23 @@ Public Class RefaccionesTests
         Assert.Equal("N" & u, Db("SELECT serie FROM tblRefacciones WHERE idrefacciones = @p0", id))
         Assert.Equal(1, Db("SELECT COUNT(*) FROM tblrefinci WHERE idref = @p0 AND idusa IS NOT NULL", id))
     End Sub
+
+    <Fact>
+    Public Sub IncidenciaDeModeloMuestraLosNombresYSeOmite()
+        Dim id = Parte("O")
+        Dim ant = Db("INSERT INTO tblModelo (NombreModelo) OUTPUT inserted.idModelo VALUES (@p0)", "VIEJO" & u)
+        Dim nue = Db("INSERT INTO tblModelo (NombreModelo) OUTPUT inserted.idModelo VALUES (@p0)", "NUEVO" & u)
+        Db("UPDATE tblRefacciones SET idModelo = @p1 WHERE idrefacciones = @p0", id, ant)
+        Db("INSERT INTO tblrefinci (idref, Campo, DatoAnterior, Datonuevo, Observaciones, idusr, fecha_registro) VALUES (@p0, 'idModelo', @p1, @p2, 'LEIDA EN CONTEO', 1, GETDATE())", id, ant.ToString(), nue.ToString())
+        Using ui As New Ui
+            Principal().ToolStripMenuItem31.PerformClick()
+            Forms.frmInventories.tsbIncidencias.PerformClick()
+            Dim f = Ui.Find(Of frminciref)()
+            f.dtf.Value = Today.AddDays(1)
+            f.rbnatendida.Checked = True
+            f.btnConsultar.PerformClick()
+            Fila(f.Grid, "idref", id.ToString())
+            Assert.Equal({"VIEJO" & u, "NUEVO" & u}, {f.lblAnt.Text, f.lblNew.Text})
+        End Using
+    End Sub
 End Class
