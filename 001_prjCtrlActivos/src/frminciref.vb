@@ -207,12 +207,13 @@ Public Class frminciref
                 Dim nuevo = CStr(Grid.Item(4, CC).Value)
                 Dim isselected As Boolean = CBool(Grid.Item(0, CC).Value)
                 Dim strsql1 As String = ""
+                Dim isUsr = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
 
                 If isselected Then
 
-                    ' Marks tblInsidencias by tag, anterior and nuevo; tblRefacciones is left
-                    ' unchanged and IDAUTH is not set.
-                    strsql1 = strsql1 & "UPDATE tblInsidencias set isrealizado = 1 where tag  = '" & Replace(tag, "'", "''") & "' and anterior = '" & Replace(anterior, "'", "''") & "' and nuevo = '" & Replace(nuevo, "'", "''") & "'"
+                    ' Marks this incident (index 6, idrefinci) attended by the user, as Aplicar
+                    ' does, so it leaves the unattended list; tblRefacciones is left unchanged.
+                    strsql1 = strsql1 & "UPDATE tblrefinci set idusa = " & isUsr & " where idrefinci = " & Grid.Item(6, CC).Value.ToString()
 
                     strsql1 = pfExecQuery(strsql1, Nothing)
 

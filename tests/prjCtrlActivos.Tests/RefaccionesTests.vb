@@ -576,6 +576,11 @@ Public Class RefaccionesTests
             f.btnConsultar.PerformClick()
             Fila(f.Grid, "idref", id.ToString())
             Assert.Equal({"VIEJO" & u, "NUEVO" & u}, {f.lblAnt.Text, f.lblNew.Text})
+            f.Grid.CurrentRow.Cells(0).Value = True
+            f.btnOmitir.PerformClick()
+            Assert.Equal({"Incidencias marcada como leidas: 1"}, ui.Messages)
+            Assert.DoesNotContain(id.ToString(), Columna(f.Grid, "idref"))
         End Using
+        Assert.Equal(ant, Db("SELECT idModelo FROM tblRefacciones WHERE idrefacciones = @p0", id))
     End Sub
 End Class
