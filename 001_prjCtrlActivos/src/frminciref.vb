@@ -29,20 +29,20 @@ Public Class frminciref
         If chectodos.Checked Then
             If rbatendida.Checked Then
                 ' Both date bounds are inclusive.
-                Query = Query & where & " WHERE [fecha_registro]" & " >= " & FechaSQL(dti.Value) & " AND " & "[fecha_registro]" & " <= " & FechaSQL(dtf.Value)
+                Query = Query & where & " WHERE [fecha_registro]" & " >= " & FechaSQL(dti.Value) & " AND " & "[fecha_registro]" & " <= " & FechaSQLfin(dtf.Value)
                 ' Attended means idusa is set; unattended means it is null.
                 Query = Query & " and idusa is not null "
             Else
-                Query = Query & where & " WHERE [fecha_registro]" & " >= " & FechaSQL(dti.Value) & " AND " & "[fecha_registro]" & " <= " & FechaSQL(dtf.Value)
+                Query = Query & where & " WHERE [fecha_registro]" & " >= " & FechaSQL(dti.Value) & " AND " & "[fecha_registro]" & " <= " & FechaSQLfin(dtf.Value)
                 Query = Query & " and idusa is null "
             End If
 
         Else
             If rbatendida.Checked Then
-                Query = Query & where & " WHERE [fecha_registro]" & " >= " & FechaSQL(dti.Value) & " AND " & "[fecha_registro]" & " <= " & FechaSQL(dtf.Value)
+                Query = Query & where & " WHERE [fecha_registro]" & " >= " & FechaSQL(dti.Value) & " AND " & "[fecha_registro]" & " <= " & FechaSQLfin(dtf.Value)
                 Query = Query & " and idusa is not null "
             Else
-                Query = Query & where & " WHERE [fecha_registro]" & " >= " & FechaSQL(dti.Value) & " AND " & "[fecha_registro]" & " <= " & FechaSQL(dtf.Value)
+                Query = Query & where & " WHERE [fecha_registro]" & " >= " & FechaSQL(dti.Value) & " AND " & "[fecha_registro]" & " <= " & FechaSQLfin(dtf.Value)
                 Query = Query & " and idusa is null "
             End If
 

@@ -571,9 +571,9 @@ Public Class RefaccionesTests
             Principal().ToolStripMenuItem31.PerformClick()
             Forms.frmInventories.tsbIncidencias.PerformClick()
             Dim f = Ui.Find(Of frminciref)()
-            f.dtf.Value = Today.AddDays(1)
             f.rbnatendida.Checked = True
             f.btnConsultar.PerformClick()
+            Assert.Contains(id.ToString(), Columna(f.Grid, "idref"))
             Fila(f.Grid, "idref", id.ToString())
             Assert.Equal({"VIEJO" & u, "NUEVO" & u}, {f.lblAnt.Text, f.lblNew.Text})
             f.Grid.CurrentRow.Cells(0).Value = True
