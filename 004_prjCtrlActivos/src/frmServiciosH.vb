@@ -254,14 +254,19 @@ Public Class frmServiciosH
             cboHabitacion.Focus()
             Exit Sub
         End If
+        ' An edit starts from the stored request, so what the form does not show (status, dates,
+        ' staff member, RFID key) is kept; only the department and room below change.
+        pclsServiciosH.Id = Val(lblId.Text)
+        pclsServiciosH.pcfBuscar()
         ' The id is read from the last six characters of the item text, with Val skipping the
         ' padding. For example, an item ending in "    42" gives 42.
         pclsServiciosH.IdDepartamento = Val(Strings.Right(cboDepartamento.SelectedItem, 6))
         pclsServiciosH.IdHabitacion = Val(Strings.Right(cboHabitacion.SelectedItem, 6))
-        ' Status is set to 0 on update as well as insert, so saving an edit reopens a finished (1)
-        ' or cancelled (2) request. FechaAlta is also reset to the clock label's current text.
-        pclsServiciosH.Status = 0
-        pclsServiciosH.FechaAlta = lblFecha.Text
+        ' A new request starts open (0), dated by the clock label's current text.
+        If Val(lblId.Text) = 0 Then
+            pclsServiciosH.Status = 0
+            pclsServiciosH.FechaAlta = lblFecha.Text
+        End If
 
         ' An empty or zero lblId means a new record. pcfGuardar returns the new id, and 0 signals
         ' failure.

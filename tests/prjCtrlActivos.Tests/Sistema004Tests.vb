@@ -593,6 +593,29 @@ Public Class Sistema004Tests
         End Using
     End Sub
 
+    ''' <summary>Editing a finished request moves it to the department and room chosen and keeps how it was closed.</summary>
+    <Fact>
+    Public Sub ServicioTerminadoEditadoConservaSuCierre()
+        Dim idArea = Area(), idDepto = Depto(idArea), otroDepto = Depto(idArea), idFun = Funcionario(idDepto), alta = New Date(2024, 1, 2, 8, 0, 0), termino = alta.AddMinutes(90)
+        Dim idHab = CInt(Db("INSERT INTO Habitaciones (habHabitacion, habIdLector, habOcupada) OUTPUT inserted.habId VALUES (@p0, 0, 1)", Nuevo()))
+        Dim idSrv = CInt(Db("INSERT INTO ServiciosH (srhIdHabitacion, srhIdDepartamento, srhIdFuncionario, srhFechaAlta, srhFechaTermino, srhStatus, srhClaveRFID) OUTPUT inserted.srhId VALUES (@p0, @p1, @p2, @p3, @p4, 1, 'N77')", idHab, idDepto, idFun, alta, termino))
+        Dim campo = Function(c As String) Db($"SELECT {c} FROM ServiciosH WHERE srhId = @p0", idSrv)
+        Using ui As New Ui
+            Dim f = Abrir(Of frmServiciosH)(Function(p) p.tsbHotServicios)
+            Fila(f.grdGrid, 0, CStr(idSrv))
+            f.tsbModificar.PerformClick()
+            Elegir(f.cboArea, idArea)
+            Elegir(f.cboDepartamento, otroDepto)
+            Elegir(f.cboHabitacion, idHab)
+            Assert.True(Ui.WaitUntil(Function() IsDate(f.lblFecha.Text))) ' the clock label has ticked
+            f.tsbGuardar.PerformClick()
+            f.Close()
+        End Using
+        Assert.Equal({otroDepto, 1, idFun}, {"srhIdDepartamento", "srhStatus", "srhIdFuncionario"}.Select(Function(c) CInt(campo(c))))
+        Assert.Equal("N77", campo("srhClaveRFID"))
+        Assert.Equal({alta, termino}, {CDate(campo("srhFechaAlta")), CDate(campo("srhFechaTermino"))})
+    End Sub
+
     <Fact>
     Public Sub ClavesLeidasDelLectorDelSistema()
         Using lector As New Lector("127.0.0.1", "123456", sistema:=True), ui As New Ui
