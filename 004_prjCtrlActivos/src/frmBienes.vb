@@ -317,10 +317,12 @@ Partial Friend Class frmBienes
 
         ' Drops the last three characters, then the loop below strips leading characters until the
         ' rest is numeric. For example, "xx12345abc" becomes "xx12345" and then "12345", which
-        ' goes into txtClave.
+        ' goes into txtClave. A reply whose rest has no number is used up and, carrying no key,
+        ' is ignored.
         strData1 = Microsoft.VisualBasic.Left(strData1, Len(strData1) - 3)
 
         Do While Not IsNumeric(strData1)
+            If strData1 = vbNullString Then Exit Sub
             strData1 = Microsoft.VisualBasic.Right(strData1, Len(strData1) - 1)
         Loop
         txtClave.Text = strData1

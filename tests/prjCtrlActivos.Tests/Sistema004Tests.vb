@@ -630,6 +630,19 @@ Public Class Sistema004Tests
             Assert.True(Ui.WaitUntil(Function() b.txtClave.Text = "123456"))
             b.Close()
         End Using
+        ' a reply with no number in it carries no key: frmBienes ignores it without throwing out of the reader's
+        ' event (a handler after its own still gets the reply), and the key typed stays
+        Using lector As New Lector("127.0.0.1", "ABC", sistema:=True), ui As New Ui
+            Dim b = Abrir(Of frmBienes)(Function(p) p.tsbCatBienes)
+            b.tsbNuevo.PerformClick()
+            b.txtClave.Text = "777"
+            Dim llegadas = 0
+            AddHandler b.Winsock1.DataArrival, Sub() llegadas += 1
+            b.cmdLeer.PerformClick()
+            Assert.True(Ui.WaitUntil(Function() llegadas = 2)) ' the STX, then the reply
+            Assert.Equal("777", b.txtClave.Text)
+            b.Close()
+        End Using
     End Sub
     ''' <summary>A guest's card read at the first reader of the guest entries (its address is setting LectorIP1) is accepted.</summary>
     <Fact>
