@@ -459,11 +459,10 @@ Public Class InventarioTests
         End Try
     End Sub
 
-    ''' <summary>Realizar Resguardo: the serial reader's tags are listed once each and saved as the cubicle's workbook.</summary>
+    ''' <summary>Realizar Resguardo: the serial reader's tags are listed once each and saved as the cubicle's workbook, once its folder is there.</summary>
     <Fact>
     Public Sub ResguardoListaEtiquetasYLasGuarda()
         Dim tag = Nuevo(), otro = Nuevo(), pty = "/tmp/" & tag, dir = Datos()
-        My.Computer.FileSystem.CreateDirectory(dir & "/Resguardos")
         Ajustes("TipoLectura", "False", "RFIDPort", pty)
         Dim lector = Dispositivo("rfid_tortebex.py", $"--pty {pty} --interval 0.2 --rounds 2 {tag} {otro}")
         Dim f As frmNuevoResguardo = Nothing
@@ -472,6 +471,7 @@ Public Class InventarioTests
                 f = Abrir(Of frmNuevoResguardo)(Principal().tsbRealizarResguardo)
                 Dim ajenas = 0 ' rows added off the UI thread
                 AddHandler f.dgvResguardos.RowsAdded, Sub() If f.InvokeRequired Then ajenas += 1
+                Dim cultura = Threading.Thread.CurrentThread.CurrentCulture.Name
                 f.btnConectar.PerformClick()
                 f.btnLeer.PerformClick()
                 Dim tags = Function() f.dgvResguardos.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Tag").Value)).ToList()
@@ -481,6 +481,13 @@ Public Class InventarioTests
                 Assert.Equal(0, ajenas)
                 f.btnDetener.PerformClick()
                 f.txtCubiculo.Text = tag
+                ' no Resguardos folder yet: the failed save is reported, not as saved, and the screen is left ready
+                f.btnGuardarDirecto.PerformClick()
+                Assert.Contains(ui.Messages, Function(m) m.StartsWith("No se pudo guardar el archivo"))
+                Assert.DoesNotContain(ui.Messages, Function(m) m.StartsWith("Se Guardo"))
+                Assert.Equal(Cursors.Default, f.Cursor)
+                Assert.Equal(cultura, Threading.Thread.CurrentThread.CurrentCulture.Name)
+                My.Computer.FileSystem.CreateDirectory(dir & "/Resguardos")
                 f.btnGuardarDirecto.PerformClick()
                 Dim libro = Process.Start(New ProcessStartInfo("unzip", $"-p {dir}/Resguardos/{tag}.xlsx") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
                 Assert.Contains(otro, libro)
