@@ -263,9 +263,10 @@ Public Class frmEntradasSalidas
                                 ByVal Status As String)
         Dim query As String
         ' Positional insert of 22 values in this order: tag, description, brand, model, serial and
-        ' assigned user, then seven blanks, then status as the 14th value, then eight blanks. The
-        ' order must match the columns of tblregistro.
-        query = "insert into tblregistro Values ('" & SqlTexto(tag) & "','" & SqlTexto(descripcion) & "','" & SqlTexto(Marca) & "','" & SqlTexto(Modelo) & "','" & SqlTexto(NoSerie) & "','" & SqlTexto(UsuarioAsignado) & "',' ',' ',' ',' ',' ',' ',' ','" & SqlTexto(Status) & "',' ',' ',' ', ' ', ' ', ' ', ' ',' ' )"
+        ' assigned user, then seven blanks, then status as the 14th value, the day and time as
+        ' Verificar reads them (regDate, regTime), then six blanks. The order must match the columns
+        ' of tblregistro.
+        query = "insert into tblregistro Values ('" & SqlTexto(tag) & "','" & SqlTexto(descripcion) & "','" & SqlTexto(Marca) & "','" & SqlTexto(Modelo) & "','" & SqlTexto(NoSerie) & "','" & SqlTexto(UsuarioAsignado) & "',' ',' ',' ',' ',' ',' ',' ','" & SqlTexto(Status) & "','" & Format(Now, "yyyy/MM/dd") & "','" & Format(Now, "hh:mm") & "',' ', ' ', ' ', ' ', ' ',' ' )"
         ' A True from Verificar means the tag was logged a few minutes ago today, so the pass is
         ' not written again.
         If Not Verificar(tag, 0) Then

@@ -438,7 +438,7 @@ Public Class InventarioTests
         End Try
     End Sub
 
-    ''' <summary>Entradas y Salidas: a whole "#tag$" frame from the framed reader shows its tag; an asset whose image file is missing is shown and logged under its own tag.</summary>
+    ''' <summary>Entradas y Salidas: a whole "#tag$" frame from the framed reader shows its tag; an asset whose image file is missing is shown and logged under its own tag; a pass logged today, read again minutes later, is not logged twice.</summary>
     <Fact>
     Public Sub EntradasYSalidasLeeUnaTramaCompleta()
         Dim tag = Nuevo(), sinImagen = Nuevo()
@@ -453,6 +453,9 @@ Public Class InventarioTests
                 f.mdDatos("#" & sinImagen & "$")
                 Assert.Equal(sinImagen, f.LblNoTag.Text)
                 Assert.Equal("0", Registros(sinImagen))
+                f.mdDatos("#" & tag & "$")
+                f.mdDatos("#" & sinImagen & "$")
+                Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblregistro WHERE regTag = @p0 AND regDate = @p1", sinImagen, Format(Now, "yyyy/MM/dd"))))
             End Using
         Finally
             f?.Close()
