@@ -548,6 +548,7 @@ Public Class frmsalidasmanto
         isigual = True
         If totrows > 0 Then
             idselecv = "" 'inicializamos nuestras variables
+            idcondv = ""
             idfolios = ""
             Dim str As New StringBuilder
 

@@ -538,6 +538,32 @@ Public Class RefaccionesMovTests
         End Try
     End Sub
 
+    ''' <summary>Two damaged parts sent together after one was opened on its own: each exit keeps its own part's condition.</summary>
+    <Fact>
+    Public Sub MantenimientoSalidaMultipleLlevaLaCondicionDeCadaRefaccion()
+        Dim c As New Cat
+        Dim verificar = Fila("tblcondiciones", "idcondiciones", "nombre_condicion, nuevo", "VERIFICAR " & c.k, "0")
+        Dim y = Refaccion(c, verificar, "Y" & c.k), z = Refaccion(c, c.idDanada, "Z" & c.k)
+        Refaccion(c, c.idDanada, "X" & c.k)
+        Try
+            Using ui As New Ui
+                Dim f = Atajo(Of frmsalidasmanto)(Keys.M)
+                Lista(f, 0, "X" & c.k)
+                Ui.Find(Of frmsalida_manto)().tsbSalir.PerformClick()
+                Elegir(f.Grid, "no_inventario", "Y" & c.k)
+                f.Grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells("no_inventario").Value) = "Z" & c.k).Selected = True
+                f.tsbNuevo.PerformClick()
+                Dim s = Ui.Find(Of frmsalida_manto)()
+                s.txtOrigen.SelectedValue = c.idProveedor
+                s.txtmotivo.Text = "NO ENCIENDE " & c.k
+                s.tsbNuevo.PerformClick()
+            End Using
+            Assert.Equal({verificar, c.idDanada}, {y, z}.Select(Function(r) CInt(Db("SELECT idcondicion FROM tblsalidas_manto_ref WHERE idref = @p0", r))))
+        Finally
+            Cerrar()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub MantenimientoCorreoListaLasDoceRefaccionesDelFolio()
         Dim c As New Cat
