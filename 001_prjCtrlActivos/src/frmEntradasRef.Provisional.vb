@@ -3,17 +3,16 @@ Partial Public Class frmEntradasRef
 
     ''' <summary>
     ''' Saves each grid row to tblProvisional and copies it to tblProvisionalog, unless a pending
-    ''' match already exists. Any exception skips only the current row, and nothing is reported to
-    ''' the user.
+    ''' match already exists. Any exception skips only the current row and is shown to the user.
     ''' </summary>
     Sub guarda()
         Dim i As Integer = 0
 
-        For i = 0 To Grid.RowCount - 1
+        For i = 0 To Grid.RowCount - 2
 
             Try
                 ' A row whose clave cell holds Nothing throws on ToString here. The Catch below
-                ' then skips that row and the loop goes on with the next one.
+                ' then shows why, skips that row and the loop goes on with the next one.
                 If Grid.Rows(i).Cells("clave").Value.ToString.Length > 0 Then
 
 
@@ -157,6 +156,7 @@ Partial Public Class frmEntradasRef
                 End If
 
             Catch ex As Exception
+                MessageBox.Show("Refacción no guardada: " & ex.Message)
             End Try
 
         Next

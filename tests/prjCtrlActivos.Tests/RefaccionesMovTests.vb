@@ -188,6 +188,8 @@ Public Class RefaccionesMovTests
                 Agregar(f, c, "S" & c.clave, "", "O'T" & c.k, "SEO" & c.k, "OO" & c.k)
                 Assert.Contains($"Ese número de inventario (O'T{c.k}) ha sido asignado a otra refacción, asigne uno nuevo", ui.Messages)
                 Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
+                Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblProvisionalog WHERE guia = @p0", idEntrada.ToString)))
+                Assert.DoesNotContain(ui.Messages, Function(t) t.StartsWith("Refacción no guardada"))
                 f.ToolStripButton1.PerformClick()
                 Assert.True(Pdf("entradas.pdf"))
                 f.tsbNuevo.PerformClick()

@@ -915,7 +915,8 @@ CREATE TABLE dbo.[tblProvisionalog] (
     [guia] nvarchar(100),
     [linea] nvarchar(255),
     [cantidad] nvarchar(50),
-    [idposicion] int
+    [idposicion] int,
+    [status] int
 );
 
 CREATE TABLE dbo.[tblSolicitudes_Ref] (
