@@ -198,7 +198,7 @@ Public Class frminciref
         End Try
         Dim Realizada As Int32 = 0
         Try
-
+            Dim isUsr = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
             For CC = 0 To Grid.Rows.Count - 1
                 Dim marcado = CBool(Grid.Item(0, CC).Value)
                 Dim campo = CStr(Grid.Item(1, CC).Value)
@@ -207,7 +207,6 @@ Public Class frminciref
                 Dim nuevo = CStr(Grid.Item(4, CC).Value)
                 Dim isselected As Boolean = CBool(Grid.Item(0, CC).Value)
                 Dim strsql1 As String = ""
-                Dim isUsr = lfidUser(GetSetting("ControldeActivos", "General", "Usu", ""))
 
                 If isselected Then
 

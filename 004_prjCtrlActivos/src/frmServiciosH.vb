@@ -262,15 +262,13 @@ Public Class frmServiciosH
         ' padding. For example, an item ending in "    42" gives 42.
         pclsServiciosH.IdDepartamento = Val(Strings.Right(cboDepartamento.SelectedItem, 6))
         pclsServiciosH.IdHabitacion = Val(Strings.Right(cboHabitacion.SelectedItem, 6))
-        ' A new request starts open (0), dated by the clock label's current text.
-        If Val(lblId.Text) = 0 Then
-            pclsServiciosH.Status = 0
-            pclsServiciosH.FechaAlta = lblFecha.Text
-        End If
 
         ' An empty or zero lblId means a new record. pcfGuardar returns the new id, and 0 signals
         ' failure.
         If Val(lblId.Text) = 0 Then
+            ' A new request starts open (0), dated by the clock label's current text.
+            pclsServiciosH.Status = 0
+            pclsServiciosH.FechaAlta = lblFecha.Text
             lblId.Text = pclsServiciosH.pcfGuardar()
             If Val(lblId.Text) = 0 Then
                 MsgBox("Error al guardar el registro.", MsgBoxStyle.Information, "Servicios")
