@@ -272,6 +272,7 @@ Public Class frmReportePendientesubicacion
         ' fila runs from 0 to total, so ProgressBar1.Value never goes past this Maximum.
         ProgressBar1.Maximum = total
         Dim atencion As String = ""
+        Dim fallos As Boolean = False
 
         For fila = 0 To total
             Try
@@ -353,8 +354,10 @@ Public Class frmReportePendientesubicacion
                     correos = asunto + correos
 
                     ' A False result stops mailing to the remaining units. An exception only skips
-                    ' the current unit, because the Catch below swallows it and the loop goes on.
+                    ' the current unit, because the Catch below notes it and the loop goes on. Either
+                    ' way the closing message says that some mails were not sent.
                     If Not enviacorreocodereact(nombre, correos, asunto, asunto, "controldebienes.mx@empresa.example", "ADMINISTRACION Y FINANZAS", "CONTROL DE BIENES", contenidoMsg, atencion) Then
+                        fallos = True
                         Exit For
                     End If
 
@@ -362,12 +365,17 @@ Public Class frmReportePendientesubicacion
 
                 ProgressBar1.Value = fila
             Catch exc As Exception
+                fallos = True
             End Try
 
         Next
 
 
-        MessageBox.Show("Correo enviados correctamente")
+        If fallos Then
+            MessageBox.Show("Algunos correos no se pudieron enviar")
+        Else
+            MessageBox.Show("Correo enviados correctamente")
+        End If
     End Sub
 
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click

@@ -391,6 +391,18 @@ Public Class MovimientosTests
                 i.ToolStripButton1.PerformClick()
                 i.Close()
                 Assert.Contains("<td>2</td>", Correo(asunto, "TOTAL DE ACTIVOS"))
+
+                ' a user of the receiving unit whose address was mistyped: its mail can't go, and the screen does not say it went
+                Dim mal = Ins("INSERT INTO tblFuncionarios (funNombre_Usuario, fun_mail) VALUES (@p0, @p1)", "MAL " & d.S, "gerente sin arroba")
+                Db("INSERT INTO tblUsuarios (usuId, usuNombre, usuPass, usuIdFunc, usuPermisos, idUnidadNegocio, idperfil) SELECT MAX(usuId) + 1, @p0, 'x', @p1, '', @p2, 1 FROM tblUsuarios", "mal" & d.S, mal, d.Une)
+                Dim antes = ui.Messages.Count
+                p.UnidadesDeNegocioToolStripMenuItem.PerformClick()
+                r = Forms.frmReportePendientesubicacion
+                r.ToolStripButton1.PerformClick()
+                r.Close()
+                Db("DELETE FROM tblUsuarios WHERE usuIdFunc = @p0", mal)
+                Assert.Contains("Algunos correos no se pudieron enviar", ui.Messages.Skip(antes))
+                Assert.DoesNotContain("Correo enviados correctamente", ui.Messages.Skip(antes))
             Finally
                 Console.WriteLine(String.Join(" | ", ui.Messages))
                 p.Close()
