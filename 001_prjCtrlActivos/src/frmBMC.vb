@@ -724,35 +724,42 @@ Public Class frmBMC
       exAppObj = New Microsoft.Office.Interop.Excel.Application
       Dim m_objOpt As Object = System.Reflection.Missing.Value
 
-      'Exportamos la información al documento
-      ExportToExcel(Grid)
+      ' A failure while writing, opening or saving the workbook is reported, and Excel is still quit
+      ' and released.
+      Try
+        'Exportamos la información al documento
+        ExportToExcel(Grid)
 
-      'Abrimos el archivo
-      BookObj = exAppObj.Workbooks.Add("C:\ControlActivos\RELACIONESBMC.xls")
+        'Abrimos el archivo
+        BookObj = exAppObj.Workbooks.Add("C:\ControlActivos\RELACIONESBMC.xls")
 
-      ' Saved without an extension as an Open XML workbook. The open at the end expects the .xlsx
-      ' path.
-      BookObj.SaveAs(Filename:="C:\ControlActivos\RELACIONESBMC",
-                     FileFormat:=Microsoft.Office.Interop.Excel.XlFileFormat.xlOpenXMLWorkbook,
-                     Password:=m_objOpt,
-                     WriteResPassword:=m_objOpt,
-                     ReadOnlyRecommended:=False,
-                     CreateBackup:=False,
-                     AccessMode:=Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange,
-                     ConflictResolution:=Microsoft.Office.Interop.Excel.XlSaveConflictResolution.xlUserResolution,
-                     AddToMru:=True,
-                     TextCodepage:=m_objOpt,
-                     TextVisualLayout:=m_objOpt,
-                     Local:=m_objOpt)
+        ' Saved without an extension as an Open XML workbook. The open at the end expects the .xlsx
+        ' path.
+        BookObj.SaveAs(Filename:="C:\ControlActivos\RELACIONESBMC",
+                       FileFormat:=Microsoft.Office.Interop.Excel.XlFileFormat.xlOpenXMLWorkbook,
+                       Password:=m_objOpt,
+                       WriteResPassword:=m_objOpt,
+                       ReadOnlyRecommended:=False,
+                       CreateBackup:=False,
+                       AccessMode:=Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlNoChange,
+                       ConflictResolution:=Microsoft.Office.Interop.Excel.XlSaveConflictResolution.xlUserResolution,
+                       AddToMru:=True,
+                       TextCodepage:=m_objOpt,
+                       TextVisualLayout:=m_objOpt,
+                       Local:=m_objOpt)
 
-      ' True saves the workbook again on close.
-      BookObj.Close(True, m_objOpt, m_objOpt)
-      exAppObj.Quit()
+        ' True saves the workbook again on close.
+        BookObj.Close(True, m_objOpt, m_objOpt)
+      Catch ex As Exception
+        MessageBox.Show("No se pudo generar el archivo: " & ex.Message, "TortebexTrack")
+      Finally
+        exAppObj.Quit()
 
-      'Limpiamos los objetos
-      limpiaObj(SheetObj)
-      limpiaObj(BookObj)
-      limpiaObj(exAppObj)
+        'Limpiamos los objetos
+        limpiaObj(SheetObj)
+        limpiaObj(BookObj)
+        limpiaObj(exAppObj)
+      End Try
 
       Try
         'Eliminamos el archivo temporal al terminar

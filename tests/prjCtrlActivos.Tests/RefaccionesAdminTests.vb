@@ -52,6 +52,18 @@ Public Class RefaccionesAdminTests
         Return New Excel.Application().Workbooks.Open(ruta).Worksheets(1).Cells.Find(texto) IsNot Nothing
     End Function
 
+    ''' <summary>Exports while the C:\ControlActivos folder is missing: the failure is reported and the screen is left ready.</summary>
+    Private Shared Sub SinCarpeta(ui As Ui, f As Form)
+        Call New IO.DirectoryInfo("C:/ControlActivos").MoveTo("C:/ControlActivos.fuera")
+        Try
+            C(f, "tsbExportar").PerformClick()
+        Finally
+            Call New IO.DirectoryInfo("C:/ControlActivos.fuera").MoveTo("C:/ControlActivos")
+        End Try
+        Assert.Contains(ui.Messages, Function(m) m.StartsWith("No se pudo generar el archivo"))
+        Assert.Equal(Cursors.Default, f.Cursor)
+    End Sub
+
     ''' <summary>Adds, renames, finds and deletes an entry of a one-name catalog, checking table and grid.</summary>
     Private Shared Sub Catalogo(Of T As Form)(item As String, tabla As String, columna As String, Optional combo As String = Nothing, Optional valor As Object = Nothing, Optional vivos As String = "", Optional idArea As String = Nothing)
         Dim nombre = Nuevo(), otro = Nuevo()
@@ -630,6 +642,7 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
+    ''' <summary>Exportar writes RELACIONESBMC.xlsx; with no C:\ControlActivos folder the failure is reported.</summary>
     <Fact>
     Public Sub RelacionBMCExporta()
         Dim k = Nuevo()
@@ -637,6 +650,7 @@ Public Class RefaccionesAdminTests
              $"INSERT INTO tblbmc (clavecom, componente, clavesub, subcomponente, clave1, clave2) VALUES ('9', 'C{k}', '1', 'N/A', '{k}', '')")
         Using ui As New Ui
             Dim f = Abrir(Of frmBMC)("btn303")
+            SinCarpeta(ui, f)
             C(f, "tsbExportar").PerformClick()
             Assert.True(Contiene("C:\ControlActivos\RELACIONESBMC.xlsx", "C" & k))
             f.Close()
