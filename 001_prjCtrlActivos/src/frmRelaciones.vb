@@ -368,20 +368,26 @@ Public Class frmrelaciones
             appExcel = New Excel.Application     'Abrimos una nueva instancia de Excel
             Dim missing As Object = System.Reflection.Missing.Value
 
-            ExportToExcel(Grid) 'Pasamos el gridview que iniciará la exportación
+            ' A failure while writing, opening or saving the workbook is reported, and Excel is still quit and released.
+            Try
+                ExportToExcel(Grid) 'Pasamos el gridview que iniciará la exportación
 
-            'Agregamos el libro y guardamos con formato de libro de Excel retirando la macro
-            libExcel = appExcel.Workbooks.Add("C:\ControlActivos\RELACIONES.xls")
-            libExcel.SaveAs("C:\ControlActivos\RELACIONES", Excel.XlFileFormat.xlOpenXMLWorkbook, missing, missing, False, False, _
-                            Excel.XlSaveAsAccessMode.xlNoChange, Excel.XlSaveConflictResolution.xlUserResolution, True, _
-                            missing, missing, missing)
+                'Agregamos el libro y guardamos con formato de libro de Excel retirando la macro
+                libExcel = appExcel.Workbooks.Add("C:\ControlActivos\RELACIONES.xls")
+                libExcel.SaveAs("C:\ControlActivos\RELACIONES", Excel.XlFileFormat.xlOpenXMLWorkbook, missing, missing, False, False, _
+                                Excel.XlSaveAsAccessMode.xlNoChange, Excel.XlSaveConflictResolution.xlUserResolution, True, _
+                                missing, missing, missing)
 
-            libExcel.Close(True, missing, missing)  'Cerramos y salvamos el libro
-            appExcel.Quit()         'Cerramos la aplicación
+                libExcel.Close(True, missing, missing)  'Cerramos y salvamos el libro
+            Catch ex As Exception
+                MessageBox.Show("No se pudo generar el archivo: " & ex.Message, "TortebexTrack")
+            Finally
+                appExcel.Quit()         'Cerramos la aplicación
 
-            limpiaObj(hojExcel)        'Limpiamos los objetos que hemos usado
-            limpiaObj(libExcel)
-            limpiaObj(appExcel)
+                limpiaObj(hojExcel)        'Limpiamos los objetos que hemos usado
+                limpiaObj(libExcel)
+                limpiaObj(appExcel)
+            End Try
             Try
                 If System.IO.File.Exists(Flnm) Then
                     System.IO.File.Delete(Flnm)

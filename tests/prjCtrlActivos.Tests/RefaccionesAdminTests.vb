@@ -351,7 +351,10 @@ Public Class RefaccionesAdminTests
         End Using
     End Sub
 
-    ''' <summary>The import is offered to the importing profiles (2001...): a user of one opens the screen.</summary>
+    ''' <summary>
+    ''' The import is offered to the importing profiles (2001...): a user of one opens the screen. An export with no
+    ''' C:\ControlActivos folder is reported.
+    ''' </summary>
     <Fact>
     Public Sub RelacionesImportaYExporta()
         Dim k = Nuevo()
@@ -368,6 +371,7 @@ Public Class RefaccionesAdminTests
             C(f, "tsbImportar").PerformClick()
             Assert.Equal("ND|NT", Db($"SELECT descripcion + '|' + modelo_terminal FROM tblrelacion WHERE clave = '{k}'"))
             C(f, "ToolStripButton2").PerformClick()
+            SinCarpeta(ui, f)
             C(f, "tsbExportar").PerformClick()
             Assert.True(Contiene("C:\ControlActivos\RELACIONES.xlsx", k))
             f.Close()
