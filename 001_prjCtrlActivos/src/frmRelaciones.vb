@@ -523,6 +523,7 @@ Public Class frmrelaciones
             da.Fill(ds)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Function
         Finally
             If Not cn Is Nothing Then
                 cn.Dispose() 'Destruimos el control

@@ -352,8 +352,8 @@ Public Class RefaccionesAdminTests
     End Sub
 
     ''' <summary>
-    ''' The import is offered to the importing profiles (2001...): a user of one opens the screen. An export with no
-    ''' C:\ControlActivos folder is reported.
+    ''' The import is offered to the importing profiles (2001...): a user of one opens the screen. A workbook without the
+    ''' Relaciones sheet is refused with its message, and an export with no C:\ControlActivos folder is reported.
     ''' </summary>
     <Fact>
     Public Sub RelacionesImportaYExporta()
@@ -367,6 +367,11 @@ Public Class RefaccionesAdminTests
             principal.user = k
             Dim f = Abrir(Of frmrelaciones)("btn302")
             principal.user = usuario
+            ' a workbook without the Relaciones sheet: the failure is shown and nothing is updated
+            Archivo(ui, Libro("Hoja1", {"CLAVE", "LINEA", "MODELO_TERMINAL", "DESCRIPCION"}, {k, "L", "XT", "XD"}))
+            C(f, "tsbImportar").PerformClick()
+            Assert.Contains(ui.Messages, Function(m) m.Contains("Relaciones$"))
+            Assert.Equal("D|T", Db($"SELECT descripcion + '|' + modelo_terminal FROM tblrelacion WHERE clave = '{k}'"))
             Archivo(ui, ruta)
             C(f, "tsbImportar").PerformClick()
             Assert.Equal("ND|NT", Db($"SELECT descripcion + '|' + modelo_terminal FROM tblrelacion WHERE clave = '{k}'"))
