@@ -93,9 +93,9 @@ Public Class frmEntradasSalidas
                         ' Invoke blocks until EscribirTXT has run, so tag1 is read before the next
                         ' frame overwrites it.
                         Invoke(New System.EventHandler(AddressOf EscribirTXT))
-                        ' Keeping the "$" makes the next IndexOf("#") land on the following frame.
-                        cadenota = cadenota.Substring(a)
                     End If
+                    ' Keeping the "$" makes the next IndexOf("#") land on the following frame.
+                    cadenota = cadenota.Substring(a)
                 Else
                     Exit While
                 End If

@@ -438,7 +438,7 @@ Public Class InventarioTests
         End Try
     End Sub
 
-    ''' <summary>Entradas y Salidas: a whole "#tag$" frame from the framed reader shows its tag; an asset whose image file is missing is shown and logged under its own tag; a pass logged today, read again minutes later, is not logged twice.</summary>
+    ''' <summary>Entradas y Salidas: a whole "#tag$" frame from the framed reader shows its tag; an asset whose image file is missing is shown and logged under its own tag; a pass logged today, read again minutes later, is not logged twice; a frame holding a single space is passed over.</summary>
     <Fact>
     Public Sub EntradasYSalidasLeeUnaTramaCompleta()
         Dim tag = Nuevo(), sinImagen = Nuevo()
@@ -456,6 +456,11 @@ Public Class InventarioTests
                 f.mdDatos("#" & tag & "$")
                 f.mdDatos("#" & sinImagen & "$")
                 Assert.Equal(1, CInt(Dato("SELECT COUNT(*) FROM tblregistro WHERE regTag = @p0 AND regDate = @p1", sinImagen, Format(Now, "yyyy/MM/dd"))))
+                ' on the reader's thread, as the reader's events come: the frame after the blank one is read and the call returns
+                Dim lector As New Threading.Thread(Sub() f.mdDatos("# $#" & tag & "$")) With {.IsBackground = True}
+                lector.Start()
+                Assert.True(Esperar(Function() Not lector.IsAlive, 10))
+                Assert.Equal(tag, f.LblNoTag.Text)
             End Using
         Finally
             f?.Close()
