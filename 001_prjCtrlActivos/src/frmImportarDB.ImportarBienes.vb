@@ -156,11 +156,13 @@ Partial Public Class frmImportarDB
                     pstrTmp = pstrTmp + ", bieC_Fecha1=" + pfFechaSQL(Now) + "" +
                         ", bieC_Fecha2=" + pfFechaSQL(Now) + "" +
                         ", bieC_Var1='', bieC_Var2='', bieC_bigint1=0, bieC_bigint2=0"
-                    pstrTmp = pstrTmp + ", bieC_Num1=0, bieC_Num2=0 WHERE bieIdBien='" + CStr(plngCorrectos) + "'"
+                    pstrTmp = pstrTmp + ", bieC_Num1=0, bieC_Num2=0 WHERE bieC_Cons_Original=@p0"
 
                     lblStatus.Text = "Actualizando Registros... " + vbCrLf + "(" + pfVerifStr(pvarValor(pintY, 54)) + ")"
 
                     pcmdTmp.CommandText = pstrTmp
+                    pcmdTmp.Parameters.Clear()
+                    pcmdTmp.Parameters.AddWithValue("@p0", Mid(pfVerifStr(pvarValor(pintY, 1)), 1, 10))
                     If CDbl(CStr(pcmdTmp.ExecuteNonQuery)) = 0 Then
                         pstrTmp = "INSERT INTO tblBien ("
                         pstrTmp = pstrTmp + " bieC_Cons_Original"

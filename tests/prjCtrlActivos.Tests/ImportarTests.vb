@@ -111,6 +111,39 @@ Public Class ImportarTests
         Assert.True(CInt(Db("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout (validacion MARCAS NUEVAS)'")) > 0)
     End Sub
 
+    ''' <summary>Importar (the CONSECUTIVO sheet) answered No updates the bien of each row's consecutive, whatever its id, and adds a new one.</summary>
+    <Fact>
+    Public Sub ImportarBienesActualizandoCambiaElBienDelConsecutivoDeCadaFila()
+        Dim k = Nuevo()
+        Dim ids = {k & "1", k & "2"}.Select(Function(c) CInt(Db("INSERT INTO tblBien (bieC_Cons_Original, bieC_Serie) OUTPUT inserted.bieIdBien VALUES (@p0, 'VIEJA')", c))).ToArray()
+        Dim fila = Function(cons As String, serie As String)
+                       Dim c(7) As Object
+                       c(1) = cons : c(7) = serie ' B, H
+                       Return c
+                   End Function
+        Dim ruta = Libro("Hoja1", {New Object() {Nothing, "CONSECUTIVO"}, fila(k & "2", "NUEVA2"), fila(k & "1", "NUEVA1"), fila(k & "3", "NUEVA3")})
+        Dim licencia = GetSetting("ControldeActivos", "General", "NoActivos", "")
+        SaveSetting("ControldeActivos", "General", "NoActivos", "AF40K")
+        Try
+            Using ui As New Ui, t As New Timer With {.Interval = 1}
+                AddHandler t.Tick, Sub() If ui.Messages.Count > 0 Then ui.Answer = DialogResult.No ' Yes to the count, No to Sustituir
+                t.Start()
+                Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
+                GetType(frmImportarDB).GetMethod("lfImportar", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {ruta})
+                Assert.Equal({"Se han detectado 3 registros en el documento. ¿Desea continuar con la importación?",
+                              "Sustituir la base de datos con la importación. " & vbCrLf & "Preciona NO para actualizar los datos existentes",
+                              "El proceso ha terminado exitosamente."}, ui.Messages)
+                Cerrar()
+            End Using
+        Finally
+            SaveSetting("ControldeActivos", "General", "NoActivos", licencia)
+        End Try
+        Assert.Equal(3, CInt(Db("SELECT COUNT(*) FROM tblBien WHERE bieC_Cons_Original LIKE @p0", k & "%")))
+        Assert.Equal(k & "1|NUEVA1", Db("SELECT CONCAT(bieC_Cons_Original, '|', bieC_Serie) FROM tblBien WHERE bieIdBien = @p0", ids(0)))
+        Assert.Equal(k & "2|NUEVA2", Db("SELECT CONCAT(bieC_Cons_Original, '|', bieC_Serie) FROM tblBien WHERE bieIdBien = @p0", ids(1)))
+        Assert.Equal("NUEVA3", Db("SELECT bieC_Serie FROM tblBien WHERE bieC_Cons_Original = @p0", k & "3")) ' a new consecutive is added
+    End Sub
+
     <Fact>
     Public Sub ImportarCatalogosCargaEmpresaClaseCentrosDeCostosYFuncionarios()
         Dim k = Nuevo()
