@@ -97,7 +97,10 @@ Public Class erpViaticos
     Private Sub tsbGuardar_Click(sender As System.Object, e As System.EventArgs) Handles tsbGuardar.Click
         If txtdinero.Text.Length > 0 And txtdescripcion.Text.Length > 0 And IsNumeric(txtdinero.Text.Trim()) Then
             Dim CadenaGuardar As String = ""
-
+            If txtcliente.SelectedValue Is Nothing Or txtproyecto.SelectedValue Is Nothing Or txtusuario.SelectedValue Is Nothing Then
+                MessageBox.Show("Seleccione el cliente, el proyecto y el usuario")
+                Exit Sub
+            End If
 
             If ismod Then
                 Dim proyecto As String = "0"

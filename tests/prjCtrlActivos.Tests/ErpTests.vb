@@ -291,13 +291,19 @@ Public Class ErpTests
 
     <Fact>
     Public Sub Viaticos()
-        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente)
+        Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente), sinProyectos = NuevoCliente(Nuevo())
         Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_viaticos WHERE Descripcion_viaticos = 'VIAJE {k}'")
         Using ui As New Ui
             Dim f = Abrir(Of erpViaticos)("ToolStripMenuItem8")
             f.tsbNuevo.PerformClick()
             f.txtdinero.Text = "500"
             f.txtdescripcion.Text = "viaje " & k
+            ' a customer with no projects leaves no project to save with: the save asks for one
+            f.txtcliente.SelectedValue = sinProyectos
+            f.txtusuario.SelectedValue = 1
+            f.tsbGuardar.PerformClick()
+            Assert.Equal({"Seleccione el cliente, el proyecto y el usuario"}, ui.Messages)
+            Assert.Null(campo("idviaticos"))
             f.txtcliente.SelectedValue = cliente
             f.txtproyecto.SelectedValue = proyecto
             f.isproyecto.Checked = True
