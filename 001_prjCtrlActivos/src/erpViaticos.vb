@@ -109,7 +109,7 @@ Public Class erpViaticos
                 End If
                 CadenaGuardar = ""
                 CadenaGuardar = CadenaGuardar & " UPDATE tbl_viaticos SET Descripcion_viaticos='" & txtdescripcion.Text.Trim().ToUpper().Replace("'", "''") & "',"
-                CadenaGuardar = CadenaGuardar & "Asignado=" & txtdinero.Text.Trim().ToUpper() & ","
+                CadenaGuardar = CadenaGuardar & "Asignado=@dinero,"
                 CadenaGuardar = CadenaGuardar & "idcliente=" & txtcliente.SelectedValue.ToString() & ","
                 CadenaGuardar = CadenaGuardar & "isproyecto=" & proyecto & ","
                 CadenaGuardar = CadenaGuardar & "idproyecto=" & txtproyecto.SelectedValue.ToString() & ","
@@ -121,12 +121,17 @@ Public Class erpViaticos
                     proyecto = "1"
                 End If
                 CadenaGuardar = " insert into tbl_viaticos(Descripcion_viaticos,Asignado,idcliente,isproyecto,idproyecto,Resultado,idusuario) "
-                CadenaGuardar = CadenaGuardar & " VALUES('" & txtdescripcion.Text.Trim().ToUpper().Replace("'", "''") & "'," & txtdinero.Text.Trim().ToUpper() & "," & txtcliente.SelectedValue.ToString() & "," & proyecto & "," & txtproyecto.SelectedValue.ToString() & ",''," & txtusuario.SelectedValue.ToString() & ") "
+                CadenaGuardar = CadenaGuardar & " VALUES('" & txtdescripcion.Text.Trim().ToUpper().Replace("'", "''") & "',@dinero," & txtcliente.SelectedValue.ToString() & "," & proyecto & "," & txtproyecto.SelectedValue.ToString() & ",''," & txtusuario.SelectedValue.ToString() & ") "
 
             End If
             ismod = False
             Try
-                CadenaGuardar = pfExecQuery(CadenaGuardar, Nothing)
+                Using cn As SqlConnection = pfAbrirConexionEx(), cmd As New SqlCommand("", cn)
+                    ' Asignado is text: the amount read as IsNumeric read it is stored as a number written with a point
+                    cmd.Parameters.AddWithValue("@dinero", CDec(txtdinero.Text.Trim()).ToString(Globalization.CultureInfo.InvariantCulture))
+                    cn.Open()
+                    CadenaGuardar = pfExecQuery(CadenaGuardar, cmd)
+                End Using
 
 
                 If CadenaGuardar.Contains("0") Then

@@ -315,6 +315,20 @@ Public Class ErpTests
             f.txtdinero.Text = "650"
             f.tsbGuardar.PerformClick()
             Assert.Equal("650", CStr(campo("Asignado")))
+            ' an amount with a thousands separator is stored as its number, on an edit and on a new trip
+            Fila(f, "Descripcion_viaticos", "VIAJE " & k)
+            f.tsbModificar.PerformClick()
+            f.txtdinero.Text = "1,500"
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("1500", CStr(campo("Asignado")))
+            f.tsbNuevo.PerformClick()
+            f.txtdinero.Text = "2,500"
+            f.txtdescripcion.Text = "otro " & k
+            f.txtcliente.SelectedValue = cliente
+            f.txtproyecto.SelectedValue = proyecto
+            f.txtusuario.SelectedValue = 1
+            f.tsbGuardar.PerformClick()
+            Assert.Equal("2500", CStr(Db($"SELECT Asignado FROM tbl_viaticos WHERE Descripcion_viaticos = 'OTRO {k}'")))
             ' a contact with the trip's id stays: the delete takes the trip alone
             Dim id = campo("idviaticos")
             Db($"SET IDENTITY_INSERT tbl_contactos ON; INSERT INTO tbl_contactos (idcontactos, idcliente, Nombre) SELECT {id}, {cliente}, 'C{k}' WHERE NOT EXISTS (SELECT * FROM tbl_contactos WHERE idcontactos = {id})")
