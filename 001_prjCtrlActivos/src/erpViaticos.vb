@@ -35,6 +35,10 @@ Public Class erpViaticos
         Try
             Me.txtdescripcion.Text = Me.Grid.Rows(pintRowIndex).Cells("Descripcion_viaticos").Value
             idselec = Me.Grid.Rows(pintRowIndex).Cells("idviaticos").Value
+            Me.txtdinero.Text = Me.Grid.Rows(pintRowIndex).Cells("Asignado").Value
+            Me.txtcliente.SelectedValue = Me.Grid.Rows(pintRowIndex).Cells("idcliente").Value
+            Me.txtproyecto.SelectedValue = Me.Grid.Rows(pintRowIndex).Cells("idproyecto").Value
+            Me.txtusuario.SelectedValue = Me.Grid.Rows(pintRowIndex).Cells("idusuario").Value
         Catch ex As Exception
 
         End Try

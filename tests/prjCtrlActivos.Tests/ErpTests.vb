@@ -292,6 +292,7 @@ Public Class ErpTests
     <Fact>
     Public Sub Viaticos()
         Dim k = Nuevo(), cliente = NuevoCliente(k), proyecto = NuevoProyecto(k, cliente), sinProyectos = NuevoCliente(Nuevo())
+        Dim otroCliente = NuevoCliente(Nuevo()), otroProyecto = NuevoProyecto(k, otroCliente)
         Dim campo = Function(col As String) Db($"SELECT {col} FROM tbl_viaticos WHERE Descripcion_viaticos = 'VIAJE {k}'")
         Using ui As New Ui
             Dim f = Abrir(Of erpViaticos)("ToolStripMenuItem8")
@@ -324,11 +325,16 @@ Public Class ErpTests
             f.tsbNuevo.PerformClick()
             f.txtdinero.Text = "2,500"
             f.txtdescripcion.Text = "otro " & k
-            f.txtcliente.SelectedValue = cliente
-            f.txtproyecto.SelectedValue = proyecto
+            f.txtcliente.SelectedValue = otroCliente
+            f.txtproyecto.SelectedValue = otroProyecto
             f.txtusuario.SelectedValue = 1
             f.tsbGuardar.PerformClick()
             Assert.Equal("2500", CStr(Db($"SELECT Asignado FROM tbl_viaticos WHERE Descripcion_viaticos = 'OTRO {k}'")))
+            ' an edit saved unchanged keeps the trip's amount, customer, project and user, not those of the trip saved before
+            Fila(f, "Descripcion_viaticos", "VIAJE " & k)
+            f.tsbModificar.PerformClick()
+            f.tsbGuardar.PerformClick()
+            Assert.Equal($"1500|{cliente}|{proyecto}|1", campo("Asignado + '|' + CAST(idcliente AS varchar) + '|' + CAST(idproyecto AS varchar) + '|' + CAST(idusuario AS varchar)"))
             ' a contact with the trip's id stays: the delete takes the trip alone
             Dim id = campo("idviaticos")
             Db($"SET IDENTITY_INSERT tbl_contactos ON; INSERT INTO tbl_contactos (idcontactos, idcliente, Nombre) SELECT {id}, {cliente}, 'C{k}' WHERE NOT EXISTS (SELECT * FROM tbl_contactos WHERE idcontactos = {id})")
