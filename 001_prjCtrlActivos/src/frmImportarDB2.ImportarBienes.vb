@@ -117,10 +117,12 @@ Partial Public Class frmImportarDB2
                         strSQL = strSQL & ", bieC_Fecha1=" & mdlFunciones.pfFechaSQL(Now) & "" & _
                                           ", bieC_Fecha2=" & mdlFunciones.pfFechaSQL(Now) & "" & _
                                           ", bieC_Var1='', bieC_Var2='', bieC_bigint1=0, bieC_bigint2=0"
-                        strSQL = strSQL & ", bieC_Num1=0, bieC_Num2=0 WHERE bieIdBien='" & lngIniCiclo & "'"
+                        strSQL = strSQL & ", bieC_Num1=0, bieC_Num2=0 WHERE bieC_Cons_Original=@p0"
                         lblStatus.Text = "Actualizando Registros... " & vbCrLf & "(" & mdlFunciones.pfVerifStr(varArray(i, 54)) & ")"
 
                         cnnCommand.CommandText = strSQL
+                        cnnCommand.Parameters.Clear()
+                        cnnCommand.Parameters.AddWithValue("@p0", Mid(mdlFunciones.pfVerifStr(varArray(i, 1)), 1, 10))
                         If cnnCommand.ExecuteNonQuery = 0 Then
                             '****************************************LOG NO EXISTE 
                             '****************************************LOG INSERTANDOCONOCONCILIADO

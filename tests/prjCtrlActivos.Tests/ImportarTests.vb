@@ -111,9 +111,9 @@ Public Class ImportarTests
         Assert.True(CInt(Db("SELECT COUNT(*) FROM tblLog WHERE tipo = 'Importar de Layout (validacion MARCAS NUEVAS)'")) > 0)
     End Sub
 
-    ''' <summary>Importar (the CONSECUTIVO sheet) answered No updates the bien of each row's consecutive, whatever its id, and adds a new one.</summary>
-    <Fact>
-    Public Sub ImportarBienesActualizandoCambiaElBienDelConsecutivoDeCadaFila()
+    ''' <summary>Importar (the CONSECUTIVO sheet) of either screen answered No updates the bien of each row's consecutive, whatever its id, and adds a new one.</summary>
+    <Theory, InlineData(GetType(frmImportarDB)), InlineData(GetType(frmImportarDB2))>
+    Public Sub ImportarBienesActualizandoCambiaElBienDelConsecutivoDeCadaFila(tipo As Type)
         Dim k = Nuevo()
         Dim ids = {k & "1", k & "2"}.Select(Function(c) CInt(Db("INSERT INTO tblBien (bieC_Cons_Original, bieC_Serie) OUTPUT inserted.bieIdBien VALUES (@p0, 'VIEJA')", c))).ToArray()
         Dim fila = Function(cons As String, serie As String)
@@ -128,8 +128,9 @@ Public Class ImportarTests
             Using ui As New Ui, t As New Timer With {.Interval = 1}
                 AddHandler t.Tick, Sub() If ui.Messages.Count > 0 Then ui.Answer = DialogResult.No ' Yes to the count, No to Sustituir
                 t.Start()
-                Dim f = Abrir(Of frmImportarDB)(Function(p) p.catimportar)
-                GetType(frmImportarDB).GetMethod("lfImportar", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {ruta})
+                If tipo Is GetType(frmImportarDB) Then Abrir(Of frmImportarDB)(Function(p) p.catimportar) Else Abrir(Of frmBienesEx)(Function(p) p.tsbCatBienes).tsbImportar.PerformClick()
+                Dim f = Application.OpenForms.Cast(Of Form).First(Function(x) x.GetType() Is tipo)
+                tipo.GetMethod("lfImportar", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {ruta})
                 Assert.Equal({"Se han detectado 3 registros en el documento. ¿Desea continuar con la importación?",
                               "Sustituir la base de datos con la importación. " & vbCrLf & "Preciona NO para actualizar los datos existentes",
                               "El proceso ha terminado exitosamente."}, ui.Messages)
