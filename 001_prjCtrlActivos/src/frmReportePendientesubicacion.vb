@@ -57,7 +57,7 @@ Public Class frmReportePendientesubicacion
         Dim dta As New SqlDataAdapter(strSQL, cnx)
         ' The type id is sent as a parameter, not concatenated, so the value from the combo cannot
         ' change the SQL text.
-        dta.SelectCommand.Parameters.AddWithValue("@idTipoActivo", txttipoactivo.SelectedValue.ToString)
+        dta.SelectCommand.Parameters.AddWithValue("@idTipoActivo", CStr(txttipoactivo.SelectedValue))
         Dim dts As New DataSet
 
         'Al llenar el dataset se trae toda la informacion de la tabla

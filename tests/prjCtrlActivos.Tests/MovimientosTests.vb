@@ -403,6 +403,14 @@ Public Class MovimientosTests
                 Db("DELETE FROM tblUsuarios WHERE usuIdFunc = @p0", mal)
                 Assert.Contains("Algunos correos no se pudieron enviar", ui.Messages.Skip(antes))
                 Assert.DoesNotContain("Correo enviados correctamente", ui.Messages.Skip(antes))
+
+                ' by asset type while no type is marked for the manager's notice: Buscar, with no type to count, does not throw
+                Db("UPDATE tblTipoActivo SET AvisoGerente = 2 WHERE AvisoGerente = 1")
+                p.TiposDeActivosToolStripMenuItem.PerformClick()
+                r = Forms.frmReportePendientesubicacion
+                r.Button1.PerformClick()
+                r.Close()
+                Db("UPDATE tblTipoActivo SET AvisoGerente = 1 WHERE AvisoGerente = 2")
             Finally
                 Console.WriteLine(String.Join(" | ", ui.Messages))
                 p.Close()
