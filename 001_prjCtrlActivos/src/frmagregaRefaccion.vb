@@ -92,7 +92,7 @@ Public Class frmagregaRefaccion
     Private Sub addserie()
         Dim aviso As String = "0"
 
-        Dim validainventario As Boolean = False
+        Dim validainventario As Boolean = True
         Dim validares As String = ""
         If txtTag.Text.Length > 3 Then : validares = txtTag.Text.Substring(0, 3) : Else validares = txtTag.Text : End If
 

@@ -187,6 +187,12 @@ Public Class RefaccionesMovTests
                 Db("INSERT INTO tblRefacciones (idrel, no_inventario, estado_ref) VALUES (@p0, @p1, 0)", c.idRel, "O'T" & c.k)
                 Agregar(f, c, "S" & c.clave, "", "O'T" & c.k, "SEO" & c.k, "OO" & c.k)
                 Assert.Contains($"Ese número de inventario (O'T{c.k}) ha sido asignado a otra refacción, asigne uno nuevo", ui.Messages)
+                ' a serial already in tblRefacciones for this key is asked about, and refusing leaves the part out
+                Db("INSERT INTO tblRefacciones (idrel, no_inventario, serie, estado_ref) VALUES (@p0, @p1, @p2, 0)", c.idRelSerie, "Z" & c.k, "SEZ" & c.k)
+                ui.Answer = DialogResult.No
+                Agregar(f, c, "S" & c.clave, "", "TZ" & c.k, "SEZ" & c.k, "OZ" & c.k)
+                Assert.Contains("Proceso cancelado, ingrese nuevamente el serie", ui.Messages)
+                ui.Answer = DialogResult.Yes
                 Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblProvisional WHERE guia = @p0 AND status = 0", idEntrada.ToString)))
                 Assert.Equal(2, CInt(Db("SELECT count(*) FROM tblProvisionalog WHERE guia = @p0", idEntrada.ToString)))
                 Assert.DoesNotContain(ui.Messages, Function(t) t.StartsWith("Refacción no guardada"))
