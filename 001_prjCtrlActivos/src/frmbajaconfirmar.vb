@@ -247,7 +247,7 @@ UNION ALL
         End Try
 
         Try
-            worksheet.Cells(5, "J").value = dt.Rows(0)("fecha").ToString.Trim
+            worksheet.Cells(4, "J").value = dt.Rows(0)("fecha").ToString.Trim
         Catch ex As Exception
 
         End Try

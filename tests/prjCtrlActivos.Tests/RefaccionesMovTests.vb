@@ -665,6 +665,7 @@ Public Class RefaccionesMovTests
             Assert.Equal(2, CInt(Db("SELECT Cantidad FROM tblnoinvref WHERE Folio_n = @p0 AND inventario = @p1", folio, "NB" & c.k)))
             Assert.True(Pdf($"Folios-BAJA-BAJA-{folio}_0.pdf"))
             Assert.Contains("NB" & c.k.Substring(0, 6), TextoPdf($"Folios-BAJA-BAJA-{folio}_0.pdf"))
+            Assert.Contains($"BAJA-{folio}", TextoPdf($"Folios-BAJA-BAJA-{folio}_0.pdf"))
             Dim mail = Correo("Registro de baja", tag)
             Assert.Contains($"<td>{tag}</td> <td>1</td> <td>DESC{c.k}</td>", mail)
         Finally
