@@ -8,7 +8,7 @@ Public Class frmServiciosH
 
     Public colWinsock As New Collection
     Private nWinsock As AxMSWinsockLib.AxWinsock
-    Private Sub frmServiciosH_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub frmServiciosH_FormClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         Dim pctrControl As AxMSWinsockLib.AxWinsock
         For Each pctrControl In colWinsock
             pctrControl.Close()

@@ -589,6 +589,9 @@ Public Class Sistema004Tests
             Dim f = Abrir(Of frmServiciosH)(Function(p) p.tsbHotServicios)
             Assert.True(Ui.WaitUntil(Function() CInt(Db("SELECT srhStatus FROM ServiciosH WHERE srhId = @p0", idSrv)) = 1))
             Assert.Equal(idFun & "/" & tarjeta, Db("SELECT CAST(srhIdFuncionario AS varchar(10)) + '/' + srhClaveRFID FROM ServiciosH WHERE srhId = @p0", idSrv))
+            ' focus goes to another screen while this one stays open: its reconnect timer's next tick still finds its readers
+            f.GetType().GetMethod("OnLeave", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+            f.plReConectar()
             f.Close()
         End Using
     End Sub
