@@ -235,7 +235,7 @@ Public Class frmResguardosEx
             Exit Sub 'Ocurre cuando no hay nada en la grid
         Else
             'Verificar la Plantilla y que exista
-            strTemplate = GetSetting("ControldeActivos", "General", "PlantillaListado")
+            strTemplate = GetSetting("ControldeActivos", "General", "FormatoEntregaRecepcion")
             If Not My.Computer.FileSystem.FileExists(strTemplate) Then
                 Call lfPlantillaNoEncontrada(False, Me.Text)
                 Exit Sub
